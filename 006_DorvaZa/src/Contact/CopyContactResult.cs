@@ -1,0 +1,16 @@
+using System;
+
+namespace DorvaZa.Contact
+{
+    /// <summary>
+    /// The new contact's ID and name fields, returned for display.
+    /// </summary>
+    public class CopyContactResult : PermissionDeniedBase
+    {
+        public Boolean IsSaved { get; set; }
+        public string NewEntryID { get; set; }
+        public string NewFirstName { get; set; }
+        public string NewLastName { get; set; }
+        public string NewCompanyListing { get; set; }
+    }
+}

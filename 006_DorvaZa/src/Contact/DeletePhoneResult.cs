@@ -1,0 +1,14 @@
+using System;
+
+namespace DorvaZa.Contact
+{
+    /// <summary>
+    /// Reply to a phone delete, naming the record concerned.
+    /// </summary>
+    public class DeletePhoneResult : PermissionDeniedBase
+    {
+        public string EntryID { get; set; }
+        public string RecordID { get; set; }
+        public Boolean IsDeleted { get; set; }
+    }
+}

@@ -1,0 +1,9 @@
+namespace DorvaZa.Contact
+{
+    /// <summary>
+    /// Carries only the permission outcome of an unlock.
+    /// </summary>
+    public class UnlockResult : PermissionDeniedBase
+    {
+    }
+}

@@ -1,0 +1,10 @@
+namespace DorvaZa.ContactLink
+{
+	/// <summary>
+	/// Removes one contact link, by record ID.
+	/// </summary>
+	public class DeleteRequest : ApiRequest
+	{
+		public string RecordID { get; set; } = "";
+	} // DeleteRequest
+}

@@ -1,0 +1,11 @@
+namespace DorvaZa.ContactNotation
+{
+	/// <summary>
+	/// Lists notations, oldest first unless SortNewestFirst is set.
+	/// </summary>
+	public class GetListRequest : ApiRequest
+	{
+		public string EntryID { get; set; } = "";
+		public bool SortNewestFirst { get; set; } = false;
+	} // GetListRequest
+}

@@ -1,0 +1,14 @@
+namespace DorvaZa.EWebsite
+{
+    /// <summary>
+    /// Requests the website selection list for a user.
+    /// </summary>
+    public class GetListRequest : ApiRequest
+    {
+        public string UserID { get; set; } = string.Empty;
+        public int UserAccess { get; set; }
+
+        // Not used for GetList
+        public bool DeletedOnly { get; set; }
+    }
+}

@@ -1,0 +1,10 @@
+namespace DorvaZa.EWebsite
+{
+    /// <summary>
+    /// Requests that a deleted website be restored.
+    /// </summary>
+    public class UndeleteRequest : ApiRequest
+    {
+        public string WebsiteID { get; set; } = string.Empty;
+    }
+}

@@ -1,0 +1,8 @@
+namespace DorvaZa.Folder
+{
+    /// <summary>
+    /// Carries the FolderID of the folder that was deleted or checked.
+    /// </summary>
+    public class DeleteResult: ResultBase
+    { }
+}

@@ -1,0 +1,14 @@
+using System.Collections.Generic;
+
+namespace DorvaZa.FolderLinks
+{
+    /// <summary>
+    /// Adds contacts to a user's phone book.
+    /// </summary>
+    public class MyPBAddRequest : ApiRequest
+    {
+        // UserID is required, as folder links might be from any user.  No other user could or should have their ID in this session anyway.
+        public string UserID { get; set; }
+        public List<string> EntryIDs { get; set; }
+    }
+}

@@ -1,0 +1,11 @@
+namespace DorvaZa.ItemList
+{
+    /// <summary>
+    /// Carries only a permission flag; no other outcome is reported.
+    /// </summary>
+    public class KeyFoldersSaveResult
+    {
+        // Failure case: No permission.
+        public bool PermissionDenied { get; set; }
+    }
+}

@@ -1,0 +1,10 @@
+namespace DorvaZa.ItemList
+{
+    /// <summary>
+    /// Carries only a permission flag; no other outcome is reported.
+    /// </summary>
+    public class MailingListsSaveResult {
+        // Failure case: No permission.
+        public bool PermissionDenied { get; set; }
+    }
+}

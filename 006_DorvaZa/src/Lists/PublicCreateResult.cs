@@ -1,0 +1,12 @@
+namespace DorvaZa.Lists
+{
+	/// <summary>
+	/// The new list's ID comes back in the inherited ListID.
+	/// </summary>
+	public class PublicCreateResult : ResultBase
+	{
+		public PublicCreateResult()
+		{
+		}
+	}
+}

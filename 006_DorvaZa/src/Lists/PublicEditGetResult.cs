@@ -1,0 +1,12 @@
+namespace DorvaZa.Lists
+{
+	/// <summary>
+	/// Adds nothing beyond the shared edit-get fields.
+	/// </summary>
+	public class PublicEditGetResult : ResultBaseEditGet
+	{
+		public PublicEditGetResult()
+		{
+		}
+	}
+}

@@ -1,0 +1,9 @@
+namespace DorvaZa.MsoAppt
+{
+    /// <summary>
+    /// Carries only the permission outcome and the response action.
+    /// </summary>
+    public class ProcessRemoveAccResult : ProcessResultBase
+    {
+    }
+}

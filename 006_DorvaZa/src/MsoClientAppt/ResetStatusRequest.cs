@@ -1,0 +1,10 @@
+namespace DorvaZa.MsoClientAppt
+{
+	public class ResetStatusRequest : ApiRequest
+	{
+		/// <summary>
+		/// Has no fields; the reset applies to all synced appointments.
+		/// </summary>
+		public ResetStatusRequest() { }
+	}
+}

@@ -1,0 +1,10 @@
+namespace DorvaZa.MsoClientContact
+{
+	/// <summary>
+	/// Has no fields; the reset applies to all synced contacts.
+	/// </summary>
+	public class ResetStatusRequest : ApiRequest
+	{
+		public ResetStatusRequest() { }
+	}
+}

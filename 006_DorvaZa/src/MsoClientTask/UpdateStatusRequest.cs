@@ -1,0 +1,15 @@
+namespace DorvaZa.MsoClientTask
+{
+	/// <summary>
+	/// Changes only the client status code for one item.
+	/// </summary>
+	public class UpdateStatusRequest : ApiRequest
+	{
+		public string ItemID { get; set; }
+		public int ClientStatus { get; set; }
+
+		public UpdateStatusRequest()
+		{
+		}
+	}
+}

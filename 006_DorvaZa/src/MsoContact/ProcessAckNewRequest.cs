@@ -1,0 +1,13 @@
+using System;
+
+namespace DorvaZa.MsoContact
+{
+    /// <summary>
+    /// Sends both IDs together so the account-side ID and the client-side ID can be paired.
+    /// </summary>
+    public class ProcessAckNewRequest : ProcessRequestBase
+    {
+        public String AccID { get; set; }
+        public String ItemID { get; set; }
+    }
+}

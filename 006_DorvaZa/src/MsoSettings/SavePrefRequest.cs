@@ -1,0 +1,10 @@
+namespace DorvaZa.MsoSettings
+{
+    /// <summary>
+    /// Carries the full preference set to be saved.
+    /// </summary>
+    public class SavePrefRequest : ApiRequest
+    {
+        public PrefSettings Settings { get; set; }
+    }
+}

@@ -1,0 +1,6 @@
+namespace DorvaZa.MsoTask
+{
+	public partial class ProcessEditResult : ProcessResultBase
+	{
+	}
+}

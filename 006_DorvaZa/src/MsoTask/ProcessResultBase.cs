@@ -1,0 +1,13 @@
+using System;
+
+namespace DorvaZa.MsoTask
+{
+    /// <summary>
+    /// Base for task-change results. ResponseAction is a raw integer that the caller must
+    /// interpret.
+    /// </summary>
+    public class ProcessResultBase : PermissionDeniedBase
+    {
+        public Int32 ResponseAction { get; set; }
+    }
+}

@@ -1,0 +1,10 @@
+namespace DorvaZa.PBSearchSQL
+{
+    /// <summary>
+    /// Adds nothing to the shared search result shape.
+    /// </summary>
+    public class SearchEntryIDListResult : SearchResultBase
+    {
+		public SearchEntryIDListResult() { }
+	}
+}

@@ -1,0 +1,31 @@
+Imports DorvaZa.CalItemTask
+
+Namespace OaApiClient.CalItemTask
+
+    ''' <summary>
+    ''' Pairs ContactLinkRequest with ContactLinkResult for the CalItemTask controller. CalItemAppt
+    ''' has a class with the same name.
+    ''' </summary>
+    Public Class ContactLink
+        Inherits GenericBase(Of ContactLinkRequest, ContactLinkResult)
+
+
+        Sub New(client As Net.Http.HttpClient)
+            MyBase.New(client)
+        End Sub
+
+        Public Overrides ReadOnly Property UrlController() As String
+            Get
+                Return "CalItemTask"
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property UrlAction() As String
+            Get
+                Return "ContactLink"
+            End Get
+        End Property
+
+    End Class
+
+End Namespace

@@ -1,0 +1,32 @@
+Imports DorvaZa.CalRepeat
+
+Namespace OaApiClient.CalRepeat
+
+
+    ''' <summary>
+    ''' Pairs AddRequest with AddResult for the CalRepeat controller. Log.Add and PrintDef.Add share
+    ''' this class name.
+    ''' </summary>
+    Public Class Add
+        Inherits GenericBase(Of AddRequest, AddResult)
+
+
+        Sub New(client As Net.Http.HttpClient)
+            MyBase.New(client)
+        End Sub
+
+        Public Overrides ReadOnly Property UrlController() As String
+            Get
+                Return "CalRepeat"
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property UrlAction() As String
+            Get
+                Return "Add"
+            End Get
+        End Property
+
+    End Class
+
+End Namespace

@@ -1,0 +1,31 @@
+Imports System.Net.Http
+Imports Newtonsoft.Json
+Imports DorvaZa.Options
+
+Namespace OaApiClient.Options
+
+  ''' <summary>
+  ''' Typed call for Options/AddinSave. Its request and result types are not shared with AddinGet.
+  ''' </summary>
+  Public Class AddinSave
+    Inherits GenericBase(Of AddinSaveRequest, AddinSaveResult)
+
+    Public Overrides ReadOnly Property UrlController As String
+      Get
+        Return "Options"
+      End Get
+    End Property
+
+    Public Overrides ReadOnly Property UrlAction As String
+      Get
+        Return "AddinSave"
+      End Get
+    End Property
+
+    Public Sub New(client As HttpClient)
+      MyBase.New(client)
+    End Sub
+
+  End Class
+
+End Namespace

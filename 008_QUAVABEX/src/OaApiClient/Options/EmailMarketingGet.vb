@@ -1,0 +1,32 @@
+Imports System.Net.Http
+Imports Newtonsoft.Json
+Imports DorvaZa.Options
+
+Namespace OaApiClient.Options
+
+  ''' <summary>
+  ''' Typed call for Options/EmailMarketingGet. EmailMarketingSave uses its own separate request and
+  ''' result types.
+  ''' </summary>
+  Public Class EmailMarketingGet
+    Inherits GenericBase(Of EmailMarketingGetRequest, EmailMarketingGetResult)
+
+    Public Overrides ReadOnly Property UrlController As String
+      Get
+        Return "Options"
+      End Get
+    End Property
+
+    Public Overrides ReadOnly Property UrlAction As String
+      Get
+        Return "EmailMarketingGet"
+      End Get
+    End Property
+
+    Public Sub New(client As HttpClient)
+      MyBase.New(client)
+    End Sub
+
+  End Class
+
+End Namespace

@@ -1,0 +1,31 @@
+Imports System.Net.Http
+Imports Newtonsoft.Json
+Imports DorvaZa.Options
+
+Namespace OaApiClient.Options
+
+  ''' <summary>
+  ''' Typed call for Options/PBViewSave. Its request and result types are not shared with PBViewGet.
+  ''' </summary>
+  Public Class PBViewSave
+    Inherits GenericBase(Of PBViewSaveRequest, PBViewSaveResult)
+
+    Public Overrides ReadOnly Property UrlController As String
+      Get
+        Return "Options"
+      End Get
+    End Property
+
+    Public Overrides ReadOnly Property UrlAction As String
+      Get
+        Return "PBViewSave"
+      End Get
+    End Property
+
+    Public Sub New(client As HttpClient)
+      MyBase.New(client)
+    End Sub
+
+  End Class
+
+End Namespace

@@ -1,0 +1,32 @@
+Imports System.Net.Http
+Imports Newtonsoft.Json
+Imports DorvaZa.Options
+
+Namespace OaApiClient.Options
+
+  ''' <summary>
+  ''' Typed call for Options/SingleEmailSave, pairing SingleEmailSaveRequest with
+  ''' SingleEmailSaveResult over the caller-supplied HttpClient.
+  ''' </summary>
+  Public Class SingleEmailSave
+    Inherits GenericBase(Of SingleEmailSaveRequest, SingleEmailSaveResult)
+
+    Public Overrides ReadOnly Property UrlController As String
+      Get
+        Return "Options"
+      End Get
+    End Property
+
+    Public Overrides ReadOnly Property UrlAction As String
+      Get
+        Return "SingleEmailSave"
+      End Get
+    End Property
+
+    Public Sub New(client As HttpClient)
+      MyBase.New(client)
+    End Sub
+
+  End Class
+
+End Namespace

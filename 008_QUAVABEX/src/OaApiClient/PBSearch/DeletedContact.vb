@@ -1,0 +1,32 @@
+Imports System.Net.Http
+Imports Newtonsoft.Json
+Imports DorvaZa.PBSearch
+
+Namespace OaApiClient.PBSearch
+
+  ''' <summary>
+  ''' Typed call for PBSearch/DeletedContact, pairing DeletedContactRequest with
+  ''' DeletedContactResult over the caller-supplied HttpClient.
+  ''' </summary>
+  Public Class DeletedContact
+    Inherits GenericBase(Of DeletedContactRequest, DeletedContactResult)
+
+    Public Overrides ReadOnly Property UrlController As String
+      Get
+        Return "PBSearch"
+      End Get
+    End Property
+
+    Public Overrides ReadOnly Property UrlAction As String
+      Get
+        Return "DeletedContact"
+      End Get
+    End Property
+
+    Public Sub New(client As HttpClient)
+      MyBase.New(client)
+    End Sub
+
+  End Class
+
+End Namespace

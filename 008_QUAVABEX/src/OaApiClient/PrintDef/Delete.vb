@@ -1,0 +1,32 @@
+Imports System.Net.Http
+Imports Newtonsoft.Json
+Imports DorvaZa.PrintDef
+
+Namespace OaApiClient.PrintDef
+
+  ''' <summary>
+  ''' Typed call for PrintDef/Delete, pairing DeleteRequest with DeleteResult over the HttpClient
+  ''' the caller supplies.
+  ''' </summary>
+  Public Class Delete
+    Inherits GenericBase(Of DeleteRequest, DeleteResult)
+
+    Public Overrides ReadOnly Property UrlController As String
+      Get
+        Return "PrintDef"
+      End Get
+    End Property
+
+    Public Overrides ReadOnly Property UrlAction As String
+      Get
+        Return "Delete"
+      End Get
+    End Property
+
+    Public Sub New(client As HttpClient)
+      MyBase.New(client)
+    End Sub
+
+  End Class
+
+End Namespace

@@ -1,0 +1,32 @@
+Imports System.Net.Http
+Imports Newtonsoft.Json
+Imports DorvaZa.Rights
+
+Namespace OaApiClient.Rights
+
+  ''' <summary>
+  ''' Typed call for Rights/GetLevels, pairing GetLevelsRequest with GetLevelsResult over the
+  ''' caller-supplied HttpClient.
+  ''' </summary>
+  Public Class GetLevels
+    Inherits GenericBase(Of GetLevelsRequest, GetLevelsResult)
+
+    Public Overrides ReadOnly Property UrlController As String
+      Get
+        Return "Rights"
+      End Get
+    End Property
+
+    Public Overrides ReadOnly Property UrlAction As String
+      Get
+        Return "GetLevels"
+      End Get
+    End Property
+
+    Public Sub New(client As HttpClient)
+      MyBase.New(client)
+    End Sub
+
+  End Class
+
+End Namespace

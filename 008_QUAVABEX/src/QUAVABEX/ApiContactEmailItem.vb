@@ -1,0 +1,133 @@
+Imports DorvaZa.Contact
+
+Namespace QUAVABEX
+    ''' <summary>
+    ''' Static helpers for EmailItem entries; the class is never inherited from.
+    ''' </summary>
+    Public NotInheritable Class ApiContactEmailItem
+
+        ''' <summary>
+        ''' Nothing for obj throws. With ExcludeType set, an item holding only a Type still counts
+        ''' as empty.
+        ''' </summary>
+        Public Shared Function IsEmpty(obj As EmailItem, ExcludeType As Boolean) As Boolean
+            If String.IsNullOrWhiteSpace(obj.Address) Then
+                If ExcludeType Then
+                    Return True
+                Else
+                    Return String.IsNullOrWhiteSpace(obj.Type)
+                End If
+            Else
+                Return False
+            End If
+        End Function
+
+        ''' <summary>
+        ''' Only the first item is used. If its address is blank the result is "", even when later
+        ''' items hold addresses.
+        ''' </summary>
+        Public Shared Function DefaultEmailAddress(items As List(Of EmailItem)) As String
+            If items?.Count > 0 Then
+                If String.IsNullOrWhiteSpace(items(0).Address) Then
+                    Return ""
+                Else
+                    Return items(0).Address.Trim
+                End If
+            Else
+                Return ""
+            End If
+        End Function
+
+        ''' <summary>
+        ''' An empty delimiter is used as given; only Nothing falls back to a new line. Null items
+        ''' and blank addresses are skipped.
+        ''' </summary>
+        Public Shared Function FormatAllItems(items As List(Of EmailItem), _
+                                Optional sItemBreakDelimiter As String = Nothing) As String
+
+            Dim sFull As String, sAddr As String
+            sFull = ""
+            If Not items Is Nothing Then
+                If items.Count > 0 Then
+                    If sItemBreakDelimiter Is Nothing Then
+                        sItemBreakDelimiter = Environment.NewLine
+                    End If
+                    For Each obj As EmailItem In items
+                        If Not obj Is Nothing Then
+                            sAddr = FormatEmail(obj)
+                            If sAddr.Length > 0 Then
+                                If sFull.Length = 0 Then
+                                    sFull = sAddr
+                                Else
+                                    sFull &= sItemBreakDelimiter & sAddr
+                                End If
+                            End If
+                        End If
+                    Next
+                End If
+            End If
+            Return sFull
+        End Function
+
+        ''' <summary>
+        ''' Unlike FormatWeb this does not check for Nothing; FormatAllItems skips null items before
+        ''' calling it.
+        ''' </summary>
+        Public Shared Function FormatEmail(obj As EmailItem) As String
+            If Not String.IsNullOrWhiteSpace(obj.Address) Then
+                If String.IsNullOrWhiteSpace(obj.Type) Then
+                    Return obj.Address.Trim()
+                Else
+                    Return obj.Type.Trim() & ": " & obj.Address.Trim()
+                End If
+            Else
+                Return ""
+            End If
+        End Function
+
+        ''' <summary>
+        ''' A null list is replaced by an empty one, so callers can rely on a non-null list
+        ''' afterwards.
+        ''' </summary>
+        Public Shared Sub CleanList(ByRef lst As List(Of EmailItem))
+            If lst Is Nothing Then
+                lst = New List(Of EmailItem)
+            Else
+                If lst.Count > 0 Then
+                    For Each item In lst
+                        CleanItem(item)
+                    Next
+                End If
+            End If
+        End Sub
+
+        Public Shared Sub CleanItem(obj As EmailItem)
+            On Error Resume Next
+            If obj Is Nothing Then
+                ClearItem(obj)
+            Else
+                If Not String.IsNullOrWhiteSpace(obj.Type) Then
+                    obj.Type = obj.Type.Trim
+                Else
+                    obj.Type = ""
+                End If
+
+                If Not String.IsNullOrWhiteSpace(obj.Address) Then
+                    obj.Address = obj.Address.Trim
+                Else
+                    obj.Address = ""
+                End If
+            End If
+        End Sub
+
+        Public Shared Sub ClearItem(ByRef obj As EmailItem)
+            On Error Resume Next
+            If obj Is Nothing Then
+                obj = New EmailItem
+            End If
+
+            obj.Type = ""
+            obj.Address = ""
+        End Sub
+    End Class
+End Namespace

@@ -1,0 +1,213 @@
+Option Explicit On
+Option Strict On
+
+Namespace QUAVABEX
+Module DbMainModCustomFieldCopyNet
+
+    Public Function CustomFieldCopyForSR(mainform As DbmainFrm, sFieldGUIDFrom As String, sFieldGUIDTo As String, bOverwrite As Boolean, uSearchResult As List(Of String)) As Integer
+
+        On Error GoTo oops
+        Dim iReturn As Integer = 0
+        Dim sReturn As String = ""
+        Dim bCanCopy As Boolean = False
+        Dim sResult As String = ""
+        Dim uFields As DorvaZa.FieldList.ContactEditListResult = mainform.mContactEditFields
+        Dim uCustomFrom As DorvaZa.FieldList.ContactEditCustomItem = Nothing
+        Dim uCustomTo As DorvaZa.FieldList.ContactEditCustomItem = Nothing
+        Dim oStopPercent As frmStopPercent = Nothing
+        Dim bIsDialogBoxVisible As Boolean
+        Dim mRecordCount As Integer = 0
+        Dim mRecordsUpdated As Integer = 0
+        Dim mProcessCancelled As Boolean = False
+        Dim mTime As DateTime
+
+        If ((uSearchResult?.Count > 0) _
+            AndAlso (uFields?.CustomFields?.Count > 1)) Then
+            bCanCopy = True
+        End If
+
+        ' FIND THE CUSTOM FIELDS THE BASED ON THE GIVEN FieldGUID
+        If (bCanCopy) Then
+
+            If AccGuidHelper.IsValidGuidAndNotNullGuid(sFieldGUIDFrom, "B") Then
+                uCustomFrom = FindCustomField(uFields, sFieldGUIDFrom)
+            End If
+            If AccGuidHelper.IsValidGuidAndNotNullGuid(sFieldGUIDTo, "B") Then
+                uCustomTo = FindCustomField(uFields, sFieldGUIDTo)
+            End If
+
+            ' CAN'T FIND CONTACT CUSTOM FIELDS, OR CAN'T EDIT CONTACT CUSTOM FIELD VALUE
+            If (uCustomFrom Is Nothing OrElse uCustomTo Is Nothing) Then
+                bCanCopy = False
+            ElseIf (Not uCustomTo.CanEditValue) Then
+                bCanCopy = False
+            End If
+        End If
+
+        ' MAKE SURE WE HAVE SOMETHING TO DO
+        If (bCanCopy) Then
+
+            oStopPercent = New frmStopPercent
+            Cursor.Current = Cursors.WaitCursor
+            oStopPercent.Text = "Copy Custom Field"
+            oStopPercent.SetMessage($"From: {uCustomFrom.FieldName}, To: {uCustomTo.FieldName}")
+            oStopPercent.PercentOn()
+            oStopPercent.StartModalSim(mainform)
+            bIsDialogBoxVisible = True
+        End If
+
+        ' WAIT A FEW SECONDS BEFORE ALLOWING STOP
+        If (bCanCopy) Then
+
+            mTime = Now.AddSeconds(3)
+            Do While (mTime > Now) AndAlso (Not mProcessCancelled)
+                Application.DoEvents()
+                Application.DoEvents()
+
+                If oStopPercent.Stopped Then
+                    mProcessCancelled = True
+                    bCanCopy = False
+                    sResult = "The action was stopped before any contacts were changed."
+                End If
+            Loop
+        End If
+
+        ' LOOP THROUGH THE LIST OF CONTACT RECORD ENTRY IDs
+        ' TO PERFORM THE CUSTOM FIELD COPY
+        If (bCanCopy) Then
+            mRecordCount = uSearchResult.Count
+
+            For mX As Integer = 1 To mRecordCount
+
+                If oStopPercent.Stopped Then
+                    mProcessCancelled = True
+                    Exit For
+                End If
+
+                Dim EntryId As String = uSearchResult(mX - 1)
+                Dim iResult As String = ""
+                Dim copyRequest As New DorvaZa.Contact.CustomCopyRequest()
+                copyRequest.aid = ApiCredentials.gApiAid
+                copyRequest.sid = ApiCredentials.gApiSid
+                copyRequest.tzid = TimeZoneInfo.Local.Id
+                copyRequest.EntryID = EntryId
+                copyRequest.FromFieldID = uCustomFrom.FieldID
+                copyRequest.ToFieldID = uCustomTo.FieldID
+                copyRequest.OverwriteExistingValue = bOverwrite
+
+                Dim client As New OaApiClient.Contact.CustomCopy(ApiHttpClient.gApiHttpClient)
+
+                ' do the web request
+                If (client.DoAction(copyRequest) = 0) Then
+
+                    ' grab the results and we're finished
+                    Dim resRes As DorvaZa.Contact.CustomCopyResult = client.ResultObject
+                    If (resRes.PermissionDenied) Then
+                        If (resRes.NotFound) Then
+                            iResult = "Contact not found"
+                        Else
+                            iResult = "Contact Access Denied"
+                        End If
+                    ElseIf (resRes.IsSaved) Then
+                        mRecordsUpdated += 1
+                    End If
+                Else
+                    ' error
+                    iResult = $"Unable to copy the custom field.{Environment.NewLine}{Environment.NewLine}{client.HttpError.Message}"
+                    iReturn = -1001
+                End If
+
+                ' next
+                If (iResult.Length > 0) Then
+                    sResult = sResult & iResult & vbCrLf
+                End If
+
+                ' error?
+                If (iReturn <> 0) Then
+                    Exit For
+                End If
+
+                ' set percent
+                oStopPercent.SetPercent(mX, mRecordCount, False)
+
+                ' stop?
+                If oStopPercent.Stopped Then
+                    mProcessCancelled = True
+                    Exit For
+                End If
+            Next
+        End If
+
+        ' SUCCESS OR FAILURE
+NextStep:
+        On Error Resume Next
+
+        ' STOP SPINNING THE HOURGLASS AND CLOSE THE STOP DIALOG BOX
+        Cursor.Current = Cursors.Default
+        If oStopPercent IsNot Nothing Then
+
+            If bIsDialogBoxVisible Then
+                oStopPercent.StopModalSim()
+                bIsDialogBoxVisible = False
+            End If
+            oStopPercent.Close()
+        End If
+
+        If mRecordsUpdated > 0 Then
+            mainform.SRDisplay.ClearColumnDataCacheAll()
+            mainform.SRDisplay.DrawDisplay(-1)
+        End If
+
+        ' DISPLAY STATUS IF NECESSARY
+        If (bCanCopy) Then
+
+            sReturn = ""
+            If iReturn <> 0 Then
+                sReturn = $"An error occurred during this operation.{Environment.NewLine}{sResult}{Environment.NewLine}{Environment.NewLine}"
+            End If
+
+            If mProcessCancelled Then
+                sReturn = sReturn & $"Not all contacts were changed before the operation was stopped.{Environment.NewLine}{Environment.NewLine}"
+            End If
+
+            If mRecordsUpdated = 1 Then
+                sReturn = $"{sReturn}1 contact was changed.{Environment.NewLine}{Environment.NewLine}"
+            ElseIf mRecordsUpdated > 0 Then
+                sReturn = $"{sReturn}{mRecordsUpdated.ToString()} contacts were changed.{Environment.NewLine}{Environment.NewLine}"
+            Else
+                sReturn = $"{sReturn}No contacts were changed.{Environment.NewLine}{Environment.NewLine}"
+            End If
+
+            If sResult.Length > 0 Then
+                sReturn = sReturn & sResult
+            End If
+        End If
+
+        If sReturn.Length > 0 Then
+            ShowMsgBox(mainform, sReturn, Nothing, False, False)
+        End If
+
+        Return iReturn
+oops:
+        sResult = $"{sResult}Unable to copy contact custom field data.{Environment.NewLine}{Err.Description} ({Hex(Err.Number)}){Environment.NewLine}"
+        iReturn = -1
+        Resume NextStep
+
+    End Function
+
+    Private Function FindCustomField(uFields As DorvaZa.FieldList.ContactEditListResult, id As String) As DorvaZa.FieldList.ContactEditCustomItem
+
+        Try
+            Return uFields.CustomFields.Find(
+        Function(p As DorvaZa.FieldList.ContactEditCustomItem) p.FieldID = id
+    )
+        Catch
+            ' DO NOTHING
+        End Try
+
+        Return Nothing
+    End Function
+
+
+End Module
+End Namespace
