@@ -1,0 +1,33 @@
+#!/bin/bash
+# Starts one program of the suite from its build output:
+#   bash run.sh phonebook|calendar|selveno|csedit [file]|dpitest|apiserver [port]
+# The programs start each other from their own folder, so their outputs are gathered in run/.
+# The calendar and the phone book talk to the stand-in API server (stubs/ApiServer), started here
+# when it isn't running. Without a display, prefix the command with `xvfb-run -a`.
+cd "$(dirname "$0")"
+export MONO_IOMAP=all
+port=${OA_API_PORT:-5099}
+export OA_API_URL=${OA_API_URL:-http://127.0.0.1:$port/}
+what=$1; shift
+[ -f stubs/user32/build.sh ] && bash stubs/user32/build.sh > /dev/null
+dotnet build All.sln -nologo -v q > /tmp/suite-build.log 2>&1 || { grep -E " error " /tmp/suite-build.log | sort -u | head; exit 1; }
+mkdir -p run/cs
+for out in 002_dpitest/src 003_csedit/src 004_Selveno/src 007_QUAVABEX/src 008_QUAVABEX/src; do
+  [ -d $out/bin/Debug/net48 ] && cp -ru $out/bin/Debug/net48/. run/
+done
+api=stubs/ApiServer/bin/Debug/net48/ApiServer.exe
+start_api() {
+  curl -s -o /dev/null -X POST "${OA_API_URL}Session/Validate" && return
+  mono $api $port > /tmp/apiserver.log 2>&1 &
+  for i in $(seq 50); do sleep 0.2; curl -s -o /dev/null -X POST "${OA_API_URL}Session/Validate" && return; done
+}
+case "$what" in
+  apiserver) exec mono $api ${1:-$port} ;;
+  calendar)  start_api; cd run && exec mono oacal.exe "$@" ;;
+  phonebook) start_api; cd run && exec mono Oadbook.exe "$@" ;;
+  selveno)   cd run && exec mono Selveno.exe "$@" ;;
+  csedit)    args=(); for a in "$@"; do [ -e "$a" ] && a=$(realpath "$a"); args+=("$a"); done
+             cd run && exec mono csedit.exe "${args[@]}" ;;
+  dpitest)   cd run && exec mono dpitest.exe "$@" ;;
+  *) echo "usage: bash run.sh phonebook|calendar|selveno|csedit [file]|dpitest|apiserver [port]"; exit 2 ;;
+esac

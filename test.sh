@@ -1,0 +1,24 @@
+#!/bin/bash
+# Builds every project in All.sln and runs every test project it lists under Mono (under Xvfb, since
+# some tests make forms). Ends with one line "N passed, N failed" summed over all test projects.
+cd "$(dirname "$0")"
+export MONO_IOMAP=all
+[ -f stubs/user32/build.sh ] && { bash stubs/user32/build.sh || exit 1; }
+if ! dotnet build All.sln -nologo -v q > /tmp/suite-build.log 2>&1; then
+  grep -E " error " /tmp/suite-build.log | sed 's/ \[.*//' | sort -u | head -50
+  echo "build failed"; exit 1
+fi
+RUNNER=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
+passed=0; failed=0
+for proj in $(dotnet sln All.sln list | grep -E '^tests' | tr '\\' '/'); do
+  dir=$(dirname "$proj"); name=$(basename "$proj"); name=${name%.*}
+  dll="$dir/bin/Debug/net48/$name.dll"
+  out=$(timeout 900 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$RUNNER" "$dll" -noshadow -parallel none 2>&1)
+  echo "$out" | grep -vE '^\s*$' | grep -E '\[FAIL\]|Total:|Error|Exception' | head -40
+  total=$(echo "$out" | sed -n 's/.*Total: \([0-9]*\), Errors: \([0-9]*\), Failed: \([0-9]*\), Skipped: \([0-9]*\).*/\1 \2 \3 \4/p' | tail -1)
+  if [ -z "$total" ]; then echo "$name: the runner gave no summary"; echo "$out" | tail -20; failed=$((failed+1)); continue; fi
+  set -- $total
+  passed=$((passed + $1 - $3 - $4)); failed=$((failed + $2 + $3))
+done
+echo "$passed passed, $failed failed"
+[ "$failed" -eq 0 ] && [ "$passed" -gt 0 ]
