@@ -1,6 +1,6 @@
 Module Module1
 
-    Private Const cKeyName = "Software\Example Vendor\Office Accelerator\IsDpiFriendly"
+    Private Const cKeyName = "Software\Contoso Works\Office Accelerator\IsDpiFriendly"
 
     Sub Main()
         Try

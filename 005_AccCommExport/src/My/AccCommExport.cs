@@ -291,6 +291,60 @@ namespace AccCommExport
             }
         }
 
+        /// <summary>
+        /// Opens FileName through the shell with Params in WorkingDirectory, minimised when asked,
+        /// and waits up to WaitForInputIdle ms for it to become idle. Returns 0, -101 for a blank
+        /// FileName or -364 when the launch fails, with ErrorDescription set.
+        /// </summary>
+        public int ShellExecuteOpen()
+        {
+            int result = 0;
+            this.msErrorDescription = "";
+            try
+            {
+                if (string.IsNullOrWhiteSpace(this.msFileName))
+                {
+                    result = -101;
+                    this.msErrorDescription = "Unable to launch the file. FileName is blank.";
+                }
+                else
+                {
+                    Process process = new Process();
+                    process.StartInfo.FileName = this.msFileName;
+                    process.StartInfo.UseShellExecute = true;
+                    process.StartInfo.Arguments = this.msParams;
+                    process.StartInfo.WorkingDirectory = this.msWorkingDirectory;
+                    if (this.mbMinimized)
+                    {
+                        process.StartInfo.WindowStyle = ProcessWindowStyle.Minimized;
+                    }
+                    // Start returns false when the shell hands the file to a program already
+                    // running; there is then no process to wait for.
+                    if (process.Start() && this.miWaitForInputIdle > 0)
+                    {
+                        try
+                        {
+                            process.WaitForInputIdle(this.miWaitForInputIdle);
+                        }
+                        catch (Exception ex)
+                        {
+                            // A program without a window cannot be waited for; it is open all the same.
+                            ProjectData.SetProjectError(ex);
+                            ProjectData.ClearProjectError();
+                        }
+                    }
+                }
+            }
+            catch (Exception ex2)
+            {
+                ProjectData.SetProjectError(ex2);
+                this.msErrorDescription = "Unable to launch file: " + this.msFileName + Environment.NewLine + ex2.Message;
+                result = -364;
+                ProjectData.ClearProjectError();
+            }
+            return result;
+        }
+
         public ShellApp()
         {
             this.msErrorDescription = "";

@@ -13,12 +13,12 @@ Public NotInheritable Class ContactEditForm_DpiTest
       If (System.IO.File.Exists(exePath)) Then
         Dim process As New clsShellExec3
         ' Waits for the test program to exit before the flag is read below.
-        process.StartProcessAndWait(ProcessWindowStyle.Minimized, exePath, "", "")
+        process.StartProcessAndWait(30, exePath, "", "")
 
         Dim value = kValueDefault
         Dim reg2 As New clsRegistry2()
         reg2.SetKeyRootToCurrentUser()
-        reg2.GetKeyValue("Software\Northwind Data\Office Accelerator\IsDpiFriendly", kValueName, value, kValueDefault)
+        reg2.GetKeyValue("Software\Contoso Works\Office Accelerator\IsDpiFriendly", kValueName, value, kValueDefault)
 
         Return value.Trim.Equals("1")
       End If

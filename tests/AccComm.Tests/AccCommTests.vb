@@ -1,0 +1,88 @@
+Imports System.IO.Pipes
+Imports System.Text
+Imports System.Threading
+Imports System.Threading.Tasks
+
+Public Class AccCommTests
+
+    ' One request on a suite pipe: says "I am <pipe>", reads the request, answers reply.
+    Private Shared Function ServeOnce(pipeName As String, reply As String) As Task(Of String)
+        Dim server As New NamedPipeServerStream(pipeName, PipeDirection.InOut, 1)
+        Return Task.Run(Function()
+                            Using server
+                                server.WaitForConnection()
+                                WriteFramed(server, "I am " & pipeName)
+                                Dim request = ReadFramed(server)
+                                WriteFramed(server, reply)
+                                Return request
+                            End Using
+                        End Function)
+    End Function
+
+    Private Shared Sub WriteFramed(s As Stream, text As String)
+        Dim b = Encoding.Unicode.GetBytes(text)
+        s.WriteByte(CByte(b.Length \ 256))
+        s.WriteByte(CByte(b.Length And 255))
+        s.Write(b, 0, b.Length)
+        s.Flush()
+    End Sub
+
+    Private Shared Function ReadFramed(s As Stream) As String
+        Dim n = s.ReadByte() * 256 + s.ReadByte()
+        Dim b(n - 1) As Byte
+        Dim got = 0
+        Do While got < n
+            got += s.Read(b, got, n - got)
+        Loop
+        Return Encoding.Unicode.GetString(b)
+    End Function
+
+    <Fact>
+    Public Sub ShellExecuteOpen_StartsProgramWithParamsInWorkingDirectory()
+        Dim dir = Path.Combine(Path.GetTempPath(), "acc-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Assert.Equal(0, AccCommModule.ShellExecuteOpen("touch", "opened.txt", dir, False, 0))
+        SpinWait.SpinUntil(Function() File.Exists(Path.Combine(dir, "opened.txt")), 5000)
+        Assert.True(File.Exists(Path.Combine(dir, "opened.txt")))
+    End Sub
+
+    <Fact>
+    Public Sub FindApp_UnknownProgramGivesOne()
+        Assert.Equal(1, AccCommModule.FindAppByExe("no-such-program.exe", True))
+        Assert.Equal(1, AccCommModule.FindAppByTitle("no such window title 7f3a", True))
+    End Sub
+
+    <Fact>
+    Public Sub ExecuteCommand_ReturnsCalendarReply()
+        Dim server = ServeOnce("oapipecal", "OK:")
+        Assert.Equal("OK:", AccCommModule.ExecuteCommand("oacalserver", "wordperfect", "Show", "message"))
+        Assert.EndsWith(":wordperfect:message:Show", server.Result)
+
+        server = ServeOnce("oapipepb", "ERROR:Invalid command")
+        Assert.Equal("ERROR:Invalid command", AccCommModule.ExecuteCommandAPI("oapbserver", "msword", "NOPE"))
+        Assert.EndsWith(":msword:api:NOPE", server.Result)
+    End Sub
+
+    <Fact>
+    Public Sub ExecuteCommand_ErrorPaths()
+        Assert.StartsWith("ERROR:Unable to connect to the server oaadminserver.", AccCommModule.ExecuteCommandAPI("oaadminserver", "msword", "x"))
+        Assert.Equal("ERROR:ConnectTo value is missing.", AccCommModule.ExecuteCommandAPI("", "msword", "x"))
+        Assert.Equal("ERROR:RequestType value is missing.", AccCommModule.ExecuteCommand("oapbserver", "msword", "x", ""))
+    End Sub
+
+    <Fact>
+    Public Sub SleepMe_PausesOnlyForPositiveTimes()
+        Dim sw = Stopwatch.StartNew()
+        AccCommModule.SleepMe(-5)
+        AccCommModule.SleepMe(0)
+        Assert.True(sw.ElapsedMilliseconds < 100)
+        AccCommModule.SleepMe(200)
+        Assert.True(sw.ElapsedMilliseconds >= 200)
+    End Sub
+
+    <Fact>
+    Public Sub ActivateMe_NeverRaisesIntoTheCaller()
+        AccCommModule.ActivateMe()
+    End Sub
+
+End Class
