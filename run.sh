@@ -5,7 +5,7 @@
 # The calendar and the phone book talk to the stand-in API server (stubs/ApiServer), started here
 # when it isn't running. Without a display, prefix the command with `xvfb-run -a`.
 cd "$(dirname "$0")"
-export MONO_IOMAP=all
+export MONO_IOMAP=all MONO_WINFORMS_XIM_STYLE=disabled
 port=${OA_API_PORT:-5099}
 export OA_API_URL=${OA_API_URL:-http://127.0.0.1:$port/}
 what=$1; shift

@@ -2,7 +2,7 @@
 # Builds every project in All.sln and runs every test project it lists under Mono (under Xvfb, since
 # some tests make forms). Ends with one line "N passed, N failed" summed over all test projects.
 cd "$(dirname "$0")"
-export MONO_IOMAP=all
+export MONO_IOMAP=all MONO_WINFORMS_XIM_STYLE=disabled
 [ -f stubs/user32/build.sh ] && { bash stubs/user32/build.sh || exit 1; }
 if ! dotnet build All.sln -nologo -v q > /tmp/suite-build.log 2>&1; then
   grep -E " error " /tmp/suite-build.log | sed 's/ \[.*//' | sort -u | head -50
