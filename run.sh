@@ -9,7 +9,8 @@ export MONO_IOMAP=all MONO_WINFORMS_XIM_STYLE=disabled
 port=${OA_API_PORT:-5099}
 export OA_API_URL=${OA_API_URL:-http://127.0.0.1:$port/}
 what=$1; shift
-[ -f stubs/user32/build.sh ] && bash stubs/user32/build.sh > /dev/null
+bash stubs/user32/build.sh > /dev/null || exit 1
+export MONO_CONFIG="$PWD/stubs/user32/bin/mono.config"
 dotnet build All.sln -nologo -v q > /tmp/suite-build.log 2>&1 || { grep -E " error " /tmp/suite-build.log | sort -u | head; exit 1; }
 mkdir -p run/cs
 for out in 002_dpitest/src 003_csedit/src 004_Selveno/src 007_QUAVABEX/src 008_QUAVABEX/src; do

@@ -3,7 +3,8 @@
 # some tests make forms). Ends with one line "N passed, N failed" summed over all test projects.
 cd "$(dirname "$0")"
 export MONO_IOMAP=all MONO_WINFORMS_XIM_STYLE=disabled
-[ -f stubs/user32/build.sh ] && { bash stubs/user32/build.sh || exit 1; }
+bash stubs/user32/build.sh > /dev/null || exit 1
+export MONO_CONFIG="$PWD/stubs/user32/bin/mono.config"
 if ! dotnet build All.sln -nologo -v q > /tmp/suite-build.log 2>&1; then
   grep -E " error " /tmp/suite-build.log | sed 's/ \[.*//' | sort -u | head -50
   echo "build failed"; exit 1
