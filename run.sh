@@ -16,6 +16,10 @@ mkdir -p run/cs
 for out in 002_dpitest/src 003_csedit/src 004_Selveno/src 007_QUAVABEX/src 008_QUAVABEX/src; do
   [ -d $out/bin/Debug/net48 ] && cp -ru $out/bin/Debug/net48/. run/
 done
+ln -sf Oadbook.exe run/oadbook.exe; ln -sf Selveno.exe run/selveno.exe   # names the code uses
+# Under Mono every program's process is named mono-sgen; a copy of mono named after the program gives
+# the process that program's name, which the programs look each other up by.
+named() { mkdir -p host; [ -x host/$1 ] || cp "$(readlink -f "$(which mono)")" host/$1; exec host/$1 "$@"; }
 api=stubs/ApiServer/bin/Debug/net48/ApiServer.exe
 start_api() {
   curl -s -o /dev/null -X POST "${OA_API_URL}Session/Validate" && return
@@ -24,11 +28,11 @@ start_api() {
 }
 case "$what" in
   apiserver) exec mono $api ${1:-$port} ;;
-  calendar)  start_api; cd run && exec mono oacal.exe "$@" ;;
-  phonebook) start_api; cd run && exec mono Oadbook.exe "$@" ;;
-  selveno)   cd run && exec mono Selveno.exe "$@" ;;
+  calendar)  start_api; cd run && named oacal.exe "$@" ;;
+  phonebook) start_api; cd run && named Oadbook.exe "$@" ;;
+  selveno)   start_api; cd run && named Selveno.exe "$@" ;;
   csedit)    args=(); for a in "$@"; do [ -e "$a" ] && a=$(realpath "$a"); args+=("$a"); done
-             cd run && exec mono csedit.exe "${args[@]}" ;;
-  dpitest)   cd run && exec mono dpitest.exe "$@" ;;
+             cd run && named csedit.exe "${args[@]}" ;;
+  dpitest)   cd run && named dpitest.exe "$@" ;;
   *) echo "usage: bash run.sh phonebook|calendar|selveno|csedit [file]|dpitest|apiserver [port]"; exit 2 ;;
 esac

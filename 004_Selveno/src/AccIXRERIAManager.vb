@@ -1191,7 +1191,7 @@ L1:
         bPBActive = IsPBActive()
         If Not bPBActive Then
             tWait = Now.AddMilliseconds(100)
-            Do While (tWait <= Now)
+            Do While (tWait > Now)
                 Application.DoEvents()
             Loop
 
@@ -2825,7 +2825,7 @@ L3:
 
         If bGot Then
             'determine phone core length
-            Do While (sMask.Length < i + lPhoneLen) AndAlso (sMask(i + lPhoneLen) = "#")
+            Do While (sMask.Length > i + lPhoneLen) AndAlso (sMask(i + lPhoneLen) = "#")
                 lPhoneLen += 1
             Loop
 
@@ -3975,7 +3975,7 @@ L3:
             Case AccIXRERIAMenus.IXRERIAActionID_Enum.SendToContact_Default : lDataOption = SI_ANY : Call SendInfo(lDataOption)
             Case AccIXRERIAMenus.IXRERIAActionID_Enum.SendToContact_NameOnFirstLine : lDataOption = SI_NAME : Call SendInfo(lDataOption)
             Case AccIXRERIAMenus.IXRERIAActionID_Enum.SendToContact_CompanyOnFirstLine : lDataOption = SI_COMP : Call SendInfo(lDataOption)
-            Case AccIXRERIAMenus.IXRERIAActionID_Enum.SendToContact_ContactNumberAddress : lDataOption = SI_NAMECOMP : Call SendInfo(lDataOption)
+            Case AccIXRERIAMenus.IXRERIAActionID_Enum.SendToContact_NameThenCompany : lDataOption = SI_NAMECOMP : Call SendInfo(lDataOption)
             Case AccIXRERIAMenus.IXRERIAActionID_Enum.SendToContact_CompanyThenName : lDataOption = SI_COMPNAME : Call SendInfo(lDataOption)
             Case AccIXRERIAMenus.IXRERIAActionID_Enum.SendToContact_Email : lDataOption = SI_EMAIL : Call SendInfo(lDataOption)
             Case AccIXRERIAMenus.IXRERIAActionID_Enum.SendToContact_Web : lDataOption = SI_WEB : Call SendInfo(lDataOption)
@@ -3984,7 +3984,7 @@ L3:
             Case AccIXRERIAMenus.IXRERIAActionID_Enum.SendToNewContact_Default : Call SendNewInfo(SI_ANY)
             Case AccIXRERIAMenus.IXRERIAActionID_Enum.SendToNewContact_NameOnFirstLine : Call SendNewInfo(SI_NAME)
             Case AccIXRERIAMenus.IXRERIAActionID_Enum.SendToNewContact_CompanyOnFirstLine : Call SendNewInfo(SI_COMP)
-            Case AccIXRERIAMenus.IXRERIAActionID_Enum.SendToNewContact_ContactNumberAddress : Call SendNewInfo(SI_NAMECOMP)
+            Case AccIXRERIAMenus.IXRERIAActionID_Enum.SendToNewContact_NameThenCompany : Call SendNewInfo(SI_NAMECOMP)
             Case AccIXRERIAMenus.IXRERIAActionID_Enum.SendToNewContact_CompanyThenName : Call SendNewInfo(SI_COMPNAME)
             Case AccIXRERIAMenus.IXRERIAActionID_Enum.SendToNewContact_Email : Call SendNewInfo(SI_EMAIL)
             Case AccIXRERIAMenus.IXRERIAActionID_Enum.SendToNewContact_Web : Call SendNewInfo(SI_WEB)

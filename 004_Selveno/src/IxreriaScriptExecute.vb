@@ -908,9 +908,9 @@ Public Class IxreriaScriptExecute
         Try
             Dim s As String = c(0).ValueAsString
             Dim mb As frmIxreriaScriptInputBox = New frmIxreriaScriptInputBox
-            ' The variable's current value is both the prompt and the default text. It is
-            ' overwritten only on OK, so Cancel leaves it as it was.
-            mb.SetupForOKCancel(s, myInputBoxGetTitle, s)
+            ' The variable's current value is the default text. It is overwritten only on OK,
+            ' so Cancel leaves it as it was.
+            mb.SetupForOKCancel(s, myInputBoxGetTitle, c(1).ValueAsString)
             If mbInputTrackApp Then
                 mTrackAppTimer = New Windows.Forms.Timer
                 mTrackAppTimer.Interval = 1
@@ -920,7 +920,7 @@ Public Class IxreriaScriptExecute
             mb.ShowDialog()
             If mb.IsOK Then
                 iret = miGotoOn_OK
-                c(0).SetValue(mb.InputResult)
+                c(1).SetValue(mb.InputResult)
             ElseIf mb.IsCancel Then
                 iret = miGotoOn_Cancel
             End If
@@ -952,7 +952,7 @@ Public Class IxreriaScriptExecute
             Dim mb As frmIxreriaScriptInputBox = New frmIxreriaScriptInputBox
             ' Multi-line version; the same prompt, default and result rules as myInputBoxOKCancel
             ' apply.
-            mb.SetupForMultiOKCancel(s, myInputBoxGetTitle, s)
+            mb.SetupForMultiOKCancel(s, myInputBoxGetTitle, c(1).ValueAsString)
             If mbInputTrackApp Then
                 mTrackAppTimer = New Windows.Forms.Timer
                 mTrackAppTimer.Interval = 1
@@ -961,7 +961,7 @@ Public Class IxreriaScriptExecute
             mb.ShowDialog()
             If mb.IsOK Then
                 iret = miGotoOn_OK
-                c(0).SetValue(mb.InputResult)
+                c(1).SetValue(mb.InputResult)
             ElseIf mb.IsCancel Then
                 iret = miGotoOn_Cancel
             End If
@@ -1896,15 +1896,10 @@ Public Class IxreriaScriptExecute
 
     Private Function myAppActivate(ByRef c As IxreriaScriptCodeLine) As Integer
         Try
-            c(0).SetValue(0)
-            Dim sApp As String = c(1).ValueAsString()
+            Dim sApp As String = c(0).ValueAsString()
             Dim af As New AccAppFinder
             ' Same rules as myAppIsRunning, with True as the second FindAppByExe argument.
-            If af.FindAppByExe(sApp, True) = 0 Then
-                If af.AppIsFound Then
-                    c(0).SetValue(1)
-                End If
-            ElseIf mbOnErrorGo = False Then
+            If af.FindAppByExe(sApp, True) <> 0 AndAlso mbOnErrorGo = False Then
                 Throw New Exception("Error in AppActivate: " & af.ErrorDescription)
             End If
         Catch ex As Exception
@@ -2303,8 +2298,8 @@ Public Class IxreriaScriptExecute
     End Function
 
     ''' <summary>
-    ''' Stores "" in c(0) and the mailing block in c(1): the full name, then each non-blank address
-    ''' part on its own line, trimmed.
+    ''' Stores the mailing block in c(0): the full name, then each non-blank address part on its
+    ''' own line, trimmed.
     ''' </summary>
     Private Function myPBContact_GetMailing(ByRef c As IxreriaScriptCodeLine) As Integer
         Try
@@ -2345,7 +2340,7 @@ Public Class IxreriaScriptExecute
                     End If
                 End If
             Next
-            c(1).SetValue(s)
+            c(0).SetValue(s)
         Catch ex As Exception
             If mbOnErrorGo = False Then
                 Throw
@@ -3095,19 +3090,19 @@ Public Class IxreriaScriptExecute
                     End If
                 Else
                     ' The prefix picks the jump target, and the rest of the reply, leading spaces
-                    ' removed, replaces c(1), the variable that held the command. Example: "OK:
-                    ' 42" leaves "42" and goes to the OK target.
+                    ' removed, goes to c(0). Example: "OK: 42" leaves "42" and goes to the OK
+                    ' target.
                     If sResponse.StartsWith("OK:") Then
-                        c(1).SetValue(sResponse.Substring(3).TrimStart())
+                        c(0).SetValue(sResponse.Substring(3).TrimStart())
                         iret = miApiGotoOn_OK
                     ElseIf sResponse.StartsWith("CANCEL:") Then
-                        c(1).SetValue(sResponse.Substring(7).TrimStart())
+                        c(0).SetValue(sResponse.Substring(7).TrimStart())
                         iret = miApiGotoOn_Cancel
                     ElseIf sResponse.StartsWith("ERROR:") Then
-                        c(1).SetValue(sResponse.Substring(6).TrimStart())
+                        c(0).SetValue(sResponse.Substring(6).TrimStart())
                         iret = miApiGotoOn_Error
                     Else
-                        ' With error handling on, an unknown reply leaves c(1) unchanged and
+                        ' With error handling on, an unknown reply leaves c(0) unchanged and
                         ' continues at the next line.
                         If mbOnErrorGo = False Then
                             Throw New Exception("Invalid response executing: " & sCommand)
@@ -3132,6 +3127,7 @@ Public Class IxreriaScriptExecute
             c(0).SetValue("")
             If mSettings Is Nothing Then
                 IxreriaSettings.GetSettings(mSettings)
+                If mSettings Is Nothing Then mSettings = New IxreriaSettings
             End If
             Dim skey As String = c(1).ValueAsString()
             If String.IsNullOrWhiteSpace(skey) Then
@@ -3163,7 +3159,8 @@ Public Class IxreriaScriptExecute
     Private Function mySettingSet(ByRef c As IxreriaScriptCodeLine) As Integer
         Try
             If mSettings Is Nothing Then
-                mSettings = New IxreriaSettings
+                IxreriaSettings.GetSettings(mSettings)
+                If mSettings Is Nothing Then mSettings = New IxreriaSettings
             End If
             Dim skey As String = c(1).ValueAsString()
             If String.IsNullOrWhiteSpace(skey) Then

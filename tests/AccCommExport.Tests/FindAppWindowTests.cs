@@ -6,25 +6,25 @@ using Xunit;
 
 namespace AccCommExport.Tests
 {
-    // Needs a display and the user32 stand-in (MONO_CONFIG=stubs/user32/bin/mono.config). Mono's
-    // Process.MainWindowHandle is always 0, so FindAppByTitle/ByExe answer 1 here; the window list
-    // that they build from EnumWindows is checked instead.
+    // Needs a display and the user32 stand-in (MONO_CONFIG=stubs/user32/bin/mono.config).
     public class FindAppWindowTests
     {
         [Fact]
-        public void FindApp_ListsTheShownWindowsOfAProcess()
+        public void FindApp_FindsShownFormByTitleAndHostExe()
         {
             string title = "Find App Window " + Guid.NewGuid().ToString("N");
             using (var form = new Form { Text = title })
             {
                 form.Show();
                 Application.DoEvents();
-                var windows = new FindApp().GetOpenWindowsFromPID(Process.GetCurrentProcess().Id);
-                Assert.Equal(title, windows[form.Handle]);
+                // A part of the title, in another case, finds it; so does the exe of this process.
+                Assert.Equal(0, AccCommModule.FindAppByTitle(title.Substring(5).ToUpper(), false));
+                Assert.Equal(0, AccCommModule.FindAppByExe(Process.GetCurrentProcess().MainModule.ModuleName, false));
 
+                // A hidden window is not found.
                 form.Hide();
                 Application.DoEvents();
-                Assert.False(new FindApp().GetOpenWindowsFromPID(Process.GetCurrentProcess().Id).ContainsKey(form.Handle));
+                Assert.Equal(1, AccCommModule.FindAppByTitle(title, false));
             }
         }
     }

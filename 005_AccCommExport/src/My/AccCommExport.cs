@@ -458,8 +458,8 @@ namespace AccCommExport
                     {
                         // This is a substring test on the process name. Any process whose name
                         // appears inside this literal, such as "System" or "Idle", is skipped.
-                        // Processes without a main window are skipped as well.
-                        if (!"System.Idle.audiodg".Contains(process.ProcessName) && !process.HasExited && process.MainWindowHandle != IntPtr.Zero)
+                        // Processes without a shown, titled window are skipped as well (Mono's MainWindowHandle is always 0).
+                        if (!"System.Idle.audiodg".Contains(process.ProcessName) && !process.HasExited && this.GetOpenWindowsFromPID(process.Id).Count > 0)
                         {
                             // Reading MainModule can throw for processes this one cannot inspect.
                             // The inner catch skips that process and keeps scanning.
@@ -542,7 +542,7 @@ namespace AccCommExport
                     Process process = processes[i];
                     try
                     {
-                        if (!"System.Idle.audiodg".Contains(process.ProcessName) && !process.HasExited && process.MainWindowHandle != IntPtr.Zero)
+                        if (!"System.Idle.audiodg".Contains(process.ProcessName) && !process.HasExited && this.GetOpenWindowsFromPID(process.Id).Count > 0)
                         {
                             // Titles are only collected for processes that have a main window. A
                             // title on some other top-level window of a process without one is

@@ -64,10 +64,10 @@ Public Class AccAppFinder
                 For lIndex = 0 To arrAppProcesses.Length - 1
                     prcThisAccessApp = arrAppProcesses(lIndex)
                     Try
-                        ' Only processes with a main window count. An exception from one process,
+                        ' Only processes with a shown, titled window count (Mono's MainWindowHandle is always 0). An exception from one process,
                         ' such as being denied access to HasExited, skips that process instead of
                         ' ending the search.
-                        If prcThisAccessApp.HasExited = False AndAlso prcThisAccessApp.MainWindowHandle = IntPtr.Zero = False Then
+                        If prcThisAccessApp.HasExited = False AndAlso GetOpenWindowsFromPID(prcThisAccessApp.Id).Count > 0 Then
                             'This is an app of the given EXE name.
                             mbAppIsFound = True
                             If bAppActivate Then
@@ -138,7 +138,7 @@ Public Class AccAppFinder
                     ' matches but "dle" does not. The comparison is case-sensitive.
                     If ".System.Idle.audiodg.csrss.smss.services.MsMpEng.NisSrv.".Contains("." & sExe & ".") Then
                         'Skip these system EXEs.
-                    ElseIf prcThisAccessApp.MainWindowHandle = IntPtr.Zero = False Then
+                    ElseIf GetOpenWindowsFromPID(prcThisAccessApp.Id).Count > 0 Then
                         Dim dictWins As IDictionary(Of IntPtr, String)
                         dictWins = GetOpenWindowsFromPID(prcThisAccessApp.Id)
                         For Each kvp As KeyValuePair(Of IntPtr, String) In dictWins
