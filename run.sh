@@ -6,7 +6,7 @@
 # when it isn't running. Without a display, prefix the command with `xvfb-run -a`.
 cd "$(dirname "$0")"
 export MONO_IOMAP=all MONO_WINFORMS_XIM_STYLE=disabled
-port=${OA_API_PORT:-5099}
+port=${OA_API_PORT:-8765}
 export OA_API_URL=${OA_API_URL:-http://127.0.0.1:$port/}
 what=$1; shift
 bash stubs/user32/build.sh > /dev/null || exit 1
@@ -21,10 +21,11 @@ ln -sf Oadbook.exe run/oadbook.exe; ln -sf Selveno.exe run/selveno.exe   # names
 # the process that program's name, which the programs look each other up by.
 named() { mkdir -p host; [ -x host/$1 ] || cp "$(readlink -f "$(which mono)")" host/$1; exec host/$1 "$@"; }
 api=stubs/ApiServer/bin/Debug/net48/ApiServer.exe
+api_up() { (exec 3<>/dev/tcp/127.0.0.1/$port) 2>/dev/null; }
 start_api() {
-  curl -s -o /dev/null -X POST "${OA_API_URL}Session/Validate" && return
+  api_up && return
   mono $api $port > /tmp/apiserver.log 2>&1 &
-  for i in $(seq 50); do sleep 0.2; curl -s -o /dev/null -X POST "${OA_API_URL}Session/Validate" && return; done
+  for i in $(seq 40); do api_up && return; sleep 0.25; done
 }
 case "$what" in
   apiserver) exec mono $api ${1:-$port} ;;

@@ -13,7 +13,7 @@ Public MustInherit Class CommonBase
     ''' Must end with a slash, because DoAction appends controller and action directly, giving
     ''' UrlBase + "CalCat/Add".
     ''' </summary>
-    Protected Const UrlBase As String = "https://dapi2.service.example/"
+    Protected Shared ReadOnly UrlBase As String = If(Environment.GetEnvironmentVariable("OA_API_URL"), "https://dapi2.service.example/")
     '------------------------------------------------------------------------------------------------------------------------
     '   RESULT PROPERTIES
     '------------------------------------------------------------------------------------------------------------------------

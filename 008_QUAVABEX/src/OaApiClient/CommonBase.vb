@@ -4,7 +4,7 @@ Imports System.Runtime.CompilerServices
 
 Namespace OaApiClient
 Public MustInherit Class CommonBase
-    Protected Const UrlBase As String = "https://api.vendor.example/"
+    Protected Shared ReadOnly UrlBase As String = If(Environment.GetEnvironmentVariable("OA_API_URL"), "https://api.vendor.example/")
 
     ''' <summary>
     ''' This never returns Nothing. A blank ApiError is created on the first read, including after
