@@ -117,7 +117,13 @@ namespace ApiServer.Api
             return res;
         }
 
-        public static object GetSentEmails(GetSentEmailsRequest r, Sess s) => Page<GetSentEmailsResult>(r, Panel("Sent E-mails", null, r.EntryID, new string[0]));
-        public static object GetWebsiteLinks(GetWebsiteLinksRequest r, Sess s) => Page<GetWebsiteLinksResult>(r, Panel("Marketing Websites", null, r.EntryID, new string[0]));
+        /// <summary>The e-mails the mail service stand-in keeps for the contact (see ../Em.cs), newest first.</summary>
+        public static object GetSentEmails(GetSentEmailsRequest r, Sess s) => Page<GetSentEmailsResult>(r, Panel("Sent E-mails", null, r.EntryID,
+            Em.Sent.Values.Where(m => Db.Same(m.EntryID, r.EntryID)).OrderByDescending(m => m.CreateUTCDate).Select(m =>
+                H($"{m.CreateUTCDate.ToLocalTime():g} {(m.IsTest ? "Test: " : "")}{Em.Campaigns.Get(m.CampaignID)?.Name ?? m.DocName} - {m.Subject} ({(DorvaZa.Constants.EmSentEmail.Status_Enum)m.Status}) ")
+                + A("viewsentemail", r.EntryID, "View", m.SentEmailID) + (m.Status == 4 ? " " + A("showbouncedemaildetail", r.EntryID, "Bounce details", m.SentEmailID) : ""))));
+        public static object GetWebsiteLinks(GetWebsiteLinksRequest r, Sess s) => Page<GetWebsiteLinksResult>(r, Panel("Marketing Websites", "editwebsitecontactlinks", r.EntryID,
+            ((DorvaZa.ContactWebsiteLink.GetListResult)ContactWebsiteLink.GetList(new DorvaZa.ContactWebsiteLink.GetListRequest { EntryID = r.EntryID }, s)).ContactWebsiteLinks
+                .Where(l => r.ShowInactive || !l.IsHidden).Select(l => H($"{l.WebsiteName}: {l.FolderTypeString} ") + (l.CanEdit ? A("editwebsitecontactlinks", r.EntryID, "Edit", l.WebsiteID) : ""))));
     }
 }

@@ -133,27 +133,27 @@ namespace ApiServer.Api
         public static object SearchLastNameLike(SearchLastNameLikeRequest r, Sess s)
         {
             var q = (r.LastName ?? "").Trim();
-            return Found<SearchLastNameLikeResult>(Pb.Visible(s, r.IsSearchImportFolder ? r.ImportFolderID : r.FolderScopeID).Where(c => q == "*" || c.Name.Last.StartsWith(q, StringComparison.OrdinalIgnoreCase)), r.SortByCompany, r.LimitSize);
+            return Found<SearchLastNameLikeResult>(Pb.Visible(s, r.IsSearchImportFolder ? r.ImportFolderID : r.FolderScopeID).Where(Em.InSearch(r)).Where(c => q == "*" || c.Name.Last.StartsWith(q, StringComparison.OrdinalIgnoreCase)), r.SortByCompany, r.LimitSize);
         }
 
         public static object SearchCompanyLike(SearchCompanyLikeRequest r, Sess s)
         {
             var q = (r.Company ?? "").Trim();
-            return Found<SearchCompanyLikeResult>(Pb.Visible(s, r.IsSearchImportFolder ? r.ImportFolderID : r.FolderScopeID).Where(c => q == "*" || c.Name.Company.StartsWith(q, StringComparison.OrdinalIgnoreCase)), true, r.LimitSize);
+            return Found<SearchCompanyLikeResult>(Pb.Visible(s, r.IsSearchImportFolder ? r.ImportFolderID : r.FolderScopeID).Where(Em.InSearch(r)).Where(c => q == "*" || c.Name.Company.StartsWith(q, StringComparison.OrdinalIgnoreCase)), true, r.LimitSize);
         }
 
         /// <summary>Contacts that meet every criterion (see Pb.Match).</summary>
-        public static object SearchByCriteria(SearchByCriteriaRequest r, Sess s) => Found<SearchByCriteriaResult>(Pb.Visible(s, r.IsSearchImportFolder ? r.ImportFolderID : r.FolderScopeID)
+        public static object SearchByCriteria(SearchByCriteriaRequest r, Sess s) => Found<SearchByCriteriaResult>(Pb.Visible(s, r.IsSearchImportFolder ? r.ImportFolderID : r.FolderScopeID).Where(Em.InSearch(r))
             .Where(c => (r.CriteriaIDs ?? new List<SearchCriteriaID>()).All(k => Pb.Match(c, k.ItemID ?? "", k.ItemData ?? ""))), r.SortByCompany, r.LimitSize);
 
-        public static object SearchEntryIDList(SearchEntryIDListRequest r, Sess s) => Found<SearchEntryIDListResult>(Pb.Visible(s, r.IsSearchImportFolder ? r.ImportFolderID : r.FolderScopeID)
+        public static object SearchEntryIDList(SearchEntryIDListRequest r, Sess s) => Found<SearchEntryIDListResult>(Pb.Visible(s, r.IsSearchImportFolder ? r.ImportFolderID : r.FolderScopeID).Where(Em.InSearch(r))
             .Where(c => (r.EntryIDs ?? new List<string>()).Any(id => Db.Same(id, c.EntryID))), r.SortByCompany, r.LimitSize);
 
         /// <summary>The caller's saved IDs (UserTemp/AddList), sorted by up to three fields.</summary>
         public static object SearchSortUserTemp(SearchSortUserTempRequest r, Sess s)
         {
             var ids = Pb.Setting<List<string>>(s.Uid, "UserTemp" + r.ItemType);
-            var list = Pb.Visible(s, r.IsSearchImportFolder ? r.ImportFolderID : r.FolderScopeID).Where(c => ids.Contains(c.EntryID, StringComparer.OrdinalIgnoreCase)).OrderBy(c => 0);
+            var list = Pb.Visible(s, r.IsSearchImportFolder ? r.ImportFolderID : r.FolderScopeID).Where(Em.InSearch(r)).Where(c => ids.Contains(c.EntryID, StringComparer.OrdinalIgnoreCase)).OrderBy(c => 0);
             foreach (var (f, desc) in new[] { (r.FieldID1, r.SortDescendingFieldID1), (r.FieldID2, r.SortDescendingFieldID2), (r.FieldID3, r.SortDescendingFieldID3) }.Where(x => !string.IsNullOrEmpty(x.Item1)))
                 list = desc ? list.ThenByDescending(c => Pb.Value(c, f, 1)) : list.ThenBy(c => Pb.Value(c, f, 1));
             if (r.ClearUserTempAfterSearch) Pb.Save(s.Uid, new List<string>(), "UserTemp" + r.ItemType);
