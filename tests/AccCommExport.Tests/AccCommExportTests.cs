@@ -86,8 +86,8 @@ namespace AccCommExport.Tests
         [Fact]
         public void ExecuteCommand_ErrorPaths()
         {
-            Assert.StartsWith("ERROR:Unable to connect to the server oacalserver.",
-                AccCommModule.ExecuteCommand("oacalserver", "msword", "x", "message"));
+            Assert.StartsWith("ERROR:Unable to connect to the server oaadminserver.",
+                AccCommModule.ExecuteCommand("oaadminserver", "msword", "x", "message"));
             Assert.Equal("ERROR:ConnectTo value is missing.", AccCommModule.ExecuteCommand("", "msword", "x", "api"));
             Assert.Equal("ERROR:Sender value is missing.", AccCommModule.ExecuteCommand("oacalserver", "", "x", "api"));
 
