@@ -83,17 +83,17 @@ Public Class AccClientLoginRegistry
 
         sEncrypt = myGetSetting(crmRegistry_LoginAccount)
         If sEncrypt.Length > 0 Then
-            msLoginAccount = LoginCrypto.DecryptStringFromBase64String(sEncrypt, "")
+            msLoginAccount = LoginCrypto.DecryptStringFromBase64String(sEncrypt, mDecrypt1 & mDecrypt2)
         End If
 
         sEncrypt = myGetSetting(crmRegistry_LoginUserName)
         If sEncrypt.Length > 0 Then
-            msLoginUserName = LoginCrypto.DecryptStringFromBase64String(sEncrypt, "")
+            msLoginUserName = LoginCrypto.DecryptStringFromBase64String(sEncrypt, mDecrypt1 & mDecrypt2)
         End If
 
         sEncrypt = myGetSetting(crmRegistry_LoginPassword)
         If sEncrypt.Length > 0 Then
-            msLoginPassword = LoginCrypto.DecryptStringFromBase64String(sEncrypt, "")
+            msLoginPassword = LoginCrypto.DecryptStringFromBase64String(sEncrypt, mDecrypt1 & mDecrypt2)
         End If
 
 Procedure_Exit:

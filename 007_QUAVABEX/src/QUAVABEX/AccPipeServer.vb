@@ -82,7 +82,13 @@ Public Class AccPipeServer
                 siEveryone = Nothing
                 psAccess.AddAccessRule(psAR)
                 psAR = Nothing
-                pipeServer = New NamedPipeServerStream(msPipeName, PipeDirection.InOut, 1, PipeTransmissionMode.Byte, PipeOptions.None, 1, 1, psAccess)
+                If Environment.OSVersion.Platform = PlatformID.Win32NT Then
+                    pipeServer = New NamedPipeServerStream(msPipeName, PipeDirection.InOut, 1, PipeTransmissionMode.Byte, PipeOptions.None, 1, 1, psAccess)
+                Else
+                    ' Mono throws PlatformNotSupportedException for a PipeSecurity; the pipe is then
+                    ' a socket that the same user opens.
+                    pipeServer = New NamedPipeServerStream(msPipeName, PipeDirection.InOut, 1, PipeTransmissionMode.Byte, PipeOptions.None, 1, 1)
+                End If
                 psAccess = Nothing
                 bServer = True
                 pipeServer.WaitForConnection()

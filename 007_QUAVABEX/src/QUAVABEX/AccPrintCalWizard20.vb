@@ -1051,10 +1051,10 @@ Optional ByVal bUseDate As Boolean = False, Optional ByVal bUsePage As Boolean =
             If (iFontIndex >= .FontCount) OrElse (iFontIndex < 0) Then
                 iFontIndex = 0
             End If
-            oFont.FaceName = .Item(iFontIndex).FontName
-            oFont.FontSize = .Item(iFontIndex).FontSize
-            oFont.IsBold = .Item(iFontIndex).FontBold
-            oFont.IsItalic = .Item(iFontIndex).FontItalic
+            oFont.FaceName = .Fonts(iFontIndex).FontName
+            oFont.FontSize = .Fonts(iFontIndex).FontSize
+            oFont.IsBold = .Fonts(iFontIndex).FontBold
+            oFont.IsItalic = .Fonts(iFontIndex).FontItalic
             oFont.IsUnderline = False
             oFont.IsStrikeOut = False
         End With

@@ -47,7 +47,7 @@ Public NotInheritable Class ApiContactItem
 		req.GetDetails = True
 
 		Dim api As New OaApiClient.Contact.EditGet(ApiHttpClient.gApiHttpClient)
-		If Not api.DoAction(req) = HttpStatusCode.Success Then
+		If Not api.DoAction(req) = 0 Then
 			sError = "Unable to get the Contact." & Environment.NewLine & Environment.NewLine & api.HttpError.Message
 			Return Nothing
 		End If
@@ -80,7 +80,7 @@ Public NotInheritable Class ApiContactItem
 		req.GetDetails = sel.GetDetails
 
 		Dim api As New OaApiClient.Contact.EditGet(ApiHttpClient.gApiHttpClient)
-		If Not api.DoAction(req) = HttpStatusCode.Success Then
+		If Not api.DoAction(req) = 0 Then
 			sError = "Unable to get the Contact." & Environment.NewLine & Environment.NewLine & api.HttpError.Message
 			Return Nothing
 		End If
@@ -107,7 +107,7 @@ Public NotInheritable Class ApiContactItem
 		req.GetDetails = GetDetails
 
 		Dim api As New OaApiClient.Contact.EditGet(ApiHttpClient.gApiHttpClient)
-		If Not api.DoAction(req) = HttpStatusCode.Success Then
+		If Not api.DoAction(req) = 0 Then
 			sError = "Unable to get the Contact." & Environment.NewLine & Environment.NewLine & api.HttpError.Message
 			Return Nothing
 		End If

@@ -245,7 +245,7 @@ Public Class CalNewApptForm
             f.SetupForm(dtpStartDate.Value, "Start Date", New Date(1799, 1, 1))
             f.ShowDialog(Me)
             ' Setting Value raises ValueChanged, which moves the end by the same amount.
-            If f.IsSelectedValid Then dtpStartDate.Value = f.SelectedDate()
+            If f.IsSelectedValid Then dtpStartDate.Value = f.SelectedDate
         End Using
 
     End Sub
@@ -257,7 +257,7 @@ Public Class CalNewApptForm
         Using f As New CalDatePickerForm
             f.SetupForm(dtpEndDate.Value, "End Date", dtpStartDate.Value)
             f.ShowDialog(Me)
-            If f.IsSelectedValid Then dtpEndDate.Value = f.SelectedDate()
+            If f.IsSelectedValid Then dtpEndDate.Value = f.SelectedDate
         End Using
 
     End Sub
@@ -624,7 +624,7 @@ Public Class CalNewApptForm
             End If
 
         Catch ex As Exception
-            mMainCal2.oaMsgBox(Me, "Unable to save the selections." & System.Environment.NewLine & System.Environment.NewLine & ex.ToString)
+            oaMsgBox(Me, "Unable to save the selections." & System.Environment.NewLine & System.Environment.NewLine & ex.ToString)
         End Try
 
     End Sub
@@ -647,7 +647,7 @@ Public Class CalNewApptForm
             End If
 
         Catch ex As Exception
-            mMainCal2.oaMsgBox(Me, "Unable to save the selections." & System.Environment.NewLine & System.Environment.NewLine & ex.ToString)
+            oaMsgBox(Me, "Unable to save the selections." & System.Environment.NewLine & System.Environment.NewLine & ex.ToString)
         End Try
 
     End Sub
@@ -740,7 +740,7 @@ Public Class CalNewApptForm
         If Not String.IsNullOrWhiteSpace(sMsg) Then
             ' sMsg is set only by the Catch, so unexpected errors are shown once. Validation
             ' messages are shown where they arise.
-            mMainCal2.oaMsgBox(Me, sMsg)
+            oaMsgBox(Me, sMsg)
         End If
 
         Return iResult

@@ -75,7 +75,7 @@ Public Class CalNewApptHelper
 	''' Returns -101 when the service gives no result. Without an explicit Return, success yields 0.
 	''' </summary>
 	Private Function SaveModel(ByVal model As FormModels.CalNewAppt) As Integer
-		Dim uResult As SydeBexModels.CalEdit.NewApptSaveResult = ApiCalEditApptNew.SaveNewAppt(
+		Dim uResult As DorvaZa.CalEdit.NewApptSaveResult = ApiCalEditApptNew.SaveNewAppt(
 		  model, ErrorDescription)
 
 		If uResult Is Nothing Then

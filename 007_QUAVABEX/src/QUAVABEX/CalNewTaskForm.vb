@@ -58,7 +58,7 @@ Public Class CalNewTaskForm
                 Me.Hide()
             End If
         Catch ex As Exception
-            mMainCal2.oaMsgBox(Me, "Unable to save the selections." + Environment.NewLine + Environment.NewLine + ex.ToString())
+            oaMsgBox(Me, "Unable to save the selections." + Environment.NewLine + Environment.NewLine + ex.ToString())
         End Try
     End Sub
 
@@ -72,7 +72,7 @@ Public Class CalNewTaskForm
                 Me.Hide()
             End If
         Catch ex As Exception
-            mMainCal2.oaMsgBox(Me, "Unable to save the selections." + Environment.NewLine + Environment.NewLine + ex.ToString())
+            oaMsgBox(Me, "Unable to save the selections." + Environment.NewLine + Environment.NewLine + ex.ToString())
         End Try
     End Sub
 
@@ -128,7 +128,7 @@ Public Class CalNewTaskForm
         End Try
         ' Any failure message is shown here, so callers only check the return code.
         If Not String.IsNullOrWhiteSpace(msg) Then
-            mMainCal2.oaMsgBox(Me, msg)
+            oaMsgBox(Me, msg)
         End If
 
         Return rc

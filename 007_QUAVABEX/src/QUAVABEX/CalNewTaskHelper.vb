@@ -61,7 +61,7 @@ Public Class CalNewTaskHelper
 	''' 0.
 	''' </summary>
 	Private Function SaveModel(ByVal model As FormModels.CalNewTask) As Integer
-		Dim uResult As SydeBexModels.CalEdit.NewTaskSaveResult = ApiCalEditTaskNew.SaveNewTask(
+		Dim uResult As DorvaZa.CalEdit.NewTaskSaveResult = ApiCalEditTaskNew.SaveNewTask(
 		  model, ErrorDescription)
 
 		If uResult Is Nothing Then

@@ -80,12 +80,12 @@ Public Class CalReassignApptHelper
 	End Function
 
 	Private Function GetModel(ByVal sApptID As String) As FormModels.CalReassign
-		Dim uGetRequest = New SydeBexModels.CalEdit.ReassignApptGetRequest() _
+		Dim uGetRequest = New DorvaZa.CalEdit.ReassignApptGetRequest() _
 				With {.aid = ApiCredentials.gApiAid,
 				.sid = ApiCredentials.gApiSid,
 				.tzid = TimeZoneInfo.Local.Id,
 				.ApptID = sApptID}
-		Dim uGetClient As New SydeBexClient.CalEdit.ReassignApptGet(ApiHttpClient.gApiHttpClient)
+		Dim uGetClient As New OaApiClient.CalEdit.ReassignApptGet(ApiHttpClient.gApiHttpClient)
 		If uGetClient.DoAction(uGetRequest) <> 0 Then
 			ErrorDescription = "Unable to get the reassign information." &
 					Environment.NewLine &
@@ -94,7 +94,7 @@ Public Class CalReassignApptHelper
 			Return Nothing
 		End If
 
-		Dim uGetResult As SydeBexModels.CalEdit.ReassignApptGetResult = uGetClient.ResultObject
+		Dim uGetResult As DorvaZa.CalEdit.ReassignApptGetResult = uGetClient.ResultObject
 		' A denied request for one instance of a repeating event gets its own message.
 		If uGetResult.PermissionDenied Then
 			If uGetResult.IsRepeatingInstance Then
@@ -115,7 +115,7 @@ Public Class CalReassignApptHelper
 	End Function
 
 	Private Function CopyUserNameList(
-				ByVal lst As List(Of SydeBexModels.UserName.UserNameItem)) As List(Of FormModels.UserNameItem)
+				ByVal lst As List(Of DorvaZa.UserName.UserNameItem)) As List(Of FormModels.UserNameItem)
 		Dim result As New List(Of FormModels.UserNameItem)
 
 		' A Nothing list gives an empty result, not an exception.
@@ -143,7 +143,7 @@ Public Class CalReassignApptHelper
 
 			'---------------------------------
 			'Save to database
-			Dim uSaveRequest = New SydeBexModels.CalEdit.ReassignApptSaveRequest() _
+			Dim uSaveRequest = New DorvaZa.CalEdit.ReassignApptSaveRequest() _
 					With {.aid = ApiCredentials.gApiAid,
 						.sid = ApiCredentials.gApiSid,
 						.tzid = TimeZoneInfo.Local.Id,
@@ -151,7 +151,7 @@ Public Class CalReassignApptHelper
 						.DoCopy = model.Result_Copy,
 						.NewAssignedToUid = model.NewAssignedToUid,
 						.NewAssignedByUid = model.NewAssignedByUid}
-			Dim uSaveClient As New SydeBexClient.CalEdit.ReassignApptSave(ApiHttpClient.gApiHttpClient)
+			Dim uSaveClient As New OaApiClient.CalEdit.ReassignApptSave(ApiHttpClient.gApiHttpClient)
 			If uSaveClient.DoAction(uSaveRequest) <> 0 Then
 				ErrorDescription = uSaveClient.HttpError.Message
 				Return -101

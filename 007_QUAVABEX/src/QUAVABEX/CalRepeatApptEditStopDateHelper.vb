@@ -26,14 +26,14 @@ Public Class CalRepeatApptEditStopDateHelper
 			ErrorDescription = ""
 			IsSaved = False
 
-			Dim uApiRepeatPattern As SydeBexModels.CalRepeat.RepeatPattern = Nothing
+			Dim uApiRepeatPattern As DorvaZa.CalRepeat.RepeatPattern = Nothing
 
-			Dim uGetRequest = New SydeBexModels.CalRepeat.GetPatternRequest() _
+			Dim uGetRequest = New DorvaZa.CalRepeat.GetPatternRequest() _
 					With {.aid = ApiCredentials.gApiAid,
 					.sid = ApiCredentials.gApiSid,
 					.tzid = TimeZoneInfo.Local.Id,
 					.RepeatID = sRepeatID}
-			Dim uGetClient = New SydeBexClient.CalRepeat.GetPattern(ApiHttpClient.gApiHttpClient)
+			Dim uGetClient = New OaApiClient.CalRepeat.GetPattern(ApiHttpClient.gApiHttpClient)
 			' Each failure sets a nonzero code, so the dialog and save steps below are skipped.
 			If uGetClient.DoAction(uGetRequest) <> 0 Then
 				ErrorDescription = "Unable to get the repeat pattern." &
@@ -134,16 +134,16 @@ Public Class CalRepeatApptEditStopDateHelper
 
 		' NoStopDate is always False here, so the series keeps an end. The date goes without time
 		' or zone.
-		Dim uSaveRequest = New SydeBexModels.CalRepeat.EditStopDateRequest() _
+		Dim uSaveRequest = New DorvaZa.CalRepeat.EditStopDateRequest() _
 				With {.aid = ApiCredentials.gApiAid,
 					.sid = ApiCredentials.gApiSid,
 					.tzid = TimeZoneInfo.Local.Id,
 					.RepeatID = sRepeatID,
 					.NoStopDate = False,
 					.NewOccurCount = model.OccurCount,
-					.NewStopDate = SydeBexModels.ApiDateHelper.NoTimezoneDateOnly(model.StopDate)}
+					.NewStopDate = DorvaZa.ApiDateHelper.NoTimezoneDateOnly(model.StopDate)}
 
-		Dim uSaveClient As New SydeBexClient.CalRepeat.EditStopDate(ApiHttpClient.gApiHttpClient)
+		Dim uSaveClient As New OaApiClient.CalRepeat.EditStopDate(ApiHttpClient.gApiHttpClient)
 		If uSaveClient.DoAction(uSaveRequest) <> 0 Then
 			Throw New Exception("Unable to make the change." &
 					Environment.NewLine &

@@ -28,9 +28,9 @@ Public Class CalRepeatApptNewHelper
 			'---------------------------------
 			'Get the appointment
 
-			Dim uApptModel As SydeBexModels.CalEdit.CalEditAppt = Nothing
+			Dim uApptModel As DorvaZa.CalEdit.CalEditAppt = Nothing
 			' ErrorDescription is passed in so the loader can fill it when it returns Nothing.
-			Dim uApptResult As SydeBexModels.CalEdit.EditApptGetResult = ApiCalEditApptEdit.GetEditApptApi(
+			Dim uApptResult As DorvaZa.CalEdit.EditApptGetResult = ApiCalEditApptEdit.GetEditApptApi(
 				sApptID, False, False, True, ErrorDescription)
 			If uApptResult Is Nothing Then
 				iRC = -101
@@ -119,16 +119,16 @@ Public Class CalRepeatApptNewHelper
 
 		' Under Option Strict this compiles only as a widening conversion from the form model to
 		' the API pattern.
-		Dim uApiModel As SydeBexModels.CalRepeat.RepeatPattern = model
+		Dim uApiModel As DorvaZa.CalRepeat.RepeatPattern = model
 
-		Dim uSaveRequest = New SydeBexModels.CalRepeat.AddRequest() _
+		Dim uSaveRequest = New DorvaZa.CalRepeat.AddRequest() _
 				With {.aid = ApiCredentials.gApiAid,
 					.sid = ApiCredentials.gApiSid,
 					.tzid = TimeZoneInfo.Local.Id,
 					.ApptID = sApptID,
 					.Pattern = uApiModel}
 
-		Dim uSaveClient As New SydeBexClient.CalRepeat.Add(ApiHttpClient.gApiHttpClient)
+		Dim uSaveClient As New OaApiClient.CalRepeat.Add(ApiHttpClient.gApiHttpClient)
 		If uSaveClient.DoAction(uSaveRequest) <> 0 Then
 			Throw New Exception("Unable to repeat the event." &
 					Environment.NewLine &

@@ -228,7 +228,7 @@ Partial Class CalSearchResultForm
         '
         'cmdWait
         '
-        Me.cmdWait.Alignment = QUAVABEX.rbButtonThin.ButtonAlign.ALIGN_CENTER
+        Me.cmdWait.Alignment = QUAVABEX.rbButtonThin.AlignConstants.rbCenter
         Me.cmdWait.Caption = "Processing your request..."
         Me.cmdWait.Font = New System.Drawing.Font("Segoe UI", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.cmdWait.ForeColor = System.Drawing.SystemColors.ControlText

@@ -140,21 +140,21 @@ Public Module FrmAccCalMainModSearch
 					.TextFilterByString = options.SearchFor
 					If options.CommentOnly Then
 						If options.SearchExact Then
-							.TextFilterBy = DorvaZa.CalView.SearchRequest.TextFilterBy_Enum.ExactComment
+							.TextFilterBy = DorvaZa.CalView.SearchRequest.TextFilterBy_Enum.CommentExact
 						Else
-							.TextFilterBy = DorvaZa.CalView.SearchRequest.TextFilterBy_Enum.SomeComments
+							.TextFilterBy = DorvaZa.CalView.SearchRequest.TextFilterBy_Enum.CommentContains
 						End If
 					ElseIf options.SubjectOnly Then
 						If options.SearchExact Then
-							.TextFilterBy = DorvaZa.CalView.SearchRequest.TextFilterBy_Enum.ExactSubject
+							.TextFilterBy = DorvaZa.CalView.SearchRequest.TextFilterBy_Enum.SubjectExact
 						Else
-							.TextFilterBy = DorvaZa.CalView.SearchRequest.TextFilterBy_Enum.SomeSubjects
+							.TextFilterBy = DorvaZa.CalView.SearchRequest.TextFilterBy_Enum.SubjectContains
 						End If
 					Else
 						If options.SearchExact Then
-							.TextFilterBy = DorvaZa.CalView.SearchRequest.TextFilterBy_Enum.ExactAnyText
+							.TextFilterBy = DorvaZa.CalView.SearchRequest.TextFilterBy_Enum.SubjectOrCommentExact
 						Else
-							.TextFilterBy = DorvaZa.CalView.SearchRequest.TextFilterBy_Enum.SomeAnyText
+							.TextFilterBy = DorvaZa.CalView.SearchRequest.TextFilterBy_Enum.SubjectOrCommentContains
 						End If
 					End If
 				End If

@@ -41,6 +41,10 @@ Public Class ToolStripEx
 
     Private _clickThrough As Boolean = True
 
+    Public Sub New()
+        MyBase.New()
+    End Sub
+
     Public Property ClickThrough() As Boolean
         Get
             Return Me._clickThrough

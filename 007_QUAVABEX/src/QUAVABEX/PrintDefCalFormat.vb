@@ -108,7 +108,7 @@ Partial Public Class PrintDefCalFormat
 
             ' Always sent as the signed-in user, whatever OwnerUid this object held before.
             ApiPrintDef.OwnerUid = ApiCredentials.gApiUid
-            ApiPrintDef.PrintType = DorvaZa.PrintDef.PrintTypes.Letters
+            ApiPrintDef.PrintType = DorvaZa.Constants.PrintDefFormat.PrintType_Enum.Calendar
             ApiPrintDef.CategoryName = CategoryName
             ApiPrintDef.FormatName = FormatName
             ApiPrintDef.Settings = ConvertToSettings()
@@ -170,7 +170,7 @@ Partial Public Class PrintDefCalFormat
             ApiPrintDef.PrintID = PrintID
             ' Sent as the signed-in user, not the OwnerUid loaded with the layout.
             ApiPrintDef.OwnerUid = ApiCredentials.gApiUid
-            ApiPrintDef.PrintType = DorvaZa.PrintDef.PrintTypes.Letters
+            ApiPrintDef.PrintType = DorvaZa.Constants.PrintDefFormat.PrintType_Enum.Calendar
             ApiPrintDef.CategoryName = CategoryName
             ApiPrintDef.FormatName = FormatName
             ApiPrintDef.Settings = ConvertToSettings()

@@ -75,7 +75,7 @@ Public Class PrintDefCalFormats
 
             'Fill specific properties
             ApiRequestGetList.OwnerUid = ApiCredentials.gApiUid
-            ApiRequestGetList.PrintType = DorvaZa.PrintDef.PrintTypes.Letters
+            ApiRequestGetList.PrintType = DorvaZa.Constants.PrintDefFormat.PrintType_Enum.Calendar
             ' Also asks for layouts the user does not own.
             ApiRequestGetList.IncludeUnowned = True
             ApiRequestGetList.IncludeDeleted = bIncludeDeleted

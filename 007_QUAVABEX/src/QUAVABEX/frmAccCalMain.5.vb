@@ -523,7 +523,7 @@ LocalError:
                 'check the login to see if the session info is valid for the next call.
                 If Not IsAppStatusBusy Then
                     Dim sError As String = Nothing
-                    lRc = Me.ApiSession.Validate(sError)
+                    lRc = ApiSession.Validate(sError)
                     bSessionOk = (lRc = 0)
                     bError = (lRc < 0)
                 End If

@@ -321,7 +321,7 @@ ErrorHandler:
 				' A missing slot entry or list makes the comparison Nothing, which If treats as
 				' False, so no category matches.
 				If mCalendarNetCats(lIndex)?.CatList?.Count > 0 Then
-					If mCalendarNetCats(lIndex).CatList.Find(Function(item As CatItem) String.Equals(item.IdGuid.ToString(), sCatID, StringComparison.OrdinalIgnoreCase)) IsNot Nothing Then
+					If mCalendarNetCats(lIndex).CatList.Find(Function(item As CatItem) String.Equals(item.CatID, sCatID, StringComparison.OrdinalIgnoreCase)) IsNot Nothing Then
 						sNewCat = sCatID
 					End If
 				End If
@@ -352,7 +352,7 @@ ErrorHandler:
 			If String.IsNullOrWhiteSpace(sCatID) Then sCatID = msShowCatID(lIndex)
 			If AccGuidHelper.IsValidGuidAndNotNullGuid(sCatID, "B") Then
 				If mCalendarNetCats(lIndex)?.CatList?.Count > 0 Then
-					Dim tCatItem As CatItem = mCalendarNetCats(lIndex).CatList.Find(Function(item As CatItem) String.Equals(item.IdGuid.ToString(), sCatID, StringComparison.OrdinalIgnoreCase))
+					Dim tCatItem As CatItem = mCalendarNetCats(lIndex).CatList.Find(Function(item As CatItem) String.Equals(item.CatID, sCatID, StringComparison.OrdinalIgnoreCase))
 					If tCatItem IsNot Nothing Then
 						sName = tCatItem.Name
 					End If

@@ -237,7 +237,7 @@ ProcError:
 
     Private Sub SendMessageToPhoneBook(ByVal sMessage As String, Optional ByVal sParam1 As String = "", Optional ByVal sParam2 As String = "", Optional ByVal sParam3 As String = "")
         On Error Resume Next
-        Dim uPipeClient As New DorvaZa.AccPipeClientToPB
+        Dim uPipeClient As New AccPipeClientToPB
         uPipeClient.SendMessageNoWait(sMessage, ApiCredentials.gApiUid, sParam1, sParam2, sParam3)
     End Sub
 

@@ -114,7 +114,7 @@ Partial Public Class frmAccCalMain
             ' which other QUAVABEX program items run our OAMobile/Reminder.aspx
             ' to delete pushpin reminders which may not be in our collection.
 
-            If IsValidGuid(.ItemID, "B") AndAlso IsValidGuid(.ReminderID, "B") Then
+            If AccGuidHelper.IsValidGuid(.ItemID, "B") AndAlso AccGuidHelper.IsValidGuid(.ReminderID, "B") Then
 
                 ' Appointment, Allday, or Task.
 
@@ -221,7 +221,7 @@ Partial Public Class frmAccCalMain
             ' which other QUAVABEX program items run our OAMobile/Reminder.aspx
             ' to delete pushpin reminders which may not be in our collection.
 
-            If IsValidGuid(.ItemID, "B") AndAlso IsValidGuid(.ReminderID, "B") Then
+            If AccGuidHelper.IsValidGuid(.ItemID, "B") AndAlso AccGuidHelper.IsValidGuid(.ReminderID, "B") Then
 
                 ' Appointment, Allday, or Task.
                 If .IsAppt Or .IsAllDay Then
@@ -285,7 +285,7 @@ Partial Public Class frmAccCalMain
             ' which other QUAVABEX program items run our OAMobile/Reminder.aspx
             ' to delete pushpin reminders which may not be in our collection.
 
-            If IsValidGuid(.ItemID, "B") AndAlso IsValidGuid(.ReminderID, "B") Then
+            If AccGuidHelper.IsValidGuid(.ItemID, "B") AndAlso AccGuidHelper.IsValidGuid(.ReminderID, "B") Then
 
                 ' Appointment, Allday, or Task.
 
@@ -359,7 +359,7 @@ Partial Public Class frmAccCalMain
             ' which other QUAVABEX program items run our OAMobile/Reminder.aspx
             ' to delete pushpin reminders which may not be in our collection.
 
-            If IsValidGuid(.ReminderID, "B") Then
+            If AccGuidHelper.IsValidGuid(.ReminderID, "B") Then
 
                 ' Appointment, Allday, or Task.
 
@@ -590,7 +590,7 @@ L1:
 
         ' If DoReload = True, load changes into screen.
 
-        If IsValidGuidAndNotNullGuid(ReminderID, "B") Then
+        If AccGuidHelper.IsValidGuidAndNotNullGuid(ReminderID, "B") Then
 
             Dim moDismissReminderRequest As New CalItemAppt.DismissReminderRequest With {
                 .aid = ApiCredentials.gApiAid,
@@ -600,7 +600,7 @@ L1:
                 }
             Dim DisApptReq As DorvaZa.CalItemAppt.DismissReminderRequest = moDismissReminderRequest
 
-            Dim moDismissReminder As New OaApiClient.CalItemAppt.DismissReminder(OaApiClient.ApiHttpClient.gApiHttpClient)
+            Dim moDismissReminder As New OaApiClient.CalItemAppt.DismissReminder(ApiHttpClient.gApiHttpClient)
             ' A nonzero DoAction result means the call failed, and HttpError holds the text shown
             ' to the user.
             If moDismissReminder.DoAction(DisApptReq) <> 0 Then
@@ -656,7 +656,7 @@ L1:
 
         ' If DoReload = True, load changes into screen.
 
-        If IsValidGuidAndNotNullGuid(ReminderID, "B") Then
+        If AccGuidHelper.IsValidGuidAndNotNullGuid(ReminderID, "B") Then
             Dim moDismissReminderRequest As New CalItemTask.DismissReminderRequest With {
                 .aid = ApiCredentials.gApiAid,
                 .sid = ApiCredentials.gApiSid,
@@ -665,7 +665,7 @@ L1:
                 }
             Dim DisTaskReq As DorvaZa.CalItemTask.DismissReminderRequest = moDismissReminderRequest
 
-            Dim moDismissReminder As New OaApiClient.CalItemTask.DismissReminder(OaApiClient.ApiHttpClient.gApiHttpClient)
+            Dim moDismissReminder As New OaApiClient.CalItemTask.DismissReminder(ApiHttpClient.gApiHttpClient)
             If moDismissReminder.DoAction(DisTaskReq) <> 0 Then
 
                 ' Error in call to server.
@@ -739,7 +739,7 @@ L1:
                 Ret = -554
                 msReminderMessage = "Invalid snooze time specified."
 
-            ElseIf Not IsValidGuidAndNotNullGuid(sReminderID, "B") Then
+            ElseIf Not AccGuidHelper.IsValidGuidAndNotNullGuid(sReminderID, "B") Then
 
                 Ret = -556
                 msReminderMessage = "Invalid snooze ReminderID."
@@ -776,7 +776,7 @@ L1:
                     }
                 Dim SnzApptReq As DorvaZa.CalItemAppt.SnoozeReminderRequest = moSnoozeReminderRequest
 
-                Dim moSnoozeReminder As New OaApiClient.CalItemAppt.SnoozeReminder(OaApiClient.ApiHttpClient.gApiHttpClient)
+                Dim moSnoozeReminder As New OaApiClient.CalItemAppt.SnoozeReminder(ApiHttpClient.gApiHttpClient)
                 If moSnoozeReminder.DoAction(SnzApptReq) <> 0 Then
 
                     ' Error in call to server.
@@ -834,7 +834,7 @@ L1:
                 Ret = -555
                 msReminderMessage = "Invalid snooze time specified."
 
-            ElseIf Not IsValidGuidAndNotNullGuid(sReminderID, "B") Then
+            ElseIf Not AccGuidHelper.IsValidGuidAndNotNullGuid(sReminderID, "B") Then
 
                 Ret = -556
                 msReminderMessage = "Invalid snooze ReminderID."
@@ -871,7 +871,7 @@ L1:
                     }
                 Dim SnzTaskReq As DorvaZa.CalItemTask.SnoozeReminderRequest = moSnoozeReminderRequest
 
-                Dim moSnoozeReminder As New OaApiClient.CalItemTask.SnoozeReminder(OaApiClient.ApiHttpClient.gApiHttpClient)
+                Dim moSnoozeReminder As New OaApiClient.CalItemTask.SnoozeReminder(ApiHttpClient.gApiHttpClient)
                 If moSnoozeReminder.DoAction(SnzTaskReq) <> 0 Then
 
                     ' Error in call to server.
@@ -1240,11 +1240,6 @@ L1:
         OAMobileMyAccount()
 
     End Sub
-
-    '----------------------------------------------------------------------------------------------------
-    ' Delegate for web data requests
-    '----------------------------------------------------------------------------------------------------
-    Public Delegate Sub DoRequestDataCallback(ByVal sRequest As String)
 
 
 End Class

@@ -31,8 +31,9 @@ Public Class frmExit
 		On Error Resume Next
 		
 		' A title-bar close is stopped and handled as Cancel; once bCancel is already set, a user
-		' close goes through.
-		If (e.CloseReason = System.Windows.Forms.CloseReason.UserClosing And Not bCancel) Then
+		' close goes through. Mono also raises this after a button has hidden the form, which is
+		' not a title-bar close, so only a visible form counts.
+		If (e.CloseReason = System.Windows.Forms.CloseReason.UserClosing And Not bCancel) AndAlso Me.Visible Then
 			
 			e.Cancel = True
 			Timer1.Enabled = False

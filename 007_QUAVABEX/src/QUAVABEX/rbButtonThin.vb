@@ -25,6 +25,13 @@ Partial Public Class rbButtonThin
     '2 == right aligned
     Private mlAlignment As Integer = 0
 
+    ''' <summary>
+    ''' Names for the Alignment values that the designers set.
+    ''' </summary>
+    Public Enum AlignConstants
+        rbCenter = 0
+    End Enum
+
     'width of highlighted rectangle
     Private mlHighlightWidth As Integer = 0
 

@@ -118,9 +118,9 @@ Partial Public Class rbWebBrowser
         Set(ByVal Value As Boolean)
             mbEditMode = Value
             If mbEditMode Then
-                Web.Document.ExecCommand("EditMode", False, Nothing)
+                Web.Document?.ExecCommand("EditMode", False, Nothing)
             Else
-                Web.Document.ExecCommand("BrowseMode", False, Nothing)
+                Web.Document?.ExecCommand("BrowseMode", False, Nothing)
             End If
         End Set
     End Property

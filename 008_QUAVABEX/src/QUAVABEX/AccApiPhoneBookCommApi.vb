@@ -1769,7 +1769,7 @@ Public Class AccApiPhoneBookCommApi
                     Return MyParentForm.SRDisplay.ContactCount(rIndex).ToString
                 Case "ENTRY"
                     If MyParentForm.SRDisplay.ContactCount(AccPBSRDisplay.SearchResultIndex_Enum.Current) > 0 Then
-                        sRetVal = (MyParentForm.SRDisplay(rIndex) + 1).ToString
+                        sRetVal = (MyParentForm.SRDisplay.ActiveEntryIndex(rIndex) + 1).ToString
                     Else
                         sRetVal = "0"
                     End If

@@ -11,7 +11,7 @@ Public Class AccClientDefaultLogin
     Private msUserPW As String
 
     ' ENCRYPTION KEY - THIS CAN CHANGE BUT CREATES INCOMPATIBILITIES
-    Private mkey As String = "<DEFAULT_LOGIN_KEY>"
+    Private mkey As String = "DEFAULT_LOGIN_KEY_PLACEHOLDER"
 
     Public Sub New()
         msErrorDescription = ""
@@ -318,8 +318,8 @@ Public Class AccClientLoginRegistry
     Private Const crmRegistry_LoginAccount As String = "S2542"
     Private Const crmRegistry_LoginUserName As String = "S3653"
     Private Const crmRegistry_LoginPassword As String = "S4128"
-    Private Const mDecrypt1 As String = "<REGISTRY_KEY_PART1>"
-    Private Const mDecrypt2 As String = "<REGISTRY_KEY_PART2>"
+    Private Const mDecrypt1 As String = "REGISTRY_KEY_PART_1"
+    Private Const mDecrypt2 As String = "REGISTRY_KEY_PART_2"
     Private msLoginAccount As String = ""
     Private msLoginUserName As String = ""
     Private msLoginPassword As String = ""
@@ -396,17 +396,17 @@ Public Class AccClientLoginRegistry
 
         s = myGetSetting(crmRegistry_LoginAccount)
         If s.Length > 0 Then
-            msLoginAccount = LoginCrypto.DecryptStringFromBase64String(s, "")
+            msLoginAccount = LoginCrypto.DecryptStringFromBase64String(s, mDecrypt1 & mDecrypt2)
         End If
 
         s = myGetSetting(crmRegistry_LoginUserName)
         If s.Length > 0 Then
-            msLoginUserName = LoginCrypto.DecryptStringFromBase64String(s, "")
+            msLoginUserName = LoginCrypto.DecryptStringFromBase64String(s, mDecrypt1 & mDecrypt2)
         End If
 
         s = myGetSetting(crmRegistry_LoginPassword)
         If s.Length > 0 Then
-            msLoginPassword = LoginCrypto.DecryptStringFromBase64String(s, "")
+            msLoginPassword = LoginCrypto.DecryptStringFromBase64String(s, mDecrypt1 & mDecrypt2)
         End If
 
 nextstep:
@@ -434,19 +434,19 @@ ops:
 
         ' the account name
         If msLoginAccount.Length > 0 Then
-            s = LoginCrypto.EncryptStringToBase64String(msLoginAccount, "<REGISTRY_KEY_PART1><REGISTRY_KEY_PART2>")
+            s = LoginCrypto.EncryptStringToBase64String(msLoginAccount, mDecrypt1 & mDecrypt2)
             mySaveSetting(crmRegistry_LoginAccount, s)
         End If
 
         ' the user name
         If msLoginUserName.Length > 0 Then
-            s = LoginCrypto.EncryptStringToBase64String(msLoginUserName, "<REGISTRY_KEY_PART1><REGISTRY_KEY_PART2>")
+            s = LoginCrypto.EncryptStringToBase64String(msLoginUserName, mDecrypt1 & mDecrypt2)
             mySaveSetting(crmRegistry_LoginUserName, s)
         End If
 
         ' the password
         If msLoginPassword.Length > 0 Then
-            s = LoginCrypto.EncryptStringToBase64String(msLoginPassword, "<REGISTRY_KEY_PART1><REGISTRY_KEY_PART2>")
+            s = LoginCrypto.EncryptStringToBase64String(msLoginPassword, mDecrypt1 & mDecrypt2)
             mySaveSetting(crmRegistry_LoginPassword, s)
         End If
 

@@ -45,12 +45,12 @@ Namespace QUAVABEX
         '
 
         Public Function IsFieldType_Text() As Boolean
-            Return (FieldType = FieldType_Enum.FieldType_Enum_text)
+            Return (FieldType = FieldType_Enum.TextValue)
         End Function
 
         Public Function IsFieldType_AnyDateTime() As Boolean
             Select Case (FieldType)
-                Case FieldType_Enum.FieldType_Enum_date, FieldType_Enum.FieldType_Enum_time, FieldType_Enum.FieldType_Enum_datetime
+                Case FieldType_Enum.DateValue, FieldType_Enum.TimeValue, FieldType_Enum.DateTimeValue
                     Return True
                 Case Else
                     Return False
@@ -58,7 +58,7 @@ Namespace QUAVABEX
         End Function
 
         Public Function IsFieldType_Boolean() As Boolean
-            Return (FieldType = FieldType_Enum.FieldType_Enum_boolean)
+            Return (FieldType = FieldType_Enum.BooleanValue)
         End Function
 
         '
@@ -67,7 +67,7 @@ Namespace QUAVABEX
         Public Property FieldValueAsText As String
             Get
                 ' This returns "" whenever FieldType is not text, even if FieldValue holds data.
-                If (Not String.IsNullOrEmpty(FieldValue)) AndAlso (FieldType = FieldType_Enum.FieldType_Enum_text) Then
+                If (Not String.IsNullOrEmpty(FieldValue)) AndAlso (FieldType = FieldType_Enum.TextValue) Then
                     Return FieldValue
                 Else
                     Return ""
@@ -75,7 +75,7 @@ Namespace QUAVABEX
             End Get
             Set(value As String)
                 ' Assigning text while FieldType is something else is ignored.
-                If (FieldType = FieldType_Enum.FieldType_Enum_text) Then
+                If (FieldType = FieldType_Enum.TextValue) Then
                     If (String.IsNullOrWhiteSpace(value)) Then
                         FieldValue = ""
                     Else
@@ -97,11 +97,11 @@ Namespace QUAVABEX
             Get
                 If (Not String.IsNullOrEmpty(FieldValue)) Then
                     Select Case (FieldType)
-                        Case FieldType_Enum.FieldType_Enum_date
+                        Case FieldType_Enum.DateValue
                             Return (ConvertToDate())
-                        Case FieldType_Enum.FieldType_Enum_time
+                        Case FieldType_Enum.TimeValue
                             Return (ConvertToTime())
-                        Case FieldType_Enum.FieldType_Enum_datetime
+                        Case FieldType_Enum.DateTimeValue
                             Return (ConvertToDateTime())
                     End Select
                 End If
@@ -111,15 +111,15 @@ Namespace QUAVABEX
             End Get
             Set(ByVal value As Date)
                 Select Case (FieldType)
-                    Case FieldType_Enum.FieldType_Enum_date
+                    Case FieldType_Enum.DateValue
                         ' All three layouts are 14 digits wide. Date and time fill their unused
                         ' half with zeros, so ConvertToTime can always read positions 8 to 13.
                         FieldValue = value.ToString("yyyyMMdd") & "000000"
 
-                    Case FieldType_Enum.FieldType_Enum_time
+                    Case FieldType_Enum.TimeValue
                         FieldValue = "00000000" & value.ToString("HHmmss")
 
-                    Case FieldType_Enum.FieldType_Enum_datetime
+                    Case FieldType_Enum.DateTimeValue
                         FieldValue = value.ToString("yyyyMMddHHmmss")
                 End Select
             End Set
@@ -224,7 +224,7 @@ Namespace QUAVABEX
         Public Property FieldValueAsFloatText As String
             Get
                 Dim value As String = ""
-                If (FieldType = FieldType_Enum.FieldType_Enum_float) AndAlso (Not String.IsNullOrWhiteSpace(FieldValue)) Then
+                If (FieldType = FieldType_Enum.FloatValue) AndAlso (Not String.IsNullOrWhiteSpace(FieldValue)) Then
                     'apply custom format logic for negative numbers
                     Dim fv As Double
                     ' Under ordinal comparison "-" sorts before "0", so stored negatives come
@@ -276,7 +276,7 @@ Namespace QUAVABEX
             End Get
             Set(value As String)
                 On Error Resume Next
-                If (FieldType = FieldType_Enum.FieldType_Enum_float) Then
+                If (FieldType = FieldType_Enum.FloatValue) Then
                     'format the number to a reasonable number
                     If (String.IsNullOrWhiteSpace(value)) Then
                         value = ""
@@ -363,7 +363,7 @@ Namespace QUAVABEX
         Public Property FieldValueAsCurrencyText As String
             Get
                 Dim value As String = ""
-                If (FieldType = FieldType_Enum.FieldType_Enum_currency) AndAlso (Not String.IsNullOrWhiteSpace(FieldValue)) Then
+                If (FieldType = FieldType_Enum.CurrencyValue) AndAlso (Not String.IsNullOrWhiteSpace(FieldValue)) Then
                     'apply custom format logic for negative numbers
                     Dim fv As Decimal
                     If (FieldValue.StartsWith("-")) Then
@@ -396,7 +396,7 @@ Namespace QUAVABEX
             End Get
             Set(value As String)
                 On Error Resume Next
-                If (FieldType = FieldType_Enum.FieldType_Enum_currency) Then
+                If (FieldType = FieldType_Enum.CurrencyValue) Then
                     'format the number to a reasonable number
                     If (String.IsNullOrWhiteSpace(value)) Then
                         value = ""
@@ -445,7 +445,7 @@ Namespace QUAVABEX
             Get
                 If (Not String.IsNullOrEmpty(FieldValue)) Then
                     Select Case FieldType
-                        Case FieldType_Enum.FieldType_Enum_posint
+                        Case FieldType_Enum.PosIntValue
                             ' Hex text above 7FFFFFFF parses as a negative Integer, and such
                             ' values read back as 0.
                             Dim fv As Integer = CInt("&H" & FieldValue)
@@ -455,7 +455,7 @@ Namespace QUAVABEX
                                 Return (0)
                             End If
 
-                        Case FieldType_Enum.FieldType_Enum_int
+                        Case FieldType_Enum.IntValue
                             If (FieldValue.StartsWith("-")) Then
                                 ' This reverses the setter: "-7FFFFFFF" gives 2147483647 -
                                 ' 2147483647 - 1 = -1. Subtracting before the final 1 keeps each
@@ -470,7 +470,7 @@ Namespace QUAVABEX
             End Get
             Set(ByVal value As Integer)
                 Select Case FieldType
-                    Case FieldType_Enum.FieldType_Enum_posint
+                    Case FieldType_Enum.PosIntValue
                         ' A negative value leaves FieldValue unchanged.
                         If (value >= 0) Then
                             ' The stored form is one sign character plus eight upper-case hex
@@ -479,7 +479,7 @@ Namespace QUAVABEX
                             FieldValue = "0" & Right("00000000" & Hex(value), 8)
                         End If
 
-                    Case FieldType_Enum.FieldType_Enum_int
+                    Case FieldType_Enum.IntValue
                         If (value >= 0) Then
                             FieldValue = "0" & Right("00000000" & Hex(value), 8)
                         Else
@@ -500,7 +500,7 @@ Namespace QUAVABEX
         Public Property FieldValueAsBoolean() As Boolean
             Get
                 ' Anything other than exactly "0" reads as True.
-                If (Not String.IsNullOrEmpty(FieldValue)) AndAlso (FieldType = FieldType_Enum.FieldType_Enum_boolean) Then
+                If (Not String.IsNullOrEmpty(FieldValue)) AndAlso (FieldType = FieldType_Enum.BooleanValue) Then
                     If (FieldValue = "0") Then
                         Return (False)
                     Else
@@ -511,7 +511,7 @@ Namespace QUAVABEX
                 End If
             End Get
             Set(ByVal value As Boolean)
-                If (FieldType = FieldType_Enum.FieldType_Enum_boolean) Then
+                If (FieldType = FieldType_Enum.BooleanValue) Then
                     If (value) Then
                         FieldValue = "1"
                     Else
@@ -533,19 +533,19 @@ Namespace QUAVABEX
                 If (Not String.IsNullOrEmpty(FieldValue)) Then
                     Dim ip As Integer
                     Select Case FieldType
-                        Case FieldType_Enum.FieldType_Enum_text
+                        Case FieldType_Enum.TextValue
                             value = FieldValue
 
-                        Case FieldType_Enum.FieldType_Enum_date
+                        Case FieldType_Enum.DateValue
                             value = ConvertToDate().ToString("MM/dd/yyyy")
 
-                        Case FieldType_Enum.FieldType_Enum_time
+                        Case FieldType_Enum.TimeValue
                             value = ConvertToTime().ToString("hh:mm:sstt")
 
-                        Case FieldType_Enum.FieldType_Enum_datetime
+                        Case FieldType_Enum.DateTimeValue
                             value = ConvertToDateTime().ToString("MM/dd/yyyy hh:mm:sstt")
 
-                        Case FieldType_Enum.FieldType_Enum_float
+                        Case FieldType_Enum.FloatValue
                             'apply custom format logic for negative numbers
                             Dim fv As Double
                             If (FieldValue.StartsWith("-")) Then
@@ -579,7 +579,7 @@ Namespace QUAVABEX
                                 value = "0"
                             End If
 
-                        Case FieldType_Enum.FieldType_Enum_currency
+                        Case FieldType_Enum.CurrencyValue
                             'apply custom format logic for negative numbers
                             Dim cv As Decimal
                             If (FieldValue.StartsWith("-")) Then
@@ -604,7 +604,7 @@ Namespace QUAVABEX
                                 value = "0"
                             End If
 
-                        Case FieldType_Enum.FieldType_Enum_int
+                        Case FieldType_Enum.IntValue
                             If (FieldValue.StartsWith("-")) Then
                                 iv = CInt("&H" & Mid(FieldValue, 2)) - (&H7FFFFFFF) - 1
                                 value = Format(iv, "")
@@ -613,7 +613,7 @@ Namespace QUAVABEX
                                 value = iv.ToString()
                             End If
 
-                        Case FieldType_Enum.FieldType_Enum_posint
+                        Case FieldType_Enum.PosIntValue
                             iv = CInt("&H" & FieldValue)
                             ' Hex text above 7FFFFFFF parses as negative and is shown as empty
                             ' text.
@@ -621,7 +621,7 @@ Namespace QUAVABEX
                                 value = iv.ToString()
                             End If
 
-                        Case FieldType_Enum.FieldType_Enum_boolean
+                        Case FieldType_Enum.BooleanValue
                             If (FieldValue = "0") Then
                                 value = "False"
                             Else
@@ -650,10 +650,10 @@ Namespace QUAVABEX
                 End If
                 If (value.Length > 0) Then
                     Select Case FieldType
-                        Case FieldType_Enum.FieldType_Enum_text
+                        Case FieldType_Enum.TextValue
                             'text is stored as is
 
-                        Case FieldType_Enum.FieldType_Enum_date
+                        Case FieldType_Enum.DateValue
                             If (IsValidDate(value)) Then
                                 value = CDate(value).ToString("yyyyMMdd") & "000000"
                             Else
@@ -661,21 +661,21 @@ Namespace QUAVABEX
                                 value = FieldValue
                             End If
 
-                        Case FieldType_Enum.FieldType_Enum_time
+                        Case FieldType_Enum.TimeValue
                             If (IsValidDate(value)) Then
                                 value = "00000000" & CDate(value).ToString("HHmmss")
                             Else
                                 value = FieldValue
                             End If
 
-                        Case FieldType_Enum.FieldType_Enum_datetime
+                        Case FieldType_Enum.DateTimeValue
                             If (IsValidDate(value)) Then
                                 value = CDate(value).ToString("yyyyMMddHHmmss")
                             Else
                                 value = FieldValue
                             End If
 
-                        Case FieldType_Enum.FieldType_Enum_float
+                        Case FieldType_Enum.FloatValue
                             Dim ip As Integer
                             If (IsValidFloat(value)) Then
                                 'format into a usable string
@@ -714,7 +714,7 @@ Namespace QUAVABEX
                                 value = FieldValue
                             End If
 
-                        Case FieldType_Enum.FieldType_Enum_currency
+                        Case FieldType_Enum.CurrencyValue
                             If (IsValidCurrency(value)) Then
                                 'format into a usable string
                                 Dim cv As Decimal = CDec(CDbl(value))
@@ -729,7 +729,7 @@ Namespace QUAVABEX
                                 value = FieldValue
                             End If
 
-                        Case FieldType_Enum.FieldType_Enum_int
+                        Case FieldType_Enum.IntValue
                             If (IsValidInt(value)) Then
                                 ' CInt rounds fractional input to the nearest even whole number,
                                 ' so "2.5" is stored as 2 and "3.5" as 4.
@@ -745,7 +745,7 @@ Namespace QUAVABEX
                                 value = FieldValue
                             End If
 
-                        Case FieldType_Enum.FieldType_Enum_posint
+                        Case FieldType_Enum.PosIntValue
                             If (IsValidPosInt(value)) Then
                                 iv = CInt(value)
                                 ' Hex yields at most eight digits, so right-padding to nine always
@@ -756,7 +756,7 @@ Namespace QUAVABEX
                                 value = FieldValue
                             End If
 
-                        Case FieldType_Enum.FieldType_Enum_boolean
+                        Case FieldType_Enum.BooleanValue
                             ' Only the first character decides T or F. Any other non-empty input
                             ' except exactly "0" is stored as true, for example "yes" or "2".
                             If (value(0) = "T") OrElse (value(0) = "t") Then
@@ -854,24 +854,24 @@ Err_Handler:
         ''' </summary>
         Public Function IsValidTypedValue(sValue As String) As Boolean
             Select Case FieldType
-                Case FieldType_Enum.FieldType_Enum_text
+                Case FieldType_Enum.TextValue
                     Return True
-                Case FieldType_Enum.FieldType_Enum_date, FieldType_Enum.FieldType_Enum_time, FieldType_Enum.FieldType_Enum_datetime
+                Case FieldType_Enum.DateValue, FieldType_Enum.TimeValue, FieldType_Enum.DateTimeValue
                     Return (IsValidDate(sValue))
 
-                Case FieldType_Enum.FieldType_Enum_float
+                Case FieldType_Enum.FloatValue
                     Return (IsValidFloat(sValue))
 
-                Case FieldType_Enum.FieldType_Enum_currency
+                Case FieldType_Enum.CurrencyValue
                     Return (IsValidCurrency(sValue))
 
-                Case FieldType_Enum.FieldType_Enum_int
+                Case FieldType_Enum.IntValue
                     Return (IsValidInt(sValue))
 
-                Case FieldType_Enum.FieldType_Enum_posint
+                Case FieldType_Enum.PosIntValue
                     Return (IsValidPosInt(sValue))
 
-                Case FieldType_Enum.FieldType_Enum_boolean
+                Case FieldType_Enum.BooleanValue
                     Return (True)
 
                 Case Else

@@ -91,7 +91,7 @@ Public Class AccEMEmail_SendSingleSettings
 
             org.Key = New DorvaZa.ListItems.ListKey With {
                 .UserID = ApiCredentials.gApiUid,
-                .ListType = DorvaZa.ListItems.ListKey.ListType_Enum.Settings_EMEmail_SendSingle}
+                .ListType = DorvaZa.ListItems.ListKey.ListType_Enum.EmailSendSingle}
             Dim ireq = org
 
             Dim iact As New OaApiClient.ListItems.GetList(ApiHttpClient.gApiHttpClient)
@@ -154,7 +154,7 @@ Public Class AccEMEmail_SendSingleSettings
 
             osrq.Key = New DorvaZa.ListItems.ListKey With {
                 .UserID = ApiCredentials.gApiUid,
-                .ListType = DorvaZa.ListItems.ListKey.ListType_Enum.Settings_EMEmail_SendSingle}
+                .ListType = DorvaZa.ListItems.ListKey.ListType_Enum.EmailSendSingle}
 
             osrq.Selection = sSelectionValues
             Dim iReq = osrq

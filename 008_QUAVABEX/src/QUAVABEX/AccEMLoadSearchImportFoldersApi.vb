@@ -1,4 +1,3 @@
-Imports DorvaZa.EWebsite
 Imports DorvaZa.ImportFolder
 
 Namespace QUAVABEX

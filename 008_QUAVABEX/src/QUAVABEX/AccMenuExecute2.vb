@@ -1466,7 +1466,7 @@ ProcError:
         oRequest.tzid = TimeZoneInfo.Local.Id
         oRequest.Key = New DorvaZa.ListItems.ListKey
         oRequest.Key.UserID = "{00000000-0000-0000-0000-000000000000}"
-        oRequest.Key.ListType = DorvaZa.ListItems.ListKey.ListType_Enum.MergeSelectionLists
+        oRequest.Key.ListType = DorvaZa.ListItems.ListKey.ListType_Enum.CustomMergeFields
         Dim oClient As New OaApiClient.ListItems.GetList(ApiHttpClient.gApiHttpClient)
         If (oClient.DoAction(oRequest) <> 0) Then
         Else

@@ -59,7 +59,7 @@ Public Class AccMenuMerge2DataFile
             .tzid = TimeZoneInfo.Local.Id,
             .Key = New DorvaZa.ListItems.ListKey With {
                 .UserID = "{00000000-0000-0000-0000-000000000000}",
-                .ListType = DorvaZa.ListItems.ListKey.ListType_Enum.Macro
+                .ListType = DorvaZa.ListItems.ListKey.ListType_Enum.CustomMergeFields
                 }
             }
         Dim iGetRequest = request

@@ -104,6 +104,7 @@ Public Class AccPipeServer
                     Exit While
                 End If
 
+                If Environment.OSVersion.Platform = PlatformID.Win32NT Then
                 Dim ps As PipeSecurity = New PipeSecurity
                 Dim sid As SecurityIdentifier
                 sid = New SecurityIdentifier(WellKnownSidType.WorldSid, Nothing)
@@ -116,6 +117,11 @@ Public Class AccPipeServer
                 'Create a new pipe accessible by everyone
                 pipeServer = New NamedPipeServerStream(msPipeName, PipeDirection.InOut, 1, PipeTransmissionMode.Byte, PipeOptions.None, 1, 1, ps)
                 ps = Nothing
+                Else
+                    ' Elsewhere (Mono) a pipe with a PipeSecurity throws PlatformNotSupportedException;
+                    ' the pipe is then a socket that only the same user can open.
+                    pipeServer = New NamedPipeServerStream(msPipeName, PipeDirection.InOut, 1, PipeTransmissionMode.Byte, PipeOptions.None, 1, 1)
+                End If
                 bLogTime = True
                 pipeServer.WaitForConnection()
 

@@ -793,10 +793,10 @@ L1:
         With uPrintDef
             ' An out-of-range font index falls back to the format's first font.
             If iFontIndex >= .FontCount OrElse iFontIndex < 0 Then iFontIndex = 0
-            oaFont.FaceName = .Font(iFontIndex).FontName
-            oaFont.FontSize = .Font(iFontIndex).FontSize
-            oaFont.IsBold = .Font(iFontIndex).FontBold
-            oaFont.IsItalic = .Font(iFontIndex).FontItalic
+            oaFont.FaceName = .Fonts(iFontIndex).FontName
+            oaFont.FontSize = .Fonts(iFontIndex).FontSize
+            oaFont.IsBold = .Fonts(iFontIndex).FontBold
+            oaFont.IsItalic = .Fonts(iFontIndex).FontItalic
             oaFont.IsUnderline = False
             oaFont.IsStrikeOut = False
         End With 'uPrintDef
@@ -1896,7 +1896,7 @@ L1:
             .tzid = TimeZoneInfo.Local.Id
             .Key = New DorvaZa.ListItems.ListKey With {
                 .UserID = "{00000000-0000-0000-0000-000000000000}",
-                .ListType = DorvaZa.ListItems.ListKey.ListType_Enum.CUSTOMMERGELIST
+                .ListType = DorvaZa.ListItems.ListKey.ListType_Enum.CustomMergeFields
                 }
         End With 'uReq
         Dim uCmd As New OaApiClient.ListItems.GetList(ApiHttpClient.gApiHttpClient)

@@ -169,7 +169,7 @@ Public Class ApiExportAddressList
                             ' The Chr(4) end marker is written only after the last contact. A
                             ' stopped or failed export has no marker.
                             If (i = iCount - 1) Then
-                                If (Settings.FileFormat = DorvaZa.Options.ContactExportSettings.FileFormat_Enum.OADCF) Then
+                                If (Settings.FileFormat = DorvaZa.Options.ContactExportSettings.FileFormat_Enum.AccText) Then
                                     oWriter.Write(Convert.ToChar(4))
                                 End If
                             End If

@@ -93,7 +93,7 @@ Public Class ApiExportContactData
                 Dim sbData As New StringBuilder("")
                 Select Case (Settings.FileFormat)
 
-                    Case DorvaZa.Options.ContactExportSettings.FileFormat_Enum.OADCF
+                    Case DorvaZa.Options.ContactExportSettings.FileFormat_Enum.AccText
                         For Each sValue In foList
                             sbData.Append(QuoteAccText(sValue))
                         Next
@@ -115,7 +115,7 @@ Public Class ApiExportContactData
                         End If
 
 
-                    ' Any format other than OADCF and CSV is written tab-separated.
+                    ' Any format other than AccText and CSV is written tab-separated.
                     Case Else
                         Dim iCounter As Integer = 0
                         For Each sValue In foList

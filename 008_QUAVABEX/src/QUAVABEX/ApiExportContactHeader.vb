@@ -78,7 +78,7 @@ Public Class ApiExportContactHeader
 
                     ' Same format as the data rows: Chr(2) after each field and Chr(3) after the
                     ' row.
-                    Case DorvaZa.Options.ContactExportSettings.FileFormat_Enum.OADCF
+                    Case DorvaZa.Options.ContactExportSettings.FileFormat_Enum.AccText
                         For Each sValue In foList
                             sbData.Append(QuoteAccText(sValue))
                         Next
@@ -98,7 +98,7 @@ Public Class ApiExportContactHeader
                         End If
 
 
-                    ' Any format other than OADCF and CSV is written tab-separated.
+                    ' Any format other than AccText and CSV is written tab-separated.
                     Case Else
                         Dim iCounter As Integer = 0
                         For Each sValue In foList

@@ -847,12 +847,12 @@ ErrHandler:
         On Error Resume Next
 
         If bActiveEntry Then
-            If (gDbmainFrm.SRDisplay(AccPBSRDisplay.SearchResultIndex_Enum.Current)) = 0 Then
+            If (gDbmainFrm.SRDisplay.ActiveEntryIndex(AccPBSRDisplay.SearchResultIndex_Enum.Current)) = 0 Then
                 cmdPrev.Enabled = False
             Else
                 cmdPrev.Enabled = True
             End If
-            If (gDbmainFrm.SRDisplay(AccPBSRDisplay.SearchResultIndex_Enum.Current)) >= gDbmainFrm.SRDisplay.ContactCount(AccPBSRDisplay.SearchResultIndex_Enum.Current) - 1 Then
+            If (gDbmainFrm.SRDisplay.ActiveEntryIndex(AccPBSRDisplay.SearchResultIndex_Enum.Current)) >= gDbmainFrm.SRDisplay.ContactCount(AccPBSRDisplay.SearchResultIndex_Enum.Current) - 1 Then
                 cmdNext.Enabled = False
             Else
                 cmdNext.Enabled = True

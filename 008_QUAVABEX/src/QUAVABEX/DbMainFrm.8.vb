@@ -384,7 +384,7 @@ Partial Public Class DbmainFrm
 
                     If mnuContact_Edit.Enabled Then
 
-                        EditContact(Me, "")
+                        DbMainModContactEdit.EditContact(Me, "")
 
                     End If
 
@@ -427,7 +427,7 @@ Partial Public Class DbmainFrm
 
         End If
 
-        mSRDisplay.DrawDisplay(mSRDisplay(AccPBSRDisplay.SearchResultIndex_Enum.Current))
+        mSRDisplay.DrawDisplay(mSRDisplay.ActiveEntryIndex(AccPBSRDisplay.SearchResultIndex_Enum.Current))
     End Sub
 
 #End Region
@@ -534,7 +534,7 @@ Partial Public Class DbmainFrm
 #Region "Lost Focus"
 
     Private Sub panelSR_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles panelSR.LostFocus
-        mSRDisplay.DrawDisplay(mSRDisplay(AccPBSRDisplay.SearchResultIndex_Enum.Current))
+        mSRDisplay.DrawDisplay(mSRDisplay.ActiveEntryIndex(AccPBSRDisplay.SearchResultIndex_Enum.Current))
     End Sub
 
 #End Region
@@ -551,7 +551,7 @@ Partial Public Class DbmainFrm
 
                 If gPBUserSettings.EditOnDblClick And gPBUserRights.Contact_Edit Then
 
-                    EditContact(Me, "")
+                    DbMainModContactEdit.EditContact(Me, "")
 
                 Else
 
@@ -563,7 +563,7 @@ Partial Public Class DbmainFrm
 
                 ' Space toggles the mark on the current row and redraws just that row.
                 mSRDisplay.ToggleActiveChecked(AccPBSRDisplay.SearchResultIndex_Enum.Current)
-                mSRDisplay.DrawDisplay(mSRDisplay(AccPBSRDisplay.SearchResultIndex_Enum.Current))
+                mSRDisplay.DrawDisplay(mSRDisplay.ActiveEntryIndex(AccPBSRDisplay.SearchResultIndex_Enum.Current))
 
         End Select
 

@@ -45,7 +45,7 @@ Module DbMainModCompanyLink
                             iRetval = -54
                         Else
                             If (Not oaMsgBoxYesNo(owner:=mainform,
-                                                    sText:="Are you sure you want to set the Company Link for the Current Search Result?")) Then
+                                                    sMessage:="Are you sure you want to set the Company Link for the Current Search Result?")) Then
                                 iRetval = -55
                             End If
                         End If
@@ -67,7 +67,7 @@ ExitHere:
         ' This also runs when a check failed and the window was never disabled.
         mainform.Enabled = True
         If (sError.Length > 0) Then
-            oaMsgBox(owner:=mainform, Text:=sError)
+            oaMsgBox(owner:=mainform, sMessage:=sError)
         End If
         gBusyOff(bBusyOn)
         Return iRetval
@@ -207,7 +207,7 @@ ErrorHandler:
                     Exit For
                 End If
 
-                oForm.SetPercent(lIndex, lCount)
+                oForm.SetPercent(lIndex, lCount, False)
 
                 If oForm.Stopped() Then
                     bIsStopped = True
@@ -338,10 +338,10 @@ ErrorHandler:
             'Not authorized
             iRetval = -102
             sWarning = "Insufficient rights to edit the contact: " &
-                ApiContactNameItem.FormatFirstLastAndCompany(uContact.Name, strDelimiter:=" - ")
+                ApiContactNameItem.FormatFirstLastAndCompany(uContact.Name, sSeparator:=" - ")
 
         Else
-            sDisplayName = ApiContactNameItem.FormatFirstLastAndCompany(uContact.Name, strDelimiter:=" - ")
+            sDisplayName = ApiContactNameItem.FormatFirstLastAndCompany(uContact.Name, sSeparator:=" - ")
 
             'aka "The Address"
             If uContact.Addresses?.Count > 0 Then

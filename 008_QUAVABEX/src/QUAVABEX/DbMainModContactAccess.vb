@@ -13,7 +13,7 @@ Module DbMainModContactAccess
         bBusyOn = gbBusyOn()
 
         If oaMsgBoxYesNo(owner:=mainform,
-                         sText:="DANGER" & Environment.NewLine & Environment.NewLine &
+                         sMessage:="DANGER" & Environment.NewLine & Environment.NewLine &
                              "This feature will reset ALL contacts to access level 'Everyone'." & Environment.NewLine &
                              "This will even set it for contacts that you currently don't have access to." & Environment.NewLine &
                              Environment.NewLine &
@@ -22,10 +22,10 @@ Module DbMainModContactAccess
                              "Are you sure you want to do this?") Then
 
             If (oaMsgBoxYesNo(owner:=mainform,
-                              sText:="Are you ABSOLUTELY sure you want to do this?")) Then
+                              sMessage:="Are you ABSOLUTELY sure you want to do this?")) Then
 
                 If (oaMsgBoxYesNo(owner:=mainform,
-                                      sText:="LAST CHANCE!" & Environment.NewLine & Environment.NewLine &
+                                      sMessage:="LAST CHANCE!" & Environment.NewLine & Environment.NewLine &
                                       "You can't undo this feature." & Environment.NewLine &
                                       Environment.NewLine &
                                       "Are you ABSOLUTELY sure you want to do this?") = True) Then
@@ -50,7 +50,7 @@ ExitHere:
         Exit Sub
 ErrorHandler:
         oaMsgBox(owner:=mainform,
-                 Text:="Error: " & Err.Description)
+                 sMessage:="Error: " & Err.Description)
         Resume ExitHere
     End Sub
 
@@ -112,9 +112,9 @@ ExitHere:
         ' A message is shown on every path, because the error handler also resumes here.
         If (iRetval = 0) Then
             'DONE
-            ShowMsgBox(mainform, text:="Done")
+            ShowMsgBox(mainform, sMsg:="Done")
         Else
-            ShowMsgBox(mainform, text:=sError)
+            ShowMsgBox(mainform, sMsg:=sError)
         End If
 
         Return iRetval
@@ -141,7 +141,7 @@ ErrorHandler:
 
         If mainform.SRDisplay.CurrentSearchResult.ContactCount <= 0 Then
             oaMsgBox(owner:=mainform,
-                     Text:="This feature works the the Current Search Result, which is currently empty.")
+                     sMessage:="This feature works the the Current Search Result, which is currently empty.")
         Else
 
             Dim bContinue As Boolean
@@ -170,16 +170,16 @@ ErrorHandler:
 
             If bContinue Then
                 If oaMsgBoxYesNo(owner:=mainform,
-                                 sText:="DANGER" & Environment.NewLine & Environment.NewLine &
+                                 sMessage:="DANGER" & Environment.NewLine & Environment.NewLine &
                                      "This feature will reset ALL contacts in the CURRENT SEARCH RESULT" & Environment.NewLine &
                                      "to access level '" & sDescription & "'." & Environment.NewLine &
                                      Environment.NewLine &
                                      "Are you sure you want to do this?") Then
                     If oaMsgBoxYesNo(owner:=mainform,
-                                 sText:="Are you ABSOLUTELY sure you want to do this?") Then
+                                 sMessage:="Are you ABSOLUTELY sure you want to do this?") Then
 
                         If oaMsgBoxYesNo(owner:=mainform,
-                                      sText:="LAST CHANCE!" & Environment.NewLine & Environment.NewLine &
+                                      sMessage:="LAST CHANCE!" & Environment.NewLine & Environment.NewLine &
                                       "You can't undo this feature." & Environment.NewLine &
                                       Environment.NewLine &
                                       "Are you ABSOLUTELY sure you want to do this?") = True Then
@@ -214,7 +214,7 @@ ExitHere:
         Exit Sub
 ErrorHandler:
         oaMsgBox(owner:=mainform,
-                 Text:="Error: " & Err.Description)
+                 sMessage:="Error: " & Err.Description)
         Resume ExitHere
     End Sub
 
@@ -265,7 +265,7 @@ ErrorHandler:
         frm.PercentOn()
 
         'Show it - which will set everything up.
-        frm.StartModalSim(owner:=mainform)
+        frm.StartModalSim(frmParent:=mainform)
         frm.Refresh()
 
         'set up the batch edit stuff
@@ -305,7 +305,7 @@ ErrorHandler:
                 ' The list is reused for the next batch once the batch call has returned.
                 uList.Clear()
 
-                frm.SetPercent(lIndex, lCount)
+                frm.SetPercent(lIndex, lCount, False)
             End If
 
             If (frm.Stopped()) Then

@@ -47,7 +47,7 @@ Module DbMainModContactEdit
                 sEntryID = mainform.SRDisplay.ActiveEntryID(AccPBSRDisplay.SearchResultIndex_Enum.Current)
                 If Not AccGuidHelper.IsValidGuidAndNotNullGuid(sEntryID, "B") Then
                     'NO current contact - broke out of this silly thing
-                    oaMsgBox(owner:=Nothing, Text:="You must select a contact.")
+                    oaMsgBox(owner:=Nothing, sMessage:="You must select a contact.")
                     iRetval = -1
                 End If
             End If
@@ -89,7 +89,7 @@ Module DbMainModContactEdit
                     'make sure no hidden form sticks around - focus problems in WIN7
                     mainform.Refresh()
 
-                    If .IsSaved() Then
+                    If .IsSaved Then
                         sSaveLastName = .SavedLastName
                         sSaveFirstName = .SavedFirstName
                         sSaveCompany = .SavedCompany
@@ -115,7 +115,7 @@ Module DbMainModContactEdit
                             ContactHistoryAdd(mainform.HistoryContacts, sEntryID, sFirstName, sLastName, sCompany, False)
 
                             'danger this can change where our active record is at/or on
-                            RefreshPersonalDashboard(mainform, editEntryID:=sEntryID)
+                            RefreshPersonalDashboard(mainform, sEntryID:=sEntryID)
                         End If
                     End If
                 End If
@@ -171,7 +171,7 @@ ExitHere:
             If Not AccGuidHelper.IsValidGuidAndNotNullGuid(sEntryID, "B") Then
                 'NO current contact - broke out of this silly thing
                 oaMsgBox(owner:=Nothing,
-                          Text:="You must select a contact.")
+                          sMessage:="You must select a contact.")
                 iRetval = -1
             End If
         End If

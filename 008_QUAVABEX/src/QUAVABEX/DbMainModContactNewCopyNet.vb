@@ -83,7 +83,7 @@ Module DbMainModContactNewCopyNet
                 SetSCFirstName(mainform, copy.NewFirstName)
                 SetSCCompany(mainform, copy.NewCompanyListing)
                 If copy.DoEdit Then
-                    EditContact(mainform, copy.NewEntryID)
+                    DbMainModContactEdit.EditContact(mainform, copy.NewEntryID)
                 End If
             End If
         End If

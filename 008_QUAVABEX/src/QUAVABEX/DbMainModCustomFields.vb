@@ -24,7 +24,7 @@ Module DbMainModCustomFields
         'Added authorization 2017-03-10
         If (Not mAccPBUserRights.gPBUserRights.Contact_GroupChange) Then
             oaMsgBox(owner:=mainform,
-                     Text:="You do not have permission to use this feature." & Environment.NewLine &
+                     sMessage:="You do not have permission to use this feature." & Environment.NewLine &
                          "Contact your network administrator for more information.")
         Else
             If iRetval = 0 Then
@@ -66,7 +66,7 @@ Module DbMainModCustomFields
                 ' every path. The dashboard is refreshed only on success.
                 iRetval = DbMainModCustomFieldSetNet.CustomFieldSetForSR(mainform, sFieldGUID, sValue, True, mainform.CurrentSREidList)
                 If (iRetval = 0) Then
-                    RefreshPersonalDashboard(mainform, editEntryID:="")
+                    RefreshPersonalDashboard(mainform, sEntryID:="")
                 End If
             End If
         End If
@@ -78,7 +78,7 @@ ExitHere:
 
         If (sError.Length > 0) Then
             'showmessage
-            oaMsgBox(owner:=mainform, Text:=sError)
+            oaMsgBox(owner:=mainform, sMessage:=sError)
         End If
 
         gBusyOff(bBusyOn)

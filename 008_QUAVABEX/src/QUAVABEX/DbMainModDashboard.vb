@@ -253,7 +253,7 @@ Module DbMainModDashboard
                         'if it's the current contact, pass null to the contactedit, otherwise doublecheck on contact save
                         lEntryID = ""
                     End If
-                    EditContact(mainform, lEntryID)
+                    DbMainModContactEdit.EditContact(mainform, lEntryID)
                 End If
 
 
@@ -541,7 +541,7 @@ Module DbMainModDashboard
                         'if it's the current contact, pass null to the contactedit, otherwise doublecheck on contact save
                         lEntryID = ""
                     End If
-                    EditContact(mainform, lEntryID)
+                    DbMainModContactEdit.EditContact(mainform, lEntryID)
                 End If
 
             Case "editprinotes"
@@ -551,7 +551,7 @@ Module DbMainModDashboard
                         'if it's the current contact, pass null to the contactedit, otherwise doublecheck on contact save
                         lEntryID = ""
                     End If
-                    EditContact(mainform, lEntryID)
+                    DbMainModContactEdit.EditContact(mainform, lEntryID)
                 End If
 
 

@@ -85,7 +85,7 @@ Module DbMainModDupAutoMergeNet
 
                         ' Item1 is the contact kept and Item2 the one deleted, so the order within
                         ' each pair matters.
-                        For Each val In listResults.Items
+                        For Each val As Tuple(Of String, String) In listResults.Items
                             System.Windows.Forms.Application.DoEvents()
                             System.Windows.Forms.Application.DoEvents()
 

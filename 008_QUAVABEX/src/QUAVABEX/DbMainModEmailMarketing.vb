@@ -90,7 +90,7 @@ Module DbMainModEmailMarketing
                                 If mainform.TabControlFolders.SelectedTab Is mainform.TabPageSearchCampaigns Then
                                     Dim sIDSelected As String = ""
                                     If mainform.cboCampaigns.SelectedItem IsNot Nothing Then
-                                        sIDSelected = CType(mainform.cboCampaigns.SelectedItem, AccObjectsCore.AccListBoxItem).ItemKey
+                                        sIDSelected = CType(mainform.cboCampaigns.SelectedItem, AccListBoxItem).ItemKey
                                     End If
 
                                     ' The campaign group update runs only if this reload returned
@@ -113,7 +113,7 @@ Module DbMainModEmailMarketing
                                 If mainform.TabControlFolders.SelectedTab Is mainform.TabPageSearchCampaignGroups Then
                                     Dim sIDSelected As String = ""
                                     If mainform.cboCampaignGroups.SelectedItem IsNot Nothing Then
-                                        sIDSelected = CType(mainform.cboCampaignGroups.SelectedItem, AccObjectsCore.AccListBoxItem).ItemKey
+                                        sIDSelected = CType(mainform.cboCampaignGroups.SelectedItem, AccListBoxItem).ItemKey
                                     End If
 
                                     iReturn = myLoadSearchCampaignGroups(mainform, True, sIDSelected)
@@ -221,7 +221,7 @@ InnerExit:
                         If mainform.TabControlFolders.SelectedTab Is mainform.TabPageSearchWebsites Then
                             Dim sIDSelected As String = ""
                             If mainform.cboWebsites.SelectedItem IsNot Nothing Then
-                                sIDSelected = CType(mainform.cboWebsites.SelectedItem, AccObjectsCore.AccListBoxItem).ItemKey
+                                sIDSelected = CType(mainform.cboWebsites.SelectedItem, AccListBoxItem).ItemKey
                             End If
 
                             iReturn = myLoadSearchWebsites(mainform, True, sIDSelected)
@@ -328,27 +328,27 @@ InnerExit:
                     With sendEmails
                         ' SkipHowTo comes from the user settings and is written back only when
                         ' SendEmails returns 0, so a choice made during a failed run is not kept.
-                        .SkipHowTo = AccAppControl.AccPBGlobals.gPBUserSettings.EmSendWizSkipHowTo
+                        .SkipHowTo = AccPBGlobals.gPBUserSettings.EmSendWizSkipHowTo
 
 
                         iReturn = .SendEmails(mainform,
                                                 mainform.mFolderCacheNet,
                                                 mainform.CategoryCacheNet,
                                                 mainform.SRDisplay.CurrentSearchResult,
-                                                mainform.SRDisplay.ActiveEntryID(AccAppControl.AccPBSRDisplay.SearchResultIndex_Enum.Current))
+                                                mainform.SRDisplay.ActiveEntryID(AccPBSRDisplay.SearchResultIndex_Enum.Current))
                         If iReturn <> 0 Then
                             mainform.ErrorDescription = .ErrorDescription
                         Else
-                            AccAppControl.AccPBGlobals.gPBUserSettings.EmSendWizSkipHowTo = .SkipHowTo
+                            AccPBGlobals.gPBUserSettings.EmSendWizSkipHowTo = .SkipHowTo
                         End If
                     End With
                 Case Else
                     Using frm As New frmEMMainConsole()
                         With frm
-                            iReturn = .SetupForm(AccAppControl.AccPBGlobals.gPBUserSettings,
+                            iReturn = .SetupForm(AccPBGlobals.gPBUserSettings,
                                                      mainform.CategoryCacheNet,
                                                      mainform.SRDisplay.CurrentSearchResult,
-                                                     mainform.SRDisplay.ActiveEntryID(AccAppControl.AccPBSRDisplay.SearchResultIndex_Enum.Current))
+                                                     mainform.SRDisplay.ActiveEntryID(AccPBSRDisplay.SearchResultIndex_Enum.Current))
                             If iReturn = 0 Then
                                 .ShowDialog(mainform)
                             Else
@@ -368,7 +368,7 @@ InnerExit:
                     If mainform.TabControlFolders.SelectedTab Is mainform.TabPageSearchWebsites Then
                         Dim sIDSelected As String = ""
                         If mainform.cboWebsites.SelectedItem IsNot Nothing Then
-                            sIDSelected = CType(mainform.cboWebsites.SelectedItem, AccObjectsCore.AccListBoxItem).ItemKey
+                            sIDSelected = CType(mainform.cboWebsites.SelectedItem, AccListBoxItem).ItemKey
                         End If
 
                         iReturn = myLoadSearchWebsites(mainform, True, sIDSelected)
@@ -387,7 +387,7 @@ InnerExit:
                         If mainform.TabControlFolders.SelectedTab Is mainform.TabPageSearchCampaigns Then
                             Dim sIDSelected As String = ""
                             If mainform.cboCampaigns.SelectedItem IsNot Nothing Then
-                                sIDSelected = CType(mainform.cboCampaigns.SelectedItem, AccObjectsCore.AccListBoxItem).ItemKey
+                                sIDSelected = CType(mainform.cboCampaigns.SelectedItem, AccListBoxItem).ItemKey
                             End If
 
                             iReturn = myLoadSearchCampaigns(mainform, True, sIDSelected)
@@ -407,7 +407,7 @@ InnerExit:
                         If mainform.TabControlFolders.SelectedTab Is mainform.TabPageSearchCampaignGroups Then
                             Dim sIDSelected As String = ""
                             If mainform.cboCampaignGroups.SelectedItem IsNot Nothing Then
-                                sIDSelected = CType(mainform.cboCampaignGroups.SelectedItem, AccObjectsCore.AccListBoxItem).ItemKey
+                                sIDSelected = CType(mainform.cboCampaignGroups.SelectedItem, AccListBoxItem).ItemKey
                             End If
 
                             iReturn = myLoadSearchCampaignGroups(mainform, True, sIDSelected)

@@ -33,7 +33,7 @@ Module DbMainModEmailSend
             Dim sendEmail As New AccEMEmail_SendSingle
             ' The email is logged only when SendEmail returns 0 and Sent is True, so a cancelled
             ' send writes no log.
-            If sendEmail.SendEmail(mainform, sEntryID) = 0 Then
+            If sendEmail.SendEmail(mainform, sEntryID, "") = 0 Then
                 If sendEmail.Sent Then LogSentEmail3(sendEmail.SentEmailID)
             End If
 

@@ -2130,10 +2130,10 @@ ExitFunction:
 		Select Case mainform.cboFolders.Text
 
 			Case "Show My Folders"
-				Return AccPBTreeView2.accPBLoadTreeviewFolders_Enum.accPBLoadTreeviewFolders_My
+				Return AccPBTreeView2.accPBLoadTreeviewFolders_Enum.accPBLoadTreeviewFolders_MyPhoneBook
 
 			Case "Show My Proxy Folders"
-				Return AccPBTreeView2.accPBLoadTreeviewFolders_Enum.accPBLoadTreeviewFolders_Proxy
+				Return AccPBTreeView2.accPBLoadTreeviewFolders_Enum.accPBLoadTreeviewFolders_ProxyPhoneBook
 
 			Case "Show 'All Contacts' Folder Only"
 				Return AccPBTreeView2.accPBLoadTreeviewFolders_Enum.accPBLoadTreeviewFolders_AllContacts

@@ -189,7 +189,7 @@ Module DbMainModGroupChangeApi
                     ' and the rest are skipped. The final message still compares successes with
                     ' the full count, so a stopped run reports "Not all contacts were changed".
                     If waitform.Stopped Then Exit For
-                    waitform.SetPercent(i, iCount)
+                    waitform.SetPercent(i, iCount, False)
                     newentryid = CGcontacts(i).EntryID
 
                     Dim apicall_req As New DorvaZa.Contact.ChangeAddressRequest
@@ -465,7 +465,7 @@ Module DbMainModGroupChangeApi
                 form.StartModalSim(mainform)
                 For i As Integer = 0 To iCount - 1
                     If form.Stopped Then Exit For
-                    form.SetPercent(i, iCount)
+                    form.SetPercent(i, iCount, False)
                     Dim newentryid As String = cgcontacts(i).EntryID
 
                     Dim apicall_req As New DorvaZa.Contact.ChangeEmailRequest
@@ -663,7 +663,7 @@ L1:     oaMsgBox(mainform, "Unexpected Error: " & Err.Description)
                 waitform.StartModalSim(mainform)
                 For i As Integer = 0 To iCount - 1
                     If waitform.Stopped Then Exit For
-                    waitform.SetPercent(i, iCount)
+                    waitform.SetPercent(i, iCount, False)
                     newentryid = CGcontacts(i).EntryID
 
                     Dim apicall_req As New DorvaZa.Contact.ChangePhoneRequest
@@ -860,7 +860,7 @@ L1:     oaMsgBox(mainform, "Unexpected Error: " & Err.Description)
                 form.StartModalSim(mainform)
                 For i As Integer = 0 To iCount - 1
                     If form.Stopped Then Exit For
-                    form.SetPercent(i, iCount)
+                    form.SetPercent(i, iCount, False)
                     Dim newentryid As String = cgcontacts(i).EntryID
 
                     Dim apicall_req As New DorvaZa.Contact.ChangeWebRequest

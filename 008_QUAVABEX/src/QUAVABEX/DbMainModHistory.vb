@@ -105,7 +105,7 @@ Module DbMainModHistory
                     If AccGuidHelper.IsValidGuidAndNotNullGuid(.sEditEntryID, "B") Then
 
                         sEID = .sEditEntryID
-                        Call EditContact(mainform, sEID)
+                        Call DbMainModContactEdit.EditContact(mainform, sEID)
 
                     ElseIf AccGuidHelper.IsValidGuidAndNotNullGuid(.sLookupEntryID, "B") Then
 

@@ -25,7 +25,7 @@ Module DbMainModImportExport
 
             ' Call the import wizard
             Dim form As New QUAVABEX.Import.ImportWizard
-            ImportContactsNet = form.RunWizard(mainform)
+            ImportContactsNet = form.cDoImport(mainform)
 
             ' Categories are reloaded whenever the wizard created any, even if the import itself
             ' failed.

@@ -29,7 +29,7 @@ Friend Module DbMainModLoadSearchCriteria
             .tzid = TimeZoneInfo.Local.Id,
             .Key = New ListKey With {
                 .UserID = ApiCredentials.gApiUid,
-                .ListType = ListKey.ListType_Enum.OaListSearchCriteria
+                .ListType = ListKey.ListType_Enum.SearchCriteria
             }
         }
         Dim getListApi As New OaApiClient.ListItems.GetList(ApiHttpClient.gApiHttpClient)
@@ -110,7 +110,7 @@ Error_Routine:
             .tzid = TimeZoneInfo.Local.Id,
             .Key = New ListKey With {
                 .UserID = ApiCredentials.gApiUid,
-                .ListType = ListKey.ListType_Enum.OaListSearchCriteria
+                .ListType = ListKey.ListType_Enum.SearchCriteria
             },
             .Selection = lstSearchItemIDs
         }

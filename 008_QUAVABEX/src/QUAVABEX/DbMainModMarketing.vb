@@ -35,7 +35,7 @@ Module DbMainModMarketing 'Email Marketing
 
         'Entry ID
         If bProceed Then
-            sEntryID = mainform.SRDisplay.ActiveEntryID(AccAppControl.AccPBSRDisplay.SearchResultIndex_Enum.Current)
+            sEntryID = mainform.SRDisplay.ActiveEntryID(AccPBSRDisplay.SearchResultIndex_Enum.Current)
             ' Only a valid GUID in "B" format counts as a selected contact; anything else stops
             ' before the editor is opened.
             If Not AccGuidHelper.IsValidGuid(sEntryID, "B") Then
@@ -50,7 +50,7 @@ Module DbMainModMarketing 'Email Marketing
             Dim sWebsiteID As String = ""
             ' With no website selected, an empty ID is passed as the default.
             If mainform.cboWebsites.SelectedItem IsNot Nothing Then
-                sWebsiteID = CType(mainform.cboWebsites.SelectedItem, AccObjectsCore.AccListBoxItem).ItemKey
+                sWebsiteID = CType(mainform.cboWebsites.SelectedItem, AccListBoxItem).ItemKey
             End If
 
             myEditWebsiteContactLinks(mainform, sEntryID, sWebsiteID, True)
@@ -278,7 +278,7 @@ InnerExit:
         If Not String.IsNullOrWhiteSpace(sWebsiteActivity) AndAlso AccGuidHelper.IsValidGuidAndNotNullGuid(sWebsiteID, "B") Then
             myRemoveSRFromWebsite(mainform, sWebsiteID, sWebsiteActivity, sWebsiteFolderName, True)
         Else
-            If mainform.SRDisplay.ContactCount(AccAppControl.AccPBSRDisplay.SearchResultIndex_Enum.Current) = 0 Then
+            If mainform.SRDisplay.ContactCount(AccPBSRDisplay.SearchResultIndex_Enum.Current) = 0 Then
                 oaMsgBox(mainform, "The Current Search Result is empty.", "")
             Else
                 oaMsgBox(mainform, "The Current Search Result does not list contacts in a specific website folder.", "")
@@ -305,7 +305,7 @@ InnerExit:
         Try
             Dim iFolderType As DorvaZa.Constants.EmWebsiteContactLink.FolderType_Enum = 0
 
-            If mainform.SRDisplay.ContactCount(AccAppControl.AccPBSRDisplay.SearchResultIndex_Enum.Current) <= 0 Then
+            If mainform.SRDisplay.ContactCount(AccPBSRDisplay.SearchResultIndex_Enum.Current) <= 0 Then
                 'No contacts in search result
                 Return 0 'nothing to do
             End If
@@ -383,7 +383,7 @@ InnerExit:
 
             If iReturn = 0 Then
                 'Remove the contact from the search result currently being displayed, if it the same as the one removed from a folder
-                Dim srSearchResult As AccObjectsCore.AccPBSearchResult = mainform.SRDisplay.CurrentSearchResult
+                Dim srSearchResult As AccPBSearchResult = mainform.SRDisplay.CurrentSearchResult
                 Dim bAnyFound As Boolean = False
                 ' Entries are removed from the displayed result only when it lists this same
                 ' website and activity.
@@ -407,7 +407,7 @@ InnerExit:
             If iReturn = 0 Then
                 If iRecordCount > 0 Then
                     'Update the dashboard, in case the current record was deleted from the list
-                    Dim sEntryID As String = mainform.SRDisplay.ActiveEntryID(AccAppControl.AccPBSRDisplay.SearchResultIndex_Enum.Current)
+                    Dim sEntryID As String = mainform.SRDisplay.ActiveEntryID(AccPBSRDisplay.SearchResultIndex_Enum.Current)
 
                     Dim sEntryIDFound As String = ""
                     For i As Integer = 0 To CInt(iRecordCount - 1)
@@ -468,7 +468,7 @@ InnerExit:
         Try
             Dim iFolderType As DorvaZa.Constants.EmWebsiteContactLink.FolderType_Enum = 0
 
-            If mainform.SRDisplay.ContactCount(AccAppControl.AccPBSRDisplay.SearchResultIndex_Enum.Current) <= 0 Then
+            If mainform.SRDisplay.ContactCount(AccPBSRDisplay.SearchResultIndex_Enum.Current) <= 0 Then
                 'No contacts in search result
                 Return 0 'nothing to do
             End If
@@ -535,7 +535,7 @@ InnerExit:
             If iReturn = 0 Then
                 If iRecordCount > 0 Then
                     'Update the dashboard, in case the current record was added to the list
-                    Dim sEntryID As String = mainform.SRDisplay.ActiveEntryID(AccAppControl.AccPBSRDisplay.SearchResultIndex_Enum.Current)
+                    Dim sEntryID As String = mainform.SRDisplay.ActiveEntryID(AccPBSRDisplay.SearchResultIndex_Enum.Current)
                     Dim sEntryIDFound As String = ""
                     For i As Integer = 0 To CInt(iRecordCount - 1)
                         If sEntryID = sEntryIDList(i) Then

@@ -107,7 +107,7 @@ Public Sub myPrefReturnAddressApi(ByVal mainform As DbmainFrm)
         .tzid = TimeZoneInfo.Local.Id,
         .Key = New DorvaZa.ListItems.ListKey With {
             .UserID = gApiUid,
-            .ListType = DorvaZa.ListItems.ListKey.ListType_Enum.ReturnList
+            .ListType = DorvaZa.ListItems.ListKey.ListType_Enum.ReturnAddress
         }
         }
 

@@ -188,7 +188,7 @@ Module DbMainModSearchTabs
             sFolderName = mainform.SRDisplay.FolderScopeName
         End If
         mainform.SRDisplay.CurrentSearchResult.ClearSearchResult()
-        mainform.SRDisplay.DrawDisplay(mainform.SRDisplay(AccPBSRDisplay.SearchResultIndex_Enum.Current))
+        mainform.SRDisplay.DrawDisplay(mainform.SRDisplay.ActiveEntryIndex(AccPBSRDisplay.SearchResultIndex_Enum.Current))
         mainform.SetStatusBar("The '" & sFolderName & "' folder does not contain contacts. Select one of it's subfolders to locate a contact.", 10)
         mainform.tvFolders.Focus()
     End Sub

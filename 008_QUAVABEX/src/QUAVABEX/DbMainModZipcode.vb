@@ -103,7 +103,7 @@ Module DbMainModZipcode
             alDelete = New List(Of String)
             With mainform.SRDisplay.CurrentSearchResult
                 For j As Integer = 0 To .ContactCount - 1
-                    alDelete.Add(.Item(j))
+                    alDelete.Add(.EntryID(j))
                     If frmStop.Stopped Then
                         bCanceled = True
                         Exit For
@@ -294,7 +294,7 @@ Module DbMainModZipcode
             alDelete = New List(Of String)
             With mainform.SRDisplay.CurrentSearchResult
                 For j As Integer = 0 To .ContactCount - 1
-                    alDelete.Add(.Item(j))
+                    alDelete.Add(.EntryID(j))
                     If frmStop.Stopped Then
                         bCanceled = True
                         Exit For

@@ -255,10 +255,10 @@ Private Sub mySetupForm()
 		.TabHeight = 20
 
 		For i = 0 To 25
-			.Tabs(i) = Convert.ToChar(Asc("A") + i)
+			.TabText(i) = Convert.ToChar(Asc("A") + i)
 		Next
-		.Tabs(26) = "#"
-		.Tabs(27) = "all"
+		.TabText(26) = "#"
+		.TabText(27) = "all"
 
 	End With
 

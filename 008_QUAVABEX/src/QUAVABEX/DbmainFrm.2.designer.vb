@@ -6,13 +6,13 @@ Partial Class DbmainFrm
     Friend WithEvents tsbMMAlerts As System.Windows.Forms.ToolStripButton
     Friend WithEvents TabControlFolders As System.Windows.Forms.TabControl
     Friend WithEvents TabPageSearchAllPB As System.Windows.Forms.TabPage
-    Friend WithEvents tvAllPB As System.Windows.Forms.TreeView
+    Friend WithEvents tvAllPB As CYVEVEXControls.cyvevexTreeViewSelect
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents TabPageSearchCampaignGroups As System.Windows.Forms.TabPage
-    Friend WithEvents tvCampaignGroups As System.Windows.Forms.TreeView
+    Friend WithEvents tvCampaignGroups As CYVEVEXControls.cyvevexTreeViewSelect
     Friend WithEvents cboCampaignGroups As System.Windows.Forms.ComboBox
     Friend WithEvents TabPageSearchImportFolders As System.Windows.Forms.TabPage
-    Friend WithEvents tvImportFolders As System.Windows.Forms.TreeView
+    Friend WithEvents tvImportFolders As CYVEVEXControls.cyvevexTreeViewSelect
     Friend WithEvents picSearchResult As System.Windows.Forms.Panel
     Friend WithEvents panelSR As System.Windows.Forms.Panel
     Friend WithEvents ALVsb As System.Windows.Forms.VScrollBar
@@ -341,8 +341,8 @@ Partial Class DbmainFrm
         '
         Me.rbComboSC1.BorderOn = True
         Me.rbComboSC1.DisableAutotext = False
-        Me.rbComboSC1.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.FIELDTEXT_LEADCHAR_CAP
-        Me.rbComboSC1.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.FIELDTYPE_CHAR
+        Me.rbComboSC1.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.FirstCaps
+        Me.rbComboSC1.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.TextValue
         Me.rbComboSC1.Font = New System.Drawing.Font("Segoe UI", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.rbComboSC1.IsPhoneNumber = False
         Me.rbComboSC1.Location = New System.Drawing.Point(180, 27)
@@ -357,8 +357,8 @@ Partial Class DbmainFrm
         '
         Me.rbComboSC2.BorderOn = True
         Me.rbComboSC2.DisableAutotext = False
-        Me.rbComboSC2.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.FIELDTEXT_LEADCHAR_CAP
-        Me.rbComboSC2.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.FIELDTYPE_CHAR
+        Me.rbComboSC2.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.FirstCaps
+        Me.rbComboSC2.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.TextValue
         Me.rbComboSC2.Font = New System.Drawing.Font("Segoe UI", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.rbComboSC2.IsPhoneNumber = False
         Me.rbComboSC2.Location = New System.Drawing.Point(180, 51)
@@ -373,8 +373,8 @@ Partial Class DbmainFrm
         '
         Me.rbComboSC0.BorderOn = True
         Me.rbComboSC0.DisableAutotext = False
-        Me.rbComboSC0.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.FIELDTEXT_LEADCHAR_CAP
-        Me.rbComboSC0.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.FIELDTYPE_CHAR
+        Me.rbComboSC0.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.FirstCaps
+        Me.rbComboSC0.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.TextValue
         Me.rbComboSC0.Font = New System.Drawing.Font("Segoe UI", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.rbComboSC0.IsPhoneNumber = False
         Me.rbComboSC0.Location = New System.Drawing.Point(180, 3)
@@ -389,8 +389,8 @@ Partial Class DbmainFrm
         '
         Me.rbComboSC3.BorderOn = True
         Me.rbComboSC3.DisableAutotext = False
-        Me.rbComboSC3.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.FIELDTEXT_LEADCHAR_CAP
-        Me.rbComboSC3.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.FIELDTYPE_CHAR
+        Me.rbComboSC3.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.FirstCaps
+        Me.rbComboSC3.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.TextValue
         Me.rbComboSC3.Font = New System.Drawing.Font("Segoe UI", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.rbComboSC3.IsPhoneNumber = False
         Me.rbComboSC3.Location = New System.Drawing.Point(180, 75)
@@ -405,8 +405,8 @@ Partial Class DbmainFrm
         '
         Me.rbComboSC4.BorderOn = True
         Me.rbComboSC4.DisableAutotext = False
-        Me.rbComboSC4.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.FIELDTEXT_LEADCHAR_CAP
-        Me.rbComboSC4.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.FIELDTYPE_CHAR
+        Me.rbComboSC4.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.FirstCaps
+        Me.rbComboSC4.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.TextValue
         Me.rbComboSC4.Font = New System.Drawing.Font("Segoe UI", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.rbComboSC4.IsPhoneNumber = False
         Me.rbComboSC4.Location = New System.Drawing.Point(458, 3)
@@ -421,8 +421,8 @@ Partial Class DbmainFrm
         '
         Me.rbComboSC5.BorderOn = True
         Me.rbComboSC5.DisableAutotext = False
-        Me.rbComboSC5.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.FIELDTEXT_LEADCHAR_CAP
-        Me.rbComboSC5.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.FIELDTYPE_CHAR
+        Me.rbComboSC5.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.FirstCaps
+        Me.rbComboSC5.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.TextValue
         Me.rbComboSC5.Font = New System.Drawing.Font("Segoe UI", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.rbComboSC5.IsPhoneNumber = False
         Me.rbComboSC5.Location = New System.Drawing.Point(458, 27)
@@ -437,8 +437,8 @@ Partial Class DbmainFrm
         '
         Me.rbComboSC6.BorderOn = True
         Me.rbComboSC6.DisableAutotext = False
-        Me.rbComboSC6.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.FIELDTEXT_LEADCHAR_CAP
-        Me.rbComboSC6.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.FIELDTYPE_CHAR
+        Me.rbComboSC6.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.FirstCaps
+        Me.rbComboSC6.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.TextValue
         Me.rbComboSC6.Font = New System.Drawing.Font("Segoe UI", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.rbComboSC6.IsPhoneNumber = False
         Me.rbComboSC6.Location = New System.Drawing.Point(458, 51)

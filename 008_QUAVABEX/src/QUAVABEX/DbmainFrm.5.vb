@@ -294,6 +294,8 @@ Partial Public Class DbmainFrm
         mbHanderAdded = True
     End Sub
 
+    Private fo As Boolean
+
     ''' <summary>
     ''' Runs at most once at a time: fo is set on entry and cleared at the end. A cancelled close
     ''' therefore leaves the form ready to be closed again, and a nested FormClosing during

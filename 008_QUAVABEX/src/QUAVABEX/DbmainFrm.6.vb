@@ -465,7 +465,7 @@ Partial Public Class DbmainFrm
                 NewContact(Me)
             Case 3
                 Activate()
-                EditContact(Me, "")
+                DbMainModContactEdit.EditContact(Me, "")
         End Select
     End Sub
 

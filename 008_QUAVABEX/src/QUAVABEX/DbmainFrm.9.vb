@@ -104,6 +104,7 @@ Partial Public Class DbmainFrm
         End Try
     End Sub
 
+    Private fp As Boolean
     Private Sub TabPic0_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TabPic0.MouseUp
         On Error Resume Next
         Dim lTabX As Integer
@@ -205,7 +206,7 @@ Partial Public Class DbmainFrm
         If ALVsb.Tag.ToString.Length = 0 Then
             Select Case newScrollValue
                 ' Moving to the row that is already current does nothing.
-                Case mSRDisplay(AccPBSRDisplay.SearchResultIndex_Enum.Current)
+                Case mSRDisplay.ActiveEntryIndex(AccPBSRDisplay.SearchResultIndex_Enum.Current)
                 Case Else
                     ' The default cursor is restored only if this method set the wait cursor, so a
                     ' caller's wait cursor survives.
@@ -524,7 +525,7 @@ Partial Public Class DbmainFrm
         NewCopyContact(Me, Nothing)
     End Sub
     Private Sub tsbEditContact_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsbEditContact.Click
-        EditContact(Me, "")
+        DbMainModContactEdit.EditContact(Me, "")
     End Sub
     Private Sub tstReviewContact_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tstReviewContact.Click
         ReviewContact(Me, "", False)
@@ -570,7 +571,7 @@ Partial Public Class DbmainFrm
     Private Sub myStartWordProcessor()
         On Error Resume Next
         rbComboSC0.Focus()
-        CommandDoneStatus = DDECommandStatus.NONE
+        ApiPhoneBookDDE.CommandDoneStatus = DDECommandStatus.NONE
         AccAppHelper.StartWordProcessor(Me)
 
     End Sub

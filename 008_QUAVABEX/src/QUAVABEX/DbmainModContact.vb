@@ -149,7 +149,7 @@ Module DbMainModContact
                         Else
                             ' The display is only refreshed when the server reports a database
                             ' change. A permission or HTTP failure leaves bDirty2 False.
-                            If result.DbUpdated Then
+                            If result.IsChanged Then
                                 bDirty2 = True
                             End If
                         End If

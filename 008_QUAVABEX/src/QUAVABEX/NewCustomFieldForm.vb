@@ -33,23 +33,23 @@ Public Class NewCustomFieldForm
 		FieldName = sTmp
 
 		If optDataType1.Checked Then
-			FieldType = FieldType_Enum.Date_Only
+			FieldType = FieldType_Enum.DateValue
 		ElseIf optDataType2.Checked Then
-			FieldType = FieldType_Enum.Time_Only
+			FieldType = FieldType_Enum.TimeValue
 		ElseIf optDataType3.Checked Then
-			FieldType = FieldType_Enum.DateTime
+			FieldType = FieldType_Enum.DateTimeValue
 		ElseIf optDataType4.Checked Then
-			FieldType = FieldType_Enum.Floating_Point
+			FieldType = FieldType_Enum.FloatValue
 		ElseIf optDataType5.Checked Then
-			FieldType = FieldType_Enum.Positive_Integer_32bit
+			FieldType = FieldType_Enum.PosIntValue
 		ElseIf optDataType6.Checked Then
-			FieldType = FieldType_Enum.Integer_32bit
+			FieldType = FieldType_Enum.IntValue
 		ElseIf optDataType7.Checked Then
-			FieldType = FieldType_Enum.Value_Currency
+			FieldType = FieldType_Enum.CurrencyValue
 		ElseIf optDataType8.Checked Then
-			FieldType = FieldType_Enum.Boolean_True_False
+			FieldType = FieldType_Enum.BooleanValue
 		Else
-			FieldType = DorvaZa.Constants.Custom.FieldType_Enum.Text
+			FieldType = DorvaZa.Constants.Custom.FieldType_Enum.TextValue
 		End If
 
 		' Hides rather than closes, so the caller can still read FieldName and FieldType

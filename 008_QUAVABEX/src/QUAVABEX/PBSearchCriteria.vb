@@ -95,7 +95,7 @@ Public Class PBSearchCriteria
 
             ' Built-in date fields have no custom definition, so they are parsed as date-time.
             If pFld Is Nothing Then
-                o.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.FT_DATETIME_PB
+                o.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.DateTimeValue
             Else
                 o.FieldType = CustomFieldTypeApi(pFld)
             End If
@@ -161,7 +161,7 @@ Public Class PBSearchCriteria
             End If
         ElseIf bisBoolean Then
             Dim oB As New AccCustomFormatValue
-            oB.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.FT_BOOL_PB
+            oB.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.BooleanValue
             sText = uSearch.ItemData.ToUpper
             If oB.IsValidTypedValue(sText) Then
                 oB.FieldValueFormatted = sText
@@ -301,14 +301,14 @@ Public Class PBSearchCriteria
     ''' </summary>
     Private Shared Function CustomFieldTypeApi(fld As FieldList.ContactEditCustomItem) As DorvaZa.Constants.Custom.FieldType_Enum
         With fld
-            If .IsFieldBool Then Return DorvaZa.Constants.Custom.FieldType_Enum.FT_BOOL_PB
-            If .IsFieldCurrency Then Return DorvaZa.Constants.Custom.FieldType_Enum.FT_CURRENCY_PB
-            If .IsFieldFloat Then Return DorvaZa.Constants.Custom.FieldType_Enum.FT_FLOAT_PB
-            If .IsFieldInt Then Return DorvaZa.Constants.Custom.FieldType_Enum.FT_NUMBER_PB
-            If .IsFieldPosInt Then Return DorvaZa.Constants.Custom.FieldType_Enum.FT_POSITIVE_INT_PB
-            If .IsFieldDate Then Return DorvaZa.Constants.Custom.FieldType_Enum.FT_DATE_PB
-            If .IsFieldDateTime Then Return DorvaZa.Constants.Custom.FieldType_Enum.FT_DATETIME_PB
-            If .IsFieldTime Then Return DorvaZa.Constants.Custom.FieldType_Enum.FT_TIME_PB
+            If .IsFieldBool Then Return DorvaZa.Constants.Custom.FieldType_Enum.BooleanValue
+            If .IsFieldCurrency Then Return DorvaZa.Constants.Custom.FieldType_Enum.CurrencyValue
+            If .IsFieldFloat Then Return DorvaZa.Constants.Custom.FieldType_Enum.FloatValue
+            If .IsFieldInt Then Return DorvaZa.Constants.Custom.FieldType_Enum.IntValue
+            If .IsFieldPosInt Then Return DorvaZa.Constants.Custom.FieldType_Enum.PosIntValue
+            If .IsFieldDate Then Return DorvaZa.Constants.Custom.FieldType_Enum.DateValue
+            If .IsFieldDateTime Then Return DorvaZa.Constants.Custom.FieldType_Enum.DateTimeValue
+            If .IsFieldTime Then Return DorvaZa.Constants.Custom.FieldType_Enum.TimeValue
         End With
         Return 0
     End Function

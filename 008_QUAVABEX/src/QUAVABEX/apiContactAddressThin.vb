@@ -532,7 +532,7 @@ ERROR_Renamed:
             ' plain text with an empty list.
             Dim uFieldDef As DorvaZa.FieldList.ContactEditStandardItem = uFields.StandardFields.Find(Function(p) p.FieldID = strFieldID)
 
-            uCntrl.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.PlainText
+            uCntrl.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.TextValue
             uCntrl.DefaultValue = ""
 
             If uFieldDef IsNot Nothing Then
@@ -548,7 +548,7 @@ ERROR_Renamed:
                     End If
                 End With
             Else
-                uCntrl.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.PlainText
+                uCntrl.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.AsTyped
             End If
 
             uCntrl.IsPhoneNumber = False

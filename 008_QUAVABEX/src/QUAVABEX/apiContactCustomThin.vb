@@ -194,8 +194,8 @@ Partial Public Class apiContactCustomThin
                         .Enabled = True
                         .FieldID = ""
                         .FieldKey = ""
-                        .FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.None
-                        .FieldType = DorvaZa.Constants.Custom.FieldType_Enum.None
+                        .FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.AsTyped
+                        .FieldType = DorvaZa.Constants.Custom.FieldType_Enum.TextValue
                         .Font = New System.Drawing.Font("Segoe UI", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
                         .IsNonUSPhoneNumber = False
                         .IsPhoneNumber = False
@@ -232,23 +232,23 @@ Partial Public Class apiContactCustomThin
                         mcboFields(lFieldsIndex).FieldKey = ""
 
                         If .IsFieldBool Then
-                            mcboFields(lFieldsIndex).FieldType = DorvaZa.Constants.Custom.FieldType_Enum.Bool
+                            mcboFields(lFieldsIndex).FieldType = DorvaZa.Constants.Custom.FieldType_Enum.BooleanValue
                         ElseIf .IsFieldCurrency Then
-                            mcboFields(lFieldsIndex).FieldType = DorvaZa.Constants.Custom.FieldType_Enum.Currency
+                            mcboFields(lFieldsIndex).FieldType = DorvaZa.Constants.Custom.FieldType_Enum.CurrencyValue
                         ElseIf .IsFieldDate Then
-                            mcboFields(lFieldsIndex).FieldType = DorvaZa.Constants.Custom.FieldType_Enum.Date
+                            mcboFields(lFieldsIndex).FieldType = DorvaZa.Constants.Custom.FieldType_Enum.DateValue
                         ElseIf .IsFieldDateTime Then
-                            mcboFields(lFieldsIndex).FieldType = DorvaZa.Constants.Custom.FieldType_Enum.DateTime
+                            mcboFields(lFieldsIndex).FieldType = DorvaZa.Constants.Custom.FieldType_Enum.DateTimeValue
                         ElseIf .IsFieldFloat Then
-                            mcboFields(lFieldsIndex).FieldType = DorvaZa.Constants.Custom.FieldType_Enum.Float
+                            mcboFields(lFieldsIndex).FieldType = DorvaZa.Constants.Custom.FieldType_Enum.FloatValue
                         ElseIf .IsFieldInt Then
-                            mcboFields(lFieldsIndex).FieldType = DorvaZa.Constants.Custom.FieldType_Enum.Int
+                            mcboFields(lFieldsIndex).FieldType = DorvaZa.Constants.Custom.FieldType_Enum.IntValue
                         ElseIf .IsFieldPosInt Then
-                            mcboFields(lFieldsIndex).FieldType = DorvaZa.Constants.Custom.FieldType_Enum.PosInt
+                            mcboFields(lFieldsIndex).FieldType = DorvaZa.Constants.Custom.FieldType_Enum.PosIntValue
                         ElseIf .IsFieldTime Then
-                            mcboFields(lFieldsIndex).FieldType = DorvaZa.Constants.Custom.FieldType_Enum.Time
+                            mcboFields(lFieldsIndex).FieldType = DorvaZa.Constants.Custom.FieldType_Enum.TimeValue
                         Else
-                            mcboFields(lFieldsIndex).FieldType = DorvaZa.Constants.Custom.FieldType_Enum.None
+                            mcboFields(lFieldsIndex).FieldType = DorvaZa.Constants.Custom.FieldType_Enum.TextValue
                         End If
 
                         mcboFields(lFieldsIndex).FieldTextFormat = CType(.TextFormat, DorvaZa.Constants.Custom.FieldText_Enum)

@@ -174,7 +174,7 @@ Public Class apiContactEmailThin
                 Case FieldIndex_Type
                     cbo0 = cboField0
                     cbo0.ClearList()
-                    cbo0.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.CHAR
+                    cbo0.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.TextValue
                     cbo0.DefaultValue = ""
                     If Not uInfo Is Nothing Then
                         cbo0.FieldTextFormat = CType(uInfo.TextFormat, DorvaZa.Constants.Custom.FieldText_Enum)
@@ -187,18 +187,18 @@ Public Class apiContactEmailThin
                             Next
                         End If
                     Else
-                        cbo0.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.Normal
+                        cbo0.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.AsTyped
                     End If
                     cbo0.IsPhoneNumber = False
                 ' Every index other than the type index configures the address text box.
                 Case Else
                     cbo1 = cboField1
-                    cbo1.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.CHAR
+                    cbo1.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.TextValue
                     cbo1.DefaultValue = ""
                     If Not uInfo Is Nothing Then
                         cbo1.FieldTextFormat = CType(uInfo.TextFormat, DorvaZa.Constants.Custom.FieldText_Enum)
                     Else
-                        cbo1.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.Normal
+                        cbo1.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.AsTyped
                     End If
                     cbo1.IsPhoneNumber = False
             End Select

@@ -72,8 +72,8 @@ Partial Class apiContactNameThin
         Me.cboField0.DropListBox = Nothing
         Me.cboField0.FieldID = ""
         Me.cboField0.FieldKey = ""
-        Me.cboField0.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.Text
-        Me.cboField0.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.Text
+        Me.cboField0.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.AsTyped
+        Me.cboField0.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.TextValue
         Me.cboField0.Font = New System.Drawing.Font("Segoe UI", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.cboField0.Index = 0
         Me.cboField0.IsNonUSPhoneNumber = False
@@ -101,8 +101,8 @@ Partial Class apiContactNameThin
         Me.cboField1.DropListBox = Nothing
         Me.cboField1.FieldID = ""
         Me.cboField1.FieldKey = ""
-        Me.cboField1.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.Text
-        Me.cboField1.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.Text
+        Me.cboField1.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.AsTyped
+        Me.cboField1.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.TextValue
         Me.cboField1.Font = New System.Drawing.Font("Segoe UI", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.cboField1.Index = 0
         Me.cboField1.IsNonUSPhoneNumber = False
@@ -130,8 +130,8 @@ Partial Class apiContactNameThin
         Me.cboField2.DropListBox = Nothing
         Me.cboField2.FieldID = ""
         Me.cboField2.FieldKey = ""
-        Me.cboField2.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.Text
-        Me.cboField2.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.Text
+        Me.cboField2.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.AsTyped
+        Me.cboField2.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.TextValue
         Me.cboField2.Font = New System.Drawing.Font("Segoe UI", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.cboField2.Index = 0
         Me.cboField2.IsNonUSPhoneNumber = False
@@ -159,8 +159,8 @@ Partial Class apiContactNameThin
         Me.cboField3.DropListBox = Nothing
         Me.cboField3.FieldID = ""
         Me.cboField3.FieldKey = ""
-        Me.cboField3.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.Text
-        Me.cboField3.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.Text
+        Me.cboField3.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.AsTyped
+        Me.cboField3.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.TextValue
         Me.cboField3.Font = New System.Drawing.Font("Segoe UI", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.cboField3.Index = 0
         Me.cboField3.IsNonUSPhoneNumber = False
@@ -188,8 +188,8 @@ Partial Class apiContactNameThin
         Me.cboField4.DropListBox = Nothing
         Me.cboField4.FieldID = ""
         Me.cboField4.FieldKey = ""
-        Me.cboField4.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.Text
-        Me.cboField4.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.Text
+        Me.cboField4.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.AsTyped
+        Me.cboField4.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.TextValue
         Me.cboField4.Font = New System.Drawing.Font("Segoe UI", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.cboField4.Index = 0
         Me.cboField4.IsNonUSPhoneNumber = False
@@ -217,8 +217,8 @@ Partial Class apiContactNameThin
         Me.cboField5.DropListBox = Nothing
         Me.cboField5.FieldID = ""
         Me.cboField5.FieldKey = ""
-        Me.cboField5.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.Text
-        Me.cboField5.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.Text
+        Me.cboField5.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.AsTyped
+        Me.cboField5.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.TextValue
         Me.cboField5.Font = New System.Drawing.Font("Segoe UI", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.cboField5.Index = 0
         Me.cboField5.IsNonUSPhoneNumber = False
@@ -246,8 +246,8 @@ Partial Class apiContactNameThin
         Me.cboField6.DropListBox = Nothing
         Me.cboField6.FieldID = ""
         Me.cboField6.FieldKey = ""
-        Me.cboField6.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.Text
-        Me.cboField6.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.Text
+        Me.cboField6.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.AsTyped
+        Me.cboField6.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.TextValue
         Me.cboField6.Font = New System.Drawing.Font("Segoe UI", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.cboField6.Index = 0
         Me.cboField6.IsNonUSPhoneNumber = False
@@ -275,8 +275,8 @@ Partial Class apiContactNameThin
         Me.cboField7.DropListBox = Nothing
         Me.cboField7.FieldID = ""
         Me.cboField7.FieldKey = ""
-        Me.cboField7.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.Text
-        Me.cboField7.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.Text
+        Me.cboField7.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.AsTyped
+        Me.cboField7.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.TextValue
         Me.cboField7.Font = New System.Drawing.Font("Segoe UI", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.cboField7.Index = 0
         Me.cboField7.IsNonUSPhoneNumber = False

@@ -241,7 +241,7 @@ Public Class apiContactNameThin
             Dim fieldId = sArr(i)
             Dim sItem = uFields.StandardFields.Find(
             Function(p) p.FieldID = fieldId)
-            ctlX.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.Text
+            ctlX.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.TextValue
             ctlX.DefaultValue = ""
             ' A field ID not found in StandardFields leaves the combo as plain text with an empty
             ' list.
@@ -257,7 +257,7 @@ Public Class apiContactNameThin
                     End If
                 End With
             Else
-                ctlX.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.Text
+                ctlX.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.AsTyped
             End If
             ctlX.IsPhoneNumber = False
         Next

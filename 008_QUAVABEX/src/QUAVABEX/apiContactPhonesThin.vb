@@ -802,7 +802,7 @@ ErrProc:
     ''' </summary>
     Private Sub SetupComboBox(ByRef uComboBox As rbComboBoxThin, ByVal fid As String, ByVal uFields As DorvaZa.FieldList.ContactEditListResult)
         uComboBox.ClearList()
-        uComboBox.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.FieldType_None
+        uComboBox.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.TextValue
         uComboBox.DefaultValue = ""
         Dim uItem As DorvaZa.FieldList.ContactEditStandardItem = uFields.StandardFields.Find(Function(p) p.FieldID = fid)
         If uItem IsNot Nothing Then
@@ -817,18 +817,18 @@ ErrProc:
                 End If
             End With
         Else
-            uComboBox.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.FieldText_None
+            uComboBox.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.AsTyped
         End If
         uComboBox.IsPhoneNumber = False
     End Sub
     Private Sub SetupTextBox(ByRef uTextBox As rbTextBoxThin, ByVal fid As String, ByVal uFields As DorvaZa.FieldList.ContactEditListResult)
-        uTextBox.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.FieldType_None
+        uTextBox.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.TextValue
         uTextBox.DefaultValue = ""
         Dim uItem As DorvaZa.FieldList.ContactEditStandardItem = uFields.StandardFields.Find(Function(p) p.FieldID = fid)
         If uItem IsNot Nothing Then
             uTextBox.FieldTextFormat = uItem.TextFormat
         Else
-            uTextBox.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.FieldText_None
+            uTextBox.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.AsTyped
         End If
         uTextBox.IsPhoneNumber = False
     End Sub

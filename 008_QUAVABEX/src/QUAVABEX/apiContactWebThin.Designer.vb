@@ -40,8 +40,8 @@ Partial Class apiContactWebThin
         Me.cboField0.DropListBox = Nothing
         Me.cboField0.FieldID = ""
         Me.cboField0.FieldKey = ""
-        Me.cboField0.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.ftx_Standard
-        Me.cboField0.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.fty_Any
+        Me.cboField0.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.AsTyped
+        Me.cboField0.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.TextValue
         Me.cboField0.Font = New System.Drawing.Font("Segoe UI", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.cboField0.Index = 0
         Me.cboField0.IsNonUSPhoneNumber = False
@@ -66,8 +66,8 @@ Partial Class apiContactWebThin
         Me.cboField1.Dock = System.Windows.Forms.DockStyle.Top
         Me.cboField1.FieldID = ""
         Me.cboField1.FieldKey = ""
-        Me.cboField1.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.ftx_Standard
-        Me.cboField1.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.fty_Any
+        Me.cboField1.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.AsTyped
+        Me.cboField1.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.TextValue
         Me.cboField1.Font = New System.Drawing.Font("Segoe UI", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.cboField1.Index = 0
         Me.cboField1.IsNonUSPhoneNumber = False

@@ -176,7 +176,7 @@ Public Class apiContactWebThin
             If i = FieldIndex_Type Then
                 uCombo = cboField0
                 uCombo.ClearList()
-                uCombo.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.fty_Any
+                uCombo.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.TextValue
                 uCombo.DefaultValue = ""
                 If uField IsNot Nothing Then
                     uCombo.FieldTextFormat = uField.TextFormat
@@ -188,17 +188,17 @@ Public Class apiContactWebThin
                         Next
                     End If
                 Else
-                    uCombo.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.ftx_Standard
+                    uCombo.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.AsTyped
                 End If
                 uCombo.IsPhoneNumber = False
             Else
                 uText = cboField1
-                uText.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.fty_Any
+                uText.FieldType = DorvaZa.Constants.Custom.FieldType_Enum.TextValue
                 uText.DefaultValue = ""
                 If uField IsNot Nothing Then
                     uText.FieldTextFormat = uField.TextFormat
                 Else
-                    uText.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.ftx_Standard
+                    uText.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.AsTyped
                 End If
                 uText.IsPhoneNumber = False
             End If

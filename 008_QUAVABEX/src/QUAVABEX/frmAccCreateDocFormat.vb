@@ -262,7 +262,7 @@ ErrHandler:
                         sScreen = ""
                         ' The suffix is part of the text the list sorts on; a public "Invoice" is
                         ' shown as "Invoice (Public)".
-                        If .Ispublic(lCount) Then sScreen = " (Public)"
+                        If .DocIsPublic(lCount) Then sScreen = " (Public)"
                         sScreen = .DocDesc(lCount) & sScreen
                         ' Each row keeps its position in the format collection as ItemData,
                         ' because the list box is sorted and reorders rows by their text. With
@@ -274,7 +274,7 @@ ErrHandler:
                 With mEnvelopeFormats
                     For lCount = 0 To .Count - 1
                         sScreen = ""
-                        If .Ispublic(lCount) Then sScreen = " (Public)"
+                        If .DocIsPublic(lCount) Then sScreen = " (Public)"
                         sScreen = .DocDesc(lCount) & sScreen
                         lstDocFormats.Items.Add(New AccListBoxItem(sScreen, lCount))
                     Next
@@ -283,7 +283,7 @@ ErrHandler:
                 With mFormFormats
                     For lCount = 0 To .Count - 1
                         sScreen = ""
-                        If .Ispublic(lCount) Then sScreen = " (Public)"
+                        If .DocIsPublic(lCount) Then sScreen = " (Public)"
                         sScreen = .DocDesc(lCount) & sScreen
                         lstDocFormats.Items.Add(New AccListBoxItem(sScreen, lCount))
                     Next
@@ -292,7 +292,7 @@ ErrHandler:
                 With mLabelFormats
                     For lCount = 0 To .Count - 1
                         sScreen = ""
-                        If .Ispublic(lCount) Then sScreen = " (Public)"
+                        If .DocIsPublic(lCount) Then sScreen = " (Public)"
                         sScreen = .DocDesc(lCount) & sScreen
                         lstDocFormats.Items.Add(New AccListBoxItem(sScreen, lCount))
                     Next
@@ -301,7 +301,7 @@ ErrHandler:
                 With mReportFormats
                     For lCount = 0 To .Count - 1
                         sScreen = ""
-                        If .Ispublic(lCount) Then sScreen = " (Public)"
+                        If .DocIsPublic(lCount) Then sScreen = " (Public)"
                         sScreen = .DocDesc(lCount) & sScreen
                         lstDocFormats.Items.Add(New AccListBoxItem(sScreen, lCount))
                     Next
@@ -523,15 +523,15 @@ ErrHandler:
         ' An unknown type or an error gives False, and the format is then treated as not Public.
         Select Case mSettings.DocFormatType
             Case AccMenuConstants.DocFormatType_Enum.Letter
-                myDocIsPublic = mLetterFormats.Ispublic(lIndex)
+                myDocIsPublic = mLetterFormats.DocIsPublic(lIndex)
             Case AccMenuConstants.DocFormatType_Enum.Envelope
-                myDocIsPublic = mEnvelopeFormats.Ispublic(lIndex)
+                myDocIsPublic = mEnvelopeFormats.DocIsPublic(lIndex)
             Case AccMenuConstants.DocFormatType_Enum.Form
-                myDocIsPublic = mFormFormats.Ispublic(lIndex)
+                myDocIsPublic = mFormFormats.DocIsPublic(lIndex)
             Case AccMenuConstants.DocFormatType_Enum.Label
-                myDocIsPublic = mLabelFormats.Ispublic(lIndex)
+                myDocIsPublic = mLabelFormats.DocIsPublic(lIndex)
             Case AccMenuConstants.DocFormatType_Enum.Report
-                myDocIsPublic = mReportFormats.Ispublic(lIndex)
+                myDocIsPublic = mReportFormats.DocIsPublic(lIndex)
         End Select
 
 ErrorHandler:

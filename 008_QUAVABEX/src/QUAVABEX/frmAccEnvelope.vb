@@ -667,7 +667,7 @@ vbErrorHandler:
         Dim dNotation As DorvaZa.ListItems.ListKey.ListType_Enum
         Dim sDesc As String
         sDesc = "Envelope Notation"
-        dNotation = DorvaZa.ListItems.ListKey.ListType_Enum.Notations
+        dNotation = DorvaZa.ListItems.ListKey.ListType_Enum.AccMenuEnvelopeNotations
 
         Using frmAccDL As New frmAccDataListNew
 
@@ -683,7 +683,7 @@ vbErrorHandler:
                         myReq.aid = ApiCredentials.gApiAid
                         myReq.sid = ApiCredentials.gApiSid
                         myReq.tzid = TimeZoneInfo.Local.Id
-                        myReq.Key = New DorvaZa.ListItems.ListKey With {.UserID = ApiCredentials.gApiUid, .ListType = DorvaZa.ListItems.ListKey.ListType_Enum.Notations}
+                        myReq.Key = New DorvaZa.ListItems.ListKey With {.UserID = ApiCredentials.gApiUid, .ListType = DorvaZa.ListItems.ListKey.ListType_Enum.AccMenuEnvelopeNotations}
                         myReq.Selection = mNotations.Selection
 
                         Dim myClient As New OaApiClient.ListItems.SaveList(ApiHttpClient.gApiHttpClient)
@@ -728,7 +728,7 @@ vbErrorHandler:
         Dim dListType As DorvaZa.ListItems.ListKey.ListType_Enum
         Dim sDesc As String
         sDesc = "Envelope Addressee"
-        dListType = DorvaZa.ListItems.ListKey.ListType_Enum.ContactNames
+        dListType = DorvaZa.ListItems.ListKey.ListType_Enum.AccMenuEnvelopeContactNames
 
         Using frmAccDL As New frmAccDataListNew
 
@@ -746,7 +746,7 @@ vbErrorHandler:
                         myReq.aid = ApiCredentials.gApiAid
                         myReq.sid = ApiCredentials.gApiSid
                         myReq.tzid = TimeZoneInfo.Local.Id
-                        myReq.Key = New DorvaZa.ListItems.ListKey With {.UserID = ApiCredentials.gApiUid, .ListType = DorvaZa.ListItems.ListKey.ListType_Enum.ContactNames}
+                        myReq.Key = New DorvaZa.ListItems.ListKey With {.UserID = ApiCredentials.gApiUid, .ListType = DorvaZa.ListItems.ListKey.ListType_Enum.AccMenuEnvelopeContactNames}
                         myReq.Selection = mContactNames.Selection
 
                         Dim myClient As New OaApiClient.ListItems.SaveList(ApiHttpClient.gApiHttpClient)
@@ -811,7 +811,7 @@ vbErrorHandler:
         Dim dListType As DorvaZa.ListItems.ListKey.ListType_Enum
         Dim sDesc As String
         sDesc = "Envelope Endorsement"
-        dListType = DorvaZa.ListItems.ListKey.ListType_Enum.Endorsements
+        dListType = DorvaZa.ListItems.ListKey.ListType_Enum.AccMenuEnvelopeEndorsements
 
         Using frmAccDL As New frmAccDataListNew
 
@@ -826,7 +826,7 @@ vbErrorHandler:
                         myReq.aid = ApiCredentials.gApiAid
                         myReq.sid = ApiCredentials.gApiSid
                         myReq.tzid = TimeZoneInfo.Local.Id
-                        myReq.Key = New DorvaZa.ListItems.ListKey With {.UserID = ApiCredentials.gApiUid, .ListType = DorvaZa.ListItems.ListKey.ListType_Enum.Endorsements}
+                        myReq.Key = New DorvaZa.ListItems.ListKey With {.UserID = ApiCredentials.gApiUid, .ListType = DorvaZa.ListItems.ListKey.ListType_Enum.AccMenuEnvelopeEndorsements}
                         myReq.Selection = mEndorsements.Selection
 
                         Dim myClient As New OaApiClient.ListItems.SaveList(ApiHttpClient.gApiHttpClient)
@@ -872,9 +872,9 @@ vbErrorHandler:
 
         myRequest.Requests = New List(Of DorvaZa.ListItems.GetListRequest)
         With myRequest
-            .Requests.Add(New DorvaZa.ListItems.GetListRequest With {.aid = ApiCredentials.gApiAid, .sid = ApiCredentials.gApiSid, .tzid = TimeZoneInfo.Local.Id, .Key = New DorvaZa.ListItems.ListKey With {.UserID = ApiCredentials.gApiUid, .ListType = DorvaZa.ListItems.ListKey.ListType_Enum.Endorsements}})
-            .Requests.Add(New DorvaZa.ListItems.GetListRequest With {.aid = ApiCredentials.gApiAid, .sid = ApiCredentials.gApiSid, .tzid = TimeZoneInfo.Local.Id, .Key = New DorvaZa.ListItems.ListKey With {.UserID = ApiCredentials.gApiUid, .ListType = DorvaZa.ListItems.ListKey.ListType_Enum.ContactNames}})
-            .Requests.Add(New DorvaZa.ListItems.GetListRequest With {.aid = ApiCredentials.gApiAid, .sid = ApiCredentials.gApiSid, .tzid = TimeZoneInfo.Local.Id, .Key = New DorvaZa.ListItems.ListKey With {.UserID = ApiCredentials.gApiUid, .ListType = DorvaZa.ListItems.ListKey.ListType_Enum.Notations}})
+            .Requests.Add(New DorvaZa.ListItems.GetListRequest With {.aid = ApiCredentials.gApiAid, .sid = ApiCredentials.gApiSid, .tzid = TimeZoneInfo.Local.Id, .Key = New DorvaZa.ListItems.ListKey With {.UserID = ApiCredentials.gApiUid, .ListType = DorvaZa.ListItems.ListKey.ListType_Enum.AccMenuEnvelopeEndorsements}})
+            .Requests.Add(New DorvaZa.ListItems.GetListRequest With {.aid = ApiCredentials.gApiAid, .sid = ApiCredentials.gApiSid, .tzid = TimeZoneInfo.Local.Id, .Key = New DorvaZa.ListItems.ListKey With {.UserID = ApiCredentials.gApiUid, .ListType = DorvaZa.ListItems.ListKey.ListType_Enum.AccMenuEnvelopeContactNames}})
+            .Requests.Add(New DorvaZa.ListItems.GetListRequest With {.aid = ApiCredentials.gApiAid, .sid = ApiCredentials.gApiSid, .tzid = TimeZoneInfo.Local.Id, .Key = New DorvaZa.ListItems.ListKey With {.UserID = ApiCredentials.gApiUid, .ListType = DorvaZa.ListItems.ListKey.ListType_Enum.AccMenuEnvelopeNotations}})
             .Requests.Add(New DorvaZa.ListItems.GetListRequest With {.aid = ApiCredentials.gApiAid, .sid = ApiCredentials.gApiSid, .tzid = TimeZoneInfo.Local.Id, .Key = New DorvaZa.ListItems.ListKey With {.UserID = ApiCredentials.gApiUid, .ListType = DorvaZa.ListItems.ListKey.ListType_Enum.ReturnAddress}})
         End With
 
@@ -894,19 +894,19 @@ vbErrorHandler:
                 ' earlier one.
                 If myResult.Key IsNot Nothing Then
                     Select Case myResult.Key.ListType
-                        Case DorvaZa.ListItems.ListKey.ListType_Enum.ContactNames
+                        Case DorvaZa.ListItems.ListKey.ListType_Enum.AccMenuEnvelopeContactNames
                             With mContactNames
                                 .UserID = myResult.Key.UserID
                                 .Selection = myResult.Selection
                                 .CleanList()
                             End With
-                        Case DorvaZa.ListItems.ListKey.ListType_Enum.Endorsements
+                        Case DorvaZa.ListItems.ListKey.ListType_Enum.AccMenuEnvelopeEndorsements
                             With mEndorsements
                                 .UserID = myResult.Key.UserID
                                 .Selection = myResult.Selection
                                 .CleanList()
                             End With
-                        Case DorvaZa.ListItems.ListKey.ListType_Enum.Notations
+                        Case DorvaZa.ListItems.ListKey.ListType_Enum.AccMenuEnvelopeNotations
                             With mNotations
                                 .UserID = myResult.Key.UserID
                                 .Selection = myResult.Selection

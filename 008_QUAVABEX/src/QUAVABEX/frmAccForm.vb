@@ -502,7 +502,7 @@ L1:
 							.tzid = TimeZoneInfo.Local.Id,
 							.Key = New ListItems.ListKey With {
 								.UserID = gApiUid,
-								.ListType = ListItems.ListKey.ListType_Enum.NameForContactFields
+								.ListType = ListItems.ListKey.ListType_Enum.AccMenuFormSalesmanNames
 								},
 							.Selection = mSalesmanNames.Selection
 						}
@@ -597,7 +597,7 @@ L1:
 				.tzid = TimeZoneInfo.Local.Id,
 				.Key = New ListItems.ListKey With {
 					.UserID = gApiUid,
-					.ListType = ListItems.ListKey.ListType_Enum.NameForContactFields
+					.ListType = ListItems.ListKey.ListType_Enum.AccMenuFormSalesmanNames
 					}
 			})
 			.Add(New ListItems.GetListRequest With {
@@ -624,7 +624,7 @@ L1:
 			For Each Item In result.Results
 				If Item.Key IsNot Nothing Then
 					Select Case Item.Key.ListType
-						Case ListItems.ListKey.ListType_Enum.NameForContactFields
+						Case ListItems.ListKey.ListType_Enum.AccMenuFormSalesmanNames
 							With mSalesmanNames
 								.UserID = Item.Key.UserID
 								.Selection = Item.Selection

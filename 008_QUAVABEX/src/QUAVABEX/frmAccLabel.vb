@@ -714,7 +714,7 @@ ErrorHandler:
                         request.aid = ApiCredentials.gApiAid
                         request.sid = ApiCredentials.gApiSid
                         request.tzid = TimeZoneInfo.Local.Id
-                        request.Key = New DorvaZa.ListItems.ListKey With {.UserID = ApiCredentials.gApiUid, .ListType = DorvaZa.ListItems.ListKey.ListType_Enum.Addressee}
+                        request.Key = New DorvaZa.ListItems.ListKey With {.UserID = ApiCredentials.gApiUid, .ListType = DorvaZa.ListItems.ListKey.ListType_Enum.AccMenuLabelContactNames}
                         request.Selection = mContactNames.Selection
                         Dim api As New OaApiClient.ListItems.SaveList(ApiHttpClient.gApiHttpClient)
                         If (api.DoAction(request) <> 0) Then
@@ -980,7 +980,7 @@ ErrorHandler:
                     .tzid = TimeZoneInfo.Local.Id,
                     .Key = New DorvaZa.ListItems.ListKey With {
                         .UserID = ApiCredentials.gApiUid,
-                        .ListType = DorvaZa.ListItems.ListKey.ListType_Enum.Addressee
+                        .ListType = DorvaZa.ListItems.ListKey.ListType_Enum.AccMenuLabelContactNames
                     }
                 }
             )
@@ -1011,7 +1011,7 @@ ErrorHandler:
                 For Each listResult In .Results
                     If (listResult.Key IsNot Nothing) Then
                         Select Case listResult.Key.ListType
-                            Case DorvaZa.ListItems.ListKey.ListType_Enum.Addressee
+                            Case DorvaZa.ListItems.ListKey.ListType_Enum.AccMenuLabelContactNames
                                 With mContactNames
                                     .UserID = listResult.Key.UserID
                                     .Selection = listResult.Selection

@@ -988,7 +988,7 @@ ErrorHandler:
                             .Key = New ListKey With
                             {
                                 .UserID = ApiCredentials.gApiUid,
-                                .ListType = ListKey.ListType_Enum.LetterClosingNames
+                                .ListType = ListKey.ListType_Enum.AccMenuLetterClosingNames
                             },
                             .Selection = mClosingNames.Selection
                         }
@@ -1053,7 +1053,7 @@ ErrorHandler:
                             .Key = New ListKey With
                             {
                                 .UserID = ApiCredentials.gApiUid,
-                                .ListType = ListKey.ListType_Enum.LetterClosingPositions
+                                .ListType = ListKey.ListType_Enum.AccMenuLetterClosingPositions
                             },
                             .Selection = mClosingPositions.Selection
                         }
@@ -1116,7 +1116,7 @@ ErrorHandler:
                             .Key = New ListKey With
                             {
                                 .UserID = ApiCredentials.gApiUid,
-                                .ListType = ListKey.ListType_Enum.LetterClosing
+                                .ListType = ListKey.ListType_Enum.AccMenuLetterClosings
                             },
                             .Selection = mClosings.Selection
                         }
@@ -1190,7 +1190,7 @@ ErrorHandler:
                             .Key = New ListKey With
                             {
                                 .UserID = ApiCredentials.gApiUid,
-                                .ListType = ListKey.ListType_Enum.LetterAddressee
+                                .ListType = ListKey.ListType_Enum.AccMenuLetterContactNames
                             },
                             .Selection = mContactNames.Selection
                         }
@@ -1288,7 +1288,7 @@ ErrorHandler:
                             .Key = New ListKey With
                             {
                                 .UserID = ApiCredentials.gApiUid,
-                                .ListType = ListKey.ListType_Enum.LetterSalutation
+                                .ListType = ListKey.ListType_Enum.AccMenuLetterSalutations
                             },
                             .Selection = mSalutations.Selection
                         }
@@ -1366,7 +1366,7 @@ ErrorHandler:
             .Key = New ListKey With
         {
             .UserID = ApiCredentials.gApiUid,
-            .ListType = ListKey.ListType_Enum.LetterSalutation
+            .ListType = ListKey.ListType_Enum.AccMenuLetterSalutations
         }
         })
 
@@ -1379,7 +1379,7 @@ ErrorHandler:
             .Key = New ListKey With
         {
             .UserID = ApiCredentials.gApiUid,
-            .ListType = ListKey.ListType_Enum.LetterAddressee
+            .ListType = ListKey.ListType_Enum.AccMenuLetterContactNames
         }
         })
 
@@ -1392,7 +1392,7 @@ ErrorHandler:
             .Key = New ListKey With
         {
             .UserID = ApiCredentials.gApiUid,
-            .ListType = ListKey.ListType_Enum.LetterClosing
+            .ListType = ListKey.ListType_Enum.AccMenuLetterClosings
         }
         })
 
@@ -1405,7 +1405,7 @@ ErrorHandler:
             .Key = New ListKey With
         {
             .UserID = ApiCredentials.gApiUid,
-            .ListType = ListKey.ListType_Enum.LetterClosingNames
+            .ListType = ListKey.ListType_Enum.AccMenuLetterClosingNames
         }
         })
 
@@ -1418,7 +1418,7 @@ ErrorHandler:
             .Key = New ListKey With
         {
             .UserID = ApiCredentials.gApiUid,
-            .ListType = ListKey.ListType_Enum.LetterClosingPositions
+            .ListType = ListKey.ListType_Enum.AccMenuLetterClosingPositions
         }
         })
 
@@ -1455,35 +1455,35 @@ ErrorHandler:
             For Each element As GetListResult In results.Results
                 If element.Key IsNot Nothing Then
                     Select Case element.Key.ListType
-                        Case ListKey.ListType_Enum.LetterAddressee
+                        Case ListKey.ListType_Enum.AccMenuLetterContactNames
                             With mContactNames
                                 .UserID = element.Key.UserID
                                 .Selection = element.Selection
                                 .CleanList()
                             End With
 
-                        Case ListKey.ListType_Enum.LetterSalutation
+                        Case ListKey.ListType_Enum.AccMenuLetterSalutations
                             With mSalutations
                                 .UserID = element.Key.UserID
                                 .Selection = element.Selection
                                 .CleanList()
                             End With
 
-                        Case ListKey.ListType_Enum.LetterClosing
+                        Case ListKey.ListType_Enum.AccMenuLetterClosings
                             With mClosings
                                 .UserID = element.Key.UserID
                                 .Selection = element.Selection
                                 .CleanList()
                             End With
 
-                        Case ListKey.ListType_Enum.LetterClosingNames
+                        Case ListKey.ListType_Enum.AccMenuLetterClosingNames
                             With mClosingNames
                                 .UserID = element.Key.UserID
                                 .Selection = element.Selection
                                 .CleanList()
                             End With
 
-                        Case ListKey.ListType_Enum.LetterClosingPositions
+                        Case ListKey.ListType_Enum.AccMenuLetterClosingPositions
                             With mClosingPositions
                                 .UserID = element.Key.UserID
                                 .Selection = element.Selection

@@ -458,7 +458,7 @@ ErrSection:
             With Me.mReportSettings
 
                 'set class...
-                .DocPhonesPerRecord = Me.mDocFormats.DocPhonesPerRecord(lPtr)
+                .DocPhonesPerRecord = Me.mDocFormats.PhonesPerRecord(lPtr)
 
                 'set the contact name format
                 lPtr = Me.cboContactName.SelectedIndex
@@ -541,7 +541,7 @@ ErrSection:
                     With xreq
                         .Key = New DorvaZa.ListItems.ListKey
                         .Key.UserID = ApiCredentials.gApiUid
-                        .Key.ListType = DorvaZa.ListItems.ListKey.ListType_Enum.ContactDocName
+                        .Key.ListType = DorvaZa.ListItems.ListKey.ListType_Enum.AccMenuReportContactNames
 
                         .Selection = Me.mContactNames.Selection
                     End With
@@ -626,7 +626,7 @@ ErrSection:
                                .tzid = TimeZoneInfo.Local.Id,
                                .Key = New DorvaZa.ListItems.ListKey With {
                                .UserID = ApiCredentials.gApiUid,
-                               .ListType = DorvaZa.ListItems.ListKey.ListType_Enum.ContactDocName
+                               .ListType = DorvaZa.ListItems.ListKey.ListType_Enum.AccMenuReportContactNames
                                }})
 
         Dim xcls As New OaApiClient.ListItems.GetLists(ApiHttpClient.gApiHttpClient)
@@ -647,7 +647,7 @@ ErrSection:
             For Each gletr As DorvaZa.ListItems.GetListResult In xresp.Results
                 If gletr.Key IsNot Nothing Then
                     Select Case gletr.Key.ListType
-                        Case DorvaZa.ListItems.ListKey.ListType_Enum.ContactDocName
+                        Case DorvaZa.ListItems.ListKey.ListType_Enum.AccMenuReportContactNames
                             With Me.mContactNames
                                 .UserID = gletr.Key.UserID
                                 .Selection = gletr.Selection

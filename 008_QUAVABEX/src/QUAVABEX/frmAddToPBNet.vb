@@ -43,7 +43,7 @@ Public Class frmAddToPBNet
         With rbFolders1
             .ImageList = gDbmainFrm.imlFolderIcons
             .FolderCache = uFolderCache
-            .LoadFolders(True, True, True, AccPBTreeView2.accPBLoadTreeviewFolders_Enum.Default, False, True, True, True, sCheckedUniqueIDs, False)
+            .LoadFolders(True, True, True, AccPBTreeView2.accPBLoadTreeviewFolders_Enum.accPBLoadTreeviewFolders_All, False, True, True, True, sCheckedUniqueIDs, False)
         End With
 
     End Sub

@@ -100,7 +100,7 @@ Partial Public Class frmCatNet
                         }
                 oReq.CatID = sCatID
 
-                Dim oClient As New OaApiClient.Cat.Delete(OaApiHttpClient.ApiHttpClient.gApiHttpClient)
+                Dim oClient As New OaApiClient.Cat.Delete(ApiHttpClient.gApiHttpClient)
                 If oClient.DoAction(oReq) <> ApiHttpError.NoError Then
                     sError = oClient.HttpError.Message
                     Return Nothing
@@ -293,7 +293,7 @@ Partial Public Class frmCatNet
                 oReq.ParentCatID = sParentCatID
                 oReq.Name = sName
 
-                Dim oClient As New OaApiClient.Cat.Create(OaApiHttpClient.ApiHttpClient.gApiHttpClient)
+                Dim oClient As New OaApiClient.Cat.Create(ApiHttpClient.gApiHttpClient)
                 If oClient.DoAction(oReq) <> ApiHttpError.NoError Then
                     sError = oClient.HttpError.Message
                     Return Nothing

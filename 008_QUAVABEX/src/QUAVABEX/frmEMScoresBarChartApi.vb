@@ -1151,7 +1151,7 @@ Public Class frmEMScoresBarChartApi
 			' Decimal.Round to two places rounds halves to even, so 1 of 800 (0.125) gives 0.12,
 			' not 0.13. iCount * 100 is Integer arithmetic, so a count above 21,474,836 overflows
 			' before the division.
-			Return Decimal.Round((iCount * 100) / iTotal, 2)
+			Return Decimal.Round(CDec((iCount * 100) / iTotal), 2)
 		Else
 			Return 0
 		End If
@@ -1261,7 +1261,7 @@ Public Class frmEMScoresBarChartApi
 								iSelectedCount = .MultiSelectCount
 								ReDim sSelectedIDs(iSelectedCount - 1)
 								For i As Integer = 0 To iSelectedCount - 1
-									sSelectedIDs(i) = .MultiSelectIDs(i)
+									sSelectedIDs(i) = .MultiSelectID(i)
 								Next i
 							End If
 
@@ -1335,7 +1335,7 @@ Public Class frmEMScoresBarChartApi
 								iSelectedCount = .MultiSelectCount
 								ReDim sSelectedIDs(iSelectedCount - 1)
 								For i As Integer = 0 To iSelectedCount - 1
-									sSelectedIDs(i) = .MultiSelectIDs(i)
+									sSelectedIDs(i) = .MultiSelectID(i)
 								Next i
 							End If
 

@@ -886,7 +886,7 @@ Public Class frmEMSendEmailWizardApi
                             iRet = -101
                             msErrorDescription = "You have no verified email addresses with 'send' rights. Please exit this feature and create a Verfied Email Address."
                         ElseIf .ListCount = 1 Then
-                            msVerifiedEmailID = .Item(0)
+                            msVerifiedEmailID = .ListItemID(0)
                         Else
                             .ShowDialog(Me)
                             If .OK And Not String.IsNullOrEmpty(.SelectedID) Then
@@ -931,7 +931,7 @@ Public Class frmEMSendEmailWizardApi
                             iRet = -101
                             msErrorDescription = "You have no marketing websites with 'send' rights. Please exit this feature and create a marketing website."
                         ElseIf .ListCount = 1 Then
-                            msWebsiteID = .Item(0)
+                            msWebsiteID = .ListItemID(0)
                         Else
                             .ShowDialog(Me)
                             If .OK And Not String.IsNullOrEmpty(.SelectedID) Then

@@ -155,7 +155,7 @@ Public Class frmEMVerifiedEmailConsoleApi
 
             ' The Edit Verify button is removed from the strip rather than hidden, so it stays
             ' gone for this form instance. myEditVerify checks the user type again on its own.
-            If AccLogin4.gCurrentUser.IsUserType_QUAVABEXRalph = False Then
+            If AccLogin4.gCurrentUser.IsUserType_QUAVABEXWelnoza = False Then
                 If Me.ToolStripEdit.Items.Contains(sepEditVerify) Then Me.ToolStripEdit.Items.Remove(sepEditVerify)
                 If Me.ToolStripEdit.Items.Contains(Me.tsbEditVerify) Then Me.ToolStripEdit.Items.Remove(Me.tsbEditVerify)
             End If
@@ -1150,7 +1150,7 @@ Public Class frmEMVerifiedEmailConsoleApi
             If iReply = 0 Then
                 ' The user type is checked again even though the button is removed for other
                 ' users.
-                If Not AccLogin4.gCurrentUser.IsUserType_QUAVABEXRalph Then
+                If Not AccLogin4.gCurrentUser.IsUserType_QUAVABEXWelnoza Then
                     iReply = -125   'No Permission
                     msErrorDescription = "You do not have permission to edit the selected item."
                 End If

@@ -99,7 +99,7 @@ Public Class frmFoldersOptionsNet
         lFolderCacheOptions.ActiveOnly = False
         lFolderCacheOptions.LoadLists = False
         lFolderCacheOptions.LoadFolders = True
-        lFolderCacheOptions.Folders = AccPBTreeView2.accPBLoadTreeviewFolders_Enum.accPBLoadTreeviewFolders_ForOptions
+        lFolderCacheOptions.Folders = AccPBTreeView2.accPBLoadTreeviewFolders_Enum.accPBLoadTreeviewFolders_All
         lFolderCacheOptions.SetActiveCheckBox = True
         lFolderCacheOptions.RemoveEmptyRootsWithNoDrop = False
         lFolderCacheOptions.RemoveSubFoldersWithNoDrop = False
@@ -288,7 +288,7 @@ Public Class frmFoldersOptionsNet
                 oaMsgBox(Me, lApiClient.HttpError.Message, "")
                 Return -101
             Else
-                Dim lApiResponse As DorvaZa.ItemList.InactiveFoldersSaveResponse
+                Dim lApiResponse As DorvaZa.ItemList.InactiveFoldersSaveResult
                 lApiResponse = lApiClient.ResultObject
                 If lApiResponse.PermissionDenied = True Then
                     oaMsgBox(Me, "Permission denied", "")

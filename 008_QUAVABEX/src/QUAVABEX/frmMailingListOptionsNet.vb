@@ -88,7 +88,7 @@ HandleErr:
                 Dim rootId = root.UniqueID
                 Dim rootName = root.Name
 
-                For Each folder In root.Folders
+                For Each folder As DorvaZa.FolderCache.FolderItem In root.Folders
 
                     Dim folderName = folder.Name
                     ' The inactive mark only changes the displayed text. The key stays
@@ -145,7 +145,7 @@ HandleErr:
                 Dim rootId = root.UniqueID
                 Dim rootName = root.Name
 
-                For Each folder In root.Folders
+                For Each folder As DorvaZa.FolderCache.FolderItem In root.Folders
 
                     Dim folderName = folder.Name
                     If root.IsInactive OrElse folder.IsInactive Then
@@ -224,7 +224,7 @@ HandleErr:
         Try
             Dim newIds = rtvMy.GetKeyList(True)
 
-            If IsListChanged(newIds, mOldUserFolderIDs) Then
+            If StringListHelper.IsListChanged(newIds, mOldUserFolderIDs) Then
 
                 'Save the data
                 Dim request = New DorvaZa.ItemList.MailingListsSaveRequest
@@ -271,7 +271,7 @@ HandleErr:
         Try
             Dim newIds = rtvFirm.GetKeyList(True)
 
-            If IsListChanged(newIds, mOldCompanyFolderIDs) Then
+            If StringListHelper.IsListChanged(newIds, mOldCompanyFolderIDs) Then
 
                 'Save the data
                 Dim request = New DorvaZa.ItemList.MailingListsUpdateRequest

@@ -231,7 +231,7 @@ ErrorHandler:
         oaApiRequest.tzid = TimeZoneInfo.Local.Id
         oaApiRequest.Key = New DorvaZa.ListItems.ListKey
         oaApiRequest.Key.UserID = ApiCredentials.gApiUid
-        oaApiRequest.Key.ListType = DorvaZa.ListItems.ListKey.ListType_Enum.ReturnAddress15
+        oaApiRequest.Key.ListType = DorvaZa.ListItems.ListKey.ListType_Enum.ReturnAddress
         Dim oaApiGetList = New OaApiClient.ListItems.GetList(ApiHttpClient.gApiHttpClient)
         ' A failure here is recorded in ErrorDescription but does not change the setup result, and
         ' mReturnAddress keeps its previous value.

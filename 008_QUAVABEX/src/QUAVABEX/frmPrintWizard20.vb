@@ -816,7 +816,7 @@ L1:
                     End If
                     For i = 0 To (lcount)
                         If lstFolderData.GetItemChecked(i) = True Then
-                            .Item(.FolderCount) = msFolderIDs(i)
+                            .FolderIDs(.FolderCount) = msFolderIDs(i)
                         End If
                     Next
                     .FolderLists = chkFolderLists.Checked
@@ -1009,7 +1009,7 @@ L1:
                     ' holds ESC112ESC ESC7ESC, and a lookup for ESC12ESC finds nothing.
                     sChar = Convert.ToChar(27)
                     For i = 0 To iCount
-                        slist = slist & sChar & .Item(i) & sChar
+                        slist = slist & sChar & .FolderIDs(i) & sChar
                     Next i
                     If slist.Length > 0 Then
                         ' Saved checks are restored only when the list holds exactly

@@ -1,5 +1,5 @@
-Imports QUAVABEX.OaApiClient.ListItems
-Imports QUAVABEX.OaApiModels.ListItems
+Imports OaApiClient.ListItems
+Imports DorvaZa.ListItems
 Namespace QUAVABEX
 Public Class frmRetAddr1Api
 
@@ -198,7 +198,7 @@ Public Class frmRetAddr1Api
 				.aid = gApiAid
 				.sid = gApiSid
 				.tzid = TimeZoneInfo.Local.Id
-				.Key = New ListKey With {.UserID = gApiUid, .ListType = ListKey.ListType_Enum.Item15_MyList_ReturnAddress}
+				.Key = New ListKey With {.UserID = gApiUid, .ListType = ListKey.ListType_Enum.ReturnAddress}
 				' The whole remaining Selection list is sent, not just the deleted entry.
 				.Selection = mReturnAddress.Selection
 			End With

@@ -125,7 +125,7 @@ Public Class frmUndelete
                 .DoRestoreToFolder = False,
                 .EntryIDs = sEids
             }
-            Dim Client As New QUAVABEX.OaApiClient.Contact.UndeleteList(ApiHttpClient.gApiHttpClient)
+            Dim Client As New OaApiClient.Contact.UndeleteList(ApiHttpClient.gApiHttpClient)
             ' A nonzero result means the HTTP call failed, and ResultObject is not read.
             If Client.DoAction(Request) <> 0 Then
                 sError = Client.HttpError.Message
@@ -210,7 +210,7 @@ Public Class frmUndelete
             .SearchByOwnerUserID = (cboType.SelectedIndex <> 0)
         }
 
-        Dim Client As New QUAVABEX.OaApiClient.PBSearch.DeletedContact(ApiHttpClient.gApiHttpClient)
+        Dim Client As New OaApiClient.PBSearch.DeletedContact(ApiHttpClient.gApiHttpClient)
         If Client.DoAction(Request) <> 0 Then
             sError = Client.HttpError.Message
         Else
@@ -278,7 +278,7 @@ Catch1:
                 Dim lastDelByName As String = ""
                 Dim i As Integer = 1
 
-                For Each api In ContactList
+                For Each api As DorvaZa.PBSearch.DeletedContactItem In ContactList
 
                     Dim sEid = api.EntryID
 

@@ -25,6 +25,10 @@ Public Class rbButtonThin
     Private mbOKtoPaint, mbOKtoRefresh As Boolean
     Dim msCaption As String = "Caption"
     Dim mlAlignment As Int32 = 0
+    ''' <summary>The Alignment values the designers set: AlignText is the default, centred text.</summary>
+    Public Enum AlignmentTypes
+        AlignText = enumrbButtonThin_Alignment.Center
+    End Enum
     Dim mlHighlightWidth As Int32 = 0
     Dim mHighlightColor As Color = Color.FromArgb(&HFFDC0000)
     Public Property Caption() As String

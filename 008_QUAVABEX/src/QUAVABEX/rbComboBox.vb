@@ -56,8 +56,8 @@ Public Class rbComboBox
 
     Private mbEnabled As Boolean = True
     Private mbBorderOn As Boolean = False
-    Private mFieldType As Constants.Custom.FieldType_Enum = Constants.Custom.FieldType_Enum.FIELD_TYPE_UNDEFINED
-    Private mFieldTextFormat As Constants.Custom.FieldText_Enum = Constants.Custom.FieldText_Enum.FIELD_TEXT_ALPHANUMERIC
+    Private mFieldType As Constants.Custom.FieldType_Enum = Constants.Custom.FieldType_Enum.TextValue
+    Private mFieldTextFormat As Constants.Custom.FieldText_Enum = Constants.Custom.FieldText_Enum.AsTyped
     Private mbDisableAutotext As Boolean
     Private mbIsPhoneNumber As Boolean
     Private mlMinHeight As Integer
@@ -506,9 +506,9 @@ Err_Renamed:
 
                     ' The text formats are consulted only when the field type is undefined.
                     Select Case mFieldType
-                        Case Constants.Custom.FieldType_Enum.FIELD_TYPE_UNDEFINED
+                        Case Constants.Custom.FieldType_Enum.TextValue
                             Select Case mFieldTextFormat
-                                Case Constants.Custom.FieldText_Enum.FIELD_TEXT_NAME
+                                Case Constants.Custom.FieldText_Enum.FirstCaps
                                     ' Special case for names...
                                     '      The first letter in every word is capitalized
 
@@ -533,15 +533,15 @@ Err_Renamed:
                                         End If
 
                                     End If
-                                Case Constants.Custom.FieldText_Enum.FIELD_TEXT_NAME_FIRST
+                                Case Constants.Custom.FieldText_Enum.FirstCaps
                                     If (Not mbDisableAutotext) Then
                                         KeyAscii = Asc(sChar.ToUpper())
                                     End If
-                                Case Constants.Custom.FieldText_Enum.FIELD_TEXT_NAME_LAST
+                                Case Constants.Custom.FieldText_Enum.FirstCaps
                                     If (Not mbDisableAutotext) Then
                                         KeyAscii = Asc(sChar.ToLower())
                                     End If
-                                Case Constants.Custom.FieldText_Enum.FIELD_TEXT_AMOUNT
+                                Case Constants.Custom.FieldText_Enum.Numeric
                                     ' dont allow any wacky symbols or characters other then numbers and $%,-.
                                     If ("0123456789$%,-.".Contains(sChar)) Then
                                         ' all is good, keep it
@@ -551,7 +551,7 @@ Err_Renamed:
                                     End If
                             End Select
 
-                        Case Constants.Custom.FieldType_Enum.FIELD_TYPE_NUMBER
+                        Case Constants.Custom.FieldType_Enum.FloatValue
 
                             If (sValidNumberChars.Contains(sChar)) Then
                                 ' all is good, keep it
@@ -560,7 +560,7 @@ Err_Renamed:
                                 KeyAscii = 0
                             End If
 
-                        Case Constants.Custom.FieldType_Enum.FIELD_TYPE_SIGNED_NUMBER
+                        Case Constants.Custom.FieldType_Enum.FloatValue
 
                             If (sValidSignedNumberChars.Contains(sChar)) Then
                                 ' all is good, keep it
@@ -569,7 +569,7 @@ Err_Renamed:
                                 KeyAscii = 0
                             End If
 
-                        Case Constants.Custom.FieldType_Enum.FIELD_TYPE_UNSIGNED_NUMBER
+                        Case Constants.Custom.FieldType_Enum.PosIntValue
 
                             If (sValidUnsignedNumberChars.Contains(sChar)) Then
                                 ' all is good, keep it
@@ -578,14 +578,14 @@ Err_Renamed:
                                 KeyAscii = 0
                             End If
 
-                        Case Constants.Custom.FieldType_Enum.FIELD_TYPE_AMOUNT
+                        Case Constants.Custom.FieldType_Enum.CurrencyValue
                             If (sValidCurrencyChars.Contains(sChar)) Then
 
                             Else
                                 KeyAscii = 0
                             End If
 
-                        Case Constants.Custom.FieldType_Enum.FIELD_TYPE_BOOLEAN
+                        Case Constants.Custom.FieldType_Enum.BooleanValue
 
                             ' Any key is swallowed; t or f replaces the whole text with "True" or
                             ' "False".
@@ -597,11 +597,11 @@ Err_Renamed:
                             KeyAscii = 0
 
                         ' Date and time fields accept any key.
-                        Case Constants.Custom.FieldType_Enum.FIELD_TYPE_DATE
+                        Case Constants.Custom.FieldType_Enum.DateValue
 
-                        Case Constants.Custom.FieldType_Enum.FIELD_TYPE_TIME
+                        Case Constants.Custom.FieldType_Enum.TimeValue
 
-                        Case Constants.Custom.FieldType_Enum.FIELD_TYPE_DATETIME
+                        Case Constants.Custom.FieldType_Enum.DateTimeValue
 
                     End Select
 

@@ -45,8 +45,8 @@ Public Class rbComboBoxThin
     Private mbLocked As Boolean = False ' set when combobox is locked
     Private mFieldID As String = ""
     Private mFieldKey As String = ""
-    Private mFieldType As FieldType_Enum = FieldType_Enum.FieldType_Text
-    Private mFieldTextFormat As FieldText_Enum = FieldText_Enum.FieldText_MixedCase
+    Private mFieldType As FieldType_Enum = FieldType_Enum.TextValue
+    Private mFieldTextFormat As FieldText_Enum = FieldText_Enum.AsTyped
     Private mbDisableAutotext As Boolean = False ' disable auto completing
     Private mbIsPhoneNumber As Boolean = False ' must be formatted like a phone number
     Private mbIsNonUSPhoneNumber As Boolean = False ' an international phone number; autoadd "-"
@@ -176,7 +176,7 @@ Public Class rbComboBoxThin
     End Property
     Public ReadOnly Property IsFieldTextFormat_AllCaps As Boolean
         Get
-            Return mFieldTextFormat = FieldText_Enum.FieldText_AllCaps
+            Return mFieldTextFormat = FieldText_Enum.AllCaps
         End Get
     End Property
 
@@ -650,11 +650,11 @@ myerror:
             sText = Text1.Text
             sTextChar = Convert.ToChar(KeyAscii)
             Select Case (mFieldType)
-                Case FieldType_Enum.FieldType_Text
+                Case FieldType_Enum.TextValue
                     Select Case (mFieldTextFormat)
-                        Case FieldText_Enum.FieldText_AllCaps
+                        Case FieldText_Enum.AllCaps
                             If (Not mbDisableAutotext) Then KeyAscii = Asc(sTextChar.ToUpper)
-                        Case FieldText_Enum.FieldText_FirstOfWordCaps
+                        Case FieldText_Enum.FirstCaps
 
                             If Not mbDisableAutotext Then
                                 ' end for test for e.g. O'Connry
@@ -670,9 +670,9 @@ myerror:
                                     KeyAscii = Asc(sTextChar.ToLower)
                                 End If
                             End If
-                        Case FieldText_Enum.FieldText_Lowercase
+                        Case FieldText_Enum.LowerCase
                             If (Not mbDisableAutotext) Then KeyAscii = Asc(sTextChar.ToLower)
-                        Case FieldText_Enum.FieldText_Numeric  ' numeric
+                        Case FieldText_Enum.Numeric  ' numeric
                             If Not "0123456789$%,-.*".Contains(sTextChar) Then
                                 ' For phone numbers a space is also accepted.
                                 If (mbIsPhoneNumber) Then ' allow space as part of phone number
@@ -682,17 +682,17 @@ myerror:
                                 End If
                             End If
                     End Select
-                Case FieldType_Enum.FieldType_Number
+                Case FieldType_Enum.FloatValue
                     If Not "0123456789-.".Contains(sTextChar) Then KeyAscii = 0
-                Case FieldType_Enum.FieldType_Integer
+                Case FieldType_Enum.IntValue
                     If Not "0123456789".Contains(sTextChar) Then KeyAscii = 0
-                Case FieldType_Enum.FieldType_Date
+                Case FieldType_Enum.DateValue
                     If Not "0123456789-".Contains(sTextChar) Then KeyAscii = 0
-                Case FieldType_Enum.FieldType_Currency
+                Case FieldType_Enum.CurrencyValue
                     If Not "0123456789-.$".Contains(sTextChar) Then KeyAscii = 0
                 ' Only t or f change the text, replacing it with "True" or "False"; every key is
                 ' swallowed.
-                Case FieldType_Enum.FieldType_YesNo
+                Case FieldType_Enum.BooleanValue
                     If ("tT".Contains(sTextChar)) Then
                         Text1.Text = "True"
                     ElseIf ("fF".Contains(sTextChar)) Then
@@ -700,9 +700,9 @@ myerror:
                     End If
                     KeyAscii = 0
                 ' Entity, Group and User fields, like any type not listed, accept keys unchanged.
-                Case FieldType_Enum.FieldType_Entity
-                Case FieldType_Enum.FieldType_Group
-                Case FieldType_Enum.FieldType_User
+                Case FieldType_Enum.TextValue
+                Case FieldType_Enum.TextValue
+                Case FieldType_Enum.TextValue
             End Select
             ' key ascii 46 decimal point 08 backspace
             If ((KeyAscii > 0) AndAlso (Not mbDisableAutotext)) Then

@@ -484,15 +484,15 @@ Text1_KeyDown_Error:
 					Dim KeyChar As String = Convert.ToChar(KeyAscii)
 
 					Select Case mFieldType
-						Case FieldType_Enum.Text
+						Case FieldType_Enum.TextValue
 							Select Case mFieldTextFormat
-								Case FieldText_Enum.Upper
+								Case FieldText_Enum.AllCaps
 									' DisableAutotext turns off case conversion and the phone dash
 									' only, never the character filters.
 									If Not mbDisableAutotext Then
 										KeyAscii = Asc(KeyChar.ToUpper)
 									End If
-								Case FieldText_Enum.InitCap
+								Case FieldText_Enum.FirstCaps
 									If Not mbDisableAutotext Then
 										bIsCursorAtBegOfWord = False
 										If mySelStart = 0 Then
@@ -506,7 +506,7 @@ Text1_KeyDown_Error:
 											KeyAscii = Asc(KeyChar.ToLower)
 										End If
 									End If
-								Case FieldText_Enum.Lower
+								Case FieldText_Enum.LowerCase
 									If Not mbDisableAutotext Then
 										KeyAscii = Asc(KeyChar.ToLower)
 									End If
@@ -523,34 +523,34 @@ Text1_KeyDown_Error:
 										KeyAscii = 0
 									End If
 							End Select
-						Case FieldType_Enum.Number
+						Case FieldType_Enum.FloatValue
 							' Number takes digits, minus and point, but no $, % or comma.
 							If "0123456789-.".Contains(KeyChar) Then
 								' DO NOTHING
 							Else
 								KeyAscii = 0
 							End If
-						Case FieldType_Enum.Integer
+						Case FieldType_Enum.IntValue
 							' Integer takes digits only, so negative values cannot be typed.
 							If "0123456789".Contains(KeyChar) Then
 								' DO NOTHING
 							Else
 								KeyAscii = 0
 							End If
-						Case FieldType_Enum.Alphanumeric
+						Case FieldType_Enum.TextValue
 							' Alphanumeric takes only digits and a dash.
 							If "0123456789-".Contains(KeyChar) Then
 								' DO NOTHING
 							Else
 								KeyAscii = 0
 							End If
-						Case FieldType_Enum.Currency
+						Case FieldType_Enum.CurrencyValue
 							If "0123456789-.$".Contains(KeyChar) Then
 								' DO NOTHING
 							Else
 								KeyAscii = 0
 							End If
-						Case FieldType_Enum.Boolean
+						Case FieldType_Enum.BooleanValue
 							' T or F replaces the whole text with "True" or "False".
 							If "tT".Contains(KeyChar) Then
 								Text1.Text = "True"
@@ -560,11 +560,11 @@ Text1_KeyDown_Error:
 							' Every key is rejected for Boolean, so typed characters never land in
 							' the box.
 							KeyAscii = 0
-						Case FieldType_Enum.Date
+						Case FieldType_Enum.DateValue
 							' DO NOTHING
-						Case FieldType_Enum.Time
+						Case FieldType_Enum.TimeValue
 							' DO NOTHING
-						Case FieldType_Enum.EMail
+						Case FieldType_Enum.TextValue
 							' DO NOTHING
 					End Select
 

@@ -209,12 +209,12 @@ Namespace QUAVABEX
     Private Function myLogFileFormat() As String
       Dim sFormat As String
       Select Case mExportSettings.FileFormat
-        Case Options.ContactExportSettings.FileFormat_Enum.FileFormat_TabSeparated
+        Case Options.ContactExportSettings.FileFormat_Enum.Tab
           ' IIf returns Object, hence ToString.
           sFormat = "Tab Separated - " & IIf(mExportSettings.Header, "with header", "no header").ToString
-        Case Options.ContactExportSettings.FileFormat_Enum.FileFormat_Delimited
+        Case Options.ContactExportSettings.FileFormat_Enum.CSV
           sFormat = "Comma (CSV) Separated - " & IIf(mExportSettings.Header, "with header", "no header").ToString
-        Case Options.ContactExportSettings.FileFormat_Enum.FileFormat_Text
+        Case Options.ContactExportSettings.FileFormat_Enum.AccText
           sFormat = "Accelerator Text Format - " & IIf(mExportSettings.Header, "with header", "no header").ToString
         Case Else
           sFormat = "Unknown"

@@ -83,10 +83,10 @@ Namespace DorvaZa.AccMenu
       MyBase.SendOutputTo = SendOutputTo_Enum.DefaultPrinter
     End Sub
     ''' <summary>
-    ''' Stored as SelectPrinter, the same value IsSendOutputToOtherPrinter tests.
+    ''' Stored as OtherPrinter, the same value IsSendOutputToOtherPrinter tests.
     ''' </summary>
     Public Sub SendOutputToOtherPrinter()
-      MyBase.SendOutputTo = SendOutputTo_Enum.SelectPrinter
+      MyBase.SendOutputTo = SendOutputTo_Enum.OtherPrinter
     End Sub
     Public Sub SendOutputToEmail()
       MyBase.SendOutputTo = SendOutputTo_Enum.Email
@@ -101,7 +101,7 @@ Namespace DorvaZa.AccMenu
       Return (MyBase.SendOutputTo = SendOutputTo_Enum.DefaultPrinter)
     End Function
     Public Function IsSendOutputToOtherPrinter() As Boolean
-      Return (MyBase.SendOutputTo = SendOutputTo_Enum.SelectPrinter)
+      Return (MyBase.SendOutputTo = SendOutputTo_Enum.OtherPrinter)
     End Function
     Public Function IsSendOutputToEmail() As Boolean
       Return (MyBase.SendOutputTo = SendOutputTo_Enum.Email)

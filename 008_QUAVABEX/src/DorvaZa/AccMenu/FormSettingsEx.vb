@@ -72,11 +72,11 @@ Namespace DorvaZa.AccMenu
       MyBase.SendOutputTo = SendOutputTo_Enum.DefaultPrinter
     End Sub
     ''' <summary>
-    ''' The other-printer choice is stored as SelectPrinter, the same value
+    ''' The other-printer choice is stored as OtherPrinter, the same value
     ''' IsSendOutputToOtherPrinter tests.
     ''' </summary>
     Public Sub SendOutputToOtherPrinter()
-      MyBase.SendOutputTo = SendOutputTo_Enum.SelectPrinter
+      MyBase.SendOutputTo = SendOutputTo_Enum.OtherPrinter
     End Sub
     Public Sub SendOutputToEmail()
       MyBase.SendOutputTo = SendOutputTo_Enum.Email
@@ -91,7 +91,7 @@ Namespace DorvaZa.AccMenu
       Return (MyBase.SendOutputTo = SendOutputTo_Enum.DefaultPrinter)
     End Function
     Public Function IsSendOutputToOtherPrinter() As Boolean
-      Return (MyBase.SendOutputTo = SendOutputTo_Enum.SelectPrinter)
+      Return (MyBase.SendOutputTo = SendOutputTo_Enum.OtherPrinter)
     End Function
     Public Function IsSendOutputToEmail() As Boolean
       Return (MyBase.SendOutputTo = SendOutputTo_Enum.Email)

@@ -72,8 +72,8 @@ Public Class LetterSettingsEx
       End Get
       Set(ByVal vNewValue As WordProcessor_Enum)
          ' An out-of-range value is ignored with no error, and the previous choice is kept.
-         If (vNewValue >= WordProcessor_Enum.MIN) AndAlso
-            (vNewValue <= WordProcessor_Enum.MAX) Then
+         If (vNewValue >= WordProcessor_Min) AndAlso
+            (vNewValue <= WordProcessor_Max) Then
             miWordProcessor = vNewValue
          End If
       End Set

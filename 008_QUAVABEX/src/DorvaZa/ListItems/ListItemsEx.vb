@@ -94,14 +94,16 @@ Public Class ListItemsEx
       'Laufvariable Parameter fuer Predicate
       Dim sLookFor As String
 
-      On Error Resume Next
-
+      Try
       If Me.Selection?.Count > 0 Then
          sLookFor = sValue
          Return Me.Selection.Find(Function(p) p.Equals(sLookFor, StringComparison.OrdinalIgnoreCase)) IsNot Nothing
       Else
          Return False
       End If
+      Catch
+         Return False
+      End Try
 
    End Function
 

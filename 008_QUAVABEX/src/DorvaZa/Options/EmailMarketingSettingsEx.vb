@@ -68,7 +68,7 @@ Public Class EmailMarketingSettingsEx
       If sCompany Is Nothing Then sCompany = ""
 
       Select Case ContactNameFormatAsEnum
-         Case Constants.EmCampaign.ContactNameFormat_Enum.Default
+         Case Constants.EmCampaign.ContactNameFormat_Enum.FirstLastOrCompany
             ' Falls back to the company only when both first and last are blank.
             Dim sName As String = (sFirst & " " & sLast).Trim
             If sName.Length = 0 Then sName = sCompany.Trim
@@ -101,7 +101,7 @@ Public Class EmailMarketingSettingsEx
             If sName.Length = 0 Then sName = sFirst.Trim
             Return sName
          ' Returns an empty string whatever the inputs are.
-         Case Constants.EmCampaign.ContactNameFormat_Enum.Empty
+         Case Constants.EmCampaign.ContactNameFormat_Enum.Blank
             Return ""
          ' Any other enum value behaves like Default.
          Case Else

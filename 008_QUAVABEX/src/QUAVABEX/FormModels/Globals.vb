@@ -167,4 +167,21 @@ Namespace QUAVABEX.FormModels
         Public Property Notes As String = ""
     End Class
 
+    ''' <summary>
+    ''' What the new-contact search form asks for, and the button the user chose.
+    ''' </summary>
+    Public Class NewContactSearch
+        Public Property FirstName As String = ""
+        Public Property LastName As String = ""
+        Public Property Company As String = ""
+        Public Property Result_DoSearch As Boolean
+        Public Property Result_DoNewContact As Boolean
+    End Class
+
+    Public Class NewContactSearchResultItem
+        Public Property EntryID As String
+        Public Property FirstName As String
+        Public Property LastName As String
+        Public Property Company As String
+    End Class
 End Namespace

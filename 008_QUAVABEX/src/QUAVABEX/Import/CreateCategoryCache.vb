@@ -183,7 +183,7 @@ Namespace QUAVABEX.Import
         ''' receives its parent's new CatID. The top-level owner and access values are passed down
         ''' to every level.
         ''' </summary>
-        Private Function CreateNewCats(cache As List(Of CategoryCacheItem), Optional parentCatID As String = Nothing, Optional ownerUid As String = Nothing, Optional CatAccess As DorvaZa.Constants.Cat.CatAccess_Enum = DorvaZa.Constants.Cat.CatAccess_Enum.Full) As Integer
+        Private Function CreateNewCats(cache As List(Of CategoryCacheItem), Optional parentCatID As String = Nothing, Optional ownerUid As String = Nothing, Optional CatAccess As DorvaZa.Constants.Cat.CatAccess_Enum = DorvaZa.Constants.Cat.CatAccess_Enum.AccessPublic) As Integer
             Try
                 If cache?.Count > 0 Then
                     ' VB string "=" treats Nothing and "" as equal, so an empty parent id also
@@ -191,7 +191,7 @@ Namespace QUAVABEX.Import
                     If parentCatID = Nothing Then
                         parentCatID = "{00000000-0000-0000-0000-000000000000}"
                         ownerUid = ApiCredentials.gApiUid
-                        CatAccess = DorvaZa.Constants.Cat.CatAccess_Enum.Full
+                        CatAccess = DorvaZa.Constants.Cat.CatAccess_Enum.AccessPublic
                     End If
                     For Each cat As CategoryCacheItem In cache
                         ' Existing categories are not recreated but are still walked to reach new
@@ -206,9 +206,9 @@ Namespace QUAVABEX.Import
                                 .ParentCatID = parentCatID,
                                 .Name = cat.CatName,
                                 .OwnerUid = ownerUid,
-                                .IsAccessOwner = CatAccess = DorvaZa.Constants.Cat.CatAccess_Enum.Owner,
-                                .IsAccessProxy = CatAccess = DorvaZa.Constants.Cat.CatAccess_Enum.Proxy,
-                                .IsAccessPublicReadOnly = CatAccess = DorvaZa.Constants.Cat.CatAccess_Enum.PublicReadOnly
+                                .IsAccessOwner = CatAccess = DorvaZa.Constants.Cat.CatAccess_Enum.AccessOwner,
+                                .IsAccessProxy = CatAccess = DorvaZa.Constants.Cat.CatAccess_Enum.AccessProxy,
+                                .IsAccessPublicReadOnly = CatAccess = DorvaZa.Constants.Cat.CatAccess_Enum.AccessPublicReadOnly
                             }
                             Dim createCat As OaApiClient.Cat.Create = New OaApiClient.Cat.Create(ApiHttpClient.gApiHttpClient)
                             Dim iret = createCat.DoAction(createRequest)

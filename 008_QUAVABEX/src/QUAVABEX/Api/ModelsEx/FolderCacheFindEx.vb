@@ -3,13 +3,13 @@ Public NotInheritable Class FolderCacheFindEx
     Private Sub New()
     End Sub
     Public Shared Function IsRootUniqueID(sUniqueID As String) As Boolean
-        Return QUAVABEX.Api.ModelsEx.AccFolderUniqueID.IsRootUniqueID(sUniqueID)
+        Return QUAVABEX.AccFolderUniqueID.IsRootUniqueID(sUniqueID)
     End Function
     Public Shared Function IsFolderUniqueID(sUniqueID As String) As Boolean
-        Return QUAVABEX.Api.ModelsEx.AccFolderUniqueID.IsFolderUniqueID(sUniqueID)
+        Return QUAVABEX.AccFolderUniqueID.IsFolderUniqueID(sUniqueID)
     End Function
     Public Shared Function IsListUniqueID(sUniqueID As String) As Boolean
-        Return QUAVABEX.Api.ModelsEx.AccFolderUniqueID.IsListUniqueID(sUniqueID)
+        Return QUAVABEX.AccFolderUniqueID.IsListUniqueID(sUniqueID)
     End Function
     ''' <summary>
     ''' Only the outputs for the matching branch are assigned, and the others keep what the caller
@@ -63,7 +63,7 @@ Public NotInheritable Class FolderCacheFindEx
             Dim rootType As Integer
 
             rootID = ""
-            If QUAVABEX.Api.ModelsEx.AccFolderUniqueID.ParseRootUniqueID(sUniqueID, rootID, rootType) Then
+            If QUAVABEX.AccFolderUniqueID.ParseRootUniqueID(sUniqueID, rootID, rootType) Then
                 Return FindRoot(fc, rootID, rootType)
             End If
         End If
@@ -107,7 +107,7 @@ Public NotInheritable Class FolderCacheFindEx
             root = Nothing ' no root yet
             rootID = ""
             folderID = ""
-            If QUAVABEX.Api.ModelsEx.AccFolderUniqueID.ParseFolderUniqueID(sUniqueFolderID, rootID, rootType, folderID, hasSubFolders) Then
+            If QUAVABEX.AccFolderUniqueID.ParseFolderUniqueID(sUniqueFolderID, rootID, rootType, folderID, hasSubFolders) Then
                 folders = FindFolders(fc, rootID, rootType, root)
                 If folders?.Count > 0 Then
                     ' Folder IDs are matched ignoring case, and Find returns the first match or
@@ -143,7 +143,7 @@ Public NotInheritable Class FolderCacheFindEx
             folder = Nothing ' no folder yet
             uniqueFolderID = ""
             listID = ""
-            If QUAVABEX.Api.ModelsEx.AccFolderUniqueID.ParseListUniqueID(sUniqueListID, uniqueFolderID, listID) Then
+            If QUAVABEX.AccFolderUniqueID.ParseListUniqueID(sUniqueListID, uniqueFolderID, listID) Then
                 lists = FindLists(fc, uniqueFolderID, root, folder)
                 If lists?.Count > 0 Then
                     Return lists.Find(Function(p) p.ListID.Equals(listID, StringComparison.OrdinalIgnoreCase))

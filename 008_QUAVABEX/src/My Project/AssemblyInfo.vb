@@ -1,0 +1,9 @@
+Imports System.Reflection
+Imports System.Runtime.InteropServices
+
+<Assembly: AssemblyTitle("Oadbook")>
+<Assembly: AssemblyDescription("Phone book client")>
+<Assembly: AssemblyProduct("Oadbook")>
+<Assembly: ComVisible(False)>
+<Assembly: AssemblyVersion("1.0.0.1")>
+<Assembly: AssemblyFileVersion("1.0.0.1")>

@@ -1,0 +1,27 @@
+Namespace QUAVABEX
+''' <summary>
+''' Confirms adding the zip code to the addresses of the contacts in the Current Search Result.
+''' bOK is True to go on.
+''' </summary>
+Public Class frmFindZipcodesNet
+    Public bOK As Boolean
+
+    Public Sub SetupForm()
+        On Error Resume Next
+        Me.Icon = My.Resources.ico101
+        bOK = False
+    End Sub
+
+    Private Sub cmdCancel_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles cmdCancel.Click
+        On Error Resume Next
+        bOK = False
+        Me.Hide()
+    End Sub
+
+    Private Sub cmdOK_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles cmdOK.Click
+        On Error Resume Next
+        bOK = True
+        Me.Hide()
+    End Sub
+End Class
+End Namespace
