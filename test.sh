@@ -9,12 +9,18 @@ if ! dotnet build All.sln -nologo -v q > /tmp/suite-build.log 2>&1; then
   grep -E " error " /tmp/suite-build.log | sed 's/ \[.*//' | sort -u | head -50
   echo "build failed"; exit 1
 fi
+# One X display for all tests, on a display number nobody uses.
+n=90; while [ -e /tmp/.X11-unix/X$n ] || [ -e /tmp/.X$n-lock ]; do n=$((n+1)); done
+Xvfb :$n -screen 0 1280x1024x24 -nolisten tcp > /dev/null 2>&1 & xvfb=$!
+trap 'kill $xvfb 2> /dev/null' EXIT
+for i in $(seq 50); do [ -e /tmp/.X11-unix/X$n ] && break; sleep 0.1; done
+export DISPLAY=:$n
 RUNNER=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
 passed=0; failed=0
 for proj in $(dotnet sln All.sln list | grep -E '^tests' | tr '\\' '/'); do
   dir=$(dirname "$proj"); name=$(basename "$proj"); name=${name%.*}
   dll="$dir/bin/Debug/net48/$name.dll"
-  out=$(timeout 900 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$RUNNER" "$dll" -noshadow -parallel none 2>&1)
+  out=$(timeout 900 mono "$RUNNER" "$dll" -noshadow -parallel none 2>&1)
   echo "$out" | grep -vE '^\s*$' | grep -E '\[FAIL\]|Total:|Error|Exception' | head -40
   total=$(echo "$out" | sed -n 's/.*Total: \([0-9]*\), Errors: \([0-9]*\), Failed: \([0-9]*\), Skipped: \([0-9]*\).*/\1 \2 \3 \4/p' | tail -1)
   if [ -z "$total" ]; then echo "$name: the runner gave no summary"; echo "$out" | tail -20; failed=$((failed+1)); continue; fi

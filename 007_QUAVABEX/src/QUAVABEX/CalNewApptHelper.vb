@@ -38,6 +38,7 @@ Public Class CalNewApptHelper
 				sContactID, ErrorDescription)
 
 			If uFormModel Is Nothing Then
+				iRC = -101
 			Else
 				' These settings must be on the model before SetupForm reads it.
 				uFormModel.Setting_Show24HourClock = bShow24HourClock

@@ -27,6 +27,7 @@ Public Class CalNewTaskHelper
 					dStartDate, sAssignedToUid, sSubject, sComment, sContactID, ErrorDescription)
 
 			If uFormModel Is Nothing Then
+				iRC = -101
 			Else
 
 				Using frm As New CalNewTaskForm

@@ -7,3 +7,4 @@ Imports System.Runtime.InteropServices
 <Assembly: ComVisible(False)>
 <Assembly: AssemblyVersion("1.0.0.1")>
 <Assembly: AssemblyFileVersion("1.0.0.1")>
+<Assembly: System.Runtime.CompilerServices.InternalsVisibleTo("PhoneBook.Tests")>

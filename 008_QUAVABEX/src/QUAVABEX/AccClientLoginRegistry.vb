@@ -199,9 +199,9 @@ oops:
                 mDayCheck = mAccountBegDec - 2
                 mHourCheck = mUserBegDec - mAccountBegDec - 3
                 mMinuteCheck = mPWBegDec - mUserBegDec - 5
-                mSecondCheck = mAccountEndDec - mPWBegDec
-                mMonthCheck = mUserEndDec - mAccountEndDec - 7
-                mYearCheck = mPWEndDec + 2010 - mUserEndDec - 11
+                mSecondCheck = mUserEndDec - mPWBegDec
+                mMonthCheck = mAccountEndDec - mUserEndDec - 7
+                mYearCheck = mPWEndDec + 2010 - mAccountEndDec - 11
                 mDateEnc = New DateTime(mYearCheck, mMonthCheck, mHourCheck, mMinuteCheck, mSecondCheck, mDayCheck)
                 If Math.Abs(DateDiff(DateInterval.Second, mDateEnc, Now)) < 15 Then
                     msAccountName = Mid(mClearArray(0), 3, mClearArray(0).Length - 4)
@@ -278,7 +278,7 @@ oops:
             mYearToScrambler = myRight("00" & Hex(mYearToScrambled), 2)
 
             ' build the full string
-            mClear = $"{mDayToScrambler}{msAccountName}{mSecondToScrambler},{mHourToScrambler}{msUserName}{mMonthToScrambler},{mMinuteToScrambler}{msUserPW}{mYearToScrambler}"
+            mClear = $"{mDayToScrambler}{msAccountName}{mMonthToScrambler},{mHourToScrambler}{msUserName}{mSecondToScrambler},{mMinuteToScrambler}{msUserPW}{mYearToScrambler}"
             mClear = mClear.Replace(" ", "")
         End If
 

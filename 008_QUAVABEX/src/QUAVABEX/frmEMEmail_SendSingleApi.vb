@@ -140,15 +140,13 @@ Public Class frmEMEmail_SendSingleApi
                 txtDocName.Text = ""
                 txtSubject.Text = ""
                 txtSendTo.Text = ""
-                RbWebBrowser1.WriteWebBrowser2("")
             Else
                 txtDocName.Text = ws.DocName
                 txtSubject.Text = ws.Subject
                 txtSendTo.Text = (ws.SentToName & " <" & ws.SentToAddress & ">").Trim
-                iReturn = RbWebBrowser1.WriteWebBrowser2(ws.Body & NoZoomJs.NoZoomScript())
-                If iReturn <> 0 Then
-                    ErrorDescription = RbWebBrowser1.ErrorDescription
-                Else
+                ' The body is shown where a browser can show it. The email is merged and sent by
+                ' the server, so a browser that cannot show it does not stop the send.
+                If RbWebBrowser1.WriteWebBrowser2(ws.Body & NoZoomJs.NoZoomScript()) = 0 Then
                     RbWebBrowser1.DisableHyperlinks = True
                 End If
             End If

@@ -110,7 +110,7 @@ Partial Class frmEMSetupWizardApi
         Me.TabControl1.Anchor = CType(System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
         Me.TabControl1.Location = New System.Drawing.Point(8, 8)
         Me.TabControl1.SelectedIndex = 0
-        Me.TabControl1.Size = New System.Drawing.Size(431, 446)
+        Me.TabControl1.Size = New System.Drawing.Size(431, 486)
         Me.TabControl1.TabIndex = 0
         Me.TabControl1.Controls.Add(Me.TabPageWebsite)
         Me.TabControl1.Controls.Add(Me.TabPageEmail)
@@ -121,7 +121,7 @@ Partial Class frmEMSetupWizardApi
         '
         Me.TabPageWebsite.Location = New System.Drawing.Point(4, 26)
         Me.TabPageWebsite.Padding = New System.Windows.Forms.Padding(3)
-        Me.TabPageWebsite.Size = New System.Drawing.Size(423, 416)
+        Me.TabPageWebsite.Size = New System.Drawing.Size(423, 456)
         Me.TabPageWebsite.TabIndex = 0
         Me.TabPageWebsite.Text = "1. Website"
         Me.TabPageWebsite.UseVisualStyleBackColor = True
@@ -135,7 +135,7 @@ Partial Class frmEMSetupWizardApi
         '
         Me.TabPageEmail.Location = New System.Drawing.Point(4, 26)
         Me.TabPageEmail.Padding = New System.Windows.Forms.Padding(3)
-        Me.TabPageEmail.Size = New System.Drawing.Size(423, 416)
+        Me.TabPageEmail.Size = New System.Drawing.Size(423, 456)
         Me.TabPageEmail.TabIndex = 1
         Me.TabPageEmail.Text = "2. Sender"
         Me.TabPageEmail.UseVisualStyleBackColor = True
@@ -149,7 +149,7 @@ Partial Class frmEMSetupWizardApi
         '
         Me.TabPageFinish.Location = New System.Drawing.Point(4, 26)
         Me.TabPageFinish.Padding = New System.Windows.Forms.Padding(3)
-        Me.TabPageFinish.Size = New System.Drawing.Size(423, 416)
+        Me.TabPageFinish.Size = New System.Drawing.Size(423, 456)
         Me.TabPageFinish.TabIndex = 2
         Me.TabPageFinish.Text = "3. Finish"
         Me.TabPageFinish.UseVisualStyleBackColor = True
@@ -189,7 +189,7 @@ Partial Class frmEMSetupWizardApi
         '
         Me.pnlWebsiteNew.Anchor = CType(System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
         Me.pnlWebsiteNew.Location = New System.Drawing.Point(20, 94)
-        Me.pnlWebsiteNew.Size = New System.Drawing.Size(400, 318)
+        Me.pnlWebsiteNew.Size = New System.Drawing.Size(400, 360)
         Me.pnlWebsiteNew.TabIndex = 3
         Me.pnlWebsiteNew.Controls.Add(Me.lblCompanyName)
         Me.pnlWebsiteNew.Controls.Add(Me.txtCompanyName)
@@ -224,8 +224,8 @@ Partial Class frmEMSetupWizardApi
         'txtCompanyName
         '
         Me.txtCompanyName.Anchor = CType(System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
-        Me.txtCompanyName.Location = New System.Drawing.Point(120, 2)
-        Me.txtCompanyName.Size = New System.Drawing.Size(272, 25)
+        Me.txtCompanyName.Location = New System.Drawing.Point(130, 2)
+        Me.txtCompanyName.Size = New System.Drawing.Size(262, 25)
         Me.txtCompanyName.TabIndex = 11
         Me.txtCompanyName.Name = "txtCompanyName"
         '
@@ -239,8 +239,8 @@ Partial Class frmEMSetupWizardApi
         'txtCompanyWebsite
         '
         Me.txtCompanyWebsite.Anchor = CType(System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
-        Me.txtCompanyWebsite.Location = New System.Drawing.Point(120, 32)
-        Me.txtCompanyWebsite.Size = New System.Drawing.Size(272, 25)
+        Me.txtCompanyWebsite.Location = New System.Drawing.Point(130, 32)
+        Me.txtCompanyWebsite.Size = New System.Drawing.Size(262, 25)
         Me.txtCompanyWebsite.TabIndex = 13
         Me.txtCompanyWebsite.Name = "txtCompanyWebsite"
         '
@@ -254,8 +254,8 @@ Partial Class frmEMSetupWizardApi
         'txtStreet1
         '
         Me.txtStreet1.Anchor = CType(System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
-        Me.txtStreet1.Location = New System.Drawing.Point(120, 62)
-        Me.txtStreet1.Size = New System.Drawing.Size(272, 25)
+        Me.txtStreet1.Location = New System.Drawing.Point(130, 62)
+        Me.txtStreet1.Size = New System.Drawing.Size(262, 25)
         Me.txtStreet1.TabIndex = 15
         Me.txtStreet1.Name = "txtStreet1"
         '
@@ -269,8 +269,8 @@ Partial Class frmEMSetupWizardApi
         'txtStreet2
         '
         Me.txtStreet2.Anchor = CType(System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
-        Me.txtStreet2.Location = New System.Drawing.Point(120, 92)
-        Me.txtStreet2.Size = New System.Drawing.Size(272, 25)
+        Me.txtStreet2.Location = New System.Drawing.Point(130, 92)
+        Me.txtStreet2.Size = New System.Drawing.Size(262, 25)
         Me.txtStreet2.TabIndex = 17
         Me.txtStreet2.Name = "txtStreet2"
         '
@@ -284,8 +284,8 @@ Partial Class frmEMSetupWizardApi
         'txtCity
         '
         Me.txtCity.Anchor = CType(System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
-        Me.txtCity.Location = New System.Drawing.Point(120, 122)
-        Me.txtCity.Size = New System.Drawing.Size(272, 25)
+        Me.txtCity.Location = New System.Drawing.Point(130, 122)
+        Me.txtCity.Size = New System.Drawing.Size(262, 25)
         Me.txtCity.TabIndex = 19
         Me.txtCity.Name = "txtCity"
         '
@@ -299,8 +299,8 @@ Partial Class frmEMSetupWizardApi
         'txtState
         '
         Me.txtState.Anchor = CType(System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
-        Me.txtState.Location = New System.Drawing.Point(120, 152)
-        Me.txtState.Size = New System.Drawing.Size(272, 25)
+        Me.txtState.Location = New System.Drawing.Point(130, 152)
+        Me.txtState.Size = New System.Drawing.Size(262, 25)
         Me.txtState.TabIndex = 21
         Me.txtState.Name = "txtState"
         '
@@ -314,8 +314,8 @@ Partial Class frmEMSetupWizardApi
         'txtZip
         '
         Me.txtZip.Anchor = CType(System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
-        Me.txtZip.Location = New System.Drawing.Point(120, 182)
-        Me.txtZip.Size = New System.Drawing.Size(272, 25)
+        Me.txtZip.Location = New System.Drawing.Point(130, 182)
+        Me.txtZip.Size = New System.Drawing.Size(262, 25)
         Me.txtZip.TabIndex = 23
         Me.txtZip.Name = "txtZip"
         '
@@ -329,8 +329,8 @@ Partial Class frmEMSetupWizardApi
         'txtCountry
         '
         Me.txtCountry.Anchor = CType(System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
-        Me.txtCountry.Location = New System.Drawing.Point(120, 212)
-        Me.txtCountry.Size = New System.Drawing.Size(272, 25)
+        Me.txtCountry.Location = New System.Drawing.Point(130, 212)
+        Me.txtCountry.Size = New System.Drawing.Size(262, 25)
         Me.txtCountry.TabIndex = 25
         Me.txtCountry.Name = "txtCountry"
         '
@@ -346,8 +346,8 @@ Partial Class frmEMSetupWizardApi
         Me.cboTimeZone.Anchor = CType(System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
         Me.cboTimeZone.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboTimeZone.FormattingEnabled = True
-        Me.cboTimeZone.Location = New System.Drawing.Point(120, 242)
-        Me.cboTimeZone.Size = New System.Drawing.Size(272, 25)
+        Me.cboTimeZone.Location = New System.Drawing.Point(130, 242)
+        Me.cboTimeZone.Size = New System.Drawing.Size(262, 25)
         Me.cboTimeZone.TabIndex = 27
         Me.cboTimeZone.Name = "cboTimeZone"
         '
@@ -361,10 +361,10 @@ Partial Class frmEMSetupWizardApi
         'txtPrivacyPolicy
         '
         Me.txtPrivacyPolicy.Anchor = CType(System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
-        Me.txtPrivacyPolicy.Location = New System.Drawing.Point(120, 272)
+        Me.txtPrivacyPolicy.Location = New System.Drawing.Point(130, 272)
         Me.txtPrivacyPolicy.Multiline = True
         Me.txtPrivacyPolicy.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
-        Me.txtPrivacyPolicy.Size = New System.Drawing.Size(272, 40)
+        Me.txtPrivacyPolicy.Size = New System.Drawing.Size(262, 40)
         Me.txtPrivacyPolicy.TabIndex = 29
         Me.txtPrivacyPolicy.Name = "txtPrivacyPolicy"
         '
@@ -486,7 +486,7 @@ Partial Class frmEMSetupWizardApi
         Me.CancelButton = Me.btnCancel
         Me.AutoScaleDimensions = New System.Drawing.SizeF(96.0!, 96.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Dpi
-        Me.ClientSize = New System.Drawing.Size(534, 462)
+        Me.ClientSize = New System.Drawing.Size(534, 502)
         Me.Controls.Add(Me.TabControl1)
         Me.Controls.Add(Me.btnCancel)
         Me.Controls.Add(Me.btnBack)
@@ -494,7 +494,7 @@ Partial Class frmEMSetupWizardApi
         Me.Font = New System.Drawing.Font("Segoe UI", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
         Me.MinimizeBox = False
-        Me.MinimumSize = New System.Drawing.Size(550, 501)
+        Me.MinimumSize = New System.Drawing.Size(550, 541)
         Me.Name = "frmEMSetupWizardApi"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = "Email Marketing Setup"

@@ -98,6 +98,7 @@ Public Class frmEMSetupWizardApi
                     Dim i As Integer = cboTimeZone.Items.Add(New AccListBoxItem(oZone.DisplayName, oZone.Id))
                     If oZone.Id = TimeZoneInfo.Local.Id Then cboTimeZone.SelectedIndex = i
                 Next
+                If cboTimeZone.SelectedIndex < 0 Then cboTimeZone.SelectedIndex = cboTimeZone.Items.Add(New AccListBoxItem(TimeZoneInfo.Local.DisplayName, TimeZoneInfo.Local.Id))
                 chkOpenConsole.Checked = True
                 TabControl1.SelectedIndex = 0
                 ShowChoices()

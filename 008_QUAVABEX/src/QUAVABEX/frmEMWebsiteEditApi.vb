@@ -31,6 +31,7 @@ Public Class frmEMWebsiteEditApi
             mbIsNewItem = bIsNewItem
             mbWizard = False
 
+            ShowWizardButtons()
             iReturn = GetItem(sWebsiteID)
             If iReturn = 0 Then ShowItem()
 
@@ -130,6 +131,8 @@ Public Class frmEMWebsiteEditApi
                     If oZone.Id = sTimeZoneID Then cboTimeZone.SelectedIndex = i
                 Next
             End If
+            ' A zone that is not in the list is kept as it was saved.
+            If cboTimeZone.SelectedIndex < 0 Then cboTimeZone.SelectedIndex = cboTimeZone.Items.Add(New AccListBoxItem(sTimeZoneID, sTimeZoneID))
         End With
     End Sub
 

@@ -1,0 +1,103 @@
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Starts the web API stand-in (stubs/ApiServer) in this process on a free loopback port, points
+''' the calendar's API client at it, and logs in as the stand-in's "admin" user the way the calendar
+''' does at its start (AccLogin4.LoginWeb with a default login, so no dialog is shown).
+''' </summary>
+Public Class StandInFixture
+    Implements IDisposable
+
+    Public Const Account As String = "demo"
+    Public Const AdminUser As String = "admin"
+    Public Const BobUser As String = "bob"
+    Public Const Password As String = "demo1234"
+
+    Public ReadOnly Property BobUid As String
+
+    Public Sub New()
+        Dim probe As New TcpListener(IPAddress.Loopback, 0)
+        probe.Start()
+        Dim port As Integer = CType(probe.LocalEndpoint, IPEndPoint).Port
+        probe.Stop()
+        ' Read once by the API client, so it is set before any call.
+        Environment.SetEnvironmentVariable("OA_API_URL", $"http://127.0.0.1:{port}/")
+        Dim server As New Thread(Sub() ApiServer.Program.Main({port.ToString()})) With {.IsBackground = True}
+        server.Start()
+        For i As Integer = 1 To 50
+            Try
+                Using c As New TcpClient("127.0.0.1", port)
+                End Using
+                Exit For
+            Catch ex As SocketException
+                Thread.Sleep(100)
+            End Try
+        Next
+        ApiHttpClient.InitializeHttpClient()
+        LogIn(AdminUser)
+        BobUid = ApiServer.Db.Acc.Users.First(Function(u) u.UserName = BobUser).UserID
+    End Sub
+
+    ''' <summary>
+    ''' The calendar's own login: 0 on success, and the session then fills ApiCredentials.
+    ''' </summary>
+    Public Function LogIn(ByVal sUser As String) As Integer
+        Return AccLogin4.LoginWeb(101, 0, False, Account, sUser, Password, True, False, "", False, 1, False)
+    End Function
+
+    ''' <summary>
+    ''' Stores a timed appointment through the calendar's own new-appointment calls.
+    ''' </summary>
+    Public Function NewAppt(ByVal dStart As Date, ByVal sSubject As String, Optional ByVal sAssignTo As String = "") As String
+        Dim sError As String = ""
+        ' As the main form does, the new item goes to the calendar shown (here the user's own).
+        If sAssignTo.Length = 0 Then sAssignTo = ApiCredentials.gApiUid
+        Dim model = ApiCalEditApptNew.GetNewAppt(False, dStart, 60, sAssignTo, sSubject, "", "", sError)
+        Assert.True(model IsNot Nothing, sError)
+        model.Subject = sSubject
+        Dim result = ApiCalEditApptNew.SaveNewAppt(model, sError)
+        Assert.True(result IsNot Nothing, sError)
+        Return result.ApptID
+    End Function
+
+    ''' <summary>
+    ''' One day as the main form's LoadDay2 asks for it (time slots inserted).
+    ''' </summary>
+    Public Function LoadDay(ByVal dDate As Date, ByVal sUid As String, ByVal settings As AccCalUserSettingsNet) As DayResult
+        Dim req As New DayRequest With {
+            .aid = ApiCredentials.gApiAid, .sid = ApiCredentials.gApiSid, .tzid = TimeZoneInfo.Local.Id,
+            .AssignedToUid = sUid,
+            .ViewDate = DorvaZa.ApiDateHelper.NoTimezoneDateOnly(dDate),
+            .TodayDate = DorvaZa.ApiDateHelper.NoTimezoneDateOnly(Date.Now),
+            .GetDayColors = True, .GetAppts = True, .GetTasks = True, .GetItemAssignedByMe = True,
+            .GetItemContactLinks = True, .GetItemCatLinks = True, .GetItemReminders = True,
+            .InsertSchedule = True, .IncludeScheduleEndHour = True,
+            .ScheduleStartHour = settings.ScheduleStartHour, .ScheduleEndHour = settings.ScheduleEndHour,
+            .ScheduleIntervalMinutes = settings.ScheduleTimeInterval}
+        Dim api As New OaApiClient.CalView.Day(ApiHttpClient.gApiHttpClient)
+        Assert.Equal(0, api.DoAction(req))
+        Return api.ResultObject
+    End Function
+
+    ''' <summary>
+    ''' The logged-in user's calendar settings, read from the server as the calendar does.
+    ''' </summary>
+    Public Function Settings() As AccCalUserSettingsNet
+        Dim s As New AccCalUserSettingsNet With {.UserID = ApiCredentials.gApiUid}
+        Assert.Equal(0, s.GetSettings())
+        Return s
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        AccLogin4.LogoutWeb()
+    End Sub
+End Class
+
+<CollectionDefinition("StandIn")>
+Public Class StandInCollection
+    Implements ICollectionFixture(Of StandInFixture)
+End Class
