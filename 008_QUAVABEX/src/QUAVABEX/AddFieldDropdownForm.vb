@@ -19,7 +19,7 @@ Public Class AddFieldDropdownForm
 	Private Sub cmdCancel_Click(eventSender As Object, eventArgs As EventArgs) Handles cmdCancel.Click
 		On Error Resume Next
 		Saved = False
-		Hide()
+		Me.Close()
 	End Sub
 
 	Private Sub cmdSave_Click(eventSender As Object, eventArgs As EventArgs) Handles cmdSave.Click
@@ -34,7 +34,7 @@ Public Class AddFieldDropdownForm
 		DropdownValue = sValue.Replace(vbTab, " ")
 		Description = txtDescription.Text.Trim().Replace(vbTab, " ")
 		Saved = True
-		Hide()
+		Me.Close()
 	End Sub
 End Class
 End Namespace

@@ -13,7 +13,7 @@ Public Class NewPanelForm
 		On Error Resume Next
 
 		PanelName = Nothing
-		Hide()
+		Me.Close()
 	End Sub
 
 	Private Sub cmdCreate_Click(eventSender As Object, eventArgs As EventArgs) Handles cmdCreate.Click
@@ -26,7 +26,7 @@ Public Class NewPanelForm
 			Return
 		End If
 		PanelName = sTmp
-		Hide()
+		Me.Close()
 	End Sub
 
 	Public Property PanelName As String

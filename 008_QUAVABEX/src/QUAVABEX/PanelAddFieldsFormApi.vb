@@ -26,7 +26,7 @@ Public Class PanelAddFieldsFormApi
 	Private Sub cmdCancel_Click(eventSender As Object, eventArgs As EventArgs) Handles cmdCancel.Click
 		On Error Resume Next
 		Save = False
-		Hide()
+		Me.Close()
 	End Sub
 
 	Private Sub cmdAdd_Click(eventSender As Object, eventArgs As EventArgs) Handles cmdAdd.Click
@@ -41,7 +41,7 @@ Public Class PanelAddFieldsFormApi
 			SelectedFieldIDs.Add(oItem.ItemKey)
 		Next
 		Save = True
-		Hide()
+		Me.Close()
 	End Sub
 End Class
 End Namespace

@@ -18,14 +18,14 @@ Public Class frmAddCountyNet
     Private Sub cmdCancel_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles cmdCancel.Click
         On Error Resume Next
         bOK = False
-        Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub cmdOK_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles cmdOK.Click
         On Error Resume Next
         bReplace = chkReplace.Checked
         bOK = True
-        Me.Hide()
+        Me.Close()
     End Sub
 End Class
 End Namespace

@@ -13,13 +13,13 @@ Friend Class frmContactReviewNet
 
     Private Sub cmdClose_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdClose.Click
         On Error Resume Next
-        Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub cmdEdit_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdEdit.Click
         On Error Resume Next
         DoEditContact = True
-        Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub cmdPrint_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdPrint.Click

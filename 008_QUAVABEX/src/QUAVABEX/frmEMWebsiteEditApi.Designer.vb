@@ -233,7 +233,7 @@ Partial Class frmEMWebsiteEditApi
         '
         Me.lblCompany.AutoSize = True
         Me.lblCompany.Location = New System.Drawing.Point(8, 8)
-        Me.lblCompany.Text = "Company (required)"
+        Me.lblCompany.Text = "Company"
         Me.lblCompany.Name = "lblCompany"
         '
         'txtCompany

@@ -148,10 +148,6 @@ Public Class frmEMWebsiteEditApi
                 iReturn = -101
                 ErrorDescription = "Please enter a valid Name."
                 TabControl1.SelectedTab = TabPageName
-            ElseIf String.IsNullOrWhiteSpace(txtCompany.Text) Then
-                iReturn = -101
-                ErrorDescription = "Please enter the Company name."
-                TabControl1.SelectedTab = TabPageCompany
             End If
 
             If iReturn = 0 Then

@@ -15,13 +15,13 @@ Public Class frmFindZipcodesNet
     Private Sub cmdCancel_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles cmdCancel.Click
         On Error Resume Next
         bOK = False
-        Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub cmdOK_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles cmdOK.Click
         On Error Resume Next
         bOK = True
-        Me.Hide()
+        Me.Close()
     End Sub
 End Class
 End Namespace

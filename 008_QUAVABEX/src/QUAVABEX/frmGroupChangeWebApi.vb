@@ -56,7 +56,7 @@ Partial Public Class frmGroupChangeWebApi
 		If bCheckForValidChanges() Then
 			bOK = True
 			bDoAll = False
-			Me.Hide()
+			Me.Close()
 		End If
 	End Sub
 
@@ -65,14 +65,14 @@ Partial Public Class frmGroupChangeWebApi
 		If bCheckForValidChanges() Then
 			bOK = True
 			bDoAll = True
-			Me.Hide()
+			Me.Close()
 		End If
 	End Sub
 
 	Private Sub cmdCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCancel.Click
 		On Error Resume Next
 		bOK = False
-		Me.Hide()
+		Me.Close()
 	End Sub
 End Class
 End Namespace

@@ -15,13 +15,13 @@ Public Class frmGroupSetCompanyLinkNet
     Private Sub cmdCancel_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles cmdCancel.Click
         On Error Resume Next
         bCancel = True
-        Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub cmdContinue_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles cmdContinue.Click
         On Error Resume Next
         bCancel = False
-        Me.Hide()
+        Me.Close()
     End Sub
 End Class
 End Namespace

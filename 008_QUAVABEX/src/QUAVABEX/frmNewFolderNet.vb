@@ -55,7 +55,7 @@ Public Class frmNewFolderNet
     Private Sub cmdCancel_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles cmdCancel.Click
         On Error Resume Next
         bContinue = False
-        Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub cmdOK_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles cmdOK.Click
@@ -83,7 +83,7 @@ Public Class frmNewFolderNet
         RootFolderType = iRootType
         NewFolderName = sName
         bContinue = True
-        Me.Hide()
+        Me.Close()
     End Sub
 End Class
 End Namespace

@@ -19,7 +19,7 @@ Public Class frmNewListNet
         On Error Resume Next
         bContinue = False
         NewListName = ""
-        Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub cmdOK_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles cmdOK.Click
@@ -32,7 +32,7 @@ Public Class frmNewListNet
         End If
         NewListName = sName
         bContinue = True
-        Me.Hide()
+        Me.Close()
     End Sub
 End Class
 End Namespace

@@ -44,7 +44,7 @@ ErrorHandler:
     Private Sub cmdCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCancel.Click
 
         On Error Resume Next
-        Me.Hide()
+        Me.Close()
 
     End Sub
 
@@ -66,7 +66,7 @@ ExitHandler:
 
         ' When there is a message the dialog stays open so the path can be corrected.
         If Not String.IsNullOrWhiteSpace(sMsg) Then oaMsgBox(Me, sMsg, "") : Exit Sub
-        Me.Hide()
+        Me.Close()
 
         Exit Sub
 ErrorHandler:

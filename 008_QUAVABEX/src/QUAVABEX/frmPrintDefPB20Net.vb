@@ -121,8 +121,8 @@ Public Class frmPrintDefPB20Net
     Private Sub cmdCancel_Click(sender As Object, e As EventArgs) Handles cmdCancel.Click
         On Error Resume Next
         _IsSaved = False
-        ' Hide keeps the form undisposed, so the caller can still read IsSaved.
-        Me.Hide()
+        ' Closing a modal form leaves it undisposed, so the caller can still read IsSaved.
+        Me.Close()
     End Sub
 
     ''' <summary>
@@ -319,7 +319,7 @@ Public Class frmPrintDefPB20Net
         If bOk Then
             MyFormToPrintDef(mPrintDef)
             _IsSaved = True
-            Me.Hide()
+            Me.Close()
         End If
 
     End Sub

@@ -25,22 +25,22 @@ Public Class frmQuestion
 
     Private Sub cmdChoice1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdChoice1.Click
         lChoice = 1
-        Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub cmdChoice2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdChoice2.Click
         lChoice = 2
-        Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub cmdChoice3_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdChoice3.Click
         lChoice = 3
-        Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub cmdCancel_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdCancel.Click
         lChoice = 0
-        Me.Hide()
+        Me.Close()
     End Sub
 End Class
 End Namespace

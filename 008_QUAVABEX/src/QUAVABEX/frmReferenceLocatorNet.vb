@@ -19,7 +19,7 @@ Public Class frmReferenceLocatorNet
     Private Sub cmdCancel_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles cmdCancel.Click
         On Error Resume Next
         bOK = False
-        Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub cmdOK_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles cmdOK.Click
@@ -30,7 +30,7 @@ Public Class frmReferenceLocatorNet
             Exit Sub
         End If
         bOK = True
-        Me.Hide()
+        Me.Close()
     End Sub
 End Class
 End Namespace

@@ -37,13 +37,13 @@ Partial Public Class frmSearchByMyPBNet
 		Next
 
 		Search = True
-		Call Me.Hide()
+		Me.Close()
 	End Sub
 
 	Private Sub cmdCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCancel.Click
 		On Error Resume Next
 		Search = False
-		Call Me.Hide()
+		Me.Close()
 	End Sub
 
 	Public Sub SetupForm(ByVal uUserCache As AccNetCacheUsersNet)

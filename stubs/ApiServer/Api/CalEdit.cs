@@ -78,14 +78,14 @@ namespace ApiServer.Api
             var start = r.StartDate == default ? r.TimeNow : r.StartDate;
             return new NewApptGetResult { Item = new CalNewAppt {
                 AssignedToUid = r.AssignedToUid ?? s.Uid, Subject = r.Subject, Comment = r.Comment, IsAllDay = r.IsAllDay, StartDate = r.IsAllDay ? start.Date : start,
-                EndDate = r.IsAllDay ? start.Date : start.AddMinutes(r.DefaultDuration), ContactID = r.ContactID, IsContactValid = Pb.Listing(r.ContactID) != null,
+                EndDate = r.IsAllDay ? start.Date : start.AddMinutes(r.DefaultDuration), ContactID = r.ContactID, IsContactValid = Pb.Listing(r.ContactID) != null, IsContactLinked = Pb.Listing(r.ContactID) != null,
                 ContactName = Pb.Listing(r.ContactID), UserNames = Cal.Users(s) } };
         }
 
         public static object NewApptSave(NewApptSaveRequest r, Sess s)
         {
             var a = CalItems.NewAppt(r.Item, s);
-            a.ContactList = CalItems.Contact(r.Item.ContactID);
+            a.ContactList = r.Item.IsContactLinked ? CalItems.Contact(r.Item.ContactID) : new List<CalContactItem>();
             return new NewApptSaveResult { ApptID = a.ApptID, IsSaved = true, StartDate = a.StartDate };
         }
 
@@ -103,10 +103,10 @@ namespace ApiServer.Api
             return new EditApptGetResult { ApptID = a.ApptID, Item = Cal.Convert<CalEditAppt>(a), AlreadyDeleted = a.IsDeleted };
         }
 
-        /// <summary>Saves only the parts the request flags.</summary>
+        /// <summary>Saves only the parts the request flags; the client names the item in Item only.</summary>
         public static object EditApptSave(EditApptSaveRequest r, Sess s)
         {
-            var a = Cal.Appts.Get(r.ApptID);
+            var a = Cal.Appts.Get(r.ApptID ?? r.Item?.ApptID);
             if (a == null) return new EditApptSaveResult { ApptID = r.ApptID, NotFound = true };
             var i = r.Item;
             if (r.SaveItem) { a.Subject = i.Subject; a.Location = i.Location; a.Comment = i.Comment; a.IsAllDay = i.IsAllDay; a.StartDate = i.StartDate; a.EndDate = i.EndDate; a.Status = i.Status; a.IsPrivate = i.IsPrivate; }
@@ -125,12 +125,12 @@ namespace ApiServer.Api
 
         public static object NewTaskGet(NewTaskGetRequest r, Sess s) => new NewTaskGetResult { Item = new CalNewTask {
             AssignedToUid = r.AssignedToUid ?? s.Uid, Subject = r.Subject, Comment = r.Comment, StartDate = (r.StartDate == default ? r.TimeNow : r.StartDate).Date,
-            ContactID = r.ContactID, IsContactValid = Pb.Listing(r.ContactID) != null, ContactName = Pb.Listing(r.ContactID), UserNames = Cal.Users(s) } };
+            ContactID = r.ContactID, IsContactValid = Pb.Listing(r.ContactID) != null, IsContactLinked = Pb.Listing(r.ContactID) != null, ContactName = Pb.Listing(r.ContactID), UserNames = Cal.Users(s) } };
 
         public static object NewTaskSave(NewTaskSaveRequest r, Sess s)
         {
             var t = CalItems.NewTask(r.Item, s);
-            t.ContactList = CalItems.Contact(r.Item.ContactID);
+            t.ContactList = r.Item.IsContactLinked ? CalItems.Contact(r.Item.ContactID) : new List<CalContactItem>();
             return new NewTaskSaveResult { TaskID = t.TaskID, IsSaved = true, StartDate = t.StartDate };
         }
 
@@ -148,7 +148,7 @@ namespace ApiServer.Api
 
         public static object EditTaskSave(EditTaskSaveRequest r, Sess s)
         {
-            var t = Cal.Tasks.Get(r.TaskID);
+            var t = Cal.Tasks.Get(r.TaskID ?? r.Item?.TaskID);
             if (t == null) return new EditTaskSaveResult { TaskID = r.TaskID, NotFound = true };
             var i = r.Item;
             if (r.SaveItem)

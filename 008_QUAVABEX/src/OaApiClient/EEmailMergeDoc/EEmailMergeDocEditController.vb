@@ -1,6 +1,6 @@
 Namespace OaApiClient.EEmailMergeDoc
 ''' <summary>
-''' Delete, undelete and property clients for the EEmailMergeDoc controller, used by the email document console.
+''' Delete and undelete clients for the EEmailMergeDoc controller, used by the email document console.
 ''' </summary>
 Public Class Delete
     Inherits GenericBase(Of DorvaZa.EEmailMergeDoc.DeleteRequest, DorvaZa.EEmailMergeDoc.DeleteResult)
@@ -37,44 +37,6 @@ Public Class Undelete
     Public Overrides ReadOnly Property UrlAction As String
         Get
             Return "Undelete"
-        End Get
-    End Property
-End Class
-Public Class PropEditGet
-    Inherits GenericBase(Of DorvaZa.EEmailMergeDoc.PropEditGetRequest, DorvaZa.EEmailMergeDoc.PropEditGetResult)
-
-    Public Sub New(client As Net.Http.HttpClient)
-        MyBase.New(client)
-    End Sub
-
-    Public Overrides ReadOnly Property UrlController As String
-        Get
-            Return "EEmailMergeDoc"
-        End Get
-    End Property
-
-    Public Overrides ReadOnly Property UrlAction As String
-        Get
-            Return "PropEditGet"
-        End Get
-    End Property
-End Class
-Public Class PropEditSave
-    Inherits GenericBase(Of DorvaZa.EEmailMergeDoc.PropEditSaveRequest, DorvaZa.EEmailMergeDoc.PropEditSaveResult)
-
-    Public Sub New(client As Net.Http.HttpClient)
-        MyBase.New(client)
-    End Sub
-
-    Public Overrides ReadOnly Property UrlController As String
-        Get
-            Return "EEmailMergeDoc"
-        End Get
-    End Property
-
-    Public Overrides ReadOnly Property UrlAction As String
-        Get
-            Return "PropEditSave"
         End Get
     End Property
 End Class
