@@ -74,7 +74,7 @@ Public Class CalCatSelectForm
             End If
         Next
         DialogResult = DialogResult.OK
-        Hide()
+        Close()
     End Sub
 End Class
 End Namespace

@@ -107,7 +107,7 @@ Public Class CalReminderItemForm
         mModel.IsDisplayRelative = optRelative.Checked
         IsSaved = True
         DialogResult = DialogResult.OK
-        Hide()
+        Close()
     End Sub
 End Class
 End Namespace

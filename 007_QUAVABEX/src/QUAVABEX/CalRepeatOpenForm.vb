@@ -38,7 +38,7 @@ Public Class CalRepeatOpenForm
         AddHandler cmd.Click, Sub()
                                   choose()
                                   DialogResult = DialogResult.OK
-                                  Hide()
+                                  Close()
                               End Sub
         Controls.Add(cmd)
     End Sub

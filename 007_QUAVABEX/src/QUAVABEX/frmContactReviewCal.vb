@@ -14,13 +14,13 @@ Friend Class frmContactReviewCal
 
     Private Sub cmdClose_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdClose.Click
         On Error Resume Next
-        Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub cmdFind_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdFind.Click
         On Error Resume Next
-        ' With On Error Resume Next, the flag below is still set even if Hide fails.
-        Me.Hide()
+        ' With On Error Resume Next, the flag below is still set even if Close fails.
+        Me.Close()
         DisplayInPB = True
     End Sub
 

@@ -132,7 +132,7 @@ Public Class frmPrintDefCal20
         Next
         IsSaved = True
         DialogResult = DialogResult.OK
-        Hide()
+        Close()
     End Sub
 End Class
 End Namespace

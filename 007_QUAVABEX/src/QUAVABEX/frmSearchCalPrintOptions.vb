@@ -75,7 +75,7 @@ Public Class frmSearchCalPrintOptions
         End If
         bOK = True
         DialogResult = DialogResult.OK
-        Hide()
+        Close()
     End Sub
 End Class
 End Namespace

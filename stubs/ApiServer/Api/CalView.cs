@@ -47,10 +47,11 @@ namespace ApiServer.Api
                 .Select(c => new CatItem { OwnerUid = c.OwnerUid, CatID = c.CalCatID, Name = c.CatName, IsInactive = c.IsInactive, IsColored = c.IsColored, ColorBack = c.ColorBack, ColorFore = c.ColorFore }).ToList()
         };
 
-        /// <summary>The active user's alarms due between the two dates; old ones dropped first when asked.</summary>
+        /// <summary>The active user's alarms due between the two dates, none before its time (a snoozed one stays away); old ones dropped first when asked.</summary>
         public static object ReminderList(ReminderListRequest r, Sess s)
         {
             DateTime d0 = r.InclusiveStartDate.Date, d1 = r.InclusiveEndDate.Date.AddDays(1);
+            if (d1 > Cal.Now) d1 = Cal.Now;
             foreach (var l in Cal.Appts.Values.Select(a => a.ReminderList).Concat(Cal.Tasks.Values.Select(t => t.ReminderList)).Where(l => l != null && r.DeleteOldReminders))
                 l.RemoveAll(x => Db.Same(x.OwnerUid, s.Uid) && x.AlarmDate < d0);
             Func<DorvaZa.CalEdit.CalReminderItem, bool> due = x => Db.Same(x.OwnerUid, s.Uid) && x.AlarmDate >= d0 && x.AlarmDate < d1;

@@ -1,0 +1,72 @@
+Imports System.Reflection
+Imports System.Threading
+Imports QUAVABEX
+
+Public Class PhoneBookTests
+
+    ''' <summary>Sends one command the way the Office add-ins do and pumps the main form's messages until the answer comes.</summary>
+    Private Shared Function AskPhoneBook(ByVal sCommand As String) As String
+        Dim t = Tasks.Task.Run(Function() AccComm.AccCommModule.ExecuteCommandAPI("oapbserver", "tests", sCommand))
+        Dim dEnd As Date = Now.AddSeconds(60)
+        Do Until t.IsCompleted OrElse Now > dEnd
+            Application.DoEvents()
+            Thread.Sleep(10)
+        Loop
+        Assert.True(t.IsCompleted, "no answer from the pipe")
+        Return t.Result
+    End Function
+
+    <Fact>
+    Public Sub PipeServerAnswersTheAddinsCommands()
+        Using frm As New DbmainFrm
+            Dim h As IntPtr = frm.Handle
+            frm.AppStatus = MAIN1.accPBStatus_Normal
+            frm.StartPipeServer()
+            Try
+                Assert.Equal("OK:NORMAL", AskPhoneBook("GETSTATUS"))
+                ' A blank command is refused with the prefix the add-ins test for errors.
+                Assert.Equal("ERROR:Command is blank", AskPhoneBook(""))
+            Finally
+                frm.StopPipeServer()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SavedLoginIsReadBack()
+        Dim oSave As New AccClientLoginRegistry With {.LoginAccount = "demo", .LoginUserName = "admin", .LoginPassword = "pw 1"}
+        Try
+            Assert.True(oSave.SaveRegistrySettings())
+            Dim oLoad As New AccClientLoginRegistry
+            Assert.True(oLoad.LoadRegistrySettings())
+            Assert.Equal({"demo", "admin", "pw 1"}, {oLoad.LoginAccount, oLoad.LoginUserName, oLoad.LoginPassword})
+        Finally
+            oSave.ClearRegistrySettings()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CalendarAndPhoneBookReadEachOthersLogin()
+        Dim sCal As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "..", "007_QUAVABEX", "src", "bin", "Debug", "net48", "oacal.exe")
+        Dim tCal As Type = Assembly.LoadFrom(IO.Path.GetFullPath(sCal)).GetType("QUAVABEX.AccClientDefaultLogin", True)
+
+        ' The phone book starts the calendar with /DL=...
+        Dim oPB As New AccClientDefaultLogin With {.AccountName = "demo", .UserName = "admin", .UserPW = "pw"}
+        Assert.Equal(0, oPB.CreateEncryptedDefaultLogin())
+        Dim oCal As Object = Activator.CreateInstance(tCal)
+        tCal.GetProperty("DefaultLogin").SetValue(oCal, oPB.DefaultLogin)
+        Assert.Equal(0, tCal.GetMethod("ParseEncryptedDefaultLogin").Invoke(oCal, Nothing))
+        Assert.Equal({"demo", "admin", "pw"}, {"AccountName", "UserName", "UserPW"}.Select(Function(p) CStr(tCal.GetProperty(p).GetValue(oCal))).ToArray())
+
+        ' ... and the calendar starts the phone book the same way.
+        oCal = Activator.CreateInstance(tCal)
+        tCal.GetProperty("AccountName").SetValue(oCal, "demo2")
+        tCal.GetProperty("UserName").SetValue(oCal, "bob")
+        tCal.GetProperty("UserPW").SetValue(oCal, "pw2")
+        Assert.Equal(0, tCal.GetMethod("CreateEncryptedDefaultLogin").Invoke(oCal, Nothing))
+        oPB = New AccClientDefaultLogin With {.DefaultLogin = CStr(tCal.GetProperty("DefaultLogin").GetValue(oCal))}
+        Assert.Equal(0, oPB.ParseEncryptedDefaultLogin())
+        Assert.Equal({"demo2", "bob", "pw2"}, {oPB.AccountName, oPB.UserName, oPB.UserPW})
+    End Sub
+
+End Class
