@@ -90,7 +90,7 @@ namespace ApiServer
     /// <summary>One e-mail as it would have gone out.</summary>
     public class SentRec
     {
-        public string SentEmailID, EntryID, CampaignID, OutboxGroupID, WebsiteID, DocID, DocName, Subject, Body, FromName, FromAddress, ToName, ToAddress, SentUid;
+        public string SentEmailID, EntryID, CampaignID, OutboxGroupID, WebsiteID, DocID, DocName, Subject, Body, FromName, FromAddress, ToName, ToAddress, SentUid, VerifiedEmailID;
         public bool IsBodyHtml, IsTest;
         /// <summary>Constants.EmSentEmail.Status_Enum; SentEmailType 0 = campaign, 1 = single e-mail, 2 = sender verification.</summary>
         public int Status, SentEmailType;

@@ -169,7 +169,7 @@ namespace ApiServer
             var id = any ? itemId.Substring(0, itemId.Length - 3).Trim() : itemId.Trim();
             var wanted = (any ? data.Split(';') : new[] { data }).Select(x => x.Trim()).Where(x => x.Length > 0).ToList();
             if (wanted.Count == 0) return true;
-            if (id == "PNA_Eid") return wanted.Any(w => Db.Same(w, c.EntryID));
+            if (id == "PNA_Eid") return wanted.Any(w => Db.Same(w.Trim('"'), c.EntryID));
             var values = id.StartsWith("PCA_") ? c.CatLinks.Select(l => Cats.Get(l.CatID)?.Name ?? l.Name).Concat(c.CatLinks.Select(l => l.CatID))
                 : Enumerable.Range(1, Math.Max(1, new[] { c.Addresses.Count, c.Phones.Count, c.Emails.Count, c.Webs.Count }.Max())).Select(i => Value(c, id, i));
             return values.Any(v => wanted.Any(w => Like(v ?? "", w)));

@@ -23,6 +23,8 @@ namespace ApiServer
 
     public static class Program
     {
+        public static string Url;
+
         public static int Main(string[] args)
         {
             int port = args.Length > 0 ? int.Parse(args[0]) : 8765;
@@ -30,6 +32,7 @@ namespace ApiServer
             var listener = new HttpListener();
             listener.Prefixes.Add($"http://127.0.0.1:{port}/");
             listener.Start();
+            Url = $"http://127.0.0.1:{port}/";
             Console.WriteLine($"ApiServer listening on http://127.0.0.1:{port}/");
             while (true)
             {
@@ -45,12 +48,17 @@ namespace ApiServer
             string body;
             try
             {
-                if (ctx.Request.HttpMethod != "POST") throw new ApiFault(405, "Only POST is served");
-                string text;
-                using (var r = new StreamReader(ctx.Request.InputStream, Encoding.UTF8)) text = r.ReadToEnd();
                 var path = ctx.Request.Url.AbsolutePath.Trim('/').Split('/');
                 if (path.Length != 2) throw new ApiFault(404, "Unknown endpoint", ctx.Request.Url.AbsolutePath);
-                body = JsonConvert.SerializeObject(Dispatch(path[0], path[1], text));
+                // The link of a kept sender-verification e-mail, opened by its recipient (see EmailService.SendVerificationEmail).
+                if (ctx.Request.HttpMethod == "GET" && path[0] == "Verify") body = JsonConvert.SerializeObject(Api.EmailService.Verify(Uri.UnescapeDataString(path[1])));
+                else if (ctx.Request.HttpMethod != "POST") throw new ApiFault(405, "Only POST is served");
+                else
+                {
+                    string text;
+                    using (var r = new StreamReader(ctx.Request.InputStream, Encoding.UTF8)) text = r.ReadToEnd();
+                    body = JsonConvert.SerializeObject(Dispatch(path[0], path[1], text));
+                }
             }
             catch (Exception ex)
             {

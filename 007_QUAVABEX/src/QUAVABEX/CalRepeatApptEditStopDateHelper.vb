@@ -73,6 +73,8 @@ Public Class CalRepeatApptEditStopDateHelper
 			Dim uFormModel As FormModels.CalRepeatPattern = Nothing
 			If iRC = 0 Then
 				uFormModel = New FormModels.CalRepeatPattern(uApiRepeatPattern)
+				' The copy leaves RepeatCountMax at 0; the count box needs the same limit as a new repeat.
+				uFormModel.RepeatCountMax = 366
 				uFormModel.Setting_UpdateEndDateOnly = True
 				uFormModel.Setting_EnableReminderOption = False
 				uFormModel.Setting_StartOnMonday = bStartOnMonday

@@ -989,9 +989,10 @@ Partial Public Class apiContactDataThin
 		conEmail.SetBounds(rLeft, rTop, lWid, 10)
 		lHei = conEmail.MinHeight
 		' MinHeight is the greater of the address column's bottom and the e-mail section's bottom.
-		' Height is set to it on every resize, so any height set by the container is replaced.
+		' Height is set to it on every resize unless the container docks the control, whose layout
+		' sets the height back (under Mono the two would resize each other without end).
 		If mlMinHeight < rTop + lHei Then mlMinHeight = rTop + lHei
-		Me.Height = mlMinHeight
+		If Me.Dock = DockStyle.None Then Me.Height = mlMinHeight
 
 		If bUpdating Then
 			dropAddress.ResumeLayout()

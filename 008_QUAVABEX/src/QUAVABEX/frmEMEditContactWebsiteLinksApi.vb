@@ -2,8 +2,8 @@ Imports DorvaZa
 
 Namespace QUAVABEX
 ''' <summary>
-''' Edits the marketing website folders one contact is in. Each website has two folders,
-''' customers (FolderType 0) and board (FolderType 1). The caller sets Websites, WebsiteLinks,
+''' Edits the marketing website folders one contact is in: each website's folders of
+''' Constants.EmWebsiteContactLink.FolderType_Enum, named as on the Marketing tab. The caller sets Websites, WebsiteLinks,
 ''' DefaultWebsiteID and ShowWebsiteSelection before SetupForm; after a save, AddList and DelList
 ''' hold the folders to add and to remove.
 ''' </summary>
@@ -19,7 +19,8 @@ Public Class frmEMEditContactWebsiteLinksApi
     Property AddList As List(Of ContactWebsiteLink.FolderItem)
     Property DelList As List(Of ContactWebsiteLink.FolderItem)
 
-    Private Shared ReadOnly msFolderNames() As String = {"Customers", "Board"}
+    Private Shared ReadOnly msFolderNames() As String = {"Subscribes", "Unsubscribes", "Referrals", "Referral Sources", "No Email Address", "Bad Email Address", "Bounced Email"}
+    Private Shared ReadOnly miFolderTypes() As Integer = {1, 2, 5, 4, 9, 7, 8}
 
     ''' <summary>
     ''' One row of the list: a folder of a website and whether the contact was in it.
@@ -59,7 +60,7 @@ Public Class frmEMEditContactWebsiteLinksApi
                     Dim sWebsiteID As String = oWebsite.WebsiteID
                     If ShowWebsiteSelection OrElse String.Equals(sWebsiteID, DefaultWebsiteID, StringComparison.OrdinalIgnoreCase) Then
                         For iType As Integer = 0 To msFolderNames.Length - 1
-                            Dim iFolderType As Integer = iType
+                            Dim iFolderType As Integer = miFolderTypes(iType)
                             Dim oRow As New FolderRow
                             oRow.WebsiteID = sWebsiteID
                             oRow.FolderType = iFolderType

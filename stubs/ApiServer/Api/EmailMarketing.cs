@@ -344,8 +344,20 @@ namespace ApiServer.Api
             var m = new SentRec { WebsiteID = r.WebsiteID, DocName = "Sender verification", Subject = "Please verify your e-mail address", FromName = Em.Websites.Get(r.WebsiteID)?.Name ?? "",
                 ToName = v.EmailName, ToAddress = v.EmailAddress, SentUid = s.Uid, Status = 2, SentEmailType = 2, CreateUTCDate = DateTime.UtcNow };
             res.VerifySentID = m.SentEmailID = Em.Sent.Add(m);
-            m.Body = $"{v.EmailName},\r\n\r\n{Cal.Name(s.Uid)} asked to send e-mail marketing from {v.EmailAddress}. Your verification code is {m.SentEmailID}.";
+            m.Body = $"{v.EmailName},\r\n\r\n{Cal.Name(s.Uid)} asked to send e-mail marketing from {v.EmailAddress}. To verify the address, open {Program.Url}Verify/{m.SentEmailID}";
+            m.VerifiedEmailID = v.VerifiedEmailID;
+            Console.WriteLine($"Kept e-mail to {m.ToAddress}: {m.Subject}\r\n{m.Body}");
             return res;
+        }
+
+        /// <summary>The recipient opened the link of a verification e-mail: its sender address is verified.</summary>
+        public static string Verify(string sentEmailId)
+        {
+            var m = Em.Sent.Get(sentEmailId);
+            var v = m?.SentEmailType == 2 ? Em.Verified.Get(m.VerifiedEmailID) : null;
+            if (v == null || !string.Equals(v.EmailAddress, m.ToAddress, StringComparison.OrdinalIgnoreCase)) return "This verification link is not valid.";
+            v.IsVerified = true;
+            return $"{v.EmailAddress} is verified.";
         }
 
         /// <summary>The website's index page, written from its stored texts to a local file that the browser opens.</summary>

@@ -72,7 +72,8 @@ namespace ApiServer.Api
             var n = c.Name;
             var lines = new List<string>();
             if (r.IncludeDate) lines.Add(DateTime.Now.ToLongDateString());
-            if (r.UseName) lines.Add(Pb.Join(" ", r.ForceTitle || !string.IsNullOrEmpty(n.Title) ? n.Title : "", n.First, n.Middle, n.Last, n.Post));
+            if (r.UseName && string.IsNullOrEmpty(r.NameFormat)) lines.Add(Pb.Join(" ", r.ForceTitle || !string.IsNullOrEmpty(n.Title) ? n.Title : "", n.First, n.Middle, n.Last, n.Post));
+            else if (!string.IsNullOrEmpty(r.NameFormat)) lines.Add(NameIn(r.NameFormat, n));
             foreach (var a in c.Addresses.Take(r.AddressCount))
             {
                 if (r.UseAddressType) lines.Add(a.Type);
@@ -88,6 +89,18 @@ namespace ApiServer.Api
             if (r.UseNotes) lines.Add(c.Notes);
             if (r.UseMyNotes) lines.Add(Pb.Setting<Pb.Note>(s.Uid, "MyNotes|" + c.EntryID).Text);
             return new QuickAddressResult { EntryID = c.EntryID, Text = string.Join(Environment.NewLine, lines.Where(x => !string.IsNullOrWhiteSpace(x))) };
+        }
+
+        /// <summary>The name in the copy format the client picks, e.g. "&lt;Title First Last (Nick)&gt;" or "&lt;Last, First&gt;".</summary>
+        static string NameIn(string format, DorvaZa.Contact.NameItem n)
+        {
+            var f = Regex.Replace(format.Trim('<', '>').ToUpperInvariant(), "FULL NAME", "TITLE FIRST MIDDLE LAST POST");
+            var words = Regex.Matches(f, @"[A-Z]+|,").Cast<Match>().Select(m => m.Value switch
+            {
+                "TITLE" => n.Title, "FIRST" => n.First, "MIDDLE" => n.Middle, "LAST" => n.Last, "POST" => n.Post,
+                "NICK" => string.IsNullOrWhiteSpace(n.Nickname) ? "" : "(" + n.Nickname + ")", "," => ",", _ => ""
+            });
+            return Regex.Replace(Pb.Join(" ", words.ToArray()), @" ,", ",").Trim(',', ' ');
         }
 
         /// <summary>Splits pasted text into name, company, address, phones, e-mail and web site, line by line.</summary>

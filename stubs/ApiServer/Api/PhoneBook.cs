@@ -49,7 +49,7 @@ namespace ApiServer.Api
 
     public static class FolderCache
     {
-        /// <summary>The roots the request asks for, each with its folders and their lists; with a contact, only the folders and lists holding it.</summary>
+        /// <summary>The roots the request asks for, each with its folders and their lists; with a contact, only the roots, folders and lists holding it.</summary>
         public static Cache Build(CacheRequestBase r, Sess s, string eid = null)
         {
             Func<string, string, RootItem> root = (id, name) => new RootItem { UniqueID = id, Name = name, CanSearch = true, CanEditContactLinks = true, Folders = new List<FolderItem>() };
@@ -80,7 +80,7 @@ namespace ApiServer.Api
                                 CanSearch = true, CanEditContactLinks = edit, CanDelete = manage, CanEditProperties = manage }).ToList() };
                 }).ToList();
             roots.ForEach(x => x.IsInactive = r.IncludeInactiveFolderStatus && ItemList.Flag(s, "Inactive", x.UniqueID));
-            if (eid != null) roots.RemoveAll(x => x.UniqueID.EndsWith("/100") && !Pb.Of(x.UniqueID).Contains(eid));
+            if (eid != null) roots.RemoveAll(x => x.UniqueID.EndsWith("/100") ? !Pb.Of(x.UniqueID).Contains(eid) : x.Folders.Count == 0);
             return new Cache { CreateUTCDate = DateTime.UtcNow, Roots = roots };
         }
 
@@ -149,12 +149,14 @@ namespace ApiServer.Api
         public static object SearchEntryIDList(SearchEntryIDListRequest r, Sess s) => Found<SearchEntryIDListResult>(Pb.Visible(s, r.IsSearchImportFolder ? r.ImportFolderID : r.FolderScopeID).Where(Em.InSearch(r))
             .Where(c => (r.EntryIDs ?? new List<string>()).Any(id => Db.Same(id, c.EntryID))), r.SortByCompany, r.LimitSize);
 
-        /// <summary>The caller's saved IDs (UserTemp/AddList), sorted by up to three fields.</summary>
+        /// <summary>The caller's saved IDs (UserTemp/AddList), sorted by up to three fields (SortByName / SortByCompany stand for name, company).</summary>
         public static object SearchSortUserTemp(SearchSortUserTempRequest r, Sess s)
         {
             var ids = Pb.Setting<List<string>>(s.Uid, "UserTemp" + r.ItemType);
-            var list = Pb.Visible(s, r.IsSearchImportFolder ? r.ImportFolderID : r.FolderScopeID).Where(Em.InSearch(r)).Where(c => ids.Contains(c.EntryID, StringComparer.OrdinalIgnoreCase)).OrderBy(c => 0);
-            foreach (var (f, desc) in new[] { (r.FieldID1, r.SortDescendingFieldID1), (r.FieldID2, r.SortDescendingFieldID2), (r.FieldID3, r.SortDescendingFieldID3) }.Where(x => !string.IsNullOrEmpty(x.Item1)))
+            var list = Pb.Visible(s).Where(c => ids.Contains(c.EntryID, StringComparer.OrdinalIgnoreCase)).OrderBy(c => 0);
+            Func<string, string[]> keys = f => f == "SortByName" ? new[] { "PNA_Last", "PNA_First", "PNA_Company" } : f == "SortByCompany" ? new[] { "PNA_Company", "PNA_Last", "PNA_First" } : new[] { f };
+            foreach (var (f, desc) in new[] { (r.FieldID1, r.SortDescendingFieldID1), (r.FieldID2, r.SortDescendingFieldID2), (r.FieldID3, r.SortDescendingFieldID3) }
+                .Where(x => !string.IsNullOrEmpty(x.Item1)).SelectMany(x => keys(x.Item1).Select(k => (k, x.Item2))))
                 list = desc ? list.ThenByDescending(c => Pb.Value(c, f, 1)) : list.ThenBy(c => Pb.Value(c, f, 1));
             if (r.ClearUserTempAfterSearch) Pb.Save(s.Uid, new List<string>(), "UserTemp" + r.ItemType);
             return new SearchSortUserTempResult { ResultContacts = Rows(list, r.LimitSize) };
