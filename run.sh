@@ -27,10 +27,18 @@ start_api() {
   mono $api $port > /tmp/apiserver.log 2>&1 &
   for i in $(seq 40); do api_up && return; sleep 0.25; done
 }
+# Prints go to CUPS' PDF printer (apt-get install cups printer-driver-cups-pdf); files land in ~/PDF.
+printer() {
+  command -v cupsd > /dev/null || return 0
+  pgrep -x cupsd > /dev/null || cupsd
+  for i in $(seq 50); do lpstat -r > /dev/null 2>&1 && break; sleep 0.1; done
+  lpstat -p PDF > /dev/null 2>&1 || lpadmin -p PDF -v cups-pdf:/ -E -P /usr/share/ppd/cups-pdf/CUPS-PDF_opt.ppd
+  lpadmin -d PDF
+}
 case "$what" in
   apiserver) exec mono $api ${1:-$port} ;;
-  calendar)  start_api; cd run && named oacal.exe "$@" ;;
-  phonebook) start_api; cd run && named Oadbook.exe "$@" ;;
+  calendar)  start_api; printer; cd run && named oacal.exe "$@" ;;
+  phonebook) start_api; printer; cd run && named Oadbook.exe "$@" ;;
   selveno)   start_api; cd run && named Selveno.exe "$@" ;;
   csedit)    args=(); for a in "$@"; do [ -e "$a" ] && a=$(realpath "$a"); args+=("$a"); done
              cd run && named csedit.exe "${args[@]}" ;;

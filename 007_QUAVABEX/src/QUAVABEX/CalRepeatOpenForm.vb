@@ -21,7 +21,7 @@ Public Class CalRepeatOpenForm
         ClientSize = New Size(340, 190)
         Font = New Font("Segoe UI", 9.75!)
         Dim lbl As New Label With {.Text = "This appointment repeats. What would you like to do?"}
-        lbl.SetBounds(12, 10, 316, 24)
+        lbl.SetBounds(12, 2, 316, 38)
         Controls.Add(lbl)
         AddButton("Change the &End of the Repeats", 40, Sub() DoEditEndDate = True)
         AddButton("&Delete All the Repeats", 76, Sub() DoDelete = True)

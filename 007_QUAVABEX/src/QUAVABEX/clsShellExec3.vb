@@ -93,6 +93,13 @@ PROC_ERR:
         .RedirectStandardOutput = False
         .Arguments = sParams
         .WorkingDirectory = sDirectory
+        ' Under Mono a document, folder or URL (https:, tel:, mailto:) is not opened through the
+        ' shell, so it goes to the desktop's opener; programs (.exe) still start as they are.
+        If Environment.OSVersion.Platform <> PlatformID.Win32NT AndAlso Not sFile.Trim(""""c).EndsWith(".exe", StringComparison.OrdinalIgnoreCase) Then
+          .FileName = "xdg-open"
+          .Arguments = """" & sFile.Trim(""""c) & """"
+          .UseShellExecute = False
+        End If
       End With
 
       If oProcess.Start Then

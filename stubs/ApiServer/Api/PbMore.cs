@@ -168,8 +168,14 @@ namespace ApiServer.Api
         public static object ExactDomain(ExactDomainRequest r, Sess s) => new ExactDomainResult { Contacts = List(s, r.MaxCount, c => c.Emails.Any(e => e.Address.EndsWith("@" + r.EmailDomain, StringComparison.OrdinalIgnoreCase))) };
         public static object ExactWebsite(ExactWebsiteRequest r, Sess s) => new ExactWebsiteResult { Contacts = List(s, r.MaxCount, c => c.Webs.Any(w =>
             r.DoContainingWebsiteUrl ? w.Address.IndexOf(r.WebsiteUrl ?? "\0", StringComparison.OrdinalIgnoreCase) >= 0 : string.Equals(w.Address, r.WebsiteUrl, StringComparison.OrdinalIgnoreCase))) };
-        public static object SearchContactRef(SearchContactRefRequest r, Sess s) =>
-            new SearchContactRefResult { Contacts = ((SimpleResult)Simple(new SimpleRequest { MaxCount = r.MaxCount, FirstName = r.FirstName, LastName = r.LastName, Company = r.Company }, s)).Contacts };
+        /// <summary>The contacts with this person or company as their reference: in their Refer By text, or referred by such a contact.</summary>
+        public static object SearchContactRef(SearchContactRefRequest r, Sess s)
+        {
+            var refs = ((SimpleResult)Simple(new SimpleRequest { FirstName = r.FirstName, LastName = r.LastName, Company = r.Company }, s)).Contacts.Select(c => c.EntryID).ToList();
+            var names = new[] { Pb.Join(" ", r.FirstName, r.LastName), r.Company }.Where(x => !string.IsNullOrWhiteSpace(x)).ToList();
+            return new SearchContactRefResult { Contacts = List(s, r.MaxCount, c => names.Any(n => (c.Name.ReferBy ?? "").IndexOf(n.Trim(), StringComparison.OrdinalIgnoreCase) >= 0)
+                || Sat.Referrals.Values.Any(x => !x.IsDeleted && Db.Same(x.ReferredEid, c.EntryID) && refs.Contains(x.ReferredByEid, StringComparer.OrdinalIgnoreCase))) };
+        }
     }
 }
 

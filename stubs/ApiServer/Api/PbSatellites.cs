@@ -90,7 +90,8 @@ namespace ApiServer.Api
         {
             var l = Sat.Add(Sat.Links, new ContactLinkItem { EntryIDA = r.IsEntryIDFirst ? r.EntryID : r.LinkedEntryID, EntryIDB = r.IsEntryIDFirst ? r.LinkedEntryID : r.EntryID,
                 Description = r.Description, CreateDate = Cal.Now, CreateUtcDate = DateTime.UtcNow, CreateUserName = Cal.Name(s.Uid) }, (x, id) => x.RecordID = id);
-            return new AddResult { IsSaved = true, Item = Seen(l, r.EntryID) };
+            // The answer is the link as the contact whose list the caller adds it to sees it: LinkedEntryID's.
+            return new AddResult { IsSaved = true, Item = Seen(l, r.LinkedEntryID) };
         }
         public static object Delete(DeleteRequest r, Sess s) => new DeleteResult { RecordID = r.RecordID, IsSaved = Sat.Links.Remove(r.RecordID ?? "") };
         public static object GetList(GetListRequest r, Sess s) => new GetListResult { EntryID = r.EntryID,

@@ -1,4 +1,6 @@
 // Web API stand-in (see ../Program.cs): per-user option and merge settings, kept as given (Pb.PerUser).
+using System.Linq;
+
 namespace ApiServer.Api
 {
     using DorvaZa.Options;
@@ -11,10 +13,26 @@ namespace ApiServer.Api
 
         public static object ContactExportGet(ContactExportGetRequest r, Sess s) => Get<ContactExportGetResult, ContactExportSettings>(r.UserID ?? s.Uid, r.GetDefaultOnly);
         public static object ContactExportSave(ContactExportSaveRequest r, Sess s) { Pb.Save(r.UserID ?? s.Uid, r.Settings); return new ContactExportSaveResult(); }
-        public static object SingleEmailGet(SingleEmailGetRequest r, Sess s) => Get<SingleEmailGetResult, SingleEmailSettings>(r.UserID ?? s.Uid, r.GetDefaultOnly);
+        /// <summary>Unsaved settings keep sent e-mails 30 days (the form takes 1 to 9999).</summary>
+        public static object SingleEmailGet(SingleEmailGetRequest r, Sess s)
+        {
+            var a = Get<SingleEmailGetResult, SingleEmailSettings>(r.UserID ?? s.Uid, r.GetDefaultOnly);
+            foreach (var x in new[] { a.Settings, a.DefaultSettings }) if (x != null && x.ExpireSentEmailDays < 1) x.ExpireSentEmailDays = 30;
+            return a;
+        }
         public static object SingleEmailSave(SingleEmailSaveRequest r, Sess s) { Pb.Save(r.UserID ?? s.Uid, r.Settings); return new SingleEmailSaveResult(); }
         /// <summary>Account-wide, so kept under the account's ID.</summary>
-        public static object EmailMarketingGet(EmailMarketingGetRequest r, Sess s) => Get<EmailMarketingGetResult, EmailMarketingSettings>(s.Aid, r.GetDefaultOnly);
+        /// <summary>The service's limits of the auto-inactive days (3 to 999) go with every answer, the days kept within them.</summary>
+        public static object EmailMarketingGet(EmailMarketingGetRequest r, Sess s)
+        {
+            var a = Get<EmailMarketingGetResult, EmailMarketingSettings>(s.Aid, r.GetDefaultOnly);
+            foreach (var x in new[] { a.Settings, a.DefaultSettings }.Where(x => x != null))
+            {
+                x.AutoInactiveCampaignInDaysMinimum = 3; x.AutoInactiveCampaignInDaysMaximum = 999;
+                x.AutoInactiveCampaignInDays = System.Math.Max(3, System.Math.Min(999, x.AutoInactiveCampaignInDays));
+            }
+            return a;
+        }
         public static object EmailMarketingSave(EmailMarketingSaveRequest r, Sess s) { Pb.Save(s.Aid, r.Settings); return new EmailMarketingSaveResult(); }
         public static object DesktopMailTo(DesktopMailToRequest r, Sess s) => new DesktopMailToResult { Items = Db.Copy(Db.Acc.MailTo) };
     }

@@ -1,0 +1,276 @@
+Imports System.Reflection
+Imports System.Threading
+Imports Timer = System.Windows.Forms.Timer
+
+''' <summary>
+''' The calendar's item jobs through the program's own API helpers and the main form's item
+''' commands (the code a day view link or its context menu runs), checked in the stand-in's store.
+''' </summary>
+<Collection("StandIn")>
+Public Class CalendarItemTests
+    Private ReadOnly fx As StandInFixture
+
+    Public Sub New(fixture As StandInFixture)
+        fx = fixture
+        If ApiCredentials.gApiUid Is Nothing OrElse Not AccLogin4.gCurrentUser.LoggedIn Then
+            Assert.Equal(0, fx.LogIn(StandInFixture.AdminUser))
+        End If
+    End Sub
+
+    <Fact>
+    Public Sub NewAndEditedItems_KeepContactCategoriesAndChanges()
+        Dim sContact As String = NewContact("Carol", "Customer")
+        Dim sCat As String = NewCat("Clients")
+        Dim dDay As Date = Date.Today.AddDays(20)
+        Dim sError As String = ""
+
+        ' A new appointment for a contact (as dropped on an empty slot): the contact is linked.
+        Dim appt = ApiCalEditApptNew.GetNewAppt(False, dDay.AddHours(9), 60, ApiCredentials.gApiUid, "Kickoff", "", sContact, sError)
+        Assert.True(appt IsNot Nothing, sError)
+        Assert.True(appt.IsContactValid AndAlso appt.IsContactLinked)
+        Dim sApptID As String = ApiCalEditApptNew.SaveNewAppt(appt, sError).ApptID
+
+        ' Edit: a new subject and a category; only the flagged parts are saved.
+        Dim edit = ApiCalEditApptEdit.ItemToFormModel(ApiCalEditApptEdit.GetEditApptApi(sApptID, True, True, True, sError).Item)
+        edit.Subject = "Kickoff (moved)"
+        edit.CatList.Add(New FormModels.CalCatItem With {.CalCatID = sCat})
+        edit.Result_IsChangedAppt = True
+        edit.Result_IsChangedCats = True
+        Assert.True(ApiCalEditApptEdit.SaveEditAppt(edit, sError).IsSaved, sError)
+        Dim again = ApiCalEditApptEdit.GetEditApptApi(sApptID, True, True, True, sError).Item
+        Assert.Equal("Kickoff (moved)", again.Subject)
+        Assert.Equal(sContact, again.ContactList.Single().EntryID)
+        Assert.Equal("Clients", again.CatList.Single().CatName)
+
+        ' An all-day event unticking the contact keeps none.
+        Dim allDay = ApiCalEditApptNew.GetNewAppt(True, dDay, 60, ApiCredentials.gApiUid, "Offsite", "", sContact, sError)
+        allDay.IsContactLinked = False
+        Dim sAllDayID As String = ApiCalEditApptNew.SaveNewAppt(allDay, sError).ApptID
+        Assert.True(ApiServer.Cal.Appts(sAllDayID).IsAllDay)
+        Assert.Empty(ApiServer.Cal.Appts(sAllDayID).ContactList)
+
+        ' A task for the contact, edited to high priority, then deleted.
+        Dim task = ApiCalEditTaskNew.GetNewTask(dDay, ApiCredentials.gApiUid, "Send proposal", "", sContact, sError)
+        Dim sTaskID As String = ApiCalEditTaskNew.SaveNewTask(task, sError).TaskID
+        Dim tEdit = ApiCalEditTaskEdit.ItemToFormModel(ApiCalEditTaskEdit.GetEditTaskApi(sTaskID, True, True, True, sError).Item)
+        tEdit.Priority = 1
+        tEdit.Result_IsChangedTask = True
+        Assert.True(ApiCalEditTaskEdit.SaveEditTask(tEdit, sError).IsSaved, sError)
+        Assert.Equal(1, ApiServer.Cal.Tasks(sTaskID).Priority)
+        Assert.Equal(sContact, ApiServer.Cal.Tasks(sTaskID).ContactList.Single().EntryID)
+        Assert.True(ApiCalEditTaskDelete.DeleteTask(sTaskID, sError).IsDeleted, sError)
+        Assert.True(ApiServer.Cal.Tasks(sTaskID).IsDeleted)
+    End Sub
+
+    <Fact>
+    Public Sub ItemMenu_StatusMoveCopyConvertLinkAndDelete()
+        Dim dDay As Date = Date.Today.AddDays(30)
+        Dim sContact As String = NewContact("Dan", "Dealer")
+        Dim sApptID As String = fx.NewAppt(dDay.AddHours(10), "Review")
+        Dim sText As String = Nothing
+        OnMainForm(
+            Sub(frm)
+                Assert.Equal(0, FrmAccCalMainModApptNet.SetApptStatusNet(frm, sApptID, 4))
+                ' Copy to another day keeps the time; a move with a time takes the new one.
+                Assert.Equal(0, FrmAccCalMainModApptNet.MoveApptNoPromptNet(frm, sApptID, dDay.AddDays(2), False, True))
+                Assert.Equal(0, FrmAccCalMainModApptNet.MoveApptNoPromptNet(frm, sApptID, dDay.AddDays(1).AddHours(15), True, False))
+                ' A phone-book contact dropped on the item.
+                Assert.Equal(0, FrmAccCalMainModApptNet.AddContactToApptNet(frm, sApptID, sContact))
+                Assert.Equal(0, FrmAccCalMainModApptNet.CopyApptToClipboardNet(frm, sApptID))
+                sText = Clipboard.GetText()
+            End Sub)
+        Dim appt = ApiServer.Cal.Appts(sApptID)
+        Assert.Equal(4, appt.Status)
+        Assert.Equal(dDay.AddDays(1).AddHours(15), appt.StartDate)
+        Assert.Equal(dDay.AddDays(1).AddHours(16), appt.EndDate)
+        Assert.Single(ApiServer.Cal.Appts.Values, Function(a) a.Subject = "Review" AndAlso a.StartDate = dDay.AddDays(2).AddHours(10))
+        Assert.Equal(sContact, appt.ContactList.Single().EntryID)
+        Assert.Contains("Review", sText)
+        Assert.Contains("Dan Dealer", sText)
+
+        Dim sTaskID As String = Nothing, sBackID As String = Nothing
+        OnMainForm(
+            Sub(frm)
+                Assert.Equal(0, FrmAccCalMainModApptNet2.MoveApptToTask(frm, sApptID, dDay.AddDays(3), False, sTaskID))
+                Assert.Equal(0, FrmAccCalMainModTaskNet.SetTaskPriorityNet(frm, sTaskID, True, False))
+                Assert.Equal(0, FrmAccCalMainModTaskNet.MoveTaskNoPromptNet(frm, sTaskID, dDay.AddDays(4), False))
+                Assert.Equal(0, FrmAccCalMainModTaskNet.SetTaskIsDoneNet(frm, sTaskID, True, dDay.AddDays(4)))
+                Assert.Equal(0, FrmAccCalMainModTaskNet2.MoveTaskToAppt(frm, sTaskID, dDay.AddDays(5), True, True, sBackID))
+                Assert.Equal(0, FrmAccCalMainModApptNet.DeleteApptNet(frm, sBackID, False, False))
+            End Sub)
+        Assert.True(ApiServer.Cal.Appts(sApptID).IsDeleted)
+        Dim task = ApiServer.Cal.Tasks(sTaskID)
+        Assert.Equal(dDay.AddDays(4), task.StartDate)
+        Assert.True(task.Priority > 0)
+        Assert.Equal(1, task.Status)
+        Assert.Equal(sContact, task.ContactList.Single().EntryID)
+        ' Converted back as a copy: the task stays, the all-day appointment was then deleted.
+        Assert.False(task.IsDeleted)
+        Assert.True(ApiServer.Cal.Appts(sBackID).IsAllDay)
+        Assert.True(ApiServer.Cal.Appts(sBackID).IsDeleted)
+    End Sub
+
+    <Fact>
+    Public Sub RepeatSeries_PreviewAddEndUndoAndDelete()
+        Dim dMonday As Date = Date.Today.AddDays(40)
+        While dMonday.DayOfWeek <> DayOfWeek.Monday
+            dMonday = dMonday.AddDays(1)
+        End While
+        Dim sApptID As String = fx.NewAppt(dMonday.AddHours(8), "Standup")
+        Dim pattern As New FormModels.CalRepeatPattern With {.StartDate = dMonday, .Interval = 1, .OnMonday = True, .OccurCount = 4}
+        pattern.SetFrequency_Weekly()
+        pattern.StopDate = pattern.StopDateMax()
+        Dim calc As New FormModels.CalRepeatPatternCalculator
+        Assert.Equal(0, calc.CalculateDates(pattern))
+        Assert.Equal(4, calc.RepeatDates.Count)
+
+        Dim sRepeatID As String = AddRepeat(sApptID, pattern)
+        Assert.Equal(4, Standups(dMonday).Count)
+        Dim stopReq As New DorvaZa.CalRepeat.EditStopDateRequest With {.aid = ApiCredentials.gApiAid, .sid = ApiCredentials.gApiSid,
+            .tzid = TimeZoneInfo.Local.Id, .RepeatID = sRepeatID, .NewOccurCount = 6}
+        Dim stopApi As New OaApiClient.CalRepeat.EditStopDate(ApiHttpClient.gApiHttpClient)
+        Assert.Equal(0, stopApi.DoAction(stopReq))
+        Assert.Equal(dMonday.AddDays(35), stopApi.ResultObject.NewStopDate)
+        Assert.Equal(6, Standups(dMonday).Count)
+
+        OnMainForm(Sub(frm) Assert.Equal(0, FrmAccCalMainModApptNet.RepeatApptUndoNet(frm, sRepeatID, False, False)))
+        Assert.Equal({dMonday.AddHours(8)}, Standups(dMonday))
+
+        sRepeatID = AddRepeat(sApptID, pattern)
+        OnMainForm(Sub(frm) Assert.Equal(0, FrmAccCalMainModApptNet.RepeatApptDeleteNet(frm, sRepeatID, False, False)))
+        Assert.Empty(Standups(dMonday))
+    End Sub
+
+    <Fact>
+    Public Sub RepeatPattern_DatesFollowFrequencyIntervalAndEnd()
+        Dim dStart As New Date(2027, 3, 1) ' a Monday
+        Dim calc As New FormModels.CalRepeatPatternCalculator
+
+        ' Every 2 weeks on Monday and Wednesday, 5 times.
+        Dim weekly As New FormModels.CalRepeatPattern With {.StartDate = dStart, .Interval = 2, .OnMonday = True, .OnWednesday = True, .OccurCount = 5}
+        weekly.SetFrequency_Weekly()
+        weekly.StopDate = weekly.StopDateMax()
+        Assert.Equal(0, calc.CalculateDates(weekly))
+        Assert.Equal({dStart, dStart.AddDays(2), dStart.AddDays(14), dStart.AddDays(16), dStart.AddDays(28)}, calc.RepeatDates)
+
+        ' The last Friday of each month, up to a stop date.
+        Dim monthly As New FormModels.CalRepeatPattern With {.StartDate = dStart, .Interval = 1, .IsRelative = True,
+            .RelWkInMonth = DorvaZa.CalRepeat.RepeatPattern.RelWkInMonth_Enum.Last,
+            .RelDayOfWeek = DorvaZa.CalRepeat.RepeatPattern.RelDayOfWeek_Enum.Friday, .StopDate = New Date(2027, 5, 31)}
+        monthly.SetFrequency_Monthly()
+        Assert.Equal(0, calc.CalculateDates(monthly))
+        Assert.Equal({New Date(2027, 3, 26), New Date(2027, 4, 30), New Date(2027, 5, 28)}, calc.RepeatDates)
+
+        ' Every weekday skips the weekend; with no end the list stops at the limit and says so.
+        Dim daily As New FormModels.CalRepeatPattern With {.StartDate = New Date(2027, 3, 5), .Interval = 1, .IsRelative = True,
+            .RelDayOfWeek = DorvaZa.CalRepeat.RepeatPattern.RelDayOfWeek_Enum.Weekday}
+        daily.SetFrequency_Daily()
+        daily.StopDate = daily.StopDateMax()
+        Assert.Equal(0, calc.CalculateDates(daily))
+        Assert.Equal({New Date(2027, 3, 5), New Date(2027, 3, 8)}, calc.RepeatDates.Take(2))
+        Assert.True(calc.RepeatOverflow)
+        Assert.Equal(calc.RepeatCountMax, calc.RepeatDates.Count)
+    End Sub
+
+    <Fact>
+    Public Sub ReminderSnooze_MinutesFromNowOrSameTimeDaysLater()
+        Dim sApptID As String = fx.NewAppt(Date.Today.AddDays(2).AddHours(9), "Call back")
+        Dim sReminderID As String = Guid.NewGuid().ToString("B")
+        ApiServer.Cal.Appts(sApptID).ReminderList.Add(New DorvaZa.CalEdit.CalReminderItem With {
+            .ReminderID = sReminderID, .OwnerUid = ApiCredentials.gApiUid, .AlarmDate = Date.Today.AddHours(8)})
+        Dim alarm = Function() ApiServer.Cal.Appts(sApptID).ReminderList.Single().AlarmDate
+
+        Dim dNow As Date = Date.Now
+        Dim dMinute As Date = dNow.Date.AddHours(dNow.Hour).AddMinutes(dNow.Minute)
+        Assert.Equal(0, Snooze(sReminderID, True, 10, 0))
+        Assert.InRange(alarm(), dMinute.AddMinutes(10), dMinute.AddMinutes(11))
+        Assert.Equal(0, Snooze(sReminderID, True, 0, 2))
+        Assert.InRange(alarm(), dMinute.AddDays(2), dMinute.AddDays(2).AddMinutes(1))
+        ' No positive amount is refused before any call: the alarm stays.
+        Dim dBefore As Date = alarm()
+        Assert.Equal(-554, Snooze(sReminderID, True, 0, 0))
+        Assert.Equal(dBefore, alarm())
+    End Sub
+
+    ' ---- helpers ----
+
+    Private Shared Function NewContact(ByVal sFirst As String, ByVal sLast As String) As String
+        Dim c = ApiServer.Pb.[New](ApiServer.Db.Session(ApiCredentials.gApiSid))
+        c.Name = New DorvaZa.Contact.NameItem With {.First = sFirst, .Last = sLast, .Company = ""}
+        Return c.EntryID
+    End Function
+
+    Private Shared Function NewCat(ByVal sName As String) As String
+        Dim cat As New DorvaZa.CalCat.CalCatEditItem With {.OwnerUid = ApiCredentials.gApiUid, .CatName = sName}
+        cat.CalCatID = ApiServer.Cal.Cats.Add(cat)
+        Return cat.CalCatID
+    End Function
+
+    Private Shared Function AddRepeat(ByVal sApptID As String, ByVal pattern As DorvaZa.CalRepeat.RepeatPattern) As String
+        Dim req As New DorvaZa.CalRepeat.AddRequest With {.aid = ApiCredentials.gApiAid, .sid = ApiCredentials.gApiSid,
+            .tzid = TimeZoneInfo.Local.Id, .ApptID = sApptID, .Pattern = pattern}
+        Dim api As New OaApiClient.CalRepeat.Add(ApiHttpClient.gApiHttpClient)
+        Assert.Equal(0, api.DoAction(req))
+        Return api.ResultObject.RepeatID
+    End Function
+
+    Private Shared Function Standups(ByVal dFrom As Date) As List(Of Date)
+        Return ApiServer.Cal.Occurring(Function(a) a.Subject = "Standup", dFrom, dFrom.AddDays(100), False, Nothing).Select(Function(o) o.st).ToList()
+    End Function
+
+    ''' <summary>
+    ''' The snooze the main form runs when the reminder window asks for one.
+    ''' </summary>
+    Private Shared Function Snooze(ByVal sReminderID As String, ByVal bAppt As Boolean, ByVal iMinutes As Integer, ByVal iDays As Integer) As Integer
+        Dim iRet As Integer
+        OnMainForm(
+            Sub(frm)
+                Dim e As New ReminderItemEventArgs(sReminderID, Nothing, bAppt, False, Not bAppt, Date.Today, iMinutes, iDays, 0, 0)
+                Dim m = GetType(frmAccCalMain).GetMethod(If(bAppt, "myReminderSnoozeAppt", "myReminderSnoozeTask"), BindingFlags.Instance Or BindingFlags.NonPublic)
+                iRet = CInt(m.Invoke(frm, {e}))
+            End Sub)
+        Return iRet
+    End Function
+
+    ''' <summary>
+    ''' Runs item commands on a set-up main form on a UI thread of its own, as the program does.
+    ''' </summary>
+    Private Shared Sub OnMainForm(ByVal job As Action(Of frmAccCalMain))
+        Dim failure As Exception = Nothing
+        Dim messages As New List(Of String)
+        Dim t As New Thread(
+            Sub()
+                ' The user's answer to the program's questions: Yes. Any other message is an error.
+                Dim answer As New Timer With {.Interval = 100}
+                AddHandler answer.Tick,
+                    Sub()
+                        For Each f In Application.OpenForms.OfType(Of frmMsg)().Where(Function(m) m.Visible).ToList()
+                            Dim yes = f.Controls.Find("cmdYes", True).FirstOrDefault()
+                            If yes IsNot Nothing AndAlso yes.Visible Then
+                                CType(yes, Button).PerformClick()
+                            Else
+                                messages.Add(String.Join(" ", f.Controls.OfType(Of Control)().Select(Function(c) c.Text)))
+                                f.Close()
+                            End If
+                        Next
+                    End Sub
+                answer.Start()
+                Try
+                    Using frm As New frmAccCalMain
+                        ' Set up as the program's start does (mMainCal.MainStartup), without showing it.
+                        frm.SetupFormBasics()
+                        Assert.Equal(0, frm.InitializeCal())
+                        Assert.Equal(0, frm.SetupFormFull())
+                        job(frm)
+                    End Using
+                Catch ex As Exception
+                    failure = ex
+                End Try
+            End Sub)
+        t.SetApartmentState(ApartmentState.STA)
+        t.Start()
+        t.Join()
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+        Assert.Empty(messages)
+    End Sub
+End Class
