@@ -138,6 +138,15 @@ namespace ApiServer
             return r;
         }
 
+        /// <summary>"New Copy": an unsaved record of the caller's with the values of one they may view, or null.</summary>
+        public static T CopyOf<T>(T r, Sess s) where T : EmRec
+        {
+            if (r == null || !CanView(s, r)) return null;
+            var c = Db.Copy(r);
+            c.OwnerUid = s.Uid; c.IsHidden = false; c.AllUserRights = new EmRights(); c.UserRights = new List<EmRights>();
+            return c;
+        }
+
         public static bool Can(Sess s, EmRec r, Func<EmRights, bool> f) =>
             r != null && (Db.Same(r.OwnerUid, s.Uid) || s.User.IsAdmin || f(r.AllUserRights) || r.UserRights.Any(u => Db.Same(u.UserID, s.Uid) && f(u)));
         public static bool CanView(Sess s, EmRec r) => Can(s, r, x => x.CanView || x.CanEdit || x.CanSend);

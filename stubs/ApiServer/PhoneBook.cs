@@ -167,7 +167,10 @@ namespace ApiServer
         {
             bool any = itemId.EndsWith(" OR");
             var id = any ? itemId.Substring(0, itemId.Length - 3).Trim() : itemId.Trim();
-            var wanted = (any ? data.Split(';') : new[] { data }).Select(x => x.Trim()).Where(x => x.Length > 0).ToList();
+            // "a;b"* (the list quoted, then *) takes each alternative as a prefix: a* or b*.
+            var t = data.Trim();
+            var wanted = (any && t.Length > 3 && t.StartsWith("\"") && t.EndsWith("\"*") ? t.Substring(1, t.Length - 3).Split(';').Select(x => x.Trim() + "*")
+                : any ? data.Split(';') : new[] { data }).Select(x => x.Trim()).Where(x => x.Length > 0).ToList();
             if (wanted.Count == 0) return true;
             if (id == "PNA_Eid") return wanted.Any(w => Db.Same(w.Trim('"'), c.EntryID));
             var values = id.StartsWith("PCA_") ? c.CatLinks.Select(l => Cats.Get(l.CatID)?.Name ?? l.Name).Concat(c.CatLinks.Select(l => l.CatID))

@@ -73,7 +73,7 @@ Module AccAppHelper
 
         Try
             'Create a new instance of the browser
-            System.Diagnostics.Process.Start("https://app.contacts.example/MyAccount/Review")
+            Call New clsShellExec3().ShellExecuteOpen2("https://app.contacts.example/MyAccount/Review")
         Catch
             ' Do Nothing, since we really can't do anything.
         End Try

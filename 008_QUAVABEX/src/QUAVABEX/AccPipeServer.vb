@@ -92,6 +92,7 @@ Public Class AccPipeServer
         Dim dTimeOut As DateTime
         Dim lRequestTimeOutMS As Integer
         Dim bNoWaitForResponse As Boolean = False
+        Dim keeper As NamedPipeServerStream = Nothing
 
         Dim iStartTime As DateTime = DateTime.Now
         Dim bLogTime As Boolean = False
@@ -119,8 +120,11 @@ Public Class AccPipeServer
                 ps = Nothing
                 Else
                     ' Elsewhere (Mono) a pipe with a PipeSecurity throws PlatformNotSupportedException;
-                    ' the pipe is then a socket that only the same user can open.
-                    pipeServer = New NamedPipeServerStream(msPipeName, PipeDirection.InOut, 1, PipeTransmissionMode.Byte, PipeOptions.None, 1, 1)
+                    ' the pipe is then a socket that only the same user can open. That socket closes
+                    ' with its last pipe, resetting a client that connects while one request ends,
+                    ' so a pipe that never waits (keeper) holds it open between requests.
+                    If keeper Is Nothing Then keeper = New NamedPipeServerStream(msPipeName, PipeDirection.InOut, NamedPipeServerStream.MaxAllowedServerInstances)
+                    pipeServer = New NamedPipeServerStream(msPipeName, PipeDirection.InOut, NamedPipeServerStream.MaxAllowedServerInstances, PipeTransmissionMode.Byte, PipeOptions.None, 1, 1)
                 End If
                 bLogTime = True
                 pipeServer.WaitForConnection()

@@ -23,21 +23,21 @@ Module DbMainModHelp
     Public Sub HelpOASupport()
         ' Failure to open the browser is ignored without a message.
         Try
-            Process.Start("https://support.vendor.example")
+            Call New clsShellExec3().ShellExecuteOpen2("https://support.vendor.example")
         Catch
         End Try
     End Sub
 
     Public Sub HelpOAWebsite()
         Try
-            Process.Start("https://www.vendor.example")
+            Call New clsShellExec3().ShellExecuteOpen2("https://www.vendor.example")
         Catch
         End Try
     End Sub
 
     Public Sub HelpOAMobile()
         Try
-            Process.Start("https://app.vendor.example")
+            Call New clsShellExec3().ShellExecuteOpen2("https://app.vendor.example")
         Catch
         End Try
     End Sub

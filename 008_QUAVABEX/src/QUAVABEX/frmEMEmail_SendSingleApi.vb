@@ -38,6 +38,7 @@ Public Class frmEMEmail_SendSingleApi
     End Property
 
     Private msDocID As String
+    Private mOptionsSingleEmail As DorvaZa.Options.SingleEmailSettingsEx
     Private msEntryID As String
     Private mbIsSetup As Boolean
 
@@ -110,6 +111,14 @@ Public Class frmEMEmail_SendSingleApi
             End If
 
             If iReturn = 0 Then
+                ' The Marketing Options ask for a confirmation before and a message after the send.
+                mOptionsSingleEmail = ApiOptions.GetSingleEmailSettings(sError)
+                If mOptionsSingleEmail Is Nothing Then
+                    iReturn = -101
+                    ErrorDescription = sError
+                End If
+            End If
+            If iReturn = 0 Then
                 ReadSelection()
                 mbIsSetup = True
                 iReturn = myLoadPreview()
@@ -168,6 +177,16 @@ Public Class frmEMEmail_SendSingleApi
         Dim sError As String = ""
         Try
             ReadSelection()
+            If mOptionsSingleEmail.ConfirmSendSingleEmail Then
+                Using oFrm As New frmEMMessageBox
+                    If oFrm.SetupForm_ConfirmSendEmail_YesNo() = 0 Then oFrm.ShowDialog(Me)
+                    If oFrm.IsYes() = False Then Exit Sub
+                    If oFrm.DontAsk Then
+                        mOptionsSingleEmail.ConfirmSendSingleEmail = False
+                        mySaveOptionsSingleEmail()
+                    End If
+                End Using
+            End If
             Dim ws As New ApiSendSingleEmail
             iReturn = ws.SendEmail(msEntryID, VerifiedEmailID, WebsiteID, msDocID)
             If iReturn <> 0 Then
@@ -176,6 +195,15 @@ Public Class frmEMEmail_SendSingleApi
                 mbSent = True
                 msSentEmailID = ws.SentEmailID
                 msSentDocumentName = ws.SentDocName
+                If mOptionsSingleEmail.PromptSingleEmailSent Then
+                    Using oFrm As New frmEMMessageBox
+                        If oFrm.SetupForm_EmailSent_OK(ws.SentToAddress) = 0 Then oFrm.ShowDialog(Me)
+                        If oFrm.DontAsk Then
+                            mOptionsSingleEmail.PromptSingleEmailSent = False
+                            mySaveOptionsSingleEmail()
+                        End If
+                    End Using
+                End If
                 Me.Close()
             Else
                 ' The call succeeded, but the server did not send; the dialog stays open.
@@ -189,6 +217,13 @@ Public Class frmEMEmail_SendSingleApi
         If iReturn <> 0 AndAlso String.IsNullOrWhiteSpace(sError) = False Then
             MAIN1.oaMsgBox(Me, sError, "")
         End If
+    End Sub
+
+    ''' <summary>Keeps a "don't ask again" answer in the Marketing Options; a failed save only leaves them as they were.</summary>
+    Private Sub mySaveOptionsSingleEmail()
+        Dim oRq As New DorvaZa.Options.SingleEmailSaveRequest With {.aid = ApiCredentials.gApiAid, .sid = ApiCredentials.gApiSid, .tzid = TimeZoneInfo.Local.Id, .Settings = mOptionsSingleEmail}
+        Dim oTx As New OaApiClient.Options.SingleEmailSave(ApiHttpClient.gApiHttpClient)
+        oTx.DoAction(oRq)
     End Sub
 
     Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click

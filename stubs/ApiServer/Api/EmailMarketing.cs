@@ -25,7 +25,7 @@ namespace ApiServer.Api
 
         public static object EditGet(EditGetRequest r, Sess s)
         {
-            var w = r.IsNewWebsite ? new WebsiteRec { OwnerUid = s.Uid, TimeZoneID = r.tzid ?? TimeZoneInfo.Local.Id } : Em.Websites.Get(r.WebsiteID);
+            var w = r.IsNewWebsite ? Em.CopyOf(Em.Websites.Get(r.WebsiteID), s) ?? new WebsiteRec { OwnerUid = s.Uid, TimeZoneID = r.tzid ?? TimeZoneInfo.Local.Id } : Em.Websites.Get(r.WebsiteID);
             if (w == null || !r.IsNewWebsite && !Em.Can(s, w, x => x.CanEdit)) return new EditGetResult { WebsiteID = r.WebsiteID, NotFound = w == null, PermissionDenied = w != null };
             var res = Em.Maxes(Em.Answer<EditGetResult>(w, s, new { r.IsNewWebsite }));
             res.TimeZones = TimeZoneInfo.GetSystemTimeZones().Select(z => new TimeZoneItem { TimeZoneID = z.Id, DisplayName = z.DisplayName }).ToList();
@@ -57,7 +57,7 @@ namespace ApiServer.Api
         public static object EditGet(EditGetRequest r, Sess s)
         {
             bool isNew = r.IsNewVerifiedEmail || string.IsNullOrEmpty(r.VerifiedEmailID);
-            var v = isNew ? new VerifiedRec { OwnerUid = s.Uid, AssignedToUid = s.Uid } : Em.Verified.Get(r.VerifiedEmailID);
+            var v = isNew ? Em.CopyOf(Em.Verified.Get(r.VerifiedEmailID), s) ?? new VerifiedRec { OwnerUid = s.Uid, AssignedToUid = s.Uid } : Em.Verified.Get(r.VerifiedEmailID);
             if (v == null || !isNew && !Em.Can(s, v, x => x.CanEdit)) return new EditGetResult { VerifiedEmailID = r.VerifiedEmailID, NotFound = v == null, PermissionDenied = v != null };
             return Em.Maxes(Em.Answer<EditGetResult>(v, s, new { IsNewVerifiedEmail = isNew, Users = Db.Acc.Users.Select(UserName.Item) }));
         }
@@ -134,7 +134,7 @@ namespace ApiServer.Api
         /// <summary>The campaign with its document's name and the senders and websites the caller may send with.</summary>
         public static object EditGet(EditGetRequest r, Sess s)
         {
-            var c = r.IsNewCampaign ? new CampaignRec { OwnerUid = s.Uid, ContactNameFormat = Pb.Setting<DorvaZa.Options.EmailMarketingSettings>(s.Aid).ContactNameFormat } : Em.Campaigns.Get(r.CampaignID);
+            var c = r.IsNewCampaign ? Em.CopyOf(Em.Campaigns.Get(r.CampaignID), s) ?? new CampaignRec { OwnerUid = s.Uid, ContactNameFormat = Pb.Setting<DorvaZa.Options.EmailMarketingSettings>(s.Aid).ContactNameFormat } : Em.Campaigns.Get(r.CampaignID);
             if (c == null || !r.IsNewCampaign && !Em.Can(s, c, x => x.CanEdit)) return new EditGetResult { CampaignID = r.CampaignID, NotFound = c == null, PermissionDenied = c != null };
             var d = Em.Docs.Get(c.EmailDocID);
             return Em.Maxes(Em.Answer<EditGetResult>(c, s, new { r.IsNewCampaign, EmailDocName = d?.DocName ?? "", IsEmailDocDeleted = d?.IsDeleted ?? false, CanViewEmailDoc = Em.CanView(s, d),

@@ -99,8 +99,20 @@ namespace ApiServer.Api
         public static object GetList(GetListRequest r, Sess s)
         {
             r.Key.UserID = r.Key.UserID ?? s.Uid;
-            return new GetListResult { Key = r.Key, Selection = Pb.Setting<List<string>>(r.Key.UserID, "List" + r.Key.ListType) };
+            var sel = Pb.Setting<List<string>>(r.Key.UserID, "List" + r.Key.ListType);
+            if (sel.Count == 0 && Defaults.TryGetValue(r.Key.ListType, out var d)) sel = d.ToList();
+            return new GetListResult { Key = r.Key, Selection = sel };
         }
+
+        /// <summary>What a user's Accelerator Menu picklists hold until the user saves his own.</summary>
+        static readonly Dictionary<ListKey.ListType_Enum, string[]> Defaults = new Dictionary<ListKey.ListType_Enum, string[]>
+        {
+            [ListKey.ListType_Enum.AccMenuEnvelopeContactNames] = Names, [ListKey.ListType_Enum.AccMenuLabelContactNames] = Names,
+            [ListKey.ListType_Enum.AccMenuLetterContactNames] = Names, [ListKey.ListType_Enum.AccMenuReportContactNames] = Names,
+            [ListKey.ListType_Enum.AccMenuLetterSalutations] = new[] { "Dear <Title Last>:", "Dear <First>:" },
+            [ListKey.ListType_Enum.AccMenuLetterClosings] = new[] { "Sincerely,", "Best regards," },
+        };
+        static string[] Names => new[] { "<Title First Last>", "<First Last>", "<Full Name>" };
 
         public static object GetLists(GetListsRequest r, Sess s) =>
             new GetListsResult { Results = (r.Requests ?? new List<GetListRequest>()).Select(x => (GetListResult)GetList(x, s)).ToList() };

@@ -45,8 +45,13 @@ namespace ApiServer.Api
     /// <summary>Each user's quick and multiple letter, envelope, label, form and report options.</summary>
     public static class AccMenu
     {
-        static T Get<T, TSet>(string uid, bool quick) where TSet : new() =>
-            Cal.Convert<T>(new { UserID = uid, Settings = Pb.PerUser.ContainsKey($"{uid}|{typeof(TSet).Name}{quick}") ? Pb.Setting<TSet>(uid, typeof(TSet).Name + quick) : Cal.Convert<TSet>(new { IsQuick = quick }) });
+        static T Get<T, TSet>(string uid, bool quick) where TSet : new()
+        {
+            var set = Pb.PerUser.ContainsKey($"{uid}|{typeof(TSet).Name}{quick}") ? Pb.Setting<TSet>(uid, typeof(TSet).Name + quick) : Cal.Convert<TSet>(new { IsQuick = quick });
+            // A new user's texts (printer, e-mail subject, formats) are empty, not missing.
+            foreach (var p in typeof(TSet).GetProperties().Where(p => p.PropertyType == typeof(string) && p.CanWrite && p.GetValue(set) == null)) p.SetValue(set, "");
+            return Cal.Convert<T>(new { UserID = uid, Settings = set });
+        }
         static T Save<T, TSet>(string uid, TSet settings, bool quick) { Pb.Save(uid, settings, typeof(TSet).Name + quick); return Cal.Convert<T>(new { UserID = uid, IsSaved = true }); }
 
         public static object LetterGetSettings(LetterGetSettingsRequest r, Sess s) => Get<LetterGetSettingsResult, LetterSettings>(r.UserID ?? s.Uid, r.IsQuick);
