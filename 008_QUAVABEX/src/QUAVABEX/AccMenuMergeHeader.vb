@@ -5,10 +5,13 @@ Namespace QUAVABEX
 ''' AccMenuMerge2ContactApi writes after each value, so the records that follow line up with it.
 ''' </summary>
 Public Class AccMenuMergeHeaderWP
+    ''' <summary>The fields each contact record holds before its custom fields (AccMenuMerge2ContactApi: 0 to 20).</summary>
+    Friend Const mcStandardFieldCount As Integer = 21
     Public Property Header As String = ""
     Public Property HeaderRecord As String = ""
 
     ''' <summary>
+    ''' lFieldCount is the number of custom merge fields; the names cover the standard fields too.
     ''' Report documents use the same columns as the other documents, so bIsReport changes nothing
     ''' in the names.
     ''' </summary>
@@ -23,7 +26,7 @@ Public Class AccMenuMergeHeaderWP
             ChrW(0) & ChrW(0) & ChrW(0) & ChrW(0)
 
         Dim sb As New System.Text.StringBuilder("ID" & sEndField)
-        For lField As Integer = 1 To lFieldCount
+        For lField As Integer = 1 To mcStandardFieldCount + lFieldCount
             sb.Append("FIELD" & lField.ToString & sEndField)
         Next
         sb.Append(sEndRecord)
@@ -41,13 +44,14 @@ Public Class AccMenuMergeHeaderWord
     Public Property Footer As String = ""
 
     ''' <summary>
+    ''' lFieldCount is the number of custom merge fields; the names cover the standard fields too.
     ''' Report documents use the same columns as the other documents, so bIsReport changes nothing
     ''' in the names.
     ''' </summary>
     Public Sub SetValues(ByVal lFieldCount As Integer, ByVal bIsReport As Boolean)
         Header = "{\rtf1\ansi\deff0{\fonttbl{\f0 Times New Roman;}}\pard\plain\f0\fs20 "
         Dim sb As New System.Text.StringBuilder("ID")
-        For lField As Integer = 1 To lFieldCount
+        For lField As Integer = 1 To AccMenuMergeHeaderWP.mcStandardFieldCount + lFieldCount
             sb.Append("\tab FIELD" & lField.ToString)
         Next
         sb.Append("\par ")

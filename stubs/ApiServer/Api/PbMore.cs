@@ -270,7 +270,8 @@ namespace ApiServer.Api
         static T Level<T>(int level, T r) where T : PBRights, new()
         {
             r = r ?? new T();
-            r.UserLevel = level;
+            // The level numbers the client stores: 0 standard, 1 read only, 2 power, 3 all rights (4 custom).
+            r.UserLevel = new[] { 0, 1, 0, 2, 3 }[level];
             foreach (var p in typeof(PBRights).GetProperties().Where(p => p.PropertyType == typeof(bool)))
                 p.SetValue(r, level >= 4 || level >= 2 && (p.Name.StartsWith("Contact_C") || p.Name.StartsWith("Contact_E") || p.Name.StartsWith("ContactDelete_O"))
                     || level >= 3 && (p.Name.Contains("Group") || p.Name.StartsWith("DupMerge_C") || p.Name.EndsWith("Data") || p.Name.StartsWith("Category")));

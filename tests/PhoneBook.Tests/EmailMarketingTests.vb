@@ -1,0 +1,192 @@
+Imports System.Reflection
+Imports QUAVABEX
+Imports QUAVABEX.ApiEmailService
+
+''' <summary>
+''' The e-mail marketing jobs (J37-J43) through the phone book's own ApiEmailService, console
+''' helpers and forms against the stand-in, whose store keeps what would be sent.
+''' </summary>
+<Collection("StandIn")>
+Public Class EmailMarketingTests
+
+    ''' <summary>The "Welcome" document of the stand-in's data file: subject "Welcome, {PNA_First}".</summary>
+    Private Const WelcomeDocID As String = "{5d0c6a1e-3f7b-4c2a-9e84-1b2f6d7a9c01}"
+
+    Private Shared msWebsiteID As String
+    Private Shared msVerifiedEmailID As String
+
+    Private Shared Function Rq(Of T As {DorvaZa.ApiRequest, New})() As T
+        Return New T With {.aid = ApiCredentials.gApiAid, .sid = ApiCredentials.gApiSid, .tzid = TimeZoneInfo.Local.Id}
+    End Function
+
+    ''' <summary>First-time setup (the setup wizard's save), once: a website and a verified sender.</summary>
+    Public Sub New(fixture As StandInFixture)
+        If msWebsiteID IsNot Nothing Then Return
+        Dim req = Rq(Of DorvaZa.EmailMarketing.SetupWizardSaveRequest)()
+        req.IsNewWebsite = True : req.CompanyName = "Mail Test Ltd" : req.IsNewVerifiedEmail = True
+        req.EmailName = "Mail Tester" : req.EmailAddress = "tester@example.com"
+        Dim api As New OaApiClient.EmailMarketing.SetupWizardSave(ApiHttpClient.gApiHttpClient)
+        Assert.Equal(0, api.DoAction(req))
+        msWebsiteID = api.ResultObject.SavedWebsiteID
+        msVerifiedEmailID = api.ResultObject.SavedVerifiedEmailID
+        Assert.Equal("", VerifyByLink(msVerifiedEmailID))
+    End Sub
+
+    ''' <summary>
+    ''' Sends the verification e-mail as the console's "Send Verify" does, then opens the link in it
+    ''' as its recipient would; returns the verified address's console error, if any.
+    ''' </summary>
+    Private Shared Function VerifyByLink(sVerifiedEmailID As String) As String
+        Dim ws As New ApiSendVerifyEmail
+        Assert.Equal(0, ws.SendVerifyEmail(sVerifiedEmailID, msWebsiteID))
+        Assert.True(ws.IsEmailSent, ws.EmailSentMessage)
+        Dim sBody As String = ApiServer.Em.Sent.Values.Last(Function(m) m.SentEmailType = 2).Body
+        Using web As New Net.WebClient
+            web.DownloadString(Text.RegularExpressions.Regex.Match(sBody, "http://\S+").Value)
+        End Using
+        Dim oList = ApiEVerifiedEmailList.GetVerifiedEmailListAccessSendAsList()
+        Return If(oList.Single(Function(v) v.VerifiedEmailID = sVerifiedEmailID).IsVerified, "", "not verified")
+    End Function
+
+    Private Shared Function NewContact(sFirst As String, sLast As String, sEmail As String) As String
+        Dim req = Rq(Of DorvaZa.Contact.NewContactRequest)()
+        req.FirstName = sFirst : req.LastName = sLast : req.Company = sLast & " Co" : req.City = "Springfield" : req.Email = sEmail
+        Dim api As New OaApiClient.Contact.NewContact(ApiHttpClient.gApiHttpClient)
+        Assert.Equal(0, api.DoAction(req))
+        Return api.ResultObject.NewEntryID
+    End Function
+
+    <Fact>
+    Public Sub J37_SingleEmailIsSentMergedForTheContact()
+        Dim sEid As String = NewContact("Ann", "Single", "ann.single@example.com")
+        Dim ws As New ApiSendSingleEmail
+        Assert.Equal(0, ws.SendEmail(sEid, msVerifiedEmailID, msWebsiteID, WelcomeDocID))
+        Assert.True(ws.IsEmailSent, ws.EmailSentMessage)
+
+        ' The sent-mail view reads back what went out: merged for Ann, to her address.
+        Dim view As New ApiEmailPreview
+        Assert.Equal(0, view.GetSentEmail(ws.SentEmailID))
+        Assert.Equal({"Welcome, Ann", "ann.single@example.com"}, {view.Subject, view.SentToAddress})
+        Assert.Contains("Dear Ann Single,", view.Body)
+        Assert.Contains("Single Co", view.Body)
+    End Sub
+
+    <Fact>
+    Public Sub MergeWithoutContactKeepsTheFieldCodes()
+        ' The document console's preview has no contact: the codes show as written.
+        Dim preview As New ApiEmailPreview
+        Assert.Equal(0, preview.GetEmailPreview(WelcomeDocID, msWebsiteID, msVerifiedEmailID))
+        Assert.Equal("Welcome, {PNA_First}", preview.Subject)
+    End Sub
+
+    <Fact>
+    Public Sub UnverifiedSenderCannotSendUntilItsLinkIsOpened()
+        Dim req = Rq(Of DorvaZa.EVerifiedEmail.EditSaveRequest)()
+        req.IsNewVerifiedEmail = True : req.EmailName = "New Sender" : req.EmailAddress = "new.sender@example.com"
+        Dim api As New OaApiClient.EVerifiedEmail.EditSave(ApiHttpClient.gApiHttpClient)
+        Assert.Equal(0, api.DoAction(req))
+        Dim sNewID As String = api.ResultObject.VerifiedEmailID
+        Dim sEid As String = NewContact("Cy", "Unverified", "cy@example.com")
+
+        Dim ws As New ApiSendSingleEmail
+        Assert.Equal(0, ws.SendEmail(sEid, sNewID, msWebsiteID, WelcomeDocID))
+        Assert.False(ws.IsEmailSent)
+        Assert.False(ApiESendCampaign.GetVerifiedEmailCheck(sNewID, "").IsVerified)
+
+        Assert.Equal("", VerifyByLink(sNewID))
+        Assert.Equal(0, ws.SendEmail(sEid, sNewID, msWebsiteID, WelcomeDocID))
+        Assert.True(ws.IsEmailSent, ws.EmailSentMessage)
+    End Sub
+
+    <Fact>
+    Public Sub J38_J40_ConsolesDeleteAndUndelete()
+        Dim bAll As Boolean
+        Dim oDel As New OaApiClient.EVerifiedEmail.Delete(ApiHttpClient.gApiHttpClient)
+        Dim rqDel = Rq(Of DorvaZa.EVerifiedEmail.DeleteRequest)() : rqDel.VerifiedEmailID = msVerifiedEmailID
+        Dim sid As String = msVerifiedEmailID
+        Try
+            Assert.Equal(0, oDel.DoAction(rqDel))
+            Assert.True(oDel.ResultObject.IsSaved)
+            Assert.False(ApiEVerifiedEmailConsole.IsVerifiedEmailIDFound(ApiEVerifiedEmailConsole.GetVerifiedEmailConsoleAccessViewAsList(False, bAll), sid))
+            Assert.True(ApiEVerifiedEmailConsole.IsVerifiedEmailIDFound(ApiEVerifiedEmailConsole.GetVerifiedEmailConsoleAccessViewAsList(True, bAll), sid))
+            ' A deleted sender can't be sent from.
+            Assert.True(ApiESendCampaign.GetVerifiedEmailCheck(sid, "").IsDeleted)
+        Finally
+            Dim oUn As New OaApiClient.EVerifiedEmail.Undelete(ApiHttpClient.gApiHttpClient)
+            Dim rqUn = Rq(Of DorvaZa.EVerifiedEmail.UndeleteRequest)() : rqUn.VerifiedEmailID = sid
+            Assert.Equal(0, oUn.DoAction(rqUn))
+        End Try
+        Assert.True(ApiEVerifiedEmailConsole.IsVerifiedEmailIDFound(ApiEVerifiedEmailConsole.GetVerifiedEmailConsoleAccessViewAsList(False, bAll), sid))
+        ' The documents console lists the data file's documents.
+        Assert.True(ApiEEmailMergeDocConsole.IsEmailMergeDocIDFound(ApiEEmailMergeDocConsole.GetEmailMergeDocConsoleAccessViewAsList(False, bAll), WelcomeDocID))
+    End Sub
+
+    <Fact>
+    Public Sub J39_J42_BulkSendQueuesDeliversAndBounces()
+        Dim sAnn As String = NewContact("Ann", "Bulkmail", "ann.bulk@example.com")
+        Dim sBob As String = NewContact("Bob", "Bulkmail", "bob@nowhere.invalid")
+
+        Dim rqQuick = Rq(Of DorvaZa.ESendCampaign.CreateQuickRequest)()
+        rqQuick.Name = "Bulk test" : rqQuick.WebsiteID = msWebsiteID : rqQuick.VerifiedEmailID = msVerifiedEmailID : rqQuick.EmailMergeDocID = WelcomeDocID
+        Dim quick As New OaApiClient.ESendCampaign.CreateQuick(ApiHttpClient.gApiHttpClient)
+        Assert.Equal(0, quick.DoAction(rqQuick))
+        Dim sCampaignID As String = quick.ResultObject.CampaignID
+        Assert.True(ApiESendCampaign.GetCampaignCheck(sCampaignID, "").CanSend)
+
+        ' The wizard's recipients: the current search result.
+        Dim contacts As New AccEMContactsApi With {.SearchResult = New List(Of String) From {sAnn, sBob}, .WebsiteID = msWebsiteID}
+        Assert.Equal(0, contacts.GetContacts(1, {""}, {""}, {AccEMContactsApi.SelectType_Enum.SearchResult}, {False}))
+        Dim ws As New ApiSendToOutbox
+        Assert.Equal(0, ws.SendEmails(sCampaignID, contacts))
+        Assert.Equal(2, ws.AddedCount)
+        ' A second send of the campaign to the same contacts queues none.
+        Dim ws2 As New ApiSendToOutbox
+        ws2.SendEmails(sCampaignID, contacts)
+        Assert.Equal(0, ws2.AddedCount)
+
+        ' The Campaigns tab: delivered and bounced nodes (SS2, SS4).
+        Assert.Equal({sAnn}, CampaignSearch(sCampaignID, "SS2"))
+        Assert.Equal({sBob}, CampaignSearch(sCampaignID, "SS4"))
+
+        ' The dashboard's bounce detail for Bob's e-mail.
+        Dim sSent As String = ApiServer.Em.Sent.Values.Single(Function(m) m.CampaignID = sCampaignID AndAlso m.EntryID = sBob).SentEmailID
+        Assert.Contains("nowhere.invalid", ApiEBounce.GetBounceList(sSent).Single().ErrorMessage)
+    End Sub
+
+    Private Shared Function CampaignSearch(sCampaignID As String, sActivity As String) As String()
+        Dim sr As New AccPBSearchResult With {.SearchOn = AccPBSearchResult.SearchOn_Enum.Campaign, .SearchOnCampaignID = sCampaignID, .SearchOnCampaignActivity = sActivity}
+        Assert.Equal(0, sr.SearchByLastNameLikeApi("Bulkmail"))
+        Return sr.GetEntryIDListCollection().ToArray()
+    End Function
+
+    <Fact>
+    Public Sub J41_ContactFoldersAreTheMarketingTabsFolders()
+        Dim sEid As String = NewContact("Dee", "Folders", "dee@example.com")
+        Using frm As New frmEMEditContactWebsiteLinksApi
+            frm.Websites = ApiEWebsiteList.GetWebsiteListAccessEditFolderContactsAsList()
+            frm.DefaultWebsiteID = msWebsiteID
+            Assert.Equal(0, frm.SetupForm())
+            Dim lst As CheckedListBox = CType(GetType(frmEMEditContactWebsiteLinksApi).GetField("_lstFolders", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(frm), CheckedListBox)
+            Assert.Equal("Mail Test Ltd - Subscribes", lst.Items(0).ToString())
+            lst.SetItemChecked(0, True)
+            GetType(frmEMEditContactWebsiteLinksApi).GetMethod("btnSave_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, {Nothing, EventArgs.Empty})
+            Assert.Equal(DorvaZa.Constants.EmWebsiteContactLink.FolderType_Enum.Subscribe, CType(frm.AddList.Single().FolderType, DorvaZa.Constants.EmWebsiteContactLink.FolderType_Enum))
+            Assert.NotNull(ApiContactWebsiteLink.ContactAddLinks(sEid, frm.AddList))
+        End Using
+        ' The Marketing tab's Subscribes folder (WC1) now holds the contact.
+        Dim sr As New AccPBSearchResult With {.SearchOn = AccPBSearchResult.SearchOn_Enum.Website, .SearchOnWebsiteID = msWebsiteID, .SearchOnWebsiteActivity = "WC1"}
+        Assert.Equal(0, sr.SearchByLastNameLikeApi("Folders"))
+        Assert.Equal({sEid}, sr.GetEntryIDListCollection().ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub J43_MarketingOptionsOpenWithTheServiceLimits()
+        Using frm As New frmEMOptionsApi
+            Assert.Equal(0, frm.SetupForm())
+        End Using
+        Dim o = ApiOptions.GetEmailMarketingSettings("")
+        Assert.InRange(o.AutoInactiveCampaignInDays, o.AutoInactiveCampaignInDaysMinimum, o.AutoInactiveCampaignInDaysMaximum)
+        Assert.True(ApiOptions.GetSingleEmailSettings("").ExpireSentEmailDays >= 1)
+    End Sub
+
+End Class
