@@ -112,4 +112,28 @@ Public Class CoreJobTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub CompositeFolderIDsNameTheirRootFolderAndList()
+        Dim sUid As String = "{11111111-1111-1111-1111-111111111111}", sFid As String = "{22222222-2222-2222-2222-222222222222}"
+        Dim sFolder As String = AccFolderUniqueID.MyFolderUniqueID(sUid, sFid)
+        Dim sList As String = AccFolderUniqueID.ListUniqueID(sFolder, "{33333333-3333-3333-3333-333333333333}")
+        Assert.Equal(sUid & "/201:" & sFid & "/300", sFolder)
+        Assert.True(AccFolderUniqueID.IsMyPBRootUniqueID(AccFolderUniqueID.MyPBRootUniqueID(sUid)))
+        Assert.Equal({False, True, False}, {AccFolderUniqueID.IsRootUniqueID(sFolder), AccFolderUniqueID.IsFolderUniqueID(sFolder), AccFolderUniqueID.IsListUniqueID(sFolder)})
+        Assert.True(AccFolderUniqueID.IsListUniqueID(sList))
+        Assert.Equal(sFolder, AccFolderUniqueID.ParseFolderUniqueIDFromList(sList))
+        Dim sRoot As String = "", sF As String = "", sL As String = "", iRootType As Integer, iFolderType As Integer
+        Assert.True(AccFolderUniqueID.ParseListUniqueID(sList, sRoot, iRootType, sF, iFolderType, sL))
+        Assert.Equal({sUid, "201", sFid, "300", "{33333333-3333-3333-3333-333333333333}"}, {sRoot, iRootType.ToString(), sF, iFolderType.ToString(), sL})
+    End Sub
+
+    <Fact>
+    Public Sub NamesFormatByTheirTokens()
+        Dim n As New AccContactNameFormat With {.Title = "Dr", .First = "Ann", .Middle = "Lee", .Last = "Moss", .Post = "PhD", .Nickname = "Annie", .Company = "Moss Co"}
+        Assert.Equal("Moss, Ann", n.FormatName("<Last, First>"))
+        Assert.Equal("Dr Ann L. Moss", n.FormatName("<Title First MidInit Last>"))
+        Assert.Equal("Dear Ann:", n.FormatName("Dear <First>:"))
+        Assert.Equal("Ann Moss (Annie)", n.FormatName("<First Last (Nick)>"))
+    End Sub
+
 End Class

@@ -1495,10 +1495,10 @@ ProcError:
                 With uWP
                     .SetValues(lFieldCount, uMergeSettings.IsDocFormatTypeReport)
                     Using oWP As IO.BinaryWriter = New IO.BinaryWriter(IO.File.Open(sDataFile, IO.FileMode.Create))
-                        ' Encoding.Default is the system ANSI code page. BinaryWriter given a Byte
+                        ' Code page 1252 gives one byte per character on every system. BinaryWriter given a Byte
                         ' array writes the raw bytes with no length prefix.
-                        oWP.Write(System.Text.Encoding.Default.GetBytes(.Header))
-                        oWP.Write(System.Text.Encoding.Default.GetBytes(.HeaderRecord))
+                        oWP.Write(System.Text.Encoding.GetEncoding(1252).GetBytes(.Header))
+                        oWP.Write(System.Text.Encoding.GetEncoding(1252).GetBytes(.HeaderRecord))
                     End Using
                 End With
             ElseIf (uMergeSettings.IsDataFileFormatRTF) Then

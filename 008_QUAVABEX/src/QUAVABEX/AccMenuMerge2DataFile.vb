@@ -130,7 +130,7 @@ Public Class AccMenuMerge2DataFile
         End If
 
         If (iReturnValue = 0) Then
-            ' WordPerfect data is written as bytes in the system default ANSI code page.
+            ' WordPerfect data is written as bytes in code page 1252, one byte per character.
             ' FileMode.Create truncates any existing file.
             If (MergeSettings.IsDataFileFormatWP60) Then
 
@@ -140,17 +140,17 @@ Public Class AccMenuMerge2DataFile
                 ' Write order matters: header, header record, optional blank records, then either
                 ' the contacts or the single no-contact record.
                 Using f As BinaryWriter = New BinaryWriter(File.Open(MergeSettings.DataFile, FileMode.Create))
-                    f.Write(System.Text.Encoding.Default.GetBytes(iWPZero.Header))
-                    f.Write(System.Text.Encoding.Default.GetBytes(iWPZero.HeaderRecord))
+                    f.Write(System.Text.Encoding.GetEncoding(1252).GetBytes(iWPZero.Header))
+                    f.Write(System.Text.Encoding.GetEncoding(1252).GetBytes(iWPZero.HeaderRecord))
                     If (iCreateBlank IsNot Nothing) Then
-                        f.Write(System.Text.Encoding.Default.GetBytes(iCreateBlank.OutputRecords))
+                        f.Write(System.Text.Encoding.GetEncoding(1252).GetBytes(iCreateBlank.OutputRecords))
                     End If
                     If (iZeroContact Is Nothing) Then
                         ' myMergeContacts is reached only when sEntryIDList is not Nothing,
                         ' because otherwise iZeroContact exists.
                         iReturnValue = myMergeContacts(Nothing, f, sEntryIDList)
                     Else
-                        f.Write(System.Text.Encoding.Default.GetBytes(iZeroContact.OutputRecords))
+                        f.Write(System.Text.Encoding.GetEncoding(1252).GetBytes(iZeroContact.OutputRecords))
                     End If
 
                 End Using
@@ -289,7 +289,7 @@ L1:     ErrorDescription = "Unable to create the data file. The document is bein
                 If (Not sw Is Nothing) Then
                     sw.Write(iMergeCont.OutputRecords)
                 Else
-                    bw.Write(System.Text.Encoding.Default.GetBytes(iMergeCont.OutputRecords))
+                    bw.Write(System.Text.Encoding.GetEncoding(1252).GetBytes(iMergeCont.OutputRecords))
                 End If
 
                 MergedOneOrMore = True

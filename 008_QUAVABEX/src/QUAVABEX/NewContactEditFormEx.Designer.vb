@@ -131,7 +131,7 @@ Partial Class NewContactEditFormEx
         Me.TableLayoutPanel2.ColumnCount = 2
         Me.TableLayoutPanel2.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
         Me.TableLayoutPanel2.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
-        Me.TableLayoutPanel2.Controls.Add(Me.TableLayoutPanel3, 0, 0)
+        Me.TableLayoutPanel2.Controls.Add(Me.TableLayoutPanel3, 1, 0)
         Me.TableLayoutPanel2.Controls.Add(Me.TableLayoutPanel5, 0, 0)
         Me.TableLayoutPanel2.Controls.Add(Me.TableLayoutPanel6, 0, 1)
         Me.TableLayoutPanel2.Dock = System.Windows.Forms.DockStyle.Fill
@@ -544,7 +544,7 @@ Partial Class NewContactEditFormEx
         Me.TableLayoutPanel8.ColumnCount = 2
         Me.TableLayoutPanel8.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
         Me.TableLayoutPanel8.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
-        Me.TableLayoutPanel8.Controls.Add(Me.txtState, 0, 0)
+        Me.TableLayoutPanel8.Controls.Add(Me.txtState, 1, 0)
         Me.TableLayoutPanel8.Controls.Add(Me.txtCity, 0, 0)
         Me.TableLayoutPanel8.Dock = System.Windows.Forms.DockStyle.Fill
         Me.TableLayoutPanel8.Location = New System.Drawing.Point(69, 274)
@@ -1012,6 +1012,7 @@ Partial Class NewContactEditFormEx
         'FlowLayoutPanel1
         '
         Me.FlowLayoutPanel1.AutoSize = True
+        Me.FlowLayoutPanel1.FlowDirection = System.Windows.Forms.FlowDirection.TopDown
         Me.FlowLayoutPanel1.Controls.Add(Me.btnOK)
         Me.FlowLayoutPanel1.Controls.Add(Me.btnSaveAndFind)
         Me.FlowLayoutPanel1.Controls.Add(Me.btnSaveAndEdit)

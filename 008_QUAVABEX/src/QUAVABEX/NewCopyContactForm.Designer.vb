@@ -97,7 +97,7 @@ Partial Class NewCopyContactForm
         Me.TableLayoutPanel2.ColumnCount = 2
         Me.TableLayoutPanel2.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
         Me.TableLayoutPanel2.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
-        Me.TableLayoutPanel2.Controls.Add(Me.TableLayoutPanel3, 0, 0)
+        Me.TableLayoutPanel2.Controls.Add(Me.TableLayoutPanel3, 1, 0)
         Me.TableLayoutPanel2.Controls.Add(Me.TableLayoutPanel5, 0, 0)
         Me.TableLayoutPanel2.Controls.Add(Me.TableLayoutPanel6, 0, 1)
         Me.TableLayoutPanel2.Dock = System.Windows.Forms.DockStyle.Fill
@@ -440,6 +440,7 @@ Partial Class NewCopyContactForm
         'FlowLayoutPanel1
         '
         Me.FlowLayoutPanel1.AutoSize = True
+        Me.FlowLayoutPanel1.FlowDirection = System.Windows.Forms.FlowDirection.TopDown
         Me.FlowLayoutPanel1.Controls.Add(Me.btnOK)
         Me.FlowLayoutPanel1.Controls.Add(Me.btnSaveAndFind)
         Me.FlowLayoutPanel1.Controls.Add(Me.btnSaveAndEdit)

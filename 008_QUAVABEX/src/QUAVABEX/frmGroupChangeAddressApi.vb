@@ -32,22 +32,22 @@ Partial Public Class frmGroupChangeAddressApi
       ' passes validation.
       bOK = False
       Me.Icon = My.Resources.ico101
-      ' Default match fields are Company, Street 1, Street 2, City, State and Zip. Setting Checked
+      ' Default match fields are Company, Street 1, Street 2, City, State and Zip. Setting CheckState
       ' raises CheckStateChanged, which shows the text box that the designer created hidden. Type,
       ' Dept, Country and County are never set, so they keep "(any value)" and "(leave alone)".
-      chkSelect1.Checked = True
-      chkSelect3.Checked = True
-      chkSelect4.Checked = True
-      chkSelect5.Checked = True
-      chkSelect6.Checked = True
-      chkSelect7.Checked = True
+      chkSelect1.CheckState = CheckState.Checked
+      chkSelect3.CheckState = CheckState.Checked
+      chkSelect4.CheckState = CheckState.Checked
+      chkSelect5.CheckState = CheckState.Checked
+      chkSelect6.CheckState = CheckState.Checked
+      chkSelect7.CheckState = CheckState.Checked
 
-      chkTo1.Checked = True
-      chkTo3.Checked = True
-      chkTo4.Checked = True
-      chkTo5.Checked = True
-      chkTo6.Checked = True
-      chkTo7.Checked = True
+      chkTo1.CheckState = CheckState.Checked
+      chkTo3.CheckState = CheckState.Checked
+      chkTo4.CheckState = CheckState.Checked
+      chkTo5.CheckState = CheckState.Checked
+      chkTo6.CheckState = CheckState.Checked
+      chkTo7.CheckState = CheckState.Checked
 
       myContact = uContact
 

@@ -25,10 +25,10 @@ Partial Public Class frmGroupChangePhoneApi
 		'
         Me.Icon = My.Resources.ico101
 		'
-		chkSelect2.Checked = True
-		chkSelect3.Checked = True
-		chkTo2.Checked = True
-		chkTo3.Checked = True
+		chkSelect2.CheckState = CheckState.Checked
+		chkSelect3.CheckState = CheckState.Checked
+		chkTo2.CheckState = CheckState.Checked
+		chkTo3.CheckState = CheckState.Checked
 		vscSelect.Visible = False
 		myContact = uContact
 		' With no phones, the From and To boxes stay empty and the scroll bar stays hidden.
