@@ -11,7 +11,7 @@ if ! dotnet build All.sln -nologo -v q > /tmp/suite-build.log 2>&1; then
 fi
 # One X display for all tests, on a display number nobody uses.
 n=90; while [ -e /tmp/.X11-unix/X$n ] || [ -e /tmp/.X$n-lock ]; do n=$((n+1)); done
-Xvfb :$n -screen 0 1280x1024x24 -nolisten tcp > /dev/null 2>&1 & xvfb=$!
+Xvfb :$n -screen 0 1280x1024x24 -nolisten tcp -noreset > /dev/null 2>&1 & xvfb=$!
 trap 'kill $xvfb 2> /dev/null' EXIT
 for i in $(seq 50); do [ -e /tmp/.X11-unix/X$n ] && break; sleep 0.1; done
 export DISPLAY=:$n
