@@ -21,23 +21,20 @@ Namespace My
         End Sub
 
         ''' <summary>
-        ''' Mono disables the other windows while a dialog is shown and enables them again only when
-        ''' the dialog is closed, not when it is hidden, which is how this program's dialogs end.
-        ''' Once no dialog is open, the windows are enabled again, as Windows does; the calendar
-        ''' window stays disabled while it is busy, as the program sets it.
+        ''' Mono leaves the window under a dialog disabled when the dialog ends with Hide, not Close, as
+        ''' this program's dialogs do. Once no dialog is active, the topmost dialog still shown (or,
+        ''' with none, every window) is enabled again, as Windows does; the calendar window stays
+        ''' disabled while it is busy, as the program sets it.
         ''' </summary>
         Private Sub EnableFormsAfterDialog(sender As Object, e As EventArgs)
-            Try
-                Dim forms As New List(Of Form)(System.Windows.Forms.Application.OpenForms.Cast(Of Form)())
-                If forms.Exists(Function(f) f.Modal AndAlso f.Visible) Then Return
-                For Each f As Form In forms
-                    If f.InvokeRequired OrElse f.Enabled Then Continue For
-                    If f Is Global.QUAVABEX.mMainCal.gCalFrm AndAlso
-                       Global.QUAVABEX.mMainCal.gCalFrm.AppStatus <> Global.QUAVABEX.mMainCal.accCalStatus_Normal Then Continue For
-                    f.Enabled = True
-                Next
-            Catch
-            End Try
+            Dim shown As List(Of Form) = System.Windows.Forms.Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible AndAlso Not f.InvokeRequired).ToList()
+            If shown.Any(Function(f) f.Modal AndAlso f.Enabled) Then Return
+            Dim top As Form = shown.LastOrDefault(Function(f) f.Modal)
+            For Each f As Form In shown.Where(Function(x) Not x.Enabled AndAlso (top Is Nothing OrElse x Is top))
+                If f Is Global.QUAVABEX.mMainCal.gCalFrm AndAlso
+                   Global.QUAVABEX.mMainCal.gCalFrm.AppStatus <> Global.QUAVABEX.mMainCal.accCalStatus_Normal Then Continue For
+                f.Enabled = True
+            Next
         End Sub
     End Class
 End Namespace

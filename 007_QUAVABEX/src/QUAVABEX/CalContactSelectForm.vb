@@ -64,7 +64,7 @@ Public Class CalContactSelectForm
         On Error Resume Next
 
         SaveForm()
-        Close()
+        Hide()
     End Sub
 
 
@@ -115,7 +115,7 @@ Public Class CalContactSelectForm
         On Error Resume Next
 
         IsChanged = False
-        Close()
+        Hide()
 
     End Sub
 

@@ -33,7 +33,7 @@ Public Class CalDatePickerForm
         On Error Resume Next
         Me.SelectedDate = Me.calDate.FocusDate
         Me.IsSelectedValid = True
-        Close()
+        Hide()
     End Sub
 
 
@@ -41,21 +41,21 @@ Public Class CalDatePickerForm
         On Error Resume Next
         Me.SelectedDate = Now.Date
         Me.IsSelectedValid = True
-        Close()
+        Hide()
     End Sub
 
     Private Sub cmdTomorrow_Click(Sender As Object, e As EventArgs) Handles cmdTomorrow.Click
         On Error Resume Next
         Me.SelectedDate = Now.AddDays(1).Date
         Me.IsSelectedValid = True
-        Close()
+        Hide()
     End Sub
 
     Private Sub cmdOneWeek_Click(Sender As Object, e As EventArgs) Handles cmdOneWeek.Click
         On Error Resume Next
         Me.SelectedDate = Me.calDate.FocusDate.AddDays(7).Date
         Me.IsSelectedValid = True
-        Close()
+        Hide()
     End Sub
 
     Private Sub cmdOneMonth_Click(Sender As Object, e As EventArgs) Handles cmdOneMonth.Click
@@ -64,7 +64,7 @@ Public Class CalDatePickerForm
         ' gives Feb 29 2020.
         Me.SelectedDate = Me.calDate.FocusDate.Date.AddMonths(1).Date
         Me.IsSelectedValid = True
-        Close()
+        Hide()
     End Sub
 
     Private Sub cmdMonday_Click(Sender As Object, e As EventArgs) Handles cmdMonday.Click
@@ -77,7 +77,7 @@ Public Class CalDatePickerForm
         Loop
         Me.SelectedDate = dTmp
         Me.IsSelectedValid = True
-        Close()
+        Hide()
     End Sub
 
     Private Sub btnCustom_Click(Sender As Object, e As EventArgs) Handles btnCustom.Click
@@ -85,7 +85,7 @@ Public Class CalDatePickerForm
         Me.SelectedDate = Me.mCustomDate
 
         Me.IsSelectedValid = True
-        Close()
+        Hide()
     End Sub
 
 End Class

@@ -876,9 +876,9 @@ Namespace QUAVABEX
                         ' stays open with the message shown.
                         If SaveForm() = 0 Then
                             mModel.Result_RepeatNew = True
-                            ' Closing a dialog ends ShowDialog without disposing, so the caller can
-                            ' still read the model and this form.
-                            Me.Close()
+                            ' Hiding ends ShowDialog without disposing, so the caller can still
+                            ' read the model and this form.
+                            Me.Hide()
                         End If
                     End If
                 End If
@@ -896,7 +896,7 @@ Namespace QUAVABEX
                     If ShowMsgBoxOkCancelSmall(Me, "" & Environment.NewLine & "Any changes to the appointment will be saved now.", "Reassign", False, False, False) Then
                         If SaveForm() = 0 Then
                             mModel.Result_Reassign = True
-                            Me.Close()
+                            Me.Hide()
                         End If
                     End If
                 End If
@@ -924,7 +924,7 @@ Namespace QUAVABEX
                     mModel.Result_IsChangedCats = False
                     mModel.Result_IsChangedReminders = False
 
-                    Me.Close()
+                    Me.Hide()
                 Else
                     txtSubject.Focus()
                 End If
@@ -1023,13 +1023,13 @@ Namespace QUAVABEX
             mModel.Result_IsChangedCats = False
             mModel.Result_IsChangedReminders = False
 
-            Me.Close()
+            Me.Hide()
         End Sub
 
         Private Sub cmdOK_Click(eventSender As Object, eventArgs As EventArgs) Handles cmdOK.Click
             Try
                 If SaveForm() = 0 Then
-                    Me.Close()
+                    Me.Hide()
                 End If
 
             Catch nEx As Exception
@@ -1247,7 +1247,7 @@ Namespace QUAVABEX
                             mModel.Result_RepeatDelete = bIsDelete
                             mModel.Result_RepeatUndo = bIsUndo
                             mModel.Result_RepeatEditEndDate = bIsEditEndDate
-                            Me.Close()
+                            Me.Hide()
                         End If
                     End If
                 End If

@@ -115,7 +115,7 @@ Public Class CalEditTaskForm
             ' Result_Save may still be False here when nothing changed. The caller then gets
             ' Result_Reassign on its own.
             mModel.Result_Reassign = True
-            Me.Close()
+            Me.Hide()
         Catch ex As System.Exception
             oaMsgBox(Me, "Unable to save the selections." & Environment.NewLine & Environment.NewLine & ex.ToString)
         End Try
@@ -135,7 +135,7 @@ Public Class CalEditTaskForm
             mModel.Result_IsChangedContacts = False
             mModel.Result_IsChangedCats = False
             mModel.Result_IsChangedReminders = False
-            Me.Close()    'DO NOT Unload - form is used later
+            Me.Hide()    'DO NOT Unload - form is used later
         Catch ex As System.Exception
             oaMsgBox(Me, "Unable to delete" & Environment.NewLine & Environment.NewLine & ex.ToString)
         End Try
@@ -222,7 +222,7 @@ Public Class CalEditTaskForm
 		mModel.Result_IsChangedContacts = False
 		mModel.Result_IsChangedCats = False
 		mModel.Result_IsChangedReminders = False
-		Me.Close()    'DO NOT Unload - form is used later
+		Me.Hide()    'DO NOT Unload - form is used later
 	End Sub
 
 	Private Sub cmdOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOK.Click
@@ -230,7 +230,7 @@ Public Class CalEditTaskForm
             ' On a non-zero result SaveForm has already shown the reason, and the form stays open
             ' for correction.
             If SaveForm() = 0 Then
-                Me.Close()
+                Me.Hide()
             End If
         Catch ex As System.Exception
             oaMsgBox(Me, "Unable to save the selections." & Environment.NewLine & Environment.NewLine & ex.ToString)

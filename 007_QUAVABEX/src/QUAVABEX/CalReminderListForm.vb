@@ -70,7 +70,7 @@ Public Class CalReminderListForm
     End Sub
 
     Private Sub cmdOK_Click(eventSender As Object, eventArgs As EventArgs) Handles cmdOK.Click
-        Me.Close()
+        Me.Hide()
 
     End Sub
 End Class

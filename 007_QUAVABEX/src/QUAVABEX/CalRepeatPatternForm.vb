@@ -355,7 +355,7 @@ Public Class CalRepeatPatternForm
         IsSaved = False
         ' The form is hidden rather than closed, so the caller can still read IsSaved and the
         ' model.
-        Me.Close()
+        Me.Hide()
     End Sub
     Private Sub optFrequency_CheckedChanged(eventSender As Object, eventArgs As EventArgs) Handles optFrequencyYear.CheckedChanged, optFrequencyWeek.CheckedChanged, optFrequencyMonth.CheckedChanged, optFrequencyDay.CheckedChanged
         SetFrequenceyVisibility()
@@ -427,7 +427,7 @@ Public Class CalRepeatPatternForm
         ' The dialog hides only after the user confirms. Otherwise it stays open, and any error
         ' text is shown.
         If IsSaved Then
-            Me.Close()
+            Me.Hide()
         ElseIf sAlert.Length > 0 Then
             oaMsgBox(Me, sAlert)
         End If

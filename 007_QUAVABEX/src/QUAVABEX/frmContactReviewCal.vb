@@ -14,13 +14,13 @@ Friend Class frmContactReviewCal
 
     Private Sub cmdClose_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdClose.Click
         On Error Resume Next
-        Me.Close()
+        Me.Hide()
     End Sub
 
     Private Sub cmdFind_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdFind.Click
         On Error Resume Next
-        ' With On Error Resume Next, the flag below is still set even if Close fails.
-        Me.Close()
+        ' With On Error Resume Next, the flag below is still set even if Hide fails.
+        Me.Hide()
         DisplayInPB = True
     End Sub
 
