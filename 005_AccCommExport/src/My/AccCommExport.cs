@@ -544,9 +544,7 @@ namespace AccCommExport
                     {
                         if (!"System.Idle.audiodg".Contains(process.ProcessName) && !process.HasExited && this.GetOpenWindowsFromPID(process.Id).Count > 0)
                         {
-                            // Titles are only collected for processes that have a main window. A
-                            // title on some other top-level window of a process without one is
-                            // never seen.
+                            // Titles are collected from the process's shown, titled top-level windows.
                             IDictionary<IntPtr, string> openWindowsFromPID = this.GetOpenWindowsFromPID(process.Id);
                             IEnumerator<KeyValuePair<IntPtr, string>> enumerator = openWindowsFromPID.GetEnumerator();
                             try
