@@ -16,6 +16,9 @@ trap 'kill $xvfb 2> /dev/null' EXIT
 for i in $(seq 50); do [ -e /tmp/.X11-unix/X$n ] && break; sleep 0.1; done
 export DISPLAY=:$n
 RUNNER=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
+# Tests keep their settings (Mono's registry lives under $HOME/.mono) in a home of their own, so the
+# user's saved logins and stored values stay as they were.
+export HOME=$(mktemp -d); trap 'kill $xvfb 2> /dev/null; rm -rf "$HOME"' EXIT
 passed=0; failed=0
 for proj in $(dotnet sln All.sln list | grep -E '^tests' | tr '\\' '/'); do
   dir=$(dirname "$proj"); name=$(basename "$proj"); name=${name%.*}
