@@ -11,30 +11,12 @@ Public Class AccCommTests
         Return Task.Run(Function()
                             Using server
                                 server.WaitForConnection()
-                                WriteFramed(server, "I am " & pipeName)
-                                Dim request = ReadFramed(server)
-                                WriteFramed(server, reply)
+                                WriteFrame(server, "I am " & pipeName)
+                                Dim request = ReadFrame(server)
+                                WriteFrame(server, reply)
                                 Return request
                             End Using
                         End Function)
-    End Function
-
-    Private Shared Sub WriteFramed(s As Stream, text As String)
-        Dim b = Encoding.Unicode.GetBytes(text)
-        s.WriteByte(CByte(b.Length \ 256))
-        s.WriteByte(CByte(b.Length And 255))
-        s.Write(b, 0, b.Length)
-        s.Flush()
-    End Sub
-
-    Private Shared Function ReadFramed(s As Stream) As String
-        Dim n = s.ReadByte() * 256 + s.ReadByte()
-        Dim b(n - 1) As Byte
-        Dim got = 0
-        Do While got < n
-            got += s.Read(b, got, n - got)
-        Loop
-        Return Encoding.Unicode.GetString(b)
     End Function
 
     <Fact>

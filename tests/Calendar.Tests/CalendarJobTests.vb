@@ -239,22 +239,4 @@ Public Class PipeServerTests
         Return Nothing
     End Function
 
-    Private Shared Function ReadFrame(ByVal s As IO.Stream) As String
-        Dim len As Integer = s.ReadByte() * 256 + s.ReadByte()
-        Dim buf(len - 1) As Byte
-        Dim read As Integer = 0
-        While read < len
-            read += s.Read(buf, read, len - read)
-        End While
-        Return Encoding.Unicode.GetString(buf)
-    End Function
-
-    Private Shared Sub WriteFrame(ByVal s As IO.Stream, ByVal text As String)
-        Dim buf As Byte() = Encoding.Unicode.GetBytes(text)
-        s.WriteByte(CByte(buf.Length \ 256))
-        s.WriteByte(CByte(buf.Length And 255))
-        s.Write(buf, 0, buf.Length)
-        s.Flush()
-    End Sub
-
 End Class

@@ -11,16 +11,6 @@ Public Class CoreJobTests
     Public Sub New(fixture As StandInFixture)
     End Sub
 
-    ''' <summary>A new contact as the new-contact form saves it (Contact/NewContact).</summary>
-    Private Shared Function NewContact(sFirst As String, sLast As String, sCompany As String, Optional bMyPB As Boolean = False) As String
-        Dim req As New DorvaZa.Contact.NewContactRequest With {
-            .aid = ApiCredentials.gApiAid, .sid = ApiCredentials.gApiSid, .tzid = TimeZoneInfo.Local.Id,
-            .AddToMyPB = bMyPB, .FirstName = sFirst, .LastName = sLast, .Company = sCompany, .City = "Springfield", .Zip = "62701"}
-        Dim api As New OaApiClient.Contact.NewContact(ApiHttpClient.gApiHttpClient)
-        Assert.Equal(0, api.DoAction(req))
-        Return api.ResultObject.NewEntryID
-    End Function
-
     Private Shared Function Search(ByVal sItemID As String, ByVal sData As String) As AccPBSearchResult
         Dim sr As New AccPBSearchResult
         Dim ids As New AccItemIDs
@@ -60,7 +50,7 @@ Public Class CoreJobTests
     <Fact>
     Public Sub ContactFolderCacheHoldsOnlyTheFoldersOfTheContact()
         ' The editor's Folders tab and its Modify dialog check every root the cache returns.
-        Dim sEid As String = NewContact("Fay", "Folders", "Roots Ltd", True)
+        Dim sEid As String = NewContact("Fay", "Folders", "Roots Ltd", bMyPB:=True)
         Dim fc As DorvaZa.FolderCache.Cache = Nothing
         Assert.Equal(0, DbMainModContact.LoadFolderCacheContact(sEid, fc))
         Assert.Equal({ApiCredentials.gApiUid & "/100"}, Api.ModelsEx.FolderCacheToListEx.UniqueIDs(fc).ToArray())

@@ -15,14 +15,10 @@ Public Class EmailMarketingTests
     Private Shared msWebsiteID As String
     Private Shared msVerifiedEmailID As String
 
-    Private Shared Function Rq(Of T As {DorvaZa.ApiRequest, New})() As T
-        Return New T With {.aid = ApiCredentials.gApiAid, .sid = ApiCredentials.gApiSid, .tzid = TimeZoneInfo.Local.Id}
-    End Function
-
     ''' <summary>First-time setup (the setup wizard's save), once: a website and a verified sender.</summary>
     Public Sub New(fixture As StandInFixture)
         If msWebsiteID IsNot Nothing Then Return
-        Dim req = Rq(Of DorvaZa.EmailMarketing.SetupWizardSaveRequest)()
+        Dim req = StandInServer.Req(Of DorvaZa.EmailMarketing.SetupWizardSaveRequest)()
         req.IsNewWebsite = True : req.CompanyName = "Mail Test Ltd" : req.IsNewVerifiedEmail = True
         req.EmailName = "Mail Tester" : req.EmailAddress = "tester@example.com"
         Dim api As New OaApiClient.EmailMarketing.SetupWizardSave(ApiHttpClient.gApiHttpClient)
@@ -48,17 +44,9 @@ Public Class EmailMarketingTests
         Return If(oList.Single(Function(v) v.VerifiedEmailID = sVerifiedEmailID).IsVerified, "", "not verified")
     End Function
 
-    Private Shared Function NewContact(sFirst As String, sLast As String, sEmail As String) As String
-        Dim req = Rq(Of DorvaZa.Contact.NewContactRequest)()
-        req.FirstName = sFirst : req.LastName = sLast : req.Company = sLast & " Co" : req.City = "Springfield" : req.Email = sEmail
-        Dim api As New OaApiClient.Contact.NewContact(ApiHttpClient.gApiHttpClient)
-        Assert.Equal(0, api.DoAction(req))
-        Return api.ResultObject.NewEntryID
-    End Function
-
     <Fact>
     Public Sub J37_SingleEmailIsSentMergedForTheContact()
-        Dim sEid As String = NewContact("Ann", "Single", "ann.single@example.com")
+        Dim sEid As String = NewContact("Ann", "Single", sEmail:="ann.single@example.com")
         Dim ws As New ApiSendSingleEmail
         Assert.Equal(0, ws.SendEmail(sEid, msVerifiedEmailID, msWebsiteID, WelcomeDocID))
         Assert.True(ws.IsEmailSent, ws.EmailSentMessage)
@@ -81,12 +69,12 @@ Public Class EmailMarketingTests
 
     <Fact>
     Public Sub UnverifiedSenderCannotSendUntilItsLinkIsOpened()
-        Dim req = Rq(Of DorvaZa.EVerifiedEmail.EditSaveRequest)()
+        Dim req = StandInServer.Req(Of DorvaZa.EVerifiedEmail.EditSaveRequest)()
         req.IsNewVerifiedEmail = True : req.EmailName = "New Sender" : req.EmailAddress = "new.sender@example.com"
         Dim api As New OaApiClient.EVerifiedEmail.EditSave(ApiHttpClient.gApiHttpClient)
         Assert.Equal(0, api.DoAction(req))
         Dim sNewID As String = api.ResultObject.VerifiedEmailID
-        Dim sEid As String = NewContact("Cy", "Unverified", "cy@example.com")
+        Dim sEid As String = NewContact("Cy", "Unverified", sEmail:="cy@example.com")
 
         Dim ws As New ApiSendSingleEmail
         Assert.Equal(0, ws.SendEmail(sEid, sNewID, msWebsiteID, WelcomeDocID))
@@ -102,7 +90,7 @@ Public Class EmailMarketingTests
     Public Sub J38_J40_ConsolesDeleteAndUndelete()
         Dim bAll As Boolean
         Dim oDel As New OaApiClient.EVerifiedEmail.Delete(ApiHttpClient.gApiHttpClient)
-        Dim rqDel = Rq(Of DorvaZa.EVerifiedEmail.DeleteRequest)() : rqDel.VerifiedEmailID = msVerifiedEmailID
+        Dim rqDel = Req(Of DorvaZa.EVerifiedEmail.DeleteRequest)() : rqDel.VerifiedEmailID = msVerifiedEmailID
         Dim sid As String = msVerifiedEmailID
         Try
             Assert.Equal(0, oDel.DoAction(rqDel))
@@ -113,7 +101,7 @@ Public Class EmailMarketingTests
             Assert.True(ApiESendCampaign.GetVerifiedEmailCheck(sid, "").IsDeleted)
         Finally
             Dim oUn As New OaApiClient.EVerifiedEmail.Undelete(ApiHttpClient.gApiHttpClient)
-            Dim rqUn = Rq(Of DorvaZa.EVerifiedEmail.UndeleteRequest)() : rqUn.VerifiedEmailID = sid
+            Dim rqUn = Req(Of DorvaZa.EVerifiedEmail.UndeleteRequest)() : rqUn.VerifiedEmailID = sid
             Assert.Equal(0, oUn.DoAction(rqUn))
         End Try
         Assert.True(ApiEVerifiedEmailConsole.IsVerifiedEmailIDFound(ApiEVerifiedEmailConsole.GetVerifiedEmailConsoleAccessViewAsList(False, bAll), sid))
@@ -123,10 +111,10 @@ Public Class EmailMarketingTests
 
     <Fact>
     Public Sub J39_J42_BulkSendQueuesDeliversAndBounces()
-        Dim sAnn As String = NewContact("Ann", "Bulkmail", "ann.bulk@example.com")
-        Dim sBob As String = NewContact("Bob", "Bulkmail", "bob@nowhere.invalid")
+        Dim sAnn As String = NewContact("Ann", "Bulkmail", sEmail:="ann.bulk@example.com")
+        Dim sBob As String = NewContact("Bob", "Bulkmail", sEmail:="bob@nowhere.invalid")
 
-        Dim rqQuick = Rq(Of DorvaZa.ESendCampaign.CreateQuickRequest)()
+        Dim rqQuick = Req(Of DorvaZa.ESendCampaign.CreateQuickRequest)()
         rqQuick.Name = "Bulk test" : rqQuick.WebsiteID = msWebsiteID : rqQuick.VerifiedEmailID = msVerifiedEmailID : rqQuick.EmailMergeDocID = WelcomeDocID
         Dim quick As New OaApiClient.ESendCampaign.CreateQuick(ApiHttpClient.gApiHttpClient)
         Assert.Equal(0, quick.DoAction(rqQuick))
@@ -161,7 +149,7 @@ Public Class EmailMarketingTests
 
     <Fact>
     Public Sub J41_ContactFoldersAreTheMarketingTabsFolders()
-        Dim sEid As String = NewContact("Dee", "Folders", "dee@example.com")
+        Dim sEid As String = NewContact("Dee", "Folders", sEmail:="dee@example.com")
         Using frm As New frmEMEditContactWebsiteLinksApi
             frm.Websites = ApiEWebsiteList.GetWebsiteListAccessEditFolderContactsAsList()
             frm.DefaultWebsiteID = msWebsiteID

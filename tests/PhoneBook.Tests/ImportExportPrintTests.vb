@@ -15,15 +15,6 @@ Public Class ImportExportPrintTests
         Return Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & sExt)
     End Function
 
-    Private Shared Function NewContact(sFirst As String, sLast As String, sCompany As String) As String
-        Dim req As New DorvaZa.Contact.NewContactRequest With {
-            .aid = ApiCredentials.gApiAid, .sid = ApiCredentials.gApiSid, .tzid = TimeZoneInfo.Local.Id,
-            .FirstName = sFirst, .LastName = sLast, .Company = sCompany, .City = "Springfield", .Zip = "62701"}
-        Dim api As New OaApiClient.Contact.NewContact(ApiHttpClient.gApiHttpClient)
-        Assert.Equal(0, api.DoAction(req))
-        Return api.ResultObject.NewEntryID
-    End Function
-
     ''' <summary>J30: the import wizard's parser reads a CSV file with a header, a quoted comma and a
     ''' quoted line break, and finds the file type by itself.</summary>
     <Fact>

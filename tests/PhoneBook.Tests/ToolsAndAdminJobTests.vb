@@ -11,18 +11,6 @@ Public Class ToolsAndAdminJobTests
     Public Sub New(fixture As StandInFixture)
     End Sub
 
-    Private Shared Function Req(Of T As {DorvaZa.ApiRequest, New})() As T
-        Return New T With {.aid = ApiCredentials.gApiAid, .sid = ApiCredentials.gApiSid, .tzid = TimeZoneInfo.Local.Id}
-    End Function
-
-    Private Shared Function NewContact(sFirst As String, sLast As String, sCity As String, sState As String, sZip As String, Optional sEmail As String = "") As String
-        Dim r = Req(Of DorvaZa.Contact.NewContactRequest)()
-        r.FirstName = sFirst : r.LastName = sLast : r.Company = sLast & " Co" : r.StreetA = "1 Test St" : r.City = sCity : r.State = sState : r.Zip = sZip : r.Email = sEmail
-        Dim api As New OaApiClient.Contact.NewContact(ApiHttpClient.gApiHttpClient)
-        Assert.Equal(0, api.DoAction(r))
-        Return api.ResultObject.NewEntryID
-    End Function
-
     ''' <summary>A Private function of a program module, called as the module's menu handler calls it.</summary>
     Private Shared Function CallModule(sModule As String, sName As String, ParamArray args() As Object) As Object
         Return GetType(DbmainFrm).Assembly.GetType("QUAVABEX." & sModule, True).GetMethod(sName, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Static).Invoke(Nothing, args)
@@ -32,8 +20,8 @@ Public Class ToolsAndAdminJobTests
     Public Sub ContactLinkAddedShowsThePickedContactInThisContactsList()
         ' CONTACT > Edit Contact Links sends the picked contact as EntryID (side A) and appends the answer
         ' to this contact's grid, which names the other contact from LinkedContactName.
-        Dim sThis As String = NewContact("Lina", "Linkthis", "Boston", "MA", "02108")
-        Dim sPicked As String = NewContact("Pete", "Linkpicked", "Boston", "MA", "02108")
+        Dim sThis As String = NewContact("Lina", "Linkthis", sCity:="Boston", sState:="MA", sZip:="02108")
+        Dim sPicked As String = NewContact("Pete", "Linkpicked", sCity:="Boston", sState:="MA", sZip:="02108")
         Dim r = Req(Of DorvaZa.ContactLink.AddRequest)()
         r.EntryID = sPicked : r.LinkedEntryID = sThis : r.IsEntryIDFirst = True : r.Description = "advises"
         Dim api As New OaApiClient.ContactLink.Add(ApiHttpClient.gApiHttpClient)
@@ -46,9 +34,9 @@ Public Class ToolsAndAdminJobTests
     <Fact>
     Public Sub ZipDistanceSearchFindsContactsInEveryNearbyZip()
         ' TOOLS > ZIP Code Distance Search: Zipcode/Distance, then the program's PAD_Zip OR criteria.
-        Dim sNear As String = NewContact("Nora", "Zipdist", "New York", "NY", "10001")
-        Dim sRiver As String = NewContact("Hank", "Zipdist", "Hoboken", "NJ", "07030-1234")
-        Dim sFar As String = NewContact("Fay", "Zipdist", "Chicago", "IL", "60601")
+        Dim sNear As String = NewContact("Nora", "Zipdist", sCity:="New York", sState:="NY", sZip:="10001")
+        Dim sRiver As String = NewContact("Hank", "Zipdist", sCity:="Hoboken", sState:="NJ", sZip:="07030-1234")
+        Dim sFar As String = NewContact("Fay", "Zipdist", sCity:="Chicago", sState:="IL", sZip:="60601")
         Dim r = Req(Of DorvaZa.Zipcode.DistanceRequest)()
         r.Zipcode = "10001" : r.Distance = 5
         Dim api As New OaApiClient.Zipcode.Distance(ApiHttpClient.gApiHttpClient)
@@ -100,9 +88,9 @@ Public Class ToolsAndAdminJobTests
     <Fact>
     Public Sub AutoDuplicateSearchPairsContactsWithTheSameEmail()
         ' TOOLS > Auto Duplicate Contact Merge, "Email Address".
-        Dim sOld As String = NewContact("Dora", "Dupmatch", "Boston", "MA", "02108", "dora@dup.example")
-        Dim sNew As String = NewContact("Dorothy", "Dupmatch", "Boston", "MA", "02108", "DORA@dup.example")
-        Dim sOther As String = NewContact("Dan", "Dupmatch", "Boston", "MA", "02108", "dan@dup.example")
+        Dim sOld As String = NewContact("Dora", "Dupmatch", sCity:="Boston", sState:="MA", sZip:="02108", sEmail:="dora@dup.example")
+        Dim sNew As String = NewContact("Dorothy", "Dupmatch", sCity:="Boston", sState:="MA", sZip:="02108", sEmail:="DORA@dup.example")
+        Dim sOther As String = NewContact("Dan", "Dupmatch", sCity:="Boston", sState:="MA", sZip:="02108", sEmail:="dan@dup.example")
         Dim r = Req(Of DorvaZa.ContactDup.SearchRequest)()
         r.SameEmail = True
         Dim api As New OaApiClient.ContactDup.Search(ApiHttpClient.gApiHttpClient)
@@ -115,9 +103,9 @@ Public Class ToolsAndAdminJobTests
     <Fact>
     Public Sub ContactReferenceSearchFindsTheContactsReferredByThePerson()
         ' ADD-INS > Contact Reference Search lists the contacts that have the person as reference.
-        Dim sRef As String = NewContact("Rita", "Refsource", "Boston", "MA", "02108")
-        Dim sReferred As String = NewContact("Ray", "Refreferred", "Boston", "MA", "02108")
-        NewContact("Ron", "Refother", "Boston", "MA", "02108")
+        Dim sRef As String = NewContact("Rita", "Refsource", sCity:="Boston", sState:="MA", sZip:="02108")
+        Dim sReferred As String = NewContact("Ray", "Refreferred", sCity:="Boston", sState:="MA", sZip:="02108")
+        NewContact("Ron", "Refother", sCity:="Boston", sState:="MA", sZip:="02108")
         Dim r = Req(Of DorvaZa.ContactReferralLink.AddRequest)()
         r.ReferredByEid = sRef : r.ReferredEid = sReferred
         Assert.Equal(0, New OaApiClient.ContactReferralLink.Add(ApiHttpClient.gApiHttpClient).DoAction(r))

@@ -220,9 +220,9 @@ Public Class SelvenoTests
         Using server As New NamedPipeServerStream(sPipe, PipeDirection.InOut, 1)
             Dim th As New Threading.Thread(Sub()
                                                server.WaitForConnection()
-                                               myWrite(server, "I am " & sPipe)
-                                               sRequest = myRead(server)
-                                               myWrite(server, "OK:7")
+                                               WriteFrame(server, "I am " & sPipe)
+                                               sRequest = ReadFrame(server)
+                                               WriteFrame(server, "OK:7")
                                            End Sub)
             th.Start()
             Dim c As New AccPipeClientToPB
@@ -234,23 +234,5 @@ Public Class SelvenoTests
         End Using
         Assert.Equal(Chr(0) & Process.GetCurrentProcess.MainModule.ModuleName & ":oapb:api:NEWENTRY 1", sRequest)
     End Sub
-
-    Private Shared Sub myWrite(ByVal s As Stream, ByVal sText As String)
-        Dim b As Byte() = New UnicodeEncoding(False, False).GetBytes(sText)
-        s.WriteByte(CByte(b.Length \ 256))
-        s.WriteByte(CByte(b.Length And 255))
-        s.Write(b, 0, b.Length)
-        s.Flush()
-    End Sub
-
-    Private Shared Function myRead(ByVal s As Stream) As String
-        Dim iLen As Integer = s.ReadByte() * 256 + s.ReadByte()
-        Dim b(iLen - 1) As Byte
-        Dim iRead As Integer = 0
-        Do While iRead < iLen
-            iRead += s.Read(b, iRead, iLen - iRead)
-        Loop
-        Return New UnicodeEncoding(False, False).GetString(b)
-    End Function
 
 End Class
