@@ -1,0 +1,280 @@
+Imports System.Reflection
+Imports System.Threading
+Imports Timer = System.Windows.Forms.Timer
+
+''' <summary>
+''' The calendar's edit jobs that open dialogs: each through the main form's menu or link handler
+''' with its dialogs answered as a user would, checked in the stand-in's store or in what the
+''' program then shows.
+''' </summary>
+<Collection("StandIn")>
+Public Class CalendarEditJobTests
+    Private ReadOnly fx As StandInFixture
+
+    Public Sub New(fixture As StandInFixture)
+        fx = fixture
+        If ApiCredentials.gApiUid Is Nothing OrElse Not AccLogin4.gCurrentUser.LoggedIn Then
+            Assert.Equal(0, fx.LogIn(StandInFixture.AdminUser))
+        End If
+    End Sub
+
+    <Fact>
+    Public Sub MoveMenu_MovesAppointmentToTheDayChosenKeepingItsTime()
+        Dim sApptID As String = fx.NewAppt(Date.Today.AddDays(50).AddHours(10), "Site visit")
+        ' Move to Another Day..., then Tomorrow and OK in the day dialog.
+        OnMainForm(Sub(frm) Assert.Equal(0, FrmAccCalMainModApptNet.MoveApptNet(frm, sApptID, False)),
+                   Sub(f)
+                       Click(f, "cmdTomorrow")
+                       Click(f, "cmdOK")
+                   End Sub)
+        Dim appt = ApiServer.Cal.Appts(sApptID)
+        Assert.Equal(Date.Today.AddDays(1).AddHours(10), appt.StartDate)
+        Assert.Equal(Date.Today.AddDays(1).AddHours(11), appt.EndDate)
+    End Sub
+
+    <Fact>
+    Public Sub ConvertTaskMenu_MakesAnAppointmentAtNineOnTheShownDay()
+        Dim sTaskID As String = NewTask(Date.Today.AddDays(51), "Renew lease")
+        Dim sApptID As String = Nothing, dShown As Date
+        ' Convert to Appointment, answered Yes.
+        OnMainForm(Sub(frm)
+                       dShown = frm.calTrio.FocusDate.Date
+                       Assert.Equal(0, FrmAccCalMainModTaskNet2.MoveTaskToAppt(frm, sTaskID, frm.calTrio.FocusDate.AddHours(9), False, False, sApptID))
+                   End Sub)
+        Dim appt = ApiServer.Cal.Appts(sApptID)
+        Assert.Equal("Renew lease", appt.Subject)
+        Assert.False(appt.IsAllDay)
+        Assert.Equal(dShown.AddHours(9), appt.StartDate)
+        Assert.True(ApiServer.Cal.Tasks(sTaskID).IsDeleted)
+    End Sub
+
+    <Fact>
+    Public Sub ReassignMenu_MovesAppointmentToTheUserChosen()
+        Dim sApptID As String = fx.NewAppt(Date.Today.AddDays(52).AddHours(14), "Vendor demo")
+        ' Assign to Another User..., Bob picked in the dialog, Save.
+        OnMainForm(Sub(frm) Assert.Equal(0, FrmAccCalMainModApptNet.ReassignApptNet(frm, sApptID)),
+                   Sub(f)
+                       Dim cbo = DirectCast(f.Controls.Find("cboAssignTo", True).Single(), ComboBox)
+                       cbo.SelectedItem = cbo.Items.Cast(Of AccListBoxItem)().Single(Function(i) i.ItemKey = fx.BobUid)
+                       Click(f, "cmdSave")
+                   End Sub)
+        Dim appt = ApiServer.Cal.Appts(sApptID)
+        Assert.Equal(fx.BobUid, appt.AssignedToUid)
+        Assert.Equal(ApiCredentials.gApiUid, appt.AssignedByUid)
+        Assert.Single(ApiServer.Cal.Appts.Values, Function(a) a.Subject = "Vendor demo")
+    End Sub
+
+    <Fact>
+    Public Sub Search_FindsByTextAndDeletesTheCheckedItems()
+        Dim dDay As Date = Date.Today.AddDays(53)
+        Dim sApptID As String = fx.NewAppt(dDay.AddHours(9), "Quarterly audit")
+        Dim sTaskID As String = NewTask(dDay, "Prepare audit files")
+        Dim sOtherID As String = fx.NewAppt(dDay.AddHours(12), "Lunch")
+        ' Search..., "audit" on that day; Check All, Delete and Yes in the results.
+        OnMainForm(Sub(frm)
+                       frm.LastCalSearchOptions = New FormModels.CalSearchOptions With {.StartDate = dDay, .TotalDays = 1}
+                       FrmAccCalMainModSearch.SearchCal(frm)
+                   End Sub,
+                   Sub(f)
+                       If TypeOf f Is CalSearchOptionsForm Then
+                           f.Controls.Find("txtSearch", True).Single().Text = "audit"
+                           Click(f, "cmdSave")
+                       Else
+                           Click(f, "cmdSelectAll")
+                           Click(f, "cmdDeleteAll")
+                       End If
+                   End Sub)
+        Assert.True(ApiServer.Cal.Appts(sApptID).IsDeleted)
+        Assert.True(ApiServer.Cal.Tasks(sTaskID).IsDeleted)
+        Assert.False(ApiServer.Cal.Appts(sOtherID).IsDeleted)
+    End Sub
+
+    <Fact>
+    Public Sub CategoryLinks_AddEditAndSelectACategory()
+        Dim sCatID As String = Nothing
+        OnMainForm(Sub(frm)
+                       ' The category panel's links: new, edit, then select it as the filter.
+                       CatLink(frm, "calcatnew", "")
+                       sCatID = ApiServer.Cal.Cats.Values.Single(Function(c) c.CatName = "Board").CalCatID
+                       CatLink(frm, "calcatedit", sCatID)
+                       CatLink(frm, "calcatselect", sCatID)
+                       Assert.Equal(sCatID, frm.msShowCatID(frm.DefaultShowIndex))
+                   End Sub,
+                   Sub(f)
+                       f.Controls.Find("txtName", True).Single().Text = If(TypeOf f Is CalNewCatForm, "Board", "Board meetings")
+                       Click(f, "cmdSave")
+                   End Sub)
+        Assert.Equal("Board meetings", ApiServer.Cal.Cats(sCatID).CatName)
+        Assert.Equal(ApiCredentials.gApiUid, ApiServer.Cal.Cats(sCatID).OwnerUid)
+    End Sub
+
+    <Fact>
+    Public Sub DayColorLinks_NewKeyIsSetOnTheDay()
+        Dim dDay As Date = Date.Today.AddDays(54)
+        OnMainForm(Sub(frm)
+                       ' The colour key panel's "new" link, then a day's colour link.
+                       InvokeHandler(frm, "rbWebColorKey_ExecuteCommand2", New ExecuteCommand2EventArgs("daycolorkeynew", "", "", "", False, 0, 0))
+                       InvokeHandler(frm, "rbWebDayWeek_ExecuteCommand2", New ExecuteCommand2EventArgs("actdaycolorsedit", "", "", dDay.ToString("yyyyMMdd"), False, 0, 0))
+                   End Sub,
+                   Sub(f)
+                       If TypeOf f Is frmDayColorEditApi Then
+                           f.Controls.Find("txtColorName", True).Single().Text = "Payday"
+                       Else
+                           ' The key clicked in the dialog's own key panel.
+                           Dim sKey As String = ApiServer.Cal.Colors.Values.Single(Function(k) k.ColorName = "Payday").ColorID
+                           InvokeHandler(f, "rbWebColorKey_ExecuteCommand", New ExecuteCommandEventArgs("daycolorkeyselect", sKey, "", ""))
+                       End If
+                       Click(f, "cmdSave")
+                   End Sub)
+        Dim key = ApiServer.Cal.Colors.Values.Single(Function(k) k.ColorName = "Payday")
+        Assert.Equal(ApiCredentials.gApiUid, key.OwnerUid)
+        Assert.Equal({dDay}, ApiServer.Cal.ColorDates.Where(Function(l) l.ColorID = key.ColorID).Select(Function(l) l.ColorDate))
+    End Sub
+
+    <Fact>
+    Public Sub PrintWizard_CreatesANewFormat()
+        ' File > Print Wizard > Days: Create New, named in the format dialog, then Cancel the wizard.
+        OnMainForm(Sub(frm)
+                       Dim wizard As New AccPrintCalWizard20
+                       Assert.Equal(0, wizard.PrintDays(frm, ApiCredentials.gApiUid, frm.calTrio.FocusDate, frm.DefaultShowUid,
+                                                        frm.msShowCatID(frm.DefaultShowIndex), False, False))
+                   End Sub,
+                   Sub(f)
+                       If TypeOf f Is frmPrintDefCal20 Then
+                           f.Controls.OfType(Of ComboBox)().First().Text = "Mine"
+                           f.Controls.OfType(Of TextBox)().Single().Text = "Agenda"
+                           f.AcceptButton.PerformClick()
+                       Else
+                           Click(f, "cmdNewFormat")
+                           Click(f, "cmdCancel")
+                       End If
+                   End Sub)
+        Dim formats As New PrintDefCalFormats
+        Assert.Equal(0, formats.GetFormats())
+        Dim def = formats.Formats.Single(Function(d) d.FormatName = "Agenda")
+        Assert.Equal("Mine", def.CategoryName)
+        Assert.Equal(ApiCredentials.gApiUid, def.OwnerUid)
+    End Sub
+
+    <Fact>
+    Public Sub CopyTaskMenu_PutsTheTaskOnTheClipboard()
+        Dim sTaskID As String = NewTask(Date.Today.AddDays(55), "Order toner")
+        Dim sText As String = Nothing
+        OnMainForm(Sub(frm)
+                       Clipboard.SetText("before")
+                       Assert.Equal(0, FrmAccCalMainModTaskNet.CopyTaskToClipboardNet(frm, sTaskID))
+                       sText = Clipboard.GetText()
+                   End Sub)
+        Assert.Contains("Order toner", sText)
+        Assert.DoesNotContain("before", sText)
+    End Sub
+
+    <Fact>
+    Public Sub ContactDroppedOnADay_NewTaskForTheContact()
+        Dim contact = ApiServer.Pb.[New](ApiServer.Db.Session(ApiCredentials.gApiSid))
+        contact.Name = New DorvaZa.Contact.NameItem With {.First = "Erin", .Last = "Evans", .Company = ""}
+        Dim dDay As Date = Date.Today.AddDays(56)
+        ' A phone-book contact dropped on the day: New Task, a subject, OK.
+        OnMainForm(Sub(frm) Assert.Equal(0, FrmAccCalMainModDragDrop.DropOnDate(frm, "actlookup", contact.EntryID, "", "", "", dDay, False)),
+                   Sub(f)
+                       If TypeOf f Is frmNewEvent Then
+                           f.Controls.OfType(Of Button)().Single(Function(b) b.Text = "New &Task").PerformClick()
+                       Else
+                           f.Controls.Find("txtSubject", True).Single().Text = "Call Erin"
+                           Click(f, "cmdOK")
+                       End If
+                   End Sub)
+        Dim task = ApiServer.Cal.Tasks.Values.Single(Function(t) t.Subject = "Call Erin")
+        Assert.Equal(dDay, task.StartDate)
+        Assert.Equal(contact.EntryID, task.ContactList.Single().EntryID)
+    End Sub
+
+    ' ---- helpers ----
+
+    Private Shared Function NewTask(ByVal dDay As Date, ByVal sSubject As String) As String
+        Dim sError As String = ""
+        Dim task = ApiCalEditTaskNew.GetNewTask(dDay, ApiCredentials.gApiUid, sSubject, "", Nothing, sError)
+        Assert.True(task IsNot Nothing, sError)
+        Return ApiCalEditTaskNew.SaveNewTask(task, sError).TaskID
+    End Function
+
+    ''' <summary>
+    ''' A link in one of the category panel's pages, as its browser reports it to the main form.
+    ''' </summary>
+    Private Shared Sub CatLink(ByVal frm As frmAccCalMain, ByVal sCommand As String, ByVal sID As String)
+        InvokeHandler(frm, "rbWebCat_ExecuteCommand2", New ExecuteCommand2EventArgs(sCommand, sID, "", "", False, 0, 0))
+    End Sub
+End Class
+
+''' <summary>
+''' The calendar's main form and its dialogs driven as a user would: the dialogs a job opens are
+''' answered by the test, the program's questions with Yes.
+''' </summary>
+Friend Module CalendarUi
+    Public Sub Click(ByVal f As Form, ByVal sButton As String)
+        DirectCast(f.Controls.Find(sButton, True).Single(), Button).PerformClick()
+    End Sub
+
+    ''' <summary>
+    ''' Runs a form's handler of a browser's command event: the code a link in that (under Mono
+    ''' blank) browser runs.
+    ''' </summary>
+    Public Sub InvokeHandler(ByVal f As Form, ByVal sHandler As String, ByVal e As EventArgs)
+        f.GetType().GetMethod(sHandler, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {Nothing, e})
+    End Sub
+
+    ''' <summary>
+    ''' Runs a job on a set-up main form on a UI thread of its own, as the program does. Each dialog
+    ''' the job opens is handed once to answer; the program's questions are answered Yes, and any
+    ''' other message is an error.
+    ''' </summary>
+    Public Sub OnMainForm(ByVal job As Action(Of frmAccCalMain), Optional ByVal answer As Action(Of Form) = Nothing)
+        Dim failure As Exception = Nothing
+        Dim messages As New List(Of String)
+        Dim t As New Thread(
+            Sub()
+                Dim seen As New HashSet(Of Form)
+                Dim watch As New Timer With {.Interval = 100}
+                AddHandler watch.Tick,
+                    Sub()
+                        For Each f In Application.OpenForms.OfType(Of Form)().Where(Function(x) x.Visible AndAlso Not TypeOf x Is frmAccCalMain AndAlso seen.Add(x)).ToList()
+                            Dim yes = f.Controls.Find("cmdYes", True).FirstOrDefault()
+                            If TypeOf f Is frmMsg AndAlso yes IsNot Nothing AndAlso yes.Visible Then
+                                CType(yes, Button).PerformClick()
+                            ElseIf TypeOf f Is frmMsg OrElse answer Is Nothing Then
+                                messages.Add(f.GetType().Name & ": " & String.Join(" ", f.Controls.OfType(Of Control)().Select(Function(c) c.Text)))
+                                f.Close()
+                            Else
+                                ' Posted, so that a dialog the answer opens in turn is answered too.
+                                f.BeginInvoke(Sub()
+                                                  Try
+                                                      answer(f)
+                                                  Catch ex As Exception
+                                                      messages.Add(f.GetType().Name & ": " & ex.ToString())
+                                                      f.Close()
+                                                  End Try
+                                              End Sub)
+                            End If
+                        Next
+                    End Sub
+                watch.Start()
+                Try
+                    Using frm As New frmAccCalMain
+                        ' Set up as the program's start does (mMainCal.MainStartup), without showing it.
+                        frm.SetupFormBasics()
+                        Assert.Equal(0, frm.InitializeCal())
+                        Assert.Equal(0, frm.SetupFormFull())
+                        job(frm)
+                    End Using
+                Catch ex As Exception
+                    failure = ex
+                End Try
+                watch.Stop()
+            End Sub)
+        t.SetApartmentState(ApartmentState.STA)
+        t.Start()
+        t.Join()
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+        Assert.Empty(messages)
+    End Sub
+End Module
