@@ -12,6 +12,8 @@ namespace ApiServer
     {
         public string UserID, UserName, Password, First, Last;
         public bool IsAdmin;
+        /// <summary>The user's half of the e-mail marketing and desktop sync switches (Options/FeatureStatus).</summary>
+        public bool IsDisableEmailMarketingUser, IsDisableOutlookSyncUser;
         public List<string> ProxyTo = new List<string>();
     }
 
@@ -24,6 +26,8 @@ namespace ApiServer
         /// <summary>The ZIP code table (a small sample) and the map links built from an address ({0}, {1}).</summary>
         public List<DorvaZa.Zipcode.ZipcodeItem> Zipcodes = new List<DorvaZa.Zipcode.ZipcodeItem>();
         public string MapSearchUrl, MapDirectionsUrl;
+        /// <summary>The account's feature switches (Options/FeatureStatus); a true flag turns a feature off.</summary>
+        public DorvaZa.Options.FeatureStatusResult Features;
     }
 
     public class Sess
@@ -45,7 +49,7 @@ namespace ApiServer
     {
         public static Account Acc;
         public static Dictionary<string, Sess> Sessions = new Dictionary<string, Sess>(StringComparer.OrdinalIgnoreCase);
-        /// <summary>The account's billing state: unpaid until a test's own call (Stub/SetAccountStatus) says otherwise.</summary>
+        /// <summary>The account's billing state: unpaid unless a test sets it here in its own process (not over HTTP).</summary>
         public static DorvaZa.Session.AccountStatusResult Billing = new DorvaZa.Session.AccountStatusResult { IsAccountInactive = true };
 
         public static void Load(string path) => Acc = JsonConvert.DeserializeObject<Account>(File.ReadAllText(path));

@@ -29,7 +29,7 @@ namespace ApiServer.Api
         public static object Logout(LogoutRequest r) => new LogoutResult { WasLoggedIn = r.sid != null && Db.Sessions.Remove(r.sid) };
         public static object Validate(ValidateRequest r) => new ValidateResult { IsValid = Db.Session(r.sid) != null };
 
-        /// <summary>The billing state: unpaid (inactive) unless a test has set it with Stub/SetAccountStatus.</summary>
+        /// <summary>The billing state: unpaid (inactive) unless a test in its own process has set Db.Billing.</summary>
         public static object AccountStatus(AccountStatusRequest r)
         {
             var a = Db.Copy(Db.Billing);
@@ -39,12 +39,6 @@ namespace ApiServer.Api
 
         public static object RecoveryStatus(RecoveryStatusRequest r, Sess s) => new RecoveryStatusResult();
     }
-
-    /// <summary>Calls only tests make: not part of the real API.</summary>
-    public static class Stub
-    {
-        public static object SetAccountStatus(AccountStatusResult r) => Db.Billing = r;
-    }
 }
 
 namespace ApiServer.Api
@@ -53,8 +47,13 @@ namespace ApiServer.Api
 
     public static partial class Options
     {
-        /// <summary>Every feature switched on.</summary>
-        public static object FeatureStatus(FeatureStatusRequest r, Sess s) => new FeatureStatusResult();
+        /// <summary>The account's feature switches (apiserver-data.json), with the user's own e-mail marketing and desktop sync switches.</summary>
+        public static object FeatureStatus(FeatureStatusRequest r, Sess s)
+        {
+            var f = Db.Copy(Db.Acc.Features) ?? new FeatureStatusResult();
+            f.IsDisableEmailMarketingUser = s.User.IsDisableEmailMarketingUser; f.IsDisableOutlookSyncUser = s.User.IsDisableOutlookSyncUser;
+            return f;
+        }
     }
 }
 
