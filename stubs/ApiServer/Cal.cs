@@ -10,9 +10,10 @@ using Newtonsoft.Json;
 
 namespace ApiServer
 {
-    public class ApptRec : CalEditAppt { public bool IsDeleted { get; set; } }
+    /// <summary>An appointment, or one occurrence of a series (RepeatID); an occurrence changed on its own is an exception from its first start.</summary>
+    public class ApptRec : CalEditAppt { public bool IsDeleted { get; set; } public DateTime RepeatExceptionStartDate { get; set; } }
     public class TaskRec : CalEditTask { public bool IsDeleted { get; set; } }
-    /// <summary>A series: the appointment ApptID repeats on the pattern's dates.</summary>
+    /// <summary>A series: the appointment ApptID repeats on the pattern's dates, each date an appointment of its own.</summary>
     public class RepeatRec { public string RepeatID, ApptID; public RepeatPattern Pattern; }
     public class ColorLink { public string OwnerUid, ColorID; public DateTime ColorDate; }
 
@@ -44,14 +45,6 @@ namespace ApiServer
 
         public static bool InCats(List<CalCatItem> cats, string filter) =>
             string.IsNullOrWhiteSpace(filter) || (cats ?? new List<CalCatItem>()).Any(c => filter.Split(';', ',').Any(f => Db.Same(f.Trim(), c.CalCatID)));
-
-        /// <summary>Each start of an appointment: one, or one per date of its series.</summary>
-        public static IEnumerable<DateTime> Starts(ApptRec a)
-        {
-            var rep = a.RepeatID == null ? null : Repeats.Get(a.RepeatID);
-            if (rep == null) return new[] { a.StartDate };
-            return Dates(rep.Pattern, out _).Select(d => d.Date + a.StartDate.TimeOfDay);
-        }
 
         /// <summary>The dates of a pattern, up to its stop date or count (RepeatCountMax when open ended).</summary>
         public static List<DateTime> Dates(RepeatPattern p, out bool overflow)
@@ -98,6 +91,9 @@ namespace ApiServer
             return k == RepeatPattern.RelDayOfWeek_Enum.Day || (k == RepeatPattern.RelDayOfWeek_Enum.Weekday ? !weekend
                 : k == RepeatPattern.RelDayOfWeek_Enum.WeekendDay ? weekend : (int)d.DayOfWeek == (int)k - 3);
         }
+
+        /// <summary>An occurrence changed on its own becomes an exception from the start it had.</summary>
+        public static void Except(ApptRec a) { if (a.RepeatID != null && !a.IsRepeatException) { a.IsRepeatException = true; a.RepeatExceptionStartDate = a.StartDate; } }
 
         public static string Describe(RepeatPattern p) =>
             $"{p.Frequency}, every {Math.Max(1, p.Interval)}, from {p.StartDate:d}" + (p.OccurCount > 0 ? $", {p.OccurCount} times" : p.StopDate != default ? $" to {p.StopDate:d}" : "");
@@ -146,11 +142,11 @@ namespace ApiServer
         static List<CatLink> CatLinks(string id, bool appt, List<CalCatItem> list) => (list ?? new List<CalCatItem>()).Select(c => Cats.Get(c.CalCatID)).Where(k => k != null)
             .Select(k => new CatLink { ItemID = id, ItemIsAppt = appt, CatID = k.CalCatID, Name = k.CatName, IsInactive = k.IsInactive, IsColored = k.IsColored, ColorBack = k.ColorBack, ColorFore = k.ColorFore }).ToList();
 
-        /// <summary>Every appointment start (series expanded) that touches [d0, d1), deleted ones only when asked.</summary>
+        /// <summary>Every appointment (a series' occurrences each) that touches [d0, d1), deleted ones only when asked.</summary>
         public static IEnumerable<(ApptRec a, DateTime st, DateTime en)> Occurring(Func<ApptRec, bool> who, DateTime d0, DateTime d1, bool deleted, string cats) =>
             from a in Appts.Values
             where who(a) && (deleted || !a.IsDeleted) && InCats(a.CatList, cats)
-            from st in Starts(a)
+            let st = a.StartDate
             let en = st + (a.EndDate - a.StartDate)
             let last = a.IsAllDay ? (en > st && en.TimeOfDay == TimeSpan.Zero ? en.AddTicks(-1) : en).Date.AddDays(1) : en
             where st < d1 && (last > d0 || st >= d0)

@@ -109,7 +109,7 @@ namespace ApiServer.Api
             var a = Cal.Appts.Get(r.ApptID ?? r.Item?.ApptID);
             if (a == null) return new EditApptSaveResult { ApptID = r.ApptID, NotFound = true };
             var i = r.Item;
-            if (r.SaveItem) { a.Subject = i.Subject; a.Location = i.Location; a.Comment = i.Comment; a.IsAllDay = i.IsAllDay; a.StartDate = i.StartDate; a.EndDate = i.EndDate; a.Status = i.Status; a.IsPrivate = i.IsPrivate; }
+            if (r.SaveItem) { Cal.Except(a); a.Subject = i.Subject; a.Location = i.Location; a.Comment = i.Comment; a.IsAllDay = i.IsAllDay; a.StartDate = i.StartDate; a.EndDate = i.EndDate; a.Status = i.Status; a.IsPrivate = i.IsPrivate; }
             if (r.SaveContacts) a.ContactList = i.ContactList ?? new List<CalContactItem>();
             if (r.SaveCats) a.CatList = i.CatList ?? new List<CalCatItem>();
             if (r.SaveReminders) a.ReminderList = CalItems.Reminders(i.ReminderList, s, true, a.StartDate, a.IsAllDay);
@@ -183,6 +183,7 @@ namespace ApiServer.Api
             if (a == null) return new ReassignApptSaveResult { ApptID = r.ApptID, NotFound = true };
             var t = r.DoCopy ? CalItems.CopyAppt(a, s) : a;
             t.AssignedToUid = r.NewAssignedToUid ?? t.AssignedToUid; t.AssignedByUid = r.NewAssignedByUid ?? s.Uid;
+            if (r.DoCopy) t.ReminderList.ForEach(x => { x.OwnerUid = t.AssignedToUid; x.OwnerName = Cal.Name(x.OwnerUid); });
             return new ReassignApptSaveResult { ApptID = a.ApptID, IsSaved = true, IsCopied = r.DoCopy, NewApptID = r.DoCopy ? t.ApptID : null, IsRepeatingInstance = a.RepeatID != null };
         }
 
@@ -199,6 +200,7 @@ namespace ApiServer.Api
             if (t == null) return new ReassignTaskSaveResult { TaskID = r.TaskID, NotFound = true };
             var n = r.DoCopy ? CalItems.CopyTask(t, s) : t;
             n.AssignedToUid = r.NewAssignedToUid ?? n.AssignedToUid; n.AssignedByUid = r.NewAssignedByUid ?? s.Uid;
+            if (r.DoCopy) n.ReminderList.ForEach(x => { x.OwnerUid = n.AssignedToUid; x.OwnerName = Cal.Name(x.OwnerUid); });
             return new ReassignTaskSaveResult { TaskID = t.TaskID, IsSaved = true, IsCopied = r.DoCopy, NewTaskID = r.DoCopy ? n.TaskID : null };
         }
     }
@@ -216,6 +218,7 @@ namespace ApiServer.Api
             var a = Cal.Appts.Get(r.ApptID);
             if (a == null) return new MoveResult { ApptID = r.ApptID, NotFound = true };
             var n = r.IsCopy ? CalItems.CopyAppt(a, s) : a;
+            Cal.Except(n);
             var len = n.EndDate - n.StartDate;
             n.StartDate = r.UseNewTime ? r.NewStartDate : r.NewStartDate.Date + n.StartDate.TimeOfDay;
             n.EndDate = n.StartDate + len;
