@@ -1,8 +1,8 @@
 // E-mail marketing stores of the web API stand-in (see Program.cs): websites and their contact folders, verified
 // sender addresses, e-mail documents (the hosted editor can't be had, so they come from "EmailDocs" in
 // apiserver-data.json), campaigns, campaign groups, outbox groups, and the e-mails "sent". The mail service is a
-// server that can't be had: what would be sent (recipient, sender, subject, merged body) is kept in Sent, and
-// nothing leaves the machine. So no recipient ever opens, clicks or unsubscribes: activity counters stay 0.
+// server that can't be had: what would be sent (recipient, sender, subject, merged body) is kept in Sent, its
+// recipient, sender and subject printed in the log, and nothing leaves the machine. So no recipient ever opens, clicks or unsubscribes: activity counters stay 0.
 using System;
 using System.Collections.Generic;
 using System.IO;
@@ -301,6 +301,7 @@ namespace ApiServer
                 b.BounceID = Bounces.Add(b);
             }
             if (!test && c != null && (m.Status == 4 || m.Status == 5)) Link(c.EntryID, websiteId, m.Status == 4 ? 8 : 7);
+            Console.WriteLine($"Kept e-mail to {m.ToAddress} from {m.FromAddress}: {m.Subject}");
             return m;
         }
 

@@ -125,6 +125,9 @@ namespace ApiServer
         public static string Value(ContactRec c, string field, int order)
         {
             var code = Codes.TryGetValue(field ?? "", out var k) ? k : field ?? "";
+            // A numbered form (PEX_PhoneRev2, PAD_City1 ...) names its order; field codes end in no digit.
+            var numbered = System.Text.RegularExpressions.Regex.Match(code, @"^([A-Z]{3}_\D+)(\d+)$");
+            if (numbered.Success) { code = numbered.Groups[1].Value; order = int.Parse(numbered.Groups[2].Value); }
             string part = code.Length > 4 ? code.Substring(4) : "";
             Func<IEnumerable<object>, string> nth = l => { var x = l.ElementAtOrDefault(Math.Max(0, order - 1)); return x?.GetType().GetProperty(part)?.GetValue(x)?.ToString() ?? ""; };
             var n = c.Name;
@@ -133,6 +136,11 @@ namespace ApiServer
                 case "PNA_Eid": return c.EntryID;
                 case "PNA_OwnerUid": return c.OwnerUid;
                 case "PNA_OwnerName": return Cal.Name(c.OwnerUid);
+                case "PNA_CreateUid": return c.Created.CreateUid;
+                case "PNA_LastEditUid": return c.Created.EditUid;
+                // The access level as the admin search sends it: proxy 0 owner only, else 1; public 0 none, 1 read only, 113 address read only, 127 read/write.
+                case "PNA_AccessProxy": return c.Access.IsOwnerOnly ? "0" : "1";
+                case "PNA_AccessPublic": return c.Access.IsPublic ? "127" : c.Access.IsPublicInfoReadOnly ? "113" : c.Access.IsPublicReadOnly ? "1" : "0";
                 case "PNA_CreateDate": return c.Details.CreateDate.ToString("g");
                 case "PNA_LastEditDate": return c.Details.EditDate.ToString("g");
                 case "PNT_Notes": return c.Notes;
@@ -145,6 +153,9 @@ namespace ApiServer
                 case "PEX_CityAndState": return Join(", ", Value(c, "PAD_City", order), Value(c, "PAD_State", order));
                 case "PEX_CityStateAndZip": return (Value(c, "PEX_CityAndState", order) + " " + Value(c, "PAD_Zip", order)).Trim();
                 case "PEX_PhoneFull": return Join(" ", Value(c, "PPH_AreaCode", order), Value(c, "PPH_Number", order), Value(c, "PPH_Extension", order));
+                case "PEX_PhoneRev": return Phone(c, order, false) is var rev && rev.Length > 0 ? Join(" ", rev, Value(c, "PPH_Type", order).Trim()) : "";
+                case "PEX_PhoneShort": return Phone(c, order, true);
+                case "PEX_PhoneAreaNumber": return Join("-", Value(c, "PPH_AreaCode", order).Trim(), Value(c, "PPH_Number", order).Trim());
             }
             switch (code.Length > 4 ? code.Substring(0, 4) : "")
             {
@@ -157,6 +168,15 @@ namespace ApiServer
                 case "PCA_": return string.Join("; ", c.CatLinks.Select(x => x.Name));
             }
             return c.Customs.FirstOrDefault(x => Db.Same(x.FieldID, field))?.TypedValue ?? "";
+        }
+
+        /// <summary>The n-th phone as the phone book writes it: "+1 (555) 1234567 x12", or short "[1](555) 1234567 x12"; no type.</summary>
+        static string Phone(ContactRec c, int order, bool brief)
+        {
+            var p = c.Phones.ElementAtOrDefault(Math.Max(0, order - 1));
+            string cc = p?.Country?.Trim() ?? "", area = p?.AreaCode?.Trim() ?? "", ext = p?.Extension?.Trim() ?? "";
+            return ((cc.Length == 0 ? "" : brief ? $"[{cc}]" : (cc.StartsWith("*") ? cc : "+" + cc) + " ") + (area.Length == 0 ? "" : $"({area}) ")
+                + (p?.Number?.Trim() ?? "") + (ext.Length == 0 ? "" : " x" + ext)).Trim();
         }
 
         /// <summary>
@@ -172,7 +192,7 @@ namespace ApiServer
             var wanted = (any && t.Length > 3 && t.StartsWith("\"") && t.EndsWith("\"*") ? t.Substring(1, t.Length - 3).Split(';').Select(x => x.Trim() + "*")
                 : any ? data.Split(';') : new[] { data }).Select(x => x.Trim()).Where(x => x.Length > 0).ToList();
             if (wanted.Count == 0) return true;
-            if (id == "PNA_Eid") return wanted.Any(w => Db.Same(w.Trim('"'), c.EntryID));
+            if (id == "PNA_Eid" || id.StartsWith("PNA_Access")) return wanted.Any(w => Db.Same(w.Trim('"'), Value(c, id, 1)));
             var values = id.StartsWith("PCA_") ? c.CatLinks.Select(l => Cats.Get(l.CatID)?.Name ?? l.Name).Concat(c.CatLinks.Select(l => l.CatID))
                 : Enumerable.Range(1, Math.Max(1, new[] { c.Addresses.Count, c.Phones.Count, c.Emails.Count, c.Webs.Count }.Max())).Select(i => Value(c, id, i));
             return values.Any(v => wanted.Any(w => Like(v ?? "", w)));

@@ -289,7 +289,8 @@ namespace ApiServer.Api
     {
         static ListRec New(Sess s, string name, string folder, string parent)
         {
-            var l = new ListRec { Name = name, FolderID = folder, ParentListID = parent };
+            // A list at the top of its folder has the all-zero parent, as the folder tree looks for it.
+            var l = new ListRec { Name = name, FolderID = folder, ParentListID = string.IsNullOrEmpty(parent) ? Pb.NullGuid : parent };
             l.Touch(s);
             l.ListID = Pb.Lists.Add(l);
             return l;
@@ -331,7 +332,7 @@ namespace ApiServer.Api
                      let f = Pb.Folders.Get(l.FolderID)
                      where l.IsDeleted && f != null && (r.DaysBack <= 0 || l.DeleteUTCDate >= DateTime.UtcNow.AddDays(-r.DaysBack))
                      select new DeletedItem { RootID = f.IsPublic ? Pb.NullGuid : f.OwnerUid, RootType = f.IsPublic ? 2 : 201, RootName = f.IsPublic ? "Public Folders" : "My Folders",
-                         FolderID = f.FolderID, FolderName = f.Name, IsSubList = l.ParentListID != null, ListID = l.ListID, ListName = l.Name,
+                         FolderID = f.FolderID, FolderName = f.Name, IsSubList = !Db.Same(l.ParentListID, Pb.NullGuid), ListID = l.ListID, ListName = l.Name,
                          DeleteUid = l.DeleteUid, DeleteUserName = Cal.Name(l.DeleteUid), DeleteUTCDate = l.DeleteUTCDate }).ToList()
         };
 

@@ -327,9 +327,9 @@ namespace ApiServer.Api
         static IEnumerable<ZipcodeItem> Allowed(bool standard, bool poBox, bool military, bool unique) =>
             Db.Acc.Zipcodes.Where(z => !(standard && z.ZipType == 0 || poBox && z.ZipType == 1 || military && z.ZipType == 2 || unique && z.ZipType == 3));
 
-        /// <summary>By ZIP (SearchBy 0) or city and state (1); SearchStatus 0 preferred only, 1 approved too, 2 any.</summary>
+        /// <summary>By ZIP (SearchBy 0) or city and state (1, a blank one matching all); SearchStatus 0 preferred only, 1 approved too, 2 any.</summary>
         public static object Search(SearchRequest r, Sess s) => new SearchResult { Items = Db.Copy(Allowed(r.ExcludeTypeStandard, r.ExcludeTypePOBoxOnly, r.ExcludeTypeMilitary, r.ExcludeTypeUnique).Where(z => z.ZipStatus <= (r.SearchStatus >= 2 ? int.MaxValue : r.SearchStatus)
-            && (r.SearchBy == 0 ? z.Zipcode.StartsWith(r.Zipcode ?? "\0") : Db.Same(z.City, r.City?.Trim()) && (string.IsNullOrWhiteSpace(r.State) || Db.Same(z.State, r.State.Trim())))).OrderBy(z => z.Zipcode).ToList()) };
+            && (r.SearchBy == 0 ? z.Zipcode.StartsWith(r.Zipcode ?? "\0") : (string.IsNullOrWhiteSpace(r.City) || Db.Same(z.City, r.City.Trim())) && (string.IsNullOrWhiteSpace(r.State) || Db.Same(z.State, r.State.Trim())))).OrderBy(z => z.Zipcode).ToList()) };
 
         /// <summary>ZIP codes within the distance (miles, or kilometres when DistanceType is 1) of one.</summary>
         public static object Distance(DistanceRequest r, Sess s)

@@ -204,10 +204,10 @@ namespace ApiServer.Api
             var c = Pb.Contacts.Get(id);
             bool denied = c != null && c.Access.IsOwnerOnly && !Db.Same(c.OwnerUid, s.Uid);
             return new ContactItem { EntryID = id, ContactNotFound = c == null, ContactAccessDenied = denied, IsDeleted = c?.IsDeleted ?? false,
-                Values = c == null || denied ? new List<string>() : (fields ?? new List<FieldItem>()).Select(f => Pb.Value(c, f.FieldID, f.FieldOrder)).ToList() };
+                Values = c == null || denied ? new List<string>() : (fields ?? new List<FieldItem>()).Select(f => Pb.Value(c, f.FieldID, f.FieldOrder + 1)).ToList() };
         }
 
-        /// <summary>The asked fields' values of each contact, in the order asked.</summary>
+        /// <summary>The asked fields' values of each contact, in the order asked (FieldOrder counts from 0).</summary>
         public static object GetList(GetListRequest r, Sess s) => new GetListResult { Contacts = (r.EntryIDs ?? new List<string>()).Select(id => Item(id, r.Fields, s)).ToList() };
         public static object GetContact(GetContactRequest r, Sess s) => new GetContactResult { Contact = Item(r.EntryID, r.Fields, s) };
 
