@@ -18,8 +18,14 @@ for out in 002_dpitest/src 003_csedit/src 004_Selveno/src 007_QUAVABEX/src 008_Q
 done
 ln -sf Oadbook.exe run/oadbook.exe; ln -sf Selveno.exe run/selveno.exe   # names the code uses
 # Under Mono every program's process is named mono-sgen; a copy of mono named after the program gives
-# the process that program's name, which the programs look each other up by.
-named() { mkdir -p host; [ -x host/$1 ] || cp "$(readlink -f "$(which mono)")" host/$1; exec host/$1 "$@"; }
+# the process that program's name, which the programs look each other up by. The suite's launcher
+# (clsShellExec3) starts a program under the copy named after it beside its own.
+mkdir -p run/host
+for exe in Oadbook.exe oacal.exe Selveno.exe csedit.exe dpitest.exe; do
+  [ -x run/host/$exe ] || cp "$(readlink -f "$(which mono)")" run/host/$exe
+done
+ln -sf Oadbook.exe run/host/oadbook.exe; ln -sf Selveno.exe run/host/selveno.exe
+named() { exec host/$1 "$@"; }
 api=stubs/ApiServer/bin/Debug/net48/ApiServer.exe
 api_up() { (exec 3<>/dev/tcp/127.0.0.1/$port) 2>/dev/null; }
 start_api() {

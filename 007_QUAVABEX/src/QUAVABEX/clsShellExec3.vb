@@ -42,6 +42,7 @@ Public Class clsShellExec3
       ' The path is quoted so that spaces in it are not read as the start of arguments. sParams is
       ' appended unquoted.
       Dim sShell As String = """" & sFile & """"
+      If myMonoHost(sFile).Length > 0 Then sShell = """" & myMonoHost(sFile) & """ " & sShell
       If sParams.Length > 0 Then
         sShell &= " " & sParams
       End If
@@ -94,10 +95,15 @@ PROC_ERR:
         .Arguments = sParams
         .WorkingDirectory = sDirectory
         ' Under Mono a document, folder or URL (https:, tel:, mailto:) is not opened through the
-        ' shell, so it goes to the desktop's opener; programs (.exe) still start as they are.
+        ' shell, so it goes to the desktop's opener; a program (.exe) starts under the copy of mono
+        ' named after it where there is one (myMonoHost), else as it is.
         If Environment.OSVersion.Platform <> PlatformID.Win32NT AndAlso Not sFile.Trim(""""c).EndsWith(".exe", StringComparison.OrdinalIgnoreCase) Then
           .FileName = "xdg-open"
           .Arguments = """" & sFile.Trim(""""c) & """"
+          .UseShellExecute = False
+        ElseIf myMonoHost(sFile).Length > 0 Then
+          .Arguments = """" & sFile.Trim(""""c) & """ " & sParams
+          .FileName = myMonoHost(sFile)
           .UseShellExecute = False
         End If
       End With
@@ -126,6 +132,20 @@ PROC_ERR:
     msErrorDescription = "Unable to launch file: " & sFile & System.Environment.NewLine & Err.Description
     lResult = -364
     Resume PROC_EXIT
+  End Function
+
+  ''' <summary>
+  ''' Under Mono a program (.exe) runs under the copy of mono that starts it, and so under that copy's
+  ''' process name. Returns the copy named after the program beside the one running this process
+  ''' (run.sh makes them in run/host/), which gives it its own name, or "" where there is none.
+  ''' </summary>
+  Private Function myMonoHost(sFile As String) As String
+    Dim sHost As String = ""
+    If Environment.OSVersion.Platform <> PlatformID.Win32NT Then
+      sHost = IO.Path.Combine(IO.Path.GetDirectoryName(System.Diagnostics.Process.GetCurrentProcess.MainModule.FileName), IO.Path.GetFileName(sFile.Trim(""""c)))
+      If Not IO.File.Exists(sHost) Then sHost = ""
+    End If
+    Return sHost
   End Function
 
 End Class  ' clsShellExec3
