@@ -1021,7 +1021,8 @@ namespace AccCommExport
                 num=this.ioStream.ReadByte() * 256;
                 num+=this.ioStream.ReadByte();
                 Array array = Array.CreateInstance(typeof(byte), num);
-                this.ioStream.Read((byte[])array, 0, num);
+                // A pipe read may return fewer bytes than asked: read until the stated length has come.
+                for (int got = 0, n; got < num && (n = this.ioStream.Read((byte[])array, got, num - got)) > 0; got += n) { }
                 return this.streamEncoding.GetString((byte[])array);
             }
         }

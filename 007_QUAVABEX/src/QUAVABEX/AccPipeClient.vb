@@ -67,7 +67,13 @@ Public MustInherit Class AccPipeClient
                 len += Me.ioStream.ReadByte()
                 If len > 0 Then
                     Dim inBuffer As Array = Array.CreateInstance(GetType(Byte), len)
-                    Me.ioStream.Read(inBuffer, 0, len)
+                    ' A pipe read may return fewer bytes than asked: read until the stated length has come.
+                    Dim iGot As Integer = 0, iRead As Integer
+                    Do While iGot < len
+                        iRead = Me.ioStream.Read(inBuffer, iGot, len - iGot)
+                        If iRead <= 0 Then Exit Do
+                        iGot += iRead
+                    Loop
                     Return Me.streamEncoding.GetString(inBuffer)
                 Else
                     Return ""
