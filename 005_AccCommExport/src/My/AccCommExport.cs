@@ -318,9 +318,23 @@ namespace AccCommExport
                     {
                         process.StartInfo.WindowStyle = ProcessWindowStyle.Minimized;
                     }
+                    bool started;
+                    try
+                    {
+                        started = process.Start();
+                    }
+                    catch (System.ComponentModel.Win32Exception) when (Environment.OSVersion.Platform != PlatformID.Win32NT && (File.Exists(Path.Combine(this.msWorkingDirectory, this.msFileName)) || (Uri.TryCreate(this.msFileName, UriKind.Absolute, out Uri uri) && !uri.IsFile)))
+                    {
+                        // Under Mono the shell start opens no document or link (https:, mailto:):
+                        // the desktop's opener gets it. Programs start as they are.
+                        process.StartInfo.Arguments = "\"" + this.msFileName + "\"";
+                        process.StartInfo.FileName = "xdg-open";
+                        process.StartInfo.UseShellExecute = false;
+                        started = process.Start();
+                    }
                     // Start returns false when the shell hands the file to a program already
                     // running; there is then no process to wait for.
-                    if (process.Start() && this.miWaitForInputIdle > 0)
+                    if (started && this.miWaitForInputIdle > 0)
                     {
                         try
                         {
