@@ -487,8 +487,9 @@ namespace AccCommExport
                                 {
                                     // After activating the process, every visible titled window it
                                     // owns is restored, not just the main one.
-                                    Interaction.AppActivate(process.Id);
                                     IDictionary<IntPtr, string> openWindowsFromPID = this.GetOpenWindowsFromPID(process.Id);
+                                    // Raised through user32, as VB's AppActivate does nothing under Mono.
+                                    foreach (IntPtr hWnd in openWindowsFromPID.Keys) { FindApp.SetForegroundWindow(hWnd); break; }
                                     IEnumerator<KeyValuePair<IntPtr, string>> enumerator = openWindowsFromPID.GetEnumerator();
                                     try
                                     {
@@ -573,7 +574,7 @@ namespace AccCommExport
                                         {
                                             break;
                                         }
-                                        Interaction.AppActivate(process.Id);
+                                        FindApp.SetForegroundWindow(current.Key);
                                         this.RestoreWindow(current.Key);
                                         break;
                                     }
@@ -647,6 +648,9 @@ namespace AccCommExport
                 ProjectData.ClearProjectError();
             }
         }
+
+        [DllImport("USER32.DLL", EntryPoint = "SetForegroundWindow")]
+        private static extern bool SetForegroundWindow(IntPtr hWnd);
 
         [DllImport("USER32.DLL", EntryPoint = "GetShellWindow")]
         private static extern IntPtr GetShellWindow();
