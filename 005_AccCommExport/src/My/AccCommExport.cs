@@ -318,9 +318,23 @@ namespace AccCommExport
                     {
                         process.StartInfo.WindowStyle = ProcessWindowStyle.Minimized;
                     }
+                    bool started;
+                    try
+                    {
+                        started = process.Start();
+                    }
+                    catch (System.ComponentModel.Win32Exception) when (Environment.OSVersion.Platform != PlatformID.Win32NT && (File.Exists(Path.Combine(this.msWorkingDirectory, this.msFileName)) || (Uri.TryCreate(this.msFileName, UriKind.Absolute, out Uri uri) && !uri.IsFile)))
+                    {
+                        // Under Mono the shell start opens no document or link (https:, mailto:):
+                        // the desktop's opener gets it. Programs start as they are.
+                        process.StartInfo.Arguments = "\"" + this.msFileName + "\"";
+                        process.StartInfo.FileName = "xdg-open";
+                        process.StartInfo.UseShellExecute = false;
+                        started = process.Start();
+                    }
                     // Start returns false when the shell hands the file to a program already
                     // running; there is then no process to wait for.
-                    if (process.Start() && this.miWaitForInputIdle > 0)
+                    if (started && this.miWaitForInputIdle > 0)
                     {
                         try
                         {
@@ -473,8 +487,9 @@ namespace AccCommExport
                                 {
                                     // After activating the process, every visible titled window it
                                     // owns is restored, not just the main one.
-                                    Interaction.AppActivate(process.Id);
                                     IDictionary<IntPtr, string> openWindowsFromPID = this.GetOpenWindowsFromPID(process.Id);
+                                    // Raised through user32, as VB's AppActivate does nothing under Mono.
+                                    foreach (IntPtr hWnd in openWindowsFromPID.Keys) { FindApp.SetForegroundWindow(hWnd); break; }
                                     IEnumerator<KeyValuePair<IntPtr, string>> enumerator = openWindowsFromPID.GetEnumerator();
                                     try
                                     {
@@ -559,7 +574,7 @@ namespace AccCommExport
                                         {
                                             break;
                                         }
-                                        Interaction.AppActivate(process.Id);
+                                        FindApp.SetForegroundWindow(current.Key);
                                         this.RestoreWindow(current.Key);
                                         break;
                                     }
@@ -633,6 +648,9 @@ namespace AccCommExport
                 ProjectData.ClearProjectError();
             }
         }
+
+        [DllImport("USER32.DLL", EntryPoint = "SetForegroundWindow")]
+        private static extern bool SetForegroundWindow(IntPtr hWnd);
 
         [DllImport("USER32.DLL", EntryPoint = "GetShellWindow")]
         private static extern IntPtr GetShellWindow();
@@ -1021,7 +1039,8 @@ namespace AccCommExport
                 num=this.ioStream.ReadByte() * 256;
                 num+=this.ioStream.ReadByte();
                 Array array = Array.CreateInstance(typeof(byte), num);
-                this.ioStream.Read((byte[])array, 0, num);
+                // A pipe read may return fewer bytes than asked: read until the stated length has come.
+                for (int got = 0, n; got < num && (n = this.ioStream.Read((byte[])array, got, num - got)) > 0; got += n) { }
                 return this.streamEncoding.GetString((byte[])array);
             }
         }
