@@ -75,4 +75,124 @@ Public Module StandInServer
     End Function
 #End If
 End Module
+
+''' <summary>
+''' Answers a program's modal dialog while a test runs a job through the program's own module: each time
+''' a form of type T (that pick accepts) shows, act runs on it as the user would, filling it and clicking
+''' the button that closes it. A form act leaves open is closed, and an exception in act is thrown again
+''' on Dispose, so a failing answer fails the test instead of hanging it.
+''' </summary>
+Public Class DialogAnswer(Of T As System.Windows.Forms.Form)
+    Implements IDisposable
+
+    Private WithEvents mTimer As New System.Windows.Forms.Timer With {.Interval = 50}
+    Private ReadOnly mAct As Action(Of T)
+    Private ReadOnly mPick As Func(Of T, Boolean)
+    Private ReadOnly mShown As New List(Of System.Windows.Forms.Form)
+    Private mError As Exception
+
+    Public Sub New(act As Action(Of T), Optional pick As Func(Of T, Boolean) = Nothing)
+        mAct = act
+        mPick = If(pick, Function(f) True)
+        mTimer.Start()
+    End Sub
+
+    Private Sub Tick(sender As Object, e As EventArgs) Handles mTimer.Tick
+        ' A form the program hides and shows again (reused dialogs) is answered each time it shows.
+        mShown.RemoveAll(Function(f) Not f.Visible)
+        For Each f As T In System.Windows.Forms.Application.OpenForms.OfType(Of T)().ToList()
+            If f.Visible AndAlso Not mShown.Contains(f) AndAlso mPick(f) Then
+                mShown.Add(f)
+                ' Run from the dialog's own message loop, not inside this tick, so that a dialog
+                ' the answer opens is answered in turn.
+                f.BeginInvoke(New Action(Sub() Answer(f)))
+            End If
+        Next
+    End Sub
+
+    Private Sub Answer(f As T)
+        Try
+            mAct(f)
+        Catch ex As Exception
+            If mError Is Nothing Then mError = ex
+        End Try
+        If f.Visible Then f.Close()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        mTimer.Dispose()
+        If mError IsNot Nothing Then Throw New Exception("Answering " & GetType(T).Name & " failed", mError)
+    End Sub
+End Class
+
+''' <summary>A form's controls as a test reaches them: by the name the designer gave them.</summary>
+Public Module FormControls
+    Public Function Ctl(Of T As System.Windows.Forms.Control)(frm As System.Windows.Forms.Control, sName As String) As T
+        Return CType(frm.Controls.Find(sName, True).Single(), T)
+    End Function
+
+    ''' <summary>Clicks the named button as the user would: once the program is idle, its idle handlers run.</summary>
+    Public Sub Click(frm As System.Windows.Forms.Control, sName As String)
+        System.Windows.Forms.Application.RaiseIdle(EventArgs.Empty)
+        Ctl(Of System.Windows.Forms.Button)(frm, sName).PerformClick()
+    End Sub
+
+    ''' <summary>Picks sFile in the next open-file dialog (Mono's own dialog form) and clicks Open.</summary>
+    Public Function AnswerFileDialog(sFile As String) As IDisposable
+        Return New DialogAnswer(Of System.Windows.Forms.Form)(
+            Sub(f)
+                Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+                Dim dlg As Object = f.GetType().GetField("owner", flags).GetValue(f)
+                Dim t As Type = GetType(System.Windows.Forms.FileDialog)
+                CType(t.GetField("fileNameComboBox", flags).GetValue(dlg), System.Windows.Forms.ComboBox).Text = sFile
+                CType(t.GetField("openSaveButton", flags).GetValue(dlg), System.Windows.Forms.Button).PerformClick()
+            End Sub, Function(f) f.GetType().Name = "DialogForm")
+    End Function
+End Module
+
+#If PHONEBOOK Then
+''' <summary>The phone book's message boxes (frmMsg) as a test meets them.</summary>
+Public Module Messages
+    ''' <summary>Answers each message box as the user would, Yes where it asks, else Close, and keeps its text.</summary>
+    Public Function AnswerMessages(texts As List(Of String)) As IDisposable
+        Return New DialogAnswer(Of QUAVABEX.frmMsg)(
+            Sub(f)
+                texts.Add(f.txtMsg.Text.Trim())
+                Click(f, If(Ctl(Of System.Windows.Forms.Button)(f, "cmdYes").Visible, "cmdYes", "cmdClose"))
+            End Sub)
+    End Function
+End Module
+
+''' <summary>
+''' The phone book's main window, made and loaded as its start does (DbmainFrm.SetupForm, Show,
+''' InitializePB, InitialSearch, Sub Main's idle handler), on the stand-in fixture's login. A class
+''' fixture: the jobs of one test class run on it. It is disposed after, not closed: closing it runs
+''' the program's exit, which ends the process.
+''' </summary>
+Public Class MainFormFixture
+    Implements IDisposable
+
+    Public ReadOnly Main As New QUAVABEX.DbmainFrm
+
+    ''' <summary>The handler the program's Sub Main adds to Application.Idle under Mono.</summary>
+    Private ReadOnly mIdle As EventHandler = CType([Delegate].CreateDelegate(GetType(EventHandler),
+        GetType(QUAVABEX.DbmainFrm).Assembly.GetType("QUAVABEX.Program").GetMethod("EnableFormsAfterDialog", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)), EventHandler)
+
+    Public Sub New()
+        QUAVABEX.gDbmainFrm = Main
+        AddHandler System.Windows.Forms.Application.Idle, mIdle
+        Main.SetupForm()
+        Main.Show()
+        Xunit.Assert.Equal(0, Main.InitializePB(False))
+        Xunit.Assert.Equal(0, Main.InitialSearch())
+        Main.AppStatus = QUAVABEX.MAIN1.accPBStatus_Normal
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        RemoveHandler System.Windows.Forms.Application.Idle, mIdle
+        QUAVABEX.gDbmainFrm = Nothing
+        Main.Dispose()
+    End Sub
+End Class
+#End If
 #End If

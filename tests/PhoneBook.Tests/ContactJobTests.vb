@@ -1,0 +1,306 @@
+Imports System.Reflection
+Imports ApiServer
+Imports QUAVABEX
+
+''' <summary>
+''' The phone book's contact jobs, each run through the program's own module as its menu, button or
+''' dashboard link runs it, with its dialogs answered as the user would, on the loaded main window.
+''' Each asserts what the job leaves in the stand-in's store or shows in the form.
+''' </summary>
+<Collection("StandIn")>
+Public Class ContactJobTests
+    Implements IClassFixture(Of MainFormFixture)
+
+    Private ReadOnly mMain As DbmainFrm
+
+    Public Sub New(fixture As StandInFixture, main As MainFormFixture)
+        mMain = main.Main
+    End Sub
+
+    ''' <summary>Selects the contact in the search result, as a search or a history pick does.</summary>
+    Private Function Selected(sEid As String) As String
+        Assert.True(DbMainModSearchResult.SelectContact(mMain, sEid))
+        Return sEid
+    End Function
+
+    <Fact>
+    Public Sub J02_ExitSavesTheChangedSettingsAndEndsTheSession()
+        ' File > Exit (GracefulExit) saves the settings, logs out, then ends the process; the test
+        ' runs its save and log-out steps. The next start reads the saved setting back.
+        Dim sSid As String = ApiCredentials.gApiSid
+        gPBUserSettings.DashboardPanel1 = "contactcats"
+        Try
+            Assert.Equal(0, MAIN1.ShutdownSaveSettings())
+            AccLogin4.LogoutWeb()
+            Assert.Null(Db.Session(sSid))
+        Finally
+            Assert.Equal(0, AccLogin4.LoginWeb(101, 0, False, StandInFixture.Account, StandInFixture.AdminUser, StandInFixture.Password, True, False, "", False, 1, False))
+        End Try
+        Dim saved As New AccPBUserSettingsNet With {.UserID = ApiCredentials.gApiUid}
+        Assert.Equal(0, saved.GetSettings())
+        Assert.Equal("contactcats", saved.DashboardPanel1)
+    End Sub
+
+    <Fact>
+    Public Sub J03_AccountWatchShowsTheNoLongerActiveStrip()
+        ' The stand-in's account is unpaid. The watch's first check runs on its timer 8 s after the
+        ' start; the test runs the timer's handler.
+        mMain.StartValidateSession()
+        Try
+            Dim watch As Object = GetType(DbmainFrm).GetField("mValidateSession", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(mMain)
+            watch.GetType().GetMethod("mTimerValidate_Tick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(watch, {Nothing, EventArgs.Empty})
+        Finally
+            mMain.StopValidateSession()
+        End Try
+        Assert.True(mMain.tslShutoff.Visible)
+        Assert.Equal("Your account is no longer active. Click here for details.", mMain.tslShutoff.Text)
+    End Sub
+
+    <Fact>
+    Public Sub J07_ReviewShowsTheContactsDetails()
+        Dim sEid As String = NewContact("Rae", "Reviewer", "Review Works", sCity:="Boston", sState:="MA", sZip:="02108")
+        Dim sShown As String = Nothing
+        Using review As New DialogAnswer(Of frmContactReviewNet)(
+            Sub(f)
+                sShown = Ctl(Of TextBox)(f, "txtContact").Text
+                Click(f, "cmdClose")
+            End Sub)
+            Assert.Equal(0, DbMainModContactEdit.ReviewContact(mMain, sEid))
+        End Using
+        Assert.Contains("Rae Reviewer", sShown)
+        Assert.Contains("Review Works", sShown)
+        Assert.Contains("Boston", sShown)
+    End Sub
+
+    <Fact>
+    Public Sub J08_NewContactIsLookedForThenMadeFromTheNamesGiven()
+        ' No contact has the name, so the search leads straight to the new-contact form.
+        Using search As New DialogAnswer(Of NewContactSearchForm)(
+            Sub(f)
+                f.txtFirstName.Text = "Nell" : f.txtLastName.Text = "Newcomer" : f.txtCompany.Text = "Fresh Ltd"
+                Click(f, "btnSearch")
+            End Sub),
+              edit As New DialogAnswer(Of NewContactEditFormEx)(
+                  Sub(f)
+                      f.txtCity.Text = "Dayton"
+                      Click(f, "btnOK")
+                  End Sub)
+            Assert.Equal(0, DbMainModContactNewNet.NewContact(mMain))
+        End Using
+        Dim c = Pb.Contacts.Values.Single(Function(x) x.Name.Last = "Newcomer")
+        Assert.Equal({"Nell", "Fresh Ltd", "Dayton"}, {c.Name.First, c.Name.Company, c.Addresses.Single().City})
+    End Sub
+
+    <Fact>
+    Public Sub J09_NewContactFromTheSelectedOneKeepsTheCopiedParts()
+        Selected(NewContact("Cole", "Copysource", "Copy Works", sCity:="Austin", sState:="TX", sZip:="73301"))
+        Using copy As New DialogAnswer(Of NewCopyContactForm)(
+            Sub(f)
+                f.txtFirst.Text = "Cara" : f.txtLast.Text = "Copied" : f.chkCopyAddress.Checked = True
+                Click(f, "btnOK")
+            End Sub)
+            DbMainModContactNewCopyNet.NewCopyContact(mMain)
+        End Using
+        Dim c = Pb.Contacts.Values.Single(Function(x) x.Name.Last = "Copied")
+        Assert.Equal({"Cara", "Copy Works", "Austin"}, {c.Name.First, c.Name.Company, c.Addresses.Single().City})
+    End Sub
+
+    <Fact>
+    Public Sub J10_EditSavesTheChangedNotes()
+        Dim sEid As String = NewContact("Ed", "Editable")
+        Using edit As New DialogAnswer(Of ContactEditForm8)(
+            Sub(f)
+                Ctl(Of TextBox)(f, "txtNotes0").Text = "Met at the fair"
+                Click(f, "cmdSave")
+            End Sub)
+            Assert.Equal(0, DbMainModContactEdit.EditContact(mMain, sEid))
+        End Using
+        Assert.Equal("Met at the fair", Pb.Contacts(sEid).Notes)
+    End Sub
+
+    <Fact>
+    Public Sub J11_DeleteAsksThenDeletesTheSelectedContact()
+        Dim sEid As String = Selected(NewContact("Del", "Deletable"))
+        Dim texts As New List(Of String)
+        Using messages = AnswerMessages(texts)
+            DbMainModContactDelete.DeleteSelectedContactNew(mMain)
+        End Using
+        Assert.Contains("DELETE the selected contact", texts.Single())
+        Assert.True(Pb.Contacts(sEid).IsDeleted)
+        Assert.Equal(-1, mMain.SRDisplay.EntryIDIndex(sEid, AccPBSRDisplay.SearchResultIndex_Enum.Current))
+    End Sub
+
+    <Fact>
+    Public Sub J12_RestoreFindsAndRestoresTheDeletedContact()
+        Dim sEid As String = NewContact("Ron", "Restorable")
+        Dim del = Req(Of DorvaZa.Contact.DeleteRequest)()
+        del.EntryID = sEid
+        Assert.Equal(0, New OaApiClient.Contact.Delete(ApiHttpClient.gApiHttpClient).DoAction(del))
+        Dim texts As New List(Of String)
+        Using messages = AnswerMessages(texts),
+              undelete As New DialogAnswer(Of frmUndelete)(
+                  Sub(f)
+                      Click(f, "cmdSearch")
+                      Ctl(Of ListView)(f, "ListView1").Items.Cast(Of ListViewItem)().Single(Function(i) CStr(i.Tag) = sEid).Selected = True
+                      Click(f, "cmdRestore")
+                  End Sub)
+            DbMainModContact.UndeleteContacts(mMain)
+        End Using
+        Assert.False(Pb.Contacts(sEid).IsDeleted)
+        Assert.Equal(2, texts.Count)
+        Assert.StartsWith("Restore the selected contacts?", texts(0))
+        Assert.StartsWith("One contact restored.", texts(1))
+    End Sub
+
+    <Fact>
+    Public Sub J13_NewCategoryIsMadeAndShownInTheCategoryTree()
+        Using cats As New DialogAnswer(Of frmCatNet)(
+            Sub(f)
+                Click(f, "cmdNew")
+                Click(f, "cmdCancel")
+            End Sub),
+              name As New DialogAnswer(Of frmInputBox)(
+                  Sub(f)
+                      Ctl(Of TextBox)(f, "txtInput").Text = "Trade Shows"
+                      Click(f, "cmdOK")
+                  End Sub)
+            DbMainModCats.myCatsModify(mMain)
+        End Using
+        Dim cat = Pb.Cats.Values.Single(Function(c) c.Name = "Trade Shows" AndAlso Not c.IsDeleted)
+        Assert.Single(mMain.tvCat.Nodes.Find(cat.CatID, True))
+    End Sub
+
+    <Fact>
+    Public Sub J14_CategoriesOfTheContactAreSavedFromTheChecks()
+        Dim rq = Req(Of DorvaZa.Cat.CreateRequest)()
+        rq.Name = "Golf Partners" : rq.ParentCatID = "{00000000-0000-0000-0000-000000000000}"
+        Dim api As New OaApiClient.Cat.Create(ApiHttpClient.gApiHttpClient)
+        Assert.Equal(0, api.DoAction(rq))
+        DbMainModCats.myReloadCats(mMain)
+        Dim sEid As String = Selected(NewContact("Gil", "Golfer"))
+        Using pick As New DialogAnswer(Of frmAddToCatsNet2)(
+            Sub(f)
+                Ctl(Of TreeView)(f, "rbCats1").Nodes.Find(api.ResultObject.CatID, True).Single().Checked = True
+                Click(f, "cmdSave")
+            End Sub)
+            DbMainModCats.ContactAddToCatsNet(mMain)
+        End Using
+        Assert.Equal({api.ResultObject.CatID}, Pb.Contacts(sEid).CatLinks.Select(Function(l) l.CatID))
+    End Sub
+
+    <Fact>
+    Public Sub J16_ContactIsPutInMyPhoneBookFromItsFolderChecks()
+        Dim sEid As String = Selected(NewContact("Flo", "Foldered"))
+        Dim sMyPB As String = AccFolderUniqueID.MyPBRootUniqueID(ApiCredentials.gApiUid)
+        Using pick As New DialogAnswer(Of frmAddToPBNet)(
+            Sub(f)
+                Ctl(Of TreeView)(f, "rbFolders1").Nodes.Find(sMyPB, True).Single().Checked = True
+                Click(f, "cmdSave")
+            End Sub)
+            DbMainModContact.ContactAddToPBNet(mMain)
+        End Using
+        Assert.Contains(sEid, Pb.Of(sMyPB))
+    End Sub
+
+    <Fact>
+    Public Sub J17_FolderMadeAMailingListTakesTheContact()
+        Dim rq = Req(Of DorvaZa.Folder.MyFolderCreateRequest)()
+        rq.UserID = ApiCredentials.gApiUid : rq.Name = "Newsletter"
+        Dim api As New OaApiClient.Folder.MyFolderCreate(ApiHttpClient.gApiHttpClient)
+        Assert.Equal(0, api.DoAction(rq))
+        Assert.Equal(0, mMain.LoadFolderCacheNet())
+        Dim sFolder As String = AccFolderUniqueID.MyFolderUniqueID(ApiCredentials.gApiUid, api.ResultObject.FolderID)
+        Dim sEid As String = Selected(NewContact("Mel", "Mailable"))
+        ' FOLDERS > Mailing List Folders, then the contact's mailing lists (dashboard).
+        Dim check As Action(Of Form) =
+            Sub(f)
+                Ctl(Of CYVEVEXControls.cyvevexTreeViewKeyFolders)(f, "rtvMy").SetCheckboxValue(sFolder, True)
+                Click(f, "cmdSave")
+            End Sub
+        Using options As New DialogAnswer(Of frmMailingListOptionsNet)(check), lists As New DialogAnswer(Of frmMailingListEditNet)(check)
+            Assert.True(DbMainModOptions.MailingListOptions(mMain))
+            DbMainModContact.EditContactMailingListsNet(mMain)
+        End Using
+        Assert.Contains(sEid, Pb.Of(api.ResultObject.FolderID))
+    End Sub
+
+    <Fact>
+    Public Sub J18_ActivityLogEntryIsAdded()
+        Dim sEid As String = NewContact("Lou", "Logged")
+        Using logs As New DialogAnswer(Of frmEditActivityLogsApi)(
+            Sub(f)
+                Click(f, "cmdCreateNew")
+                Click(f, "cmdClose")
+            End Sub),
+              entry As New DialogAnswer(Of frmLogNet)(
+                  Sub(f)
+                      Ctl(Of TextBox)(f, "txtItem").Text = "Called about the renewal"
+                      Click(f, "cmdOK")
+                  End Sub)
+            Assert.Equal(0, DbMainModContactEditLogs.EditContactLogs(mMain, sEid))
+        End Using
+        Assert.Equal({"Called about the renewal"}, Sat.Logs.Values.Where(Function(l) l.EntryID = sEid).Select(Function(l) l.Description))
+    End Sub
+
+    <Fact>
+    Public Sub J19_DocumentLinkKeepsTheFolderAndTheFileApart()
+        Dim sEid As String = NewContact("Dot", "Documented")
+        Dim sFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "Proposal " & Guid.NewGuid().ToString("N") & ".txt")
+        IO.File.WriteAllText(sFile, "proposal")
+        Try
+            Using links As New DialogAnswer(Of frmEditDocLinksApi)(
+                Sub(f)
+                    Click(f, "cmdCreateNew")
+                    Click(f, "cmdClose")
+                End Sub),
+                  file = AnswerFileDialog(sFile),
+                  desc As New DialogAnswer(Of frmInputBox)(
+                      Sub(f)
+                          Ctl(Of TextBox)(f, "txtInput").Text = "Proposal"
+                          Click(f, "cmdOK")
+                      End Sub)
+                Assert.Equal(0, DbMainModContactEditDocLinks.EditContactDocLinks(mMain, sEid))
+            End Using
+        Finally
+            IO.File.Delete(sFile)
+        End Try
+        Dim link = Sat.DocLinks.Values.Single(Function(d) d.EntryID = sEid)
+        Assert.Equal({IO.Path.GetDirectoryName(sFile), IO.Path.GetFileName(sFile), "Proposal"}, {link.DocPath, link.DocFile, link.Description})
+    End Sub
+
+    <Fact>
+    Public Sub J21_NotationIsDeletedAfterItsConfirmation()
+        Dim sEid As String = NewContact("Nat", "Noted")
+        Dim rq = Req(Of DorvaZa.ContactNotation.AddRequest)()
+        rq.EntryID = sEid : rq.Description = "Sits on the school board"
+        Dim api As New OaApiClient.ContactNotation.Add(ApiHttpClient.gApiHttpClient)
+        Assert.Equal(0, api.DoAction(rq))
+        Using intels As New DialogAnswer(Of frmEditIntelsNetApi)(
+            Sub(f)
+                Ctl(Of CYVEVEXControls.cyvevexListView)(f, "rbGrid1").SelectRow(api.ResultObject.Item.RecordID)
+                Click(f, "cmdDelete") : Click(f, "cmdClose")
+            End Sub),
+              confirm As New DialogAnswer(Of frmLogNet)(Sub(f) Click(f, "cmdOK"))
+            Assert.Equal(0, DbMainModContactEditIntels.EditContactIntels(mMain, sEid))
+        End Using
+        Assert.DoesNotContain(Sat.Notations.Values, Function(n) n.EntryID = sEid)
+    End Sub
+
+    <Fact>
+    Public Sub J22_ReferralLinkFromTheDashboardLinksThePickedContact()
+        Dim sThis As String = NewContact("Rex", "Referrer")
+        Dim sPicked As String = NewContact("Ria", "Referee")
+        Using find As New DialogAnswer(Of frmFindContactNet)(
+            Sub(f)
+                Ctl(Of TextBox)(f, "txtLast").Text = "Referee" : Click(f, "btnSearch")
+                Ctl(Of ListBox)(f, "lstSearchResult").SelectedIndex = 0 : Click(f, "btnOK")
+            End Sub),
+              save As New DialogAnswer(Of frmEMReferralLinkNew)(Sub(f) Click(f, "btnSave"))
+            ' The dashboard link newreferrallink of this contact.
+            DbMainModDashboard.myWebDatasheet_ExecuteCommand(mMain, "newreferrallink", sThis, "", "")
+        End Using
+        Dim link = Sat.Referrals.Values.Single(Function(r) r.ReferredByEid = sThis)
+        Assert.Equal(sPicked, link.ReferredEid)
+    End Sub
+
+End Class
