@@ -73,6 +73,97 @@ Public Module StandInServer
         Xunit.Assert.Equal(0, api.DoAction(r))
         Return api.ResultObject.NewEntryID
     End Function
+
+    ''' <summary>A text custom field made to test on, through the phone book's Fields/CustomNewSave call; its field id.</summary>
+    Public Function NewCustomField(ByVal sName As String) As String
+        Dim r = Req(Of DorvaZa.Fields.CustomNewSaveRequest)()
+        r.FieldName = sName
+        Dim api As New OaApiClient.Fields.CustomNewSave(QUAVABEX.ApiHttpClient.gApiHttpClient)
+        Xunit.Assert.Equal(0, api.DoAction(r))
+        Return api.ResultObject.FieldID
+    End Function
+
+    ''' <summary>
+    ''' The phone book's main window as its start makes it (set up, shown, loaded; MAIN1.gDbmainFrm;
+    ''' under Mono the start's Idle handler that enables windows again under a hidden dialog), with
+    ''' the given contacts as its search result, the first one active.
+    ''' </summary>
+    Public Function MainForm(ParamArray sEntryIDs() As String) As QUAVABEX.DbmainFrm
+        RemoveHandler Application.Idle, enableAfterDialog
+        AddHandler Application.Idle, enableAfterDialog
+        turns.Clear()
+        Dim frm As New QUAVABEX.DbmainFrm
+        frm.SetupForm()
+        frm.Show()
+        Xunit.Assert.Equal(0, frm.InitializePB(False))
+        QUAVABEX.MAIN1.gDbmainFrm = frm
+        frm.AppStatus = QUAVABEX.MAIN1.accPBStatus_Normal
+        If sEntryIDs.Length > 0 Then Xunit.Assert.Equal(0, frm.SRDisplay.SearchByEntryIDList(sEntryIDs.ToList(), "test", False))
+        Return frm
+    End Function
+    Private ReadOnly enableAfterDialog As EventHandler = CType([Delegate].CreateDelegate(GetType(EventHandler),
+        GetType(QUAVABEX.DbmainFrm).Assembly.GetType("QUAVABEX.Program").GetMethod("EnableFormsAfterDialog", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)), EventHandler)
+
+    ''' <summary>
+    ''' Answers the next window of type T that the program shows and enables (a dialog's own message
+    ''' loop runs the answer), as its user would; answers of one type take their turns in the order
+    ''' given, one that fails closes its window, and one still waiting after a minute, or when the
+    ''' next main window is made, is dropped. Call it before the handler that shows the window.
+    ''' </summary>
+    Public Sub Answer(Of T As Form)(ByVal answer As Action(Of T))
+        Dim tmr As New System.Windows.Forms.Timer With {.Interval = 100, .Tag = GetType(T)}
+        Dim dEnd As Date = Now.AddSeconds(60)
+        turns.Add(tmr)
+        AddHandler tmr.Tick,
+            Sub()
+                If turns.FirstOrDefault(Function(x) x.Tag Is GetType(T)) IsNot tmr Then
+                    If Not turns.Contains(tmr) Then tmr.Dispose()
+                    Return
+                End If
+                Dim f As T = Application.OpenForms.OfType(Of T)().LastOrDefault(Function(x) x.Visible AndAlso x.Enabled)
+                If f Is Nothing AndAlso Now < dEnd Then Return
+                tmr.Dispose()
+                turns.Remove(tmr)
+                If f Is Nothing Then Return
+                Try
+                    answer(f)
+                Catch
+                    f.Close()
+                End Try
+            End Sub
+        tmr.Start()
+    End Sub
+    Private ReadOnly turns As New List(Of System.Windows.Forms.Timer)
+
+    ''' <summary>
+    ''' The links the program hands to the desktop's opener (xdg-open) while the action runs: an
+    ''' opener of the test's own, first on the PATH, writes each one down instead of opening it.
+    ''' </summary>
+    Public Function OpenedByDesktop(ByVal action As Action) As String()
+        Dim sDir As String = Path.Combine(Path.GetTempPath(), "opener" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(sDir)
+        Dim sLog As String = Path.Combine(sDir, "opened.txt")
+        File.WriteAllText(Path.Combine(sDir, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" >> '" & sLog & "'" & vbLf)
+        Process.Start("chmod", "+x " & Path.Combine(sDir, "xdg-open")).WaitForExit()
+        Dim sPath As String = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", sDir & ":" & sPath)
+        Try
+            action()
+            For i As Integer = 1 To 50
+                If File.Exists(sLog) Then Exit For
+                Thread.Sleep(100)
+            Next
+            Return If(File.Exists(sLog), File.ReadAllLines(sLog), {})
+        Finally
+            Environment.SetEnvironmentVariable("PATH", sPath)
+            Directory.Delete(sDir, True)
+        End Try
+    End Function
+
+    ''' <summary>A control of a window, found by its name.</summary>
+    Public Function Ctl(Of T As Control)(ByVal parent As Control, ByVal sName As String) As T
+        Return CType(parent.Controls.Find(sName, True).Single(), T)
+    End Function
 #End If
 End Module
 #End If

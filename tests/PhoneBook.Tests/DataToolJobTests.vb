@@ -1,0 +1,311 @@
+Imports QUAVABEX
+
+''' <summary>
+''' The phone book's data and tool jobs, each through the module or form its menu, button or link
+''' calls, on the main window and contacts the test makes, against the stand-in.
+''' </summary>
+<Collection("StandIn")>
+Public Class DataToolJobTests
+
+    Public Sub New(fixture As StandInFixture)
+    End Sub
+
+    ''' <summary>J23: My Data Sheet saves the value typed into a field of the contact's sheet.</summary>
+    <Fact>
+    Public Sub DataSheetSavesTheTypedValue()
+        Dim sEid As String = NewContact("Dana", "Datasheet")
+        Dim sName As String = "Sheet " & Guid.NewGuid().ToString("N")
+        Dim sField As String = NewCustomField(sName)
+        Using frm = MainForm(sEid)
+            Answer(Of frmDataSheetEditApi)(
+                Sub(f)
+                    Dim sheet = Ctl(Of Control)(f, "RbDataSheet1")
+                    Dim i As Integer = Enumerable.Range(0, 12).First(Function(n) Ctl(Of TextBox)(sheet, "txtLabel" & n).Text = sName)
+                    Ctl(Of TextBox)(sheet, "txtValue" & i).Text = "Blue"
+                    Ctl(Of Button)(f, "cmdSave").PerformClick()
+                End Sub)
+            DbMainModContactDataSheetNet.EditContactDataSheet(frm)
+        End Using
+        Dim item = ApiDataSheet.GetContactDataSheets(sEid, ApiCredentials.gApiUid, False).DataSheets.Single()
+        Assert.Equal({sField, "Blue"}, {item.FieldID, item.DataValue})
+    End Sub
+
+    ''' <summary>J24: File > Contact Owner > To Unowned, confirmed, leaves the contact without owner.</summary>
+    <Fact>
+    Public Sub ContactOwnerToUnownedClearsTheOwner()
+        Dim sEid As String = NewContact("Otto", "Owner")
+        Using frm = MainForm(sEid)
+            Answer(Of frmMsg)(Sub(f) Ctl(Of Button)(f, "cmdYes").PerformClick())
+            DbMainModOwnerForContact.SetContactOwnerToNoOwner(frm)
+        End Using
+        Assert.Equal("{00000000-0000-0000-0000-000000000100}", ApiContactItem.GetContactNameOnly(sEid, "", False).OwnerUid)
+    End Sub
+
+    ''' <summary>J25: RESULTS > Group Change > Email Domain, for the current search result, changes
+    ''' the domain of the contacts in it and of no other.</summary>
+    <Fact>
+    Public Sub GroupChangeEmailDomainChangesTheContactsOfTheResult()
+        Dim sOld As String = Guid.NewGuid().ToString("N") & ".example"
+        Dim sIn As String = NewContact("Gil", "Groupmail", sEmail:="gil@" & sOld)
+        Dim sOut As String = NewContact("Gus", "Groupmail", sEmail:="gus@" & sOld)
+        Using frm = MainForm(sIn)
+            Answer(Of frmGroupChangeEmailApi)(
+                Sub(f)
+                    Ctl(Of TextBox)(f, "txtFrom").Text = sOld
+                    Ctl(Of TextBox)(f, "txtTo").Text = "new.example"
+                    Ctl(Of Button)(f, "cmdCurrentSR").PerformClick()
+                End Sub)
+            Answer(Of frmMsg)(Sub(f) Ctl(Of Button)(f, "cmdYes").PerformClick())
+            Answer(Of frmMsg)(Sub(f) Ctl(Of Button)(f, "cmdYes").PerformClick())
+            Answer(Of frmMsg)(Sub(f) f.Close())
+            DbMainModGroupChangeApi.GroupEmailDomainChangeApi(frm)
+        End Using
+        Assert.Equal("gil@new.example", ApiContactItem.GetContactEmails(sIn).Emails.Single().Address)
+        Assert.Equal("gus@" & sOld, ApiContactItem.GetContactEmails(sOut).Emails.Single().Address)
+    End Sub
+
+    ''' <summary>J26: RESULTS > Group Change > Clear/Set Custom Field sets the chosen field of every
+    ''' contact in the search result.</summary>
+    <Fact>
+    Public Sub GroupSetCustomFieldSetsItOnEveryContact()
+        Dim sName As String = "Group " & Guid.NewGuid().ToString("N")
+        Dim sField As String = NewCustomField(sName)
+        Dim sEids = {NewContact("Cal", "Customset"), NewContact("Cy", "Customset")}
+        Using frm = MainForm(sEids)
+            Answer(Of frmClearFieldData)(
+                Sub(f)
+                    Dim lst = Ctl(Of ListBox)(f, "lstFields")
+                    lst.SelectedItem = lst.Items.Cast(Of Object)().Single(Function(x) x.ToString() = sName)
+                    Ctl(Of RadioButton)(f, "optClear1").Checked = True
+                    Ctl(Of TextBox)(f, "txtSet").Text = "Gold"
+                    Ctl(Of Button)(f, "cmdOK").PerformClick()
+                End Sub)
+            Answer(Of frmMsg)(Sub(f) Ctl(Of Button)(f, "cmdYes").PerformClick())
+            Answer(Of frmMsg)(Sub(f) f.Close())
+            DbMainModCustomFields.myGroupChangeCustomFields(frm)
+        End Using
+        For Each sEid In sEids
+            Assert.Equal("Gold", ApiContactItem.GetContactCustoms(sEid).Customs.Single(Function(c) c.FieldID = sField).TypedValue)
+        Next
+    End Sub
+
+    ''' <summary>J27: RESULTS > Group Delete, confirmed twice, deletes every contact of the search
+    ''' result and empties it.</summary>
+    <Fact>
+    Public Sub GroupDeleteDeletesEveryContactOfTheResult()
+        Dim sEids = {NewContact("Del", "Groupdelete"), NewContact("Dot", "Groupdelete")}
+        Using frm = MainForm(sEids)
+            Answer(Of frmMsg)(Sub(f) Ctl(Of Button)(f, "cmdYes").PerformClick())
+            Answer(Of frmMsg)(Sub(f) Ctl(Of Button)(f, "cmdYes").PerformClick())
+            Answer(Of frmMsg)(Sub(f) f.Close())
+            DbMainModGroupDeleteApi.GroupDelete(frm)
+            Assert.Equal(0, frm.SRDisplay.ContactCount())
+        End Using
+        Assert.All(sEids, Sub(sEid) Assert.True(ApiContactItem.GetContactNameOnly(sEid, "", False).AlreadyDeleted))
+    End Sub
+
+    ''' <summary>J29: TOOLS > Merge 2 Contacts keeps the chosen contact with the other's e-mail, deletes
+    ''' the other and takes it out of the search result.</summary>
+    <Fact>
+    Public Sub MergeTwoContactsKeepsTheChosenOne()
+        Dim sKeep As String = NewContact("Ann", "Mergetwo")
+        Dim sGone As String = NewContact("Bea", "Mergetwo", sEmail:="bea@merge.example")
+        Using frm = MainForm(sKeep, sGone)
+            frm.SRDisplay.SetAllChecked()
+            Answer(Of MergeTwoContactsForm)(Sub(f) Ctl(Of Button)(f, "cmdKeep1").PerformClick())
+            Answer(Of frmMsg)(Sub(f) Ctl(Of Button)(f, "cmdYes").PerformClick())
+            DbMainModDupMergeNet.MergeTwoContactsNet(frm)
+            Assert.Equal({sKeep}, frm.SRDisplay.CurrentSearchResult.GetEntryIDListCollection().ToArray())
+        End Using
+        Assert.True(ApiContactItem.GetContactNameOnly(sGone, "", False).AlreadyDeleted)
+        Assert.Equal("bea@merge.example", ApiContactItem.GetContactEmails(sKeep).Emails.Single().Address)
+    End Sub
+
+    ''' <summary>J32: File > Print Wizard > Search Result writes the contacts of the result into the
+    ''' print file that goes to the printer.</summary>
+    <Fact>
+    Public Sub PrintSearchResultWritesItsContacts()
+        Dim sEid As String = NewContact("Pia", "Printreport")
+        Dim fmt As New PrintDefPBFormat With {.CategoryName = "Tests", .FormatName = "Page " & Guid.NewGuid().ToString("N"),
+            .PageWidth = 8.5F, .PageHeight = 11.0F, .PrintWidth = 7.5F, .PrintHeight = 10.0F, .PrintLeftMargin = 0.5F, .PrintTopMargin = 0.5F}
+        Assert.Equal(0, fmt.SaveAsNew())
+        IO.File.Delete(AccPrintPBFile.oaPrnFile())
+        Using frm = MainForm(sEid)
+            Answer(Of frmPrintWizard20)(Sub(f) Ctl(Of Button)(f, "cmdFinish").PerformClick())
+            DbMainModPrint.myPrintSR(frm)
+            Assert.Contains("Printreport", IO.File.ReadAllText(AccPrintPBFile.oaPrnFile()))
+        End Using
+    End Sub
+
+    ''' <summary>J44: TOOLS > ZIP Lookup by city and state shows the ZIP code with its county.</summary>
+    <Fact>
+    Public Sub ZipLookupShowsTheZipOfTheCity()
+        Dim sShown As String = Nothing
+        Using frm = MainForm()
+            Answer(Of frmZipLookupNet)(
+                Sub(f)
+                    Ctl(Of TextBox)(f, "txtCity").Text = "Hoboken"
+                    Ctl(Of TextBox)(f, "txtState").Text = "NJ"
+                    Ctl(Of Button)(f, "btnByCity").PerformClick()
+                    sShown = Ctl(Of TextBox)(f, "txtResult").Text
+                    Ctl(Of Button)(f, "btnClose").PerformClick()
+                End Sub)
+            DbMainModZipcode.ZipcodeUtility(frm)
+        End Using
+        Assert.Equal("Hoboken, NJ 07030 - Hudson County  [Preferred] Standard", sShown)
+    End Sub
+
+    ''' <summary>J46: TOOLS > Add Missing Zip fills in the ZIP code of a search result contact's address.</summary>
+    <Fact>
+    Public Sub AddMissingZipFillsTheAddress()
+        Dim sEid As String = NewContact("Zoe", "Zipmissing", sCity:="Hoboken", sState:="NJ", sZip:="")
+        Using frm = MainForm(sEid)
+            Answer(Of frmFindZipcodesNet)(Sub(f) Ctl(Of Button)(f, "cmdOK").PerformClick())
+            Answer(Of frmMsg)(Sub(f) f.Close())
+            DbMainModZipcode.FindZipcodes(frm)
+        End Using
+        Assert.Equal("07030", ApiContactItem.GetContactAddresses(sEid).Addresses.Single().Zip)
+    End Sub
+
+    ''' <summary>J47: CONTACT > Map-Street hands the map link of the contact's address to the desktop.</summary>
+    <Fact>
+    Public Sub MapStreetOpensTheMapOfTheAddress()
+        Dim sEid As String = NewContact("Max", "Mapstreet", sCity:="Boston", sState:="MA", sZip:="02108")
+        Dim opened As String()
+        Using frm = MainForm(sEid)
+            Answer(Of frmMapAddressPin)(Sub(f) Ctl(Of Button)(f, "cmdOK").PerformClick())
+            opened = OpenedByDesktop(Sub() DbMainModWeb.myWebMap(frm, 0, "", ""))
+        End Using
+        Assert.Equal({"https://www.openstreetmap.org/search?query=1%20Test%20St%2C%20Boston%2C%20MA%2C%2002108"}, opened)
+    End Sub
+
+    ''' <summary>J49: CONTACT > New Calendar Item, Task, saves a task linked to the contact.</summary>
+    <Fact>
+    Public Sub NewCalendarTaskIsLinkedToTheContact()
+        Dim sEid As String = NewContact("Tia", "Calendartask")
+        Dim sSubject As String = "Call " & Guid.NewGuid().ToString("N")
+        Using frm = MainForm(sEid)
+            Answer(Of CalNewActionForm)(Sub(f) Ctl(Of Button)(f, "btnTask").PerformClick())
+            Answer(Of CalNewTaskForm)(
+                Sub(f)
+                    Ctl(Of TextBox)(f, "txtSubject").Text = sSubject
+                    Ctl(Of Button)(f, "cmdOK").PerformClick()
+                End Sub)
+            Assert.Equal(0, DbMainModCalendarNet.NewActionNet(frm))
+        End Using
+        Dim task = ApiServer.Cal.Tasks.Values.Single(Function(t) t.Subject = sSubject)
+        Assert.Equal({sEid}, task.ContactList.Select(Function(c) c.EntryID).ToArray())
+    End Sub
+
+    ''' <summary>J51: File > Administrator > Search by User, created by the user, in all contacts,
+    ''' puts the contacts the user made in the search result.</summary>
+    <Fact>
+    Public Sub AdminSearchByCreatorFindsTheUsersContacts()
+        Dim sEid As String = NewContact("Ada", "Adminsearch")
+        Using frm = MainForm()
+            Answer(Of frmSearchByUserNet)(
+                Sub(f)
+                    Dim lst = Ctl(Of ListBox)(f, "lstUsers")
+                    lst.SelectedItem = lst.Items.Cast(Of AccListBoxItem)().Single(Function(x) x.ItemKey = ApiCredentials.gApiUid)
+                    Ctl(Of RadioButton)(f, "optUser1").Checked = True
+                    Ctl(Of CheckBox)(f, "chkAllContacts").Checked = True
+                    Ctl(Of Button)(f, "cmdSearch").PerformClick()
+                End Sub)
+            DbmainModAdmin.AdminSearchByUser(frm)
+            Assert.NotEqual(-1, frm.SRDisplay.EntryIDIndex(sEid))
+        End Using
+    End Sub
+
+    ''' <summary>J52: File > Fields > Custom, Create New, adds the field to the fields the main window
+    ''' edits and searches.</summary>
+    <Fact>
+    Public Sub NewCustomFieldReachesTheMainWindow()
+        Dim sName As String = "Field " & Guid.NewGuid().ToString("N")
+        Using frm = MainForm()
+            Answer(Of CustomFieldsForm)(Sub(f) Ctl(Of Button)(f, "cmdCreateNew").PerformClick())
+            Answer(Of CustomFieldsForm)(Sub(f) Ctl(Of Button)(f, "cmdDone").PerformClick())
+            Answer(Of NewCustomFieldForm)(
+                Sub(f)
+                    Ctl(Of TextBox)(f, "txtFieldName").Text = sName
+                    Ctl(Of Button)(f, "cmdCreate").PerformClick()
+                End Sub)
+            Answer(Of frmMsg)(Sub(f) Ctl(Of Button)(f, "cmdYes").PerformClick())
+            Answer(Of EditCustomFieldForm)(Sub(f) Ctl(Of Button)(f, "cmdCancel").PerformClick())
+            DbMainModFieldsNet.FieldsCustomEditNet(frm)
+            Assert.Contains(sName, frm.mContactEditFields.CustomFields.Select(Function(c) c.FieldName))
+        End Using
+    End Sub
+
+    ''' <summary>J53: File > Administrator > Acc Menu Custom Fields saves the field mapped to a custom
+    ''' merge field for the whole account.</summary>
+    <Fact>
+    Public Sub MergeFieldMappingIsSaved()
+        Using frm = MainForm()
+            Answer(Of frmInputBox)(
+                Sub(f)
+                    Ctl(Of TextBox)(f, "txtInput").Text = "8"
+                    Ctl(Of Button)(f, "cmdOK").PerformClick()
+                End Sub)
+            Answer(Of frmAccMergeMappings)(Sub(f) Ctl(Of Button)(f, "cmdNumber").PerformClick())
+            Answer(Of frmAccMergeMappings)(
+                Sub(f)
+                    Ctl(Of ListBox)(f, "lstMapping").SelectedIndex = 1
+                    Dim lst = Ctl(Of ListBox)(f, "lstFields")
+                    lst.SelectedItem = lst.Items.Cast(Of AccListBoxItem)().Single(Function(x) x.ItemKey = "PNA_Last")
+                    Ctl(Of Button)(f, "cmdChange").PerformClick()
+                    Ctl(Of Button)(f, "cmdOK").PerformClick()
+                End Sub)
+            DbmainModAdmin.myAdminCustomFields(frm)
+        End Using
+        Dim r = Req(Of DorvaZa.ListItems.GetListRequest)()
+        r.Key = New DorvaZa.ListItems.ListKey With {.UserID = "{00000000-0000-0000-0000-000000000000}", .ListType = DorvaZa.ListItems.ListKey.ListType_Enum.CustomMergeFields}
+        Dim api As New OaApiClient.ListItems.GetList(ApiHttpClient.gApiHttpClient)
+        Assert.Equal(0, api.DoAction(r))
+        Assert.Equal(8, api.ResultObject.Selection.Count)
+        Assert.Equal("PNA_Last", api.ResultObject.Selection(1))
+    End Sub
+
+    ''' <summary>J54: CRM Options > Return Address, New, saves the return address to the user's list.</summary>
+    <Fact>
+    Public Sub NewReturnAddressIsSaved()
+        Dim sDesc As String = "Office " & Guid.NewGuid().ToString("N")
+        Using frm = MainForm()
+            Answer(Of frmRetAddr1Api)(Sub(f) Ctl(Of Button)(f, "btnNew").PerformClick())
+            Answer(Of frmRetAddr1Api)(Sub(f) Ctl(Of Button)(f, "btnClose").PerformClick())
+            Answer(Of frmRetAddr2Api)(
+                Sub(f)
+                    Ctl(Of TextBox)(f, "txtDesc").Text = sDesc
+                    Ctl(Of TextBox)(f, "txtReturnAddress").Text = "1 Main St" & Environment.NewLine & "Boston, MA 02108"
+                    Ctl(Of Button)(f, "btnOK").PerformClick()
+                End Sub)
+            DbMainModOptions.myPrefReturnAddressApi(frm)
+        End Using
+        Dim r = Req(Of DorvaZa.ListItems.GetListRequest)()
+        r.Key = New DorvaZa.ListItems.ListKey With {.UserID = ApiCredentials.gApiUid, .ListType = DorvaZa.ListItems.ListKey.ListType_Enum.ReturnAddress}
+        Dim api As New OaApiClient.ListItems.GetList(ApiHttpClient.gApiHttpClient)
+        Assert.Equal(0, api.DoAction(r))
+        Assert.Contains(sDesc & vbTab & "1 Main St" & Environment.NewLine & "Boston, MA 02108", api.ResultObject.Selection)
+    End Sub
+
+    ''' <summary>J55: TOOLS > History-Searches runs the chosen earlier search again.</summary>
+    <Fact>
+    Public Sub HistorySearchRunsTheSearchAgain()
+        Dim sEid As String = NewContact("Hal", "Historysearch")
+        Using frm = MainForm()
+            Dim ids As New AccItemIDs
+            ids.Add(New AccItemID With {.ItemID = "PNA_Last", .ItemData = "Historysearch"})
+            DbMainModSearch.mySearchAllContacts(frm, "Last Name Historysearch", ids)
+            frm.SRDisplay.ClearSearchResult()
+            Answer(Of frmHistorySearchItemsNet)(Sub(f) Ctl(Of Button)(f, "cmdSearch").PerformClick())
+            DbMainModHistory.SelectHistorySearch(frm)
+            Assert.Equal({sEid}, frm.SRDisplay.CurrentSearchResult.GetEntryIDListCollection().ToArray())
+        End Using
+    End Sub
+
+    ''' <summary>J57: HELP > Online Guide hands the support site to the desktop.</summary>
+    <Fact>
+    Public Sub OnlineGuideOpensTheSupportSite()
+        Assert.Equal({"https://support.vendor.example"}, OpenedByDesktop(Sub() DbMainModHelp.HelpOASupport()))
+    End Sub
+
+End Class
