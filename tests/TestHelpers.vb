@@ -160,10 +160,6 @@ Public Module StandInServer
         End Try
     End Function
 
-    ''' <summary>A control of a window, found by its name.</summary>
-    Public Function Ctl(Of T As Control)(ByVal parent As Control, ByVal sName As String) As T
-        Return CType(parent.Controls.Find(sName, True).Single(), T)
-    End Function
 #End If
 End Module
 

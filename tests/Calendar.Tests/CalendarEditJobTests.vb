@@ -211,10 +211,6 @@ End Class
 ''' answered by the test, the program's questions with Yes.
 ''' </summary>
 Friend Module CalendarUi
-    Public Sub Click(ByVal f As Form, ByVal sButton As String)
-        DirectCast(f.Controls.Find(sButton, True).Single(), Button).PerformClick()
-    End Sub
-
     ''' <summary>
     ''' Runs a form's handler of a browser's command event: the code a link in that (under Mono
     ''' blank) browser runs.
