@@ -55,6 +55,56 @@ Public Module StandInServer
         QUAVABEX.ApiHttpClient.InitializeHttpClient()
     End Sub
 
+    ''' <summary>
+    ''' Runs a job while the user answers the modal dialogs it shows: each is handed once to answer,
+    ''' after the tick, so that dialogs the answer opens get theirs too. A dialog that answer doesn't
+    ''' know (it returns False), or one still open 10 s after its answer, is closed and fails the test.
+    ''' Under Mono a dialog that ends with Hide can leave the window under it disabled; the programs'
+    ''' starts enable it again once idle, a test's start doesn't, so each dialog is enabled first.
+    ''' </summary>
+    Public Sub Answering(ByVal answer As Func(Of Form, Boolean), ByVal job As Action)
+        Dim seen As New Dictionary(Of Form, Integer)
+        Dim unexpected As New List(Of String)
+        Using t As New System.Windows.Forms.Timer With {.Interval = 100}
+            AddHandler t.Tick,
+                Sub()
+                    For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal AndAlso x.Visible).ToList()
+                        If Not seen.ContainsKey(f) Then
+                            seen(f) = 0
+                            f.BeginInvoke(Sub()
+                                              f.Enabled = True
+                                              If Not answer(f) Then
+                                                  unexpected.Add(f.Text & ": " & String.Join(" ", f.Controls.Find("txtMsg", True).Select(Function(c) c.Text)))
+                                                  f.Close()
+                                              End If
+                                          End Sub)
+                        Else
+                            seen(f) += 1
+                            If seen(f) = 100 Then unexpected.Add(f.Text & " stayed open") : f.Enabled = True : f.Close()
+                        End If
+                    Next
+                End Sub
+            t.Start()
+            job()
+        End Using
+        Xunit.Assert.Empty(unexpected)
+    End Sub
+
+    ''' <summary>A control of a form by its name, as the user finds it there.</summary>
+    Public Function Ctl(Of T As Control)(ByVal f As Control, ByVal sName As String) As T
+        Return CType(f.Controls.Find(sName, True).First(), T)
+    End Function
+
+    ''' <summary>Lets the forms run until cond holds, at most 10 s; whether it held.</summary>
+    Public Function WaitFor(ByVal cond As Func(Of Boolean)) As Boolean
+        Dim dEnd As Date = Now.AddSeconds(10)
+        Do Until cond() OrElse Now > dEnd
+            Application.DoEvents()
+            Thread.Sleep(10)
+        Loop
+        Return cond()
+    End Function
+
 #If PHONEBOOK Then
     ''' <summary>A request of the logged-in session, as the phone book's API calls fill it.</summary>
     Public Function Req(Of T As {DorvaZa.ApiRequest, New})() As T
@@ -73,6 +123,25 @@ Public Module StandInServer
         Xunit.Assert.Equal(0, api.DoAction(r))
         Return api.ResultObject.NewEntryID
     End Function
+
+    ''' <summary>
+    ''' Runs a job on the phone book's main form, set up and shown as its start (MAIN1) does. The form
+    ''' is disposed, not closed: closing it is the program's exit, which logs out.
+    ''' </summary>
+    Public Sub OnMainForm(ByVal job As Action(Of QUAVABEX.DbmainFrm))
+        Using frm As New QUAVABEX.DbmainFrm
+            QUAVABEX.MAIN1.gDbmainFrm = frm
+            Try
+                frm.SetupForm()
+                frm.Show()
+                Xunit.Assert.Equal(0, frm.InitializePB(False))
+                Xunit.Assert.Equal(0, frm.InitialSearch())
+                job(frm)
+            Finally
+                QUAVABEX.MAIN1.gDbmainFrm = Nothing
+            End Try
+        End Using
+    End Sub
 #End If
 End Module
 #End If

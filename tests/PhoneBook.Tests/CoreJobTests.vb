@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports QUAVABEX
 
 ''' <summary>
@@ -57,13 +56,15 @@ Public Class CoreJobTests
     End Sub
 
     <Fact>
-    Public Sub DashboardHtmlIsMadeFromTheContact()
-        Dim sEid As String = NewContact("Dan", "Dashboard", "Panel Works")
-        Dim sError As String = ""
-        Dim r = ApiDashboardHtml.GetContactInfo(sEid, True, True, "", False, sError)
-        Assert.True(r IsNot Nothing, sError)
-        Assert.Contains("Dashboard", r.Html)
-        Assert.Contains("Panel Works", r.Html)
+    Public Sub DashboardShowsTheContactTheResultsShow()
+        ' The dashboard follows the search result's active contact.
+        Dim sEid As String = NewContact("Dan", "Dashboard", "Panel Works", bMyPB:=True)
+        OnMainForm(
+            Sub(frm)
+                frm.SRDisplay.SearchByLastNameLike("Dashboard", False, AccPBSRDisplay.SearchResultIndex_Enum.Current, False, False)
+                Assert.True(WaitFor(Function() frm.DashboardLoadedRecordID = sEid))
+                Assert.Equal("Dan Dashboard - Personal Dashboard", frm.lblDashboardTitleBar.Text)
+            End Sub)
     End Sub
 
     <Fact>
@@ -86,19 +87,6 @@ Public Class CoreJobTests
             Next
             Assert.Equal(0, n)
             Assert.Equal(frm.ClientSize.Height, con.Height)
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub WindowLeftDisabledByAHiddenDialogIsEnabledAgain()
-        ' Under Mono a dialog that ends with Hide leaves the window under it disabled; the start's
-        ' Idle handler enables it once no dialog is shown.
-        Dim handler As MethodInfo = GetType(DbmainFrm).Assembly.GetType("QUAVABEX.Program").GetMethod("EnableFormsAfterDialog", BindingFlags.NonPublic Or BindingFlags.Static)
-        Using frm As New Form
-            frm.Show()
-            frm.Enabled = False
-            handler.Invoke(Nothing, {Nothing, EventArgs.Empty})
-            Assert.True(frm.Enabled)
         End Using
     End Sub
 

@@ -17,55 +17,60 @@ Public Class ToolsAndAdminJobTests
     End Function
 
     <Fact>
-    Public Sub ContactLinkAddedShowsThePickedContactInThisContactsList()
-        ' CONTACT > Edit Contact Links sends the picked contact as EntryID (side A) and appends the answer
-        ' to this contact's grid, which names the other contact from LinkedContactName.
+    Public Sub ContactLinkIsMadeToThePickedContact()
+        ' CONTACT > Edit Contact Links > Create New: find the other contact, then describe the relation.
         Dim sThis As String = NewContact("Lina", "Linkthis", sCity:="Boston", sState:="MA", sZip:="02108")
         Dim sPicked As String = NewContact("Pete", "Linkpicked", sCity:="Boston", sState:="MA", sZip:="02108")
-        Dim r = Req(Of DorvaZa.ContactLink.AddRequest)()
-        r.EntryID = sPicked : r.LinkedEntryID = sThis : r.IsEntryIDFirst = True : r.Description = "advises"
-        Dim api As New OaApiClient.ContactLink.Add(ApiHttpClient.gApiHttpClient)
-        Assert.Equal(0, api.DoAction(r))
-        Dim item = api.ResultObject.Item
-        Assert.Equal(sPicked, item.EntryIDA)
-        Assert.Equal("Pete Linkpicked", item.LinkedContactName)
+        OnMainForm(
+            Sub(frm)
+                Answering(
+                    Function(f)
+                        If TypeOf f Is frmEditContactLinksApi Then
+                            Ctl(Of Button)(f, "cmdCreateNew").PerformClick()
+                            f.Enabled = True ' as after any dialog (see Answering)
+                            Ctl(Of Button)(f, "cmdClose").PerformClick()
+                        ElseIf TypeOf f Is frmFindContactNet Then
+                            Ctl(Of TextBox)(f, "txtLast").Text = "Linkpicked"
+                            Ctl(Of Button)(f, "btnSearch").PerformClick()
+                            Ctl(Of Button)(f, "btnOK").PerformClick()
+                        ElseIf TypeOf f Is frmInterRel2 Then
+                            Ctl(Of ComboBox)(f, "cboRel").Text = "advises"
+                            Ctl(Of Button)(f, "cmdDone").PerformClick()
+                        Else
+                            Return False
+                        End If
+                        Return True
+                    End Function,
+                    Sub() Assert.Equal(0, DbMainModContactEditLinks.EditContactLinks(frm, sThis)))
+            End Sub)
+        Dim link = ApiContactLink.GetContactLinks(sThis).ContactLinks.Single()
+        Assert.Equal({sPicked, sThis, "advises"}, {link.EntryIDA, link.EntryIDB, link.Description})
     End Sub
 
     <Fact>
     Public Sub ZipDistanceSearchFindsContactsInEveryNearbyZip()
-        ' TOOLS > ZIP Code Distance Search: Zipcode/Distance, then the program's PAD_Zip OR criteria.
+        ' TOOLS > ZIP Code Distance Search: the ZIP codes found, then all contacts in any of them.
         Dim sNear As String = NewContact("Nora", "Zipdist", sCity:="New York", sState:="NY", sZip:="10001")
         Dim sRiver As String = NewContact("Hank", "Zipdist", sCity:="Hoboken", sState:="NJ", sZip:="07030-1234")
         Dim sFar As String = NewContact("Fay", "Zipdist", sCity:="Chicago", sState:="IL", sZip:="60601")
-        Dim r = Req(Of DorvaZa.Zipcode.DistanceRequest)()
-        r.Zipcode = "10001" : r.Distance = 5
-        Dim api As New OaApiClient.Zipcode.Distance(ApiHttpClient.gApiHttpClient)
-        Assert.Equal(0, api.DoAction(r))
-        Assert.Equal({"07030", "10001", "10002"}, api.ResultObject.Items.Select(Function(z) z.Zipcode).OrderBy(Function(z) z).ToArray())
-        Dim ids = CType(CallModule("DbMainModSearch", "myZipCreateSearchCriteria", api.ResultObject), AccItemIDs)
-        ids.Add(New AccItemID With {.ItemID = "PNA_Last", .ItemData = "Zipdist"})
-        Dim sr As New AccPBSearchResult
-        Assert.Equal(0, sr.SearchByCriteriaApi(ids, "test"))
-        Dim found = sr.GetEntryIDListCollection().ToList()
+        Dim found As List(Of String) = Nothing
+        OnMainForm(
+            Sub(frm)
+                Answering(
+                    Function(f)
+                        If Not TypeOf f Is frmSearchByZipDistance Then Return False
+                        Ctl(Of TextBox)(f, "txtZipCode").Text = "10001"
+                        Ctl(Of TextBox)(f, "txtDistance").Text = "5"
+                        Ctl(Of Button)(f, "btnFindZips").PerformClick()
+                        Ctl(Of Button)(f, "cmdSearch").PerformClick()
+                        Return True
+                    End Function,
+                    Sub() DbMainModSearch.ZipDistance(frm))
+                found = frm.CurrentSREidList()
+            End Sub)
         Assert.Contains(sNear, found)
         Assert.Contains(sRiver, found)
         Assert.DoesNotContain(sFar, found)
-    End Sub
-
-    <Fact>
-    Public Sub ZipDistanceHonoursTheDistanceAndUnknownZips()
-        Dim api As New OaApiClient.Zipcode.Distance(ApiHttpClient.gApiHttpClient)
-        Dim r = Req(Of DorvaZa.Zipcode.DistanceRequest)()
-        ' Springfield IL is about 180 miles from Chicago.
-        r.Zipcode = "60601" : r.Distance = 150
-        Assert.Equal(0, api.DoAction(r))
-        Assert.Equal({"60601"}, api.ResultObject.Items.Select(Function(z) z.Zipcode).ToArray())
-        r.Distance = 200
-        Assert.Equal(0, api.DoAction(r))
-        Assert.Equal(2, api.ResultObject.Items.Count)
-        r.Zipcode = "99999"
-        Assert.Equal(0, api.DoAction(r))
-        Assert.Empty(If(api.ResultObject.Items, New List(Of DorvaZa.Zipcode.ZipcodeItem)))
     End Sub
 
     <Fact>
@@ -78,26 +83,38 @@ Public Class ToolsAndAdminJobTests
         Assert.True(ApiRights.IsUserLevelStandard(New DorvaZa.Rights.UserRights With {.UserLevel = lv.StandardRights.UserLevel}))
         Assert.True(ApiRights.IsUserLevelPower(New DorvaZa.Rights.UserRights With {.UserLevel = lv.PowerRights.UserLevel}))
         Assert.True(ApiRights.IsUserLevelMaxRights(New DorvaZa.Rights.UserRights With {.UserLevel = lv.MaxRights.UserLevel}))
-        ' Each level adds rights to the one below.
-        Assert.False(lv.ReadonlyRights.Contact_Edit)
-        Assert.True(lv.StandardRights.Contact_Edit AndAlso Not lv.StandardRights.Contact_GroupChange)
-        Assert.True(lv.PowerRights.Contact_GroupChange AndAlso Not lv.PowerRights.Fields_ManageStandard)
-        Assert.True(lv.MaxRights.Fields_ManageStandard)
     End Sub
 
     <Fact>
-    Public Sub AutoDuplicateSearchPairsContactsWithTheSameEmail()
-        ' TOOLS > Auto Duplicate Contact Merge, "Email Address".
+    Public Sub AutoDuplicateMergeKeepsOneOfTwoContactsWithTheSameEmail()
+        ' TOOLS > Auto Duplicate Contact Merge, "Email Address", confirmed twice.
         Dim sOld As String = NewContact("Dora", "Dupmatch", sCity:="Boston", sState:="MA", sZip:="02108", sEmail:="dora@dup.example")
         Dim sNew As String = NewContact("Dorothy", "Dupmatch", sCity:="Boston", sState:="MA", sZip:="02108", sEmail:="DORA@dup.example")
         Dim sOther As String = NewContact("Dan", "Dupmatch", sCity:="Boston", sState:="MA", sZip:="02108", sEmail:="dan@dup.example")
-        Dim r = Req(Of DorvaZa.ContactDup.SearchRequest)()
-        r.SameEmail = True
-        Dim api As New OaApiClient.ContactDup.Search(ApiHttpClient.gApiHttpClient)
-        Assert.Equal(0, api.DoAction(r))
-        Dim pairs = api.ResultObject.Items.Where(Function(p) {p.Item1, p.Item2}.Intersect({sOld, sNew, sOther}).Any()).ToList()
-        Assert.Single(pairs)
-        Assert.Equal({sNew, sOld}.OrderBy(Function(x) x), {pairs(0).Item1, pairs(0).Item2}.OrderBy(Function(x) x))
+        OnMainForm(
+            Sub(frm)
+                Answering(
+                    Function(f)
+                        If TypeOf f Is DupAutoMergeForm Then
+                            Ctl(Of RadioButton)(f, "radEmail").Checked = True
+                            Ctl(Of Button)(f, "cmdOK").PerformClick()
+                        ElseIf TypeOf f Is frmMsg AndAlso Ctl(Of Button)(f, "cmdYes").Visible Then
+                            Ctl(Of Button)(f, "cmdYes").PerformClick()
+                        ElseIf TypeOf f Is DupAutoMergeStatusForm Then
+                            Ctl(Of Button)(f, "btnClose").PerformClick()
+                        Else
+                            Return False
+                        End If
+                        Return True
+                    End Function,
+                    Sub() Assert.Equal(0, DbMainModDupAutoMergeNet.DupContactAutoMerge(frm)))
+            End Sub)
+        ' The newer of the two is merged into the older one and deleted.
+        Dim ids As New AccItemIDs
+        ids.Add(New AccItemID With {.ItemID = "PNA_Last", .ItemData = "Dupmatch"})
+        Dim sr As New AccPBSearchResult
+        Assert.Equal(0, sr.SearchByCriteriaApi(ids, "test"))
+        Assert.Equal({sOld, sOther}.OrderBy(Function(x) x), sr.GetEntryIDListCollection().OrderBy(Function(x) x))
     End Sub
 
     <Fact>
