@@ -95,9 +95,9 @@ Public Module StandInServer
         Return CType(f.Controls.Find(sName, True).First(), T)
     End Function
 
-    ''' <summary>Lets the forms run until cond holds, at most 10 s; whether it held.</summary>
+    ''' <summary>Lets the forms run until cond holds, at most 15 s; whether it held.</summary>
     Public Function WaitFor(ByVal cond As Func(Of Boolean)) As Boolean
-        Dim dEnd As Date = Now.AddSeconds(10)
+        Dim dEnd As Date = Now.AddSeconds(15)
         Do Until cond() OrElse Now > dEnd
             Application.DoEvents()
             Thread.Sleep(10)

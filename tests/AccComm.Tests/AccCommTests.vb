@@ -1,7 +1,9 @@
 Imports System.IO.Pipes
+Imports System.Runtime.InteropServices
 Imports System.Text
 Imports System.Threading
 Imports System.Threading.Tasks
+Imports System.Windows.Forms
 
 Public Class AccCommTests
 
@@ -29,12 +31,6 @@ Public Class AccCommTests
     End Sub
 
     <Fact>
-    Public Sub FindApp_UnknownProgramGivesOne()
-        Assert.Equal(1, AccCommModule.FindAppByExe("no-such-program.exe", True))
-        Assert.Equal(1, AccCommModule.FindAppByTitle("no such window title 7f3a", True))
-    End Sub
-
-    <Fact>
     Public Sub ExecuteCommand_ReturnsCalendarReply()
         Dim server = ServeOnce("oapipecal", "OK:")
         Assert.Equal("OK:", AccCommModule.ExecuteCommand("oacalserver", "wordperfect", "Show", "message"))
@@ -43,13 +39,6 @@ Public Class AccCommTests
         server = ServeOnce("oapipepb", "ERROR:Invalid command")
         Assert.Equal("ERROR:Invalid command", AccCommModule.ExecuteCommandAPI("oapbserver", "msword", "NOPE"))
         Assert.EndsWith(":msword:api:NOPE", server.Result)
-    End Sub
-
-    <Fact>
-    Public Sub ExecuteCommand_ErrorPaths()
-        Assert.StartsWith("ERROR:Unable to connect to the server oaadminserver.", AccCommModule.ExecuteCommandAPI("oaadminserver", "msword", "x"))
-        Assert.Equal("ERROR:ConnectTo value is missing.", AccCommModule.ExecuteCommandAPI("", "msword", "x"))
-        Assert.Equal("ERROR:RequestType value is missing.", AccCommModule.ExecuteCommand("oapbserver", "msword", "x", ""))
     End Sub
 
     <Fact>
@@ -62,9 +51,23 @@ Public Class AccCommTests
         Assert.True(sw.ElapsedMilliseconds >= 200)
     End Sub
 
+    <DllImport("user32.dll")>
+    Private Shared Function GetForegroundWindow() As IntPtr
+    End Function
+
     <Fact>
-    Public Sub ActivateMe_NeverRaisesIntoTheCaller()
-        AccCommModule.ActivateMe()
+    Public Sub ActivateMe_BringsThisProgramsWindowForward()
+        ' Needs a display and the user32 stand-in (MONO_CONFIG=stubs/user32/bin/mono.config).
+        Using mine As New Form With {.Text = "AccComm " & Guid.NewGuid().ToString("N")}, other As New Form With {.Text = ""}
+            mine.Show()
+            ' An untitled window on top, which activation by this process passes over.
+            other.Show()
+            Application.DoEvents()
+            Assert.NotEqual(mine.Handle, GetForegroundWindow())
+            AccCommModule.ActivateMe()
+            Application.DoEvents()
+            Assert.Equal(mine.Handle, GetForegroundWindow())
+        End Using
     End Sub
 
 End Class

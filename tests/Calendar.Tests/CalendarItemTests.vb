@@ -235,7 +235,7 @@ Public Class CalendarItemTests
     ''' <summary>
     ''' Runs item commands on a set-up main form on a UI thread of its own, as the program does.
     ''' </summary>
-    Private Shared Sub OnMainForm(ByVal job As Action(Of frmAccCalMain))
+    Friend Shared Sub OnMainForm(ByVal job As Action(Of frmAccCalMain))
         Dim failure As Exception = Nothing
         Dim messages As New List(Of String)
         Dim t As New Thread(

@@ -73,55 +73,52 @@ Public Class CalendarJobTests
     End Sub
 
     <Fact>
-    Public Sub SessionWatch_ReportsAccountState()
-        Dim sError As String = ""
-        Dim status = ApiSession.AccountStatus(sError)
-        Assert.True(status IsNot Nothing, sError)
-        Assert.True(status.IsValidSession)
+    Public Sub SessionWatch_ShowsTheAccountsNotice()
+        ' The stand-in's account is unpaid: the first check (8 s after the start) shows the notice.
+        CalendarItemTests.OnMainForm(
+            Sub(frm)
+                frm.Show()
+                frm.StartValidateSession()
+                Try
+                    Assert.True(WaitFor(Function() Ctl(Of ToolStrip)(frm, "toolstripShutoff").Visible))
+                    Assert.Equal("Your account is no longer active. Click here for details.", frm.tslShutoff.Text)
+                Finally
+                    frm.StopValidateSession()
+                End Try
+            End Sub)
     End Sub
 
     <Fact>
     Public Sub DayView_ShowsStoredAppointmentAndFreeSlots()
-        Dim settings = fx.Settings()
         Dim dDay As Date = Date.Today.AddDays(3)
-        Dim sID As String = fx.NewAppt(dDay.AddHours(10), "Dentist")
-        Dim day = fx.LoadDay(dDay, ApiCredentials.gApiUid, settings)
-
-        Dim html As New CalHtmlFormat With {.AssignedToUid = ApiCredentials.gApiUid}
-        html.SetupDayViewAppts(settings)
-        Dim s As String = html.FormatDay(day)
-        Assert.Contains("Dentist", s)
-        Assert.Contains($"#accapptedit?EID={sID}", s)
-        ' A free slot of the schedule adds an appointment at its time.
-        Dim sFree As String = dDay.AddHours(settings.ScheduleStartHour).ToString("yyyyMMddHHmm")
-        Assert.Contains($"#accapptnew?Param={sFree}", s)
+        fx.NewAppt(dDay.AddHours(10), "Dentist")
+        CalendarItemTests.OnMainForm(
+            Sub(frm)
+                frm.SetFocusDate(dDay, True)
+                Dim day As DayResult = frm.mViewDay(0)
+                Assert.Equal(dDay, day.ViewDate.Date)
+                Assert.Contains(day.ScheduledAppts, Function(a) a.IsValidAppt AndAlso a.Appt.Subject = "Dentist")
+                ' The schedule's free slots start at the user's first hour.
+                Assert.Contains(day.ScheduledAppts, Function(a) Not a.IsValidAppt AndAlso a.TimeslotStartHour = AccCalGlobalsNet.gCalUserSettings.ScheduleStartHour)
+            End Sub)
     End Sub
 
     <Fact>
     Public Sub WeekView_ShowsEachDayOnItsOwn()
-        Dim settings = fx.Settings()
-        Dim dMonday As Date = Date.Today.AddDays(14)
-        While dMonday.DayOfWeek <> DayOfWeek.Monday
-            dMonday = dMonday.AddDays(1)
+        Dim dWednesday As Date = Date.Today.AddDays(14)
+        While dWednesday.DayOfWeek <> DayOfWeek.Wednesday
+            dWednesday = dWednesday.AddDays(1)
         End While
-        fx.NewAppt(dMonday.AddDays(2).AddHours(15), "Weekly review")
-
-        Dim req As New DaysRequest With {
-            .aid = ApiCredentials.gApiAid, .sid = ApiCredentials.gApiSid, .tzid = TimeZoneInfo.Local.Id,
-            .AssignedToUid = ApiCredentials.gApiUid, .ViewDate = DorvaZa.ApiDateHelper.NoTimezoneDateOnly(dMonday),
-            .TotalDays = 7, .TodayDate = DorvaZa.ApiDateHelper.NoTimezoneDateOnly(Date.Now),
-            .GetDayColors = True, .GetAppts = True, .GetTasks = True, .GetItemAssignedByMe = True}
-        Dim api As New OaApiClient.CalView.Days(ApiHttpClient.gApiHttpClient)
-        Assert.Equal(0, api.DoAction(req))
-        Dim week = api.ResultObject
-        Assert.Equal(7, week.Days.Count)
-
-        Dim html As New CalHtmlFormat With {.AssignedToUid = ApiCredentials.gApiUid}
-        For i As Integer = 0 To 6
-            html.SetupWeekView(settings)
-            Dim s As String = html.FormatDay(week.Days(i))
-            Assert.Equal(i = 2, s.Contains("Weekly review"))
-        Next
+        fx.NewAppt(dWednesday.AddHours(15), "Weekly review")
+        CalendarItemTests.OnMainForm(
+            Sub(frm)
+                frm.SetFocusDate(dWednesday, True)
+                frm.mnuViewWeek_Click(Nothing, EventArgs.Empty)
+                ' The week starts on Monday.
+                Assert.Equal(dWednesday.AddDays(-2), frm.mViewWeek.Days(0).ViewDate.Date)
+                Assert.Equal({False, False, True, False, False, False, False},
+                             frm.mViewWeek.Days.Select(Function(d) d.ScheduledAppts.Any(Function(a) a.Appt?.Subject = "Weekly review")).ToArray())
+            End Sub)
     End Sub
 
     <Fact>
@@ -139,23 +136,19 @@ Public Class CalendarJobTests
     End Sub
 
     <Fact>
-    Public Sub SeveralCalendars_ShowEachUsersOwnDay()
-        Dim settings = fx.Settings()
+    Public Sub AnotherUsersCalendar_ShowsTheirDay()
         Dim dDay As Date = Date.Today.AddDays(5)
-        Dim sBobsID As String = fx.NewAppt(dDay.AddHours(11), "Bob's client call", fx.BobUid)
-
-        Dim html As New CalHtmlFormat With {.AssignedToUid = fx.BobUid}
-        html.SetupColumnView(settings, False, 1)
-        Dim sBob As String = html.FormatDay(fx.LoadDay(dDay, fx.BobUid, settings))
-        Assert.Contains("Bob Baker", sBob)
-        Assert.Contains($"#accapptedit?EID={sBobsID}", sBob)
-
-        html = New CalHtmlFormat With {.AssignedToUid = ApiCredentials.gApiUid}
-        html.SetupColumnView(settings, False, 0)
-        Dim sMine As String = html.FormatDay(fx.LoadDay(dDay, ApiCredentials.gApiUid, settings))
-        ' In the user's own column it is listed only as assigned to Bob.
-        Assert.DoesNotContain($"#accapptedit?EID={sBobsID}?Param", sMine.Substring(0, sMine.IndexOf("Assigned Appointments")))
-        Assert.Contains("Assigned to Bob Baker", sMine)
+        fx.NewAppt(dDay.AddHours(11), "Bob's client call", fx.BobUid)
+        CalendarItemTests.OnMainForm(
+            Sub(frm)
+                frm.Show()
+                frm.SetFocusDate(dDay, True)
+                ' The users list above the day picks whose calendar is shown.
+                Dim users = Ctl(Of ComboBox)(frm, "cboUsers")
+                users.SelectedItem = users.Items.Cast(Of AccListBoxItem)().Single(Function(i) i.ItemKey = fx.BobUid)
+                Assert.Equal(fx.BobUid, frm.mViewDay(0).AssignedToUid)
+                Assert.Contains(frm.mViewDay(0).ScheduledAppts, Function(a) a.IsValidAppt AndAlso a.Appt.Subject = "Bob's client call")
+            End Sub)
     End Sub
 
     <Fact>

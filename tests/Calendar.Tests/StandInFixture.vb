@@ -44,25 +44,6 @@ Public Class StandInFixture
     End Function
 
     ''' <summary>
-    ''' One day as the main form's LoadDay2 asks for it (time slots inserted).
-    ''' </summary>
-    Public Function LoadDay(ByVal dDate As Date, ByVal sUid As String, ByVal settings As AccCalUserSettingsNet) As DayResult
-        Dim req As New DayRequest With {
-            .aid = ApiCredentials.gApiAid, .sid = ApiCredentials.gApiSid, .tzid = TimeZoneInfo.Local.Id,
-            .AssignedToUid = sUid,
-            .ViewDate = DorvaZa.ApiDateHelper.NoTimezoneDateOnly(dDate),
-            .TodayDate = DorvaZa.ApiDateHelper.NoTimezoneDateOnly(Date.Now),
-            .GetDayColors = True, .GetAppts = True, .GetTasks = True, .GetItemAssignedByMe = True,
-            .GetItemContactLinks = True, .GetItemCatLinks = True, .GetItemReminders = True,
-            .InsertSchedule = True, .IncludeScheduleEndHour = True,
-            .ScheduleStartHour = settings.ScheduleStartHour, .ScheduleEndHour = settings.ScheduleEndHour,
-            .ScheduleIntervalMinutes = settings.ScheduleTimeInterval}
-        Dim api As New OaApiClient.CalView.Day(ApiHttpClient.gApiHttpClient)
-        Assert.Equal(0, api.DoAction(req))
-        Return api.ResultObject
-    End Function
-
-    ''' <summary>
     ''' The logged-in user's calendar settings, read from the server as the calendar does.
     ''' </summary>
     Public Function Settings() As AccCalUserSettingsNet

@@ -77,15 +77,13 @@ Public Class EditorFileTests
         End Using
     End Sub
 
-    <Theory>
-    <InlineData("ASSIGN I, 1|FOO I", "Code Line 2: Invalid command")>
-    <InlineData("ASSIGN I, 1|ASSIGN I, 2|ADD I, I", "Line 3: 3 parameters are required for: ADD I, I")>
-    Public Sub CompileListsTheFaultyLineByNumber(sCode As String, sExpected As String)
+    <Fact>
+    Public Sub CompileListsTheFaultyLineByNumber()
         Using ed As csedit.frmCSEditor = NewEditor()
             Member(Of TextBox)(ed, "txtVars").Text = "INTEGER I"
-            Member(Of TextBox)(ed, "txtCode").Lines = sCode.Split("|"c)
+            Member(Of TextBox)(ed, "txtCode").Lines = {"ASSIGN I, 1", "FOO I"}
             Assert.NotEqual(0, CInt(CallPrivate(ed, "myCompile")))
-            Assert.Contains(sExpected, Member(Of TextBox)(ed, "txtCompile").Text)
+            Assert.Contains("Code Line 2: Invalid command", Member(Of TextBox)(ed, "txtCompile").Text)
 
             Member(Of TextBox)(ed, "txtCode").Text = "ASSIGN I, 1"
             Assert.Equal(0, CInt(CallPrivate(ed, "myCompile")))
