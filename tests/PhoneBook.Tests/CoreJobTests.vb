@@ -103,7 +103,7 @@ Public Class CoreJobTests
     Public Sub WindowLeftDisabledByAHiddenDialogIsEnabledAgain()
         ' Under Mono a dialog that ends with Hide leaves the window under it disabled; the start's
         ' Idle handler enables it once no dialog is shown.
-        Dim handler As MethodInfo = GetType(DbmainFrm).Assembly.GetType("QUAVABEX.Program").GetMethod("EnableFormsAfterDialog", BindingFlags.NonPublic Or BindingFlags.Static)
+        Dim handler As MethodInfo = GetType(DbmainFrm).Assembly.GetType("QUAVABEX.modFormsAfterDialog").GetMethod("EnableFormsAfterDialog", BindingFlags.NonPublic Or BindingFlags.Static)
         Using frm As New Form
             frm.Show()
             frm.Enabled = False
