@@ -500,9 +500,7 @@ ProcError:
             Dim sFile As String = ""
             With uSettings
                 If .IsReminderSoundMode_File Then
-                    sFile = .ReminderSoundPath
-                    If Not sFile.EndsWith("\") Then sFile &= "\"
-                    sFile &= .ReminderSoundFile
+                    sFile = IO.Path.Combine(.ReminderSoundPath, .ReminderSoundFile)
                     mReminderServer.ReminderSoundFile = sFile
                     mReminderServer.SetReminderSoundMode_File()
                 ElseIf .IsReminderSoundMode_Beep Then

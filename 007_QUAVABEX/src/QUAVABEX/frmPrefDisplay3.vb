@@ -607,9 +607,9 @@ LocalError:
             bResult = (.ShowDialog(Me) = Windows.Forms.DialogResult.OK)
             If bResult = True Then
                 sRet = .FileName
-                ' Path and file are kept apart, split at the last backslash. A name with no
-                ' backslash leaves the previous choice as it was.
-                iIndex = sRet.LastIndexOf("\")
+                ' Path and file are kept apart, split at the last folder separator. A name with no
+                ' folder leaves the previous choice as it was.
+                iIndex = sRet.LastIndexOfAny({IO.Path.DirectorySeparatorChar, IO.Path.AltDirectorySeparatorChar})
                 If iIndex >= 0 Then
                     Me.mSoundPath = sRet.Substring(0, iIndex)
                     Me.mSoundFile = sRet.Substring(iIndex + 1)
