@@ -57,7 +57,7 @@ Public NotInheritable Class ApiCalEditTaskEdit
             Dim clsHttp As New OaApiClient.CalEdit.EditTaskGet(ApiHttpClient.gApiHttpClient)
             ' On any result other than cnOK the message comes from HttpError and ResultObject is
             ' not read.
-            If clsHttp.DoAction(clsPost) <> 0 Then
+            If clsHttp.DoAction(clsPost) <> OaApiClient.ApiHttpClient.CApiResult.cnOK Then
                 sError = "Unable to get the task." & Environment.NewLine & Environment.NewLine & clsHttp.HttpError.Message
                 Return Nothing
             End If
@@ -89,7 +89,7 @@ Public NotInheritable Class ApiCalEditTaskEdit
             clsPost.Item = clsItem
 
             Dim clsHttp As New OaApiClient.CalEdit.EditTaskSave(ApiHttpClient.gApiHttpClient)
-            If clsHttp.DoAction(clsPost) <> 0 Then
+            If clsHttp.DoAction(clsPost) <> OaApiClient.ApiHttpClient.CApiResult.cnOK Then
                 sError = "Unable to save the task." & Environment.NewLine & Environment.NewLine & clsHttp.HttpError.Message
                 Return Nothing
             End If

@@ -34,7 +34,7 @@ Public NotInheritable Class ApiCalEditTaskNew
             clsPost.ContactID = sContactID
 
             Dim clsHttp As New OaApiClient.CalEdit.NewTaskGet(ApiHttpClient.gApiHttpClient)
-            If clsHttp.DoAction(clsPost) <> 0 Then
+            If clsHttp.DoAction(clsPost) <> OaApiClient.ApiHttpClient.CApiResult.cnOK Then
                 sError = "Unable to get the new task." & Environment.NewLine & Environment.NewLine & clsHttp.HttpError.Message
                 Return Nothing
             End If
@@ -71,7 +71,7 @@ Public NotInheritable Class ApiCalEditTaskNew
             clsPost.Item = clsItem
 
             Dim clsHttp As New OaApiClient.CalEdit.NewTaskSave(ApiHttpClient.gApiHttpClient)
-            If clsHttp.DoAction(clsPost) <> 0 Then
+            If clsHttp.DoAction(clsPost) <> OaApiClient.ApiHttpClient.CApiResult.cnOK Then
                 sError = "Unable to save the task." & Environment.NewLine & Environment.NewLine & clsHttp.HttpError.Message
                 Return Nothing
             End If

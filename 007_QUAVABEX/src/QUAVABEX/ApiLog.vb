@@ -22,10 +22,10 @@ Namespace QUAVABEX
                 }
 
             Dim m As New OaApiClient.Log.Add(ApiHttpClient.gApiHttpClient)
-            Dim iErr As Integer = m.DoAction(req)
+            Dim iErr As OaApiClient.HttpClientBase.HttpError = m.DoAction(req)
 
             ' Returns -101 on a failed request. Otherwise the function returns 0.
-            If iErr <> 0 Then
+            If iErr <> OaApiClient.HttpClientBase.HttpError.Success Then
 
                 ' The extra blank line keeps the HTTP message apart from the summary when shown to
                 ' the user.

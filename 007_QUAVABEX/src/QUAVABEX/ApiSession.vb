@@ -11,9 +11,9 @@ Namespace QUAVABEX
             }
 
             Dim m As New OaApiClient.Session.Logout(ApiHttpClient.gApiHttpClient)
-            Dim iErr As Integer = m.DoAction(req)
+            Dim iErr As OaApiClient.HttpClientBase.HttpError = m.DoAction(req)
 
-            If iErr <> 0 Then
+            If iErr <> OaApiClient.HttpClientBase.HttpError.Success Then
                 Logout = -101
                 sError = m.HttpError.Message
             End If
@@ -33,9 +33,9 @@ Namespace QUAVABEX
 
             Dim rslt As DorvaZa.Session.ValidateResult
             Dim m As New OaApiClient.Session.Validate(ApiHttpClient.gApiHttpClient)
-            Dim iErr As Integer = m.DoAction(req)
+            Dim iErr As OaApiClient.HttpClientBase.HttpError = m.DoAction(req)
 
-            If iErr <> 0 Then
+            If iErr <> OaApiClient.HttpClientBase.HttpError.Success Then
                 sError = m.HttpError.Message
                 Return -101
             End If
@@ -69,9 +69,9 @@ Namespace QUAVABEX
 
             Dim rslt As DorvaZa.Session.RecoveryStatusResult
             Dim m As New OaApiClient.Session.RecoveryStatus(ApiHttpClient.gApiHttpClient)
-            Dim iErr As Integer = m.DoAction(req)
+            Dim iErr As OaApiClient.HttpClientBase.HttpError = m.DoAction(req)
 
-            If iErr <> 0 Then
+            If iErr <> OaApiClient.HttpClientBase.HttpError.Success Then
                 sError = m.HttpError.Message
                 Return Nothing
             Else
@@ -100,9 +100,9 @@ Namespace QUAVABEX
 
             Dim rslt As DorvaZa.Session.AccountStatusResult
             Dim m As New OaApiClient.Session.AccountStatus(ApiHttpClient.gApiHttpClient)
-            Dim iErr As Integer = m.DoAction(req)
+            Dim iErr As OaApiClient.HttpClientBase.HttpError = m.DoAction(req)
 
-            If iErr <> 0 Then
+            If iErr <> OaApiClient.HttpClientBase.HttpError.Success Then
                 sError = m.HttpError.Message
                 Return Nothing
             Else

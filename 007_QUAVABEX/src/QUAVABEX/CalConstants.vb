@@ -25,4 +25,28 @@ Module CalConstants
     Public Const OA_OK As Integer = 0
     Public Const conTwipsPerPt As Integer = 20
 End Module
+
+''' <summary>
+''' The success codes some calls compare DoAction's result with: GenericBase.DoAction returns 0
+''' for a good reply (-201 or -202 otherwise).
+''' </summary>
+Public NotInheritable Class ApiHttpHelper
+    Public Enum ApiHttpError
+        None = 0
+    End Enum
+End Class
+End Namespace
+
+Namespace OaApiClient
+Public NotInheritable Class HttpClientBase
+    Public Enum HttpError
+        Success = 0
+    End Enum
+End Class
+
+Public NotInheritable Class ApiHttpClient
+    Public Enum CApiResult
+        cnOK = 0
+    End Enum
+End Class
 End Namespace

@@ -50,7 +50,7 @@ Public Class CalRepeatPatternCalculator
             Dim apiClient As New OaApiClient.CalRepeat.Calculate(ApiHttpClient.gApiHttpClient)
             ' A return of -101 means the HTTP call failed. Any other failure is reported only
             ' through ErrorDescription with a return of 0, so callers must check that too.
-            If (apiClient.DoAction(request) <> 0) Then
+            If (apiClient.DoAction(request) <> ApiHttpHelper.ApiHttpError.None) Then
                 ErrorDescription = "Unable to calulate." + Environment.NewLine + Environment.NewLine + apiClient.HttpError.Message
                 Return -101
             End If
