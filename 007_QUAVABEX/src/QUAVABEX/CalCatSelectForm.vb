@@ -5,39 +5,12 @@ Namespace QUAVABEX
 ''' categories, and sets IsChanged when the list changed.
 ''' </summary>
 Public Class CalCatSelectForm
-    Inherits System.Windows.Forms.Form
 
     Public Property IsChanged As Boolean
     Public Property ErrorDescription As String = ""
 
     Private mActiveCatList As List(Of FormModels.CalCatItem)
     Private mCatList As List(Of FormModels.CalCatItem)
-    Private ReadOnly lstCats As New CheckedListBox
-    Private ReadOnly cmdOK As New Button
-    Private ReadOnly cmdCancel As New Button
-
-    Public Sub New()
-        MyBase.New()
-        Text = "Categories"
-        FormBorderStyle = FormBorderStyle.FixedDialog
-        MaximizeBox = False
-        MinimizeBox = False
-        ShowInTaskbar = False
-        StartPosition = FormStartPosition.CenterParent
-        ClientSize = New Size(300, 320)
-        Font = New Font("Segoe UI", 9.75!)
-        lstCats.SetBounds(12, 12, 276, 256)
-        lstCats.CheckOnClick = True
-        cmdOK.SetBounds(114, 280, 84, 30)
-        cmdOK.Text = "OK"
-        cmdCancel.SetBounds(204, 280, 84, 30)
-        cmdCancel.Text = "Cancel"
-        cmdCancel.DialogResult = DialogResult.Cancel
-        Controls.AddRange(New Control() {lstCats, cmdOK, cmdCancel})
-        AcceptButton = cmdOK
-        CancelButton = cmdCancel
-        AddHandler cmdOK.Click, AddressOf cmdOK_Click
-    End Sub
 
     ''' <summary>
     ''' Returns 0, or -1 with ErrorDescription when either list is missing.
@@ -61,7 +34,7 @@ Public Class CalCatSelectForm
         Return mCatList.Exists(Function(c) String.Equals(c.CalCatID, sCatID, StringComparison.OrdinalIgnoreCase))
     End Function
 
-    Private Sub cmdOK_Click(sender As Object, e As EventArgs)
+    Private Sub cmdOK_Click(sender As Object, e As EventArgs) Handles cmdOK.Click
         For i As Integer = 0 To lstCats.Items.Count - 1
             Dim uCat As FormModels.CalCatItem = DirectCast(lstCats.Items(i), FormModels.CalCatItem)
             Dim bChecked As Boolean = lstCats.GetItemChecked(i)

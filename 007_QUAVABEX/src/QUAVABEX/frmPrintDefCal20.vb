@@ -5,64 +5,30 @@ Namespace QUAVABEX
 ''' the caller stores it.
 ''' </summary>
 Public Class frmPrintDefCal20
-    Inherits System.Windows.Forms.Form
 
     Public Property IsSaved As Boolean
 
     Private mPrintDef As PrintDefCalFormat
-    Private ReadOnly cboCategory As New ComboBox
-    Private ReadOnly txtFormatName As New TextBox
-    Private ReadOnly cboOrient As New ComboBox
     Private ReadOnly mSizes As New Dictionary(Of String, NumericUpDown)
     Private ReadOnly mFontNames As New List(Of ComboBox)
     Private ReadOnly mFontSizes As New List(Of NumericUpDown)
     Private ReadOnly mFontBold As New List(Of CheckBox)
     Private ReadOnly mFontItalic As New List(Of CheckBox)
-    Private ReadOnly cmdOK As New Button
-    Private ReadOnly cmdCancel As New Button
-    Private miTop As Integer = 12
+    Private miTop As Integer
 
     ''' <summary>
-    ''' The layout sizes edited here, by property name, with their labels.
+    ''' The layout sizes edited here, by property name; the box of each is "num" and the name.
     ''' </summary>
-    Private ReadOnly msSizeNames(,) As String = {{"PageWidth", "Page Width"}, {"PageHeight", "Page Height"},
-        {"TopMargin", "Top Margin"}, {"SideMargin", "Side Margin"}, {"FormWidth", "Form Width"}, {"FormHeight", "Form Height"},
-        {"HorizPitch", "Across Pitch"}, {"VertPitch", "Down Pitch"}, {"NumAcross", "Forms Across"}, {"NumDown", "Forms Down"}}
+    Private ReadOnly msSizeNames() As String = {"PageWidth", "PageHeight", "TopMargin", "SideMargin", "FormWidth", "FormHeight",
+        "HorizPitch", "VertPitch", "NumAcross", "NumDown"}
 
     Public Sub New()
-        MyBase.New()
-        Text = "Print Format"
-        FormBorderStyle = FormBorderStyle.FixedDialog
-        MaximizeBox = False
-        MinimizeBox = False
-        ShowInTaskbar = False
-        StartPosition = FormStartPosition.CenterParent
-        Font = New Font("Segoe UI", 9)
-        AddRow("Category", cboCategory, 250)
-        AddRow("Format Name", txtFormatName, 250)
-        cboOrient.DropDownStyle = ComboBoxStyle.DropDownList
-        cboOrient.Items.AddRange(New Object() {"Printer Default", "Portrait", "Landscape"})
-        AddRow("Orientation", cboOrient, 150)
-        For i As Integer = 0 To msSizeNames.GetUpperBound(0)
-            Dim num As New NumericUpDown With {.Maximum = 100, .DecimalPlaces = If(i < 8, 2, 0), .Increment = If(i < 8, 0.05D, 1D)}
-            mSizes(msSizeNames(i, 0)) = num
-            AddRow(msSizeNames(i, 1), num, 90)
+        InitializeComponent()
+        For Each sName As String In msSizeNames
+            mSizes(sName) = DirectCast(Controls("num" & sName), NumericUpDown)
         Next
-        cmdOK.Text = "OK"
-        cmdCancel.Text = "Cancel"
-        cmdCancel.DialogResult = DialogResult.Cancel
-        AcceptButton = cmdOK
-        CancelButton = cmdCancel
-        AddHandler cmdOK.Click, AddressOf cmdOK_Click
-    End Sub
-
-    Private Sub AddRow(ByVal sLabel As String, ByVal ctl As Control, ByVal iWidth As Integer)
-        Dim lbl As New Label With {.Text = sLabel}
-        lbl.SetBounds(12, miTop + 3, 110, 22)
-        ctl.SetBounds(126, miTop, iWidth, 24)
-        Controls.Add(lbl)
-        Controls.Add(ctl)
-        miTop += 30
+        ' The layout's fonts get a row each below the sizes, where OK and Cancel stand.
+        miTop = cmdOK.Top - 8
     End Sub
 
     Public Function SetupForm(ByVal uPrintDef As PrintDefCalFormat, ByVal lCategories As List(Of String)) As Integer
@@ -74,8 +40,8 @@ Public Class frmPrintDefCal20
         txtFormatName.Text = uPrintDef.FormatName
         cboOrient.SelectedIndex = If(uPrintDef.IsOrient_Landscape, 2, If(uPrintDef.IsOrient_Portrait, 1, 0))
         For i As Integer = 0 To msSizeNames.GetUpperBound(0)
-            Dim num As NumericUpDown = mSizes(msSizeNames(i, 0))
-            num.Value = Math.Max(num.Minimum, Math.Min(num.Maximum, CDec(CallByName(uPrintDef, msSizeNames(i, 0), CallType.Get))))
+            Dim num As NumericUpDown = mSizes(msSizeNames(i))
+            num.Value = Math.Max(num.Minimum, Math.Min(num.Maximum, CDec(CallByName(uPrintDef, msSizeNames(i), CallType.Get))))
         Next
         Dim families() As String = FontFamily.Families.Select(Function(f) f.Name).ToArray()
         For i As Integer = 0 To uPrintDef.FontCount - 1
@@ -97,12 +63,11 @@ Public Class frmPrintDefCal20
         Next
         cmdOK.SetBounds(316, miTop + 8, 84, 30)
         cmdCancel.SetBounds(406, miTop + 8, 84, 30)
-        Controls.AddRange(New Control() {cmdOK, cmdCancel})
         ClientSize = New Size(502, miTop + 50)
         Return 0
     End Function
 
-    Private Sub cmdOK_Click(sender As Object, e As EventArgs)
+    Private Sub cmdOK_Click(sender As Object, e As EventArgs) Handles cmdOK.Click
         If cboCategory.Text.Trim.Length = 0 OrElse txtFormatName.Text.Trim.Length = 0 Then
             oaMsgBox(Me, "Please enter a category and a name for this format.")
             Exit Sub
@@ -115,11 +80,11 @@ Public Class frmPrintDefCal20
             Case Else : mPrintDef.SetOrient_Default()
         End Select
         For i As Integer = 0 To msSizeNames.GetUpperBound(0)
-            Dim num As NumericUpDown = mSizes(msSizeNames(i, 0))
+            Dim num As NumericUpDown = mSizes(msSizeNames(i))
             If num.DecimalPlaces = 0 Then
-                CallByName(mPrintDef, msSizeNames(i, 0), CallType.Let, CInt(num.Value))
+                CallByName(mPrintDef, msSizeNames(i), CallType.Let, CInt(num.Value))
             Else
-                CallByName(mPrintDef, msSizeNames(i, 0), CallType.Let, CSng(num.Value))
+                CallByName(mPrintDef, msSizeNames(i), CallType.Let, CSng(num.Value))
             End If
         Next
         For i As Integer = 0 To mFontNames.Count - 1

@@ -4,37 +4,10 @@ Namespace QUAVABEX
 ''' joined by one delimiter; SelectedItems gives the choice back in the same form.
 ''' </summary>
 Public Class frmSearchCalPrintOptions
-    Inherits System.Windows.Forms.Form
 
     Public bOK As Boolean
 
     Private msDelim As String = vbTab
-    Private ReadOnly lstItems As New CheckedListBox
-    Private ReadOnly cmdOK As New Button
-    Private ReadOnly cmdCancel As New Button
-
-    Public Sub New()
-        MyBase.New()
-        Text = "Print Columns"
-        FormBorderStyle = FormBorderStyle.FixedDialog
-        MaximizeBox = False
-        MinimizeBox = False
-        ShowInTaskbar = False
-        StartPosition = FormStartPosition.CenterParent
-        ClientSize = New Size(300, 320)
-        Font = New Font("Segoe UI", 9.75!)
-        lstItems.SetBounds(12, 12, 276, 256)
-        lstItems.CheckOnClick = True
-        cmdOK.SetBounds(114, 280, 84, 30)
-        cmdOK.Text = "Print"
-        cmdCancel.SetBounds(204, 280, 84, 30)
-        cmdCancel.Text = "Cancel"
-        cmdCancel.DialogResult = DialogResult.Cancel
-        Controls.AddRange(New Control() {lstItems, cmdOK, cmdCancel})
-        AcceptButton = cmdOK
-        CancelButton = cmdCancel
-        AddHandler cmdOK.Click, AddressOf cmdOK_Click
-    End Sub
 
     ''' <summary>
     ''' Lists the header's columns, ticking those named in sInclude. Returns 0, or -1 for an empty
@@ -68,7 +41,7 @@ Public Class frmSearchCalPrintOptions
         End Get
     End Property
 
-    Private Sub cmdOK_Click(sender As Object, e As EventArgs)
+    Private Sub cmdOK_Click(sender As Object, e As EventArgs) Handles cmdOK.Click
         If lstItems.CheckedItems.Count = 0 Then
             oaMsgBox(Me, "Please select at least one column to print.")
             Exit Sub
