@@ -147,7 +147,7 @@ Public Module StandInServer
         Return frm
     End Function
     Private ReadOnly enableAfterDialog As EventHandler = CType([Delegate].CreateDelegate(GetType(EventHandler),
-        GetType(QUAVABEX.DbmainFrm).Assembly.GetType("QUAVABEX.Program").GetMethod("EnableFormsAfterDialog", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)), EventHandler)
+        GetType(QUAVABEX.DbmainFrm).Assembly.GetType("QUAVABEX.modFormsAfterDialog").GetMethod("EnableFormsAfterDialog", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)), EventHandler)
 
     ''' <summary>
     ''' Answers the next window of type T that the program shows and enables (a dialog's own message
@@ -326,7 +326,7 @@ Public Class MainFormFixture
 
     ''' <summary>The handler the program's Sub Main adds to Application.Idle under Mono.</summary>
     Private ReadOnly mIdle As EventHandler = CType([Delegate].CreateDelegate(GetType(EventHandler),
-        GetType(QUAVABEX.DbmainFrm).Assembly.GetType("QUAVABEX.Program").GetMethod("EnableFormsAfterDialog", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)), EventHandler)
+        GetType(QUAVABEX.DbmainFrm).Assembly.GetType("QUAVABEX.modFormsAfterDialog").GetMethod("EnableFormsAfterDialog", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)), EventHandler)
 
     Public Sub New()
         QUAVABEX.gDbmainFrm = Main
