@@ -699,8 +699,12 @@ Public Class AccApiPhoneBookCommApi
             bIsExistingEntry = True
         End If
 
-        '= Save all the data
-        lRetVal = SaveDataSelect()
+        '= Save all the data: a new entry through the new-contact request
+        If bIsExistingEntry Then
+            lRetVal = SaveDataSelect()
+        Else
+            lRetVal = SaveDataNew()
+        End If
 
         '= refresh the display if existing entry
         If lRetVal = 0 Then
@@ -712,6 +716,13 @@ Public Class AccApiPhoneBookCommApi
         End If
 
         pbCommSaveEntry = lRetVal.ToString
+
+    End Function
+
+    Private Function SaveDataNew() As Integer
+
+        Dim helper As New NewContactEditHelperApi
+        Return helper.NewContactEdit(MyParentForm, DbMainModContactNewNet.NewContactModelApi(mApiContact), True)
 
     End Function
 

@@ -204,6 +204,29 @@ Friend Module DbMainModContactNewNet
                 Return -102
             End If
 
+            DoNewContact(mainform, NewContactModelApi(con))
+
+        Catch ex As Exception
+            iErrorCode = -101
+            oaMsgBox(mainform, "Error in NewContact" _
+                & Environment.NewLine _
+                & ex.ToString(), "")
+
+        End Try
+
+        gBusyOff(bBusy)
+        mainform.ActiveControl = mainform.panelSR
+        Return iErrorCode
+
+
+    End Function
+
+    ''' <summary>
+    ''' Builds a new-contact model from loaded contact data (a loaded or a macro's new entry).
+    ''' </summary>
+    Public Function NewContactModelApi(
+        ByVal con As DorvaZa.Contact.EditGetResult) As FormModels.NewContactEdit
+
             Dim model As New FormModels.NewContactEdit
             If con.Name IsNot Nothing Then
                 model.Title = con.Name.Title
@@ -285,20 +308,7 @@ Friend Module DbMainModContactNewNet
                 model.Notes = con.Notes
             End If
 
-            DoNewContact(mainform, model)
-
-        Catch ex As Exception
-            iErrorCode = -101
-            oaMsgBox(mainform, "Error in NewContact" _
-                & Environment.NewLine _
-                & ex.ToString(), "")
-
-        End Try
-
-        gBusyOff(bBusy)
-        mainform.ActiveControl = mainform.panelSR
-        Return iErrorCode
-
+            Return model
 
     End Function
 

@@ -15,7 +15,7 @@ Public Class NewContactEditHelperApi
 
 	Private mModel As New QUAVABEX.FormModels.NewContactEdit
 
-	Public Function NewContactEdit(uParentForm As Form, Optional model As QUAVABEX.FormModels.NewContactEdit = Nothing) As Integer
+	Public Function NewContactEdit(uParentForm As Form, Optional model As QUAVABEX.FormModels.NewContactEdit = Nothing, Optional bNoDialog As Boolean = False) As Integer
 		Dim iRtn As Integer
 		
 		Try
@@ -38,6 +38,10 @@ Public Class NewContactEditHelperApi
 				mModel = model
 			End If
 
+			If bNoDialog Then
+				' A macro's new entry (pipe SAVEENTRY) is saved as given, without the dialog.
+				mModel.Result_DoSave = True
+			Else
 			Using oForm As New NewContactEditFormEx
 				iRtn = oForm.SetupForm(mModel)
 				If iRtn <> 0 Then
@@ -48,6 +52,7 @@ Public Class NewContactEditHelperApi
 					oForm.ShowDialog(uParentForm)
 				End If
 			End Using
+			End If
 
 			If iRtn = 0 AndAlso mModel.Result_DoSave Then
 
