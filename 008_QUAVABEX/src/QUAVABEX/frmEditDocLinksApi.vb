@@ -100,13 +100,9 @@ Public Class frmEditDocLinksApi
         If Not String.IsNullOrWhiteSpace(sPath) Then
 
             ' After this split sFile holds the folder and sPath holds only the file name. For
-            ' example, C:\Docs\a.pdf gives sFile C:\Docs and sPath a.pdf. With no backslash, sFile
-            ' stays empty and the whole name is used as the file.
-            Dim iPos As Integer = sPath.LastIndexOf("\"c)
-            If iPos >= 0 Then
-                sFile = sPath.Substring(0, iPos)
-                sPath = sPath.Substring(iPos + 1)
-            End If
+            ' example, C:\Docs\a.pdf gives sFile C:\Docs and sPath a.pdf.
+            sFile = IO.Path.GetDirectoryName(sPath)
+            sPath = IO.Path.GetFileName(sPath)
 
             bNewOk = modInbox.InBoxNew("Document Link Description", _
                 "Please enter a description for the document link.", _
@@ -321,11 +317,9 @@ Public Class frmEditDocLinksApi
             Exit Sub
         End If
 
-        sPath = objLink.DocPath
-        ' A backslash is added only when a folder is present and lacks one. For example, C:\Docs
-        ' plus a.pdf gives C:\Docs\a.pdf, and an empty folder leaves the bare file name.
-        If sPath.Length > 0 And Not sPath.EndsWith("\") Then sPath &= "\"
-        sPath &= objLink.DocFile
+        ' For example, C:\Docs plus a.pdf gives C:\Docs\a.pdf, and an empty folder leaves the bare
+        ' file name.
+        sPath = IO.Path.Combine(objLink.DocPath, objLink.DocFile)
 
         Dim oEx As New clsShellExec3 '// support class to launch file with it's associated application
         '// without blocking the current application
@@ -348,7 +342,7 @@ Public Class frmEditDocLinksApi
 
         sPath = objLink.DocPath
         ' Only the folder is opened here, never the file itself.
-        If sPath.Length > 0 And Not sPath.EndsWith("\") Then sPath &= "\"
+        If sPath.Length > 0 And Not sPath.EndsWith(IO.Path.DirectorySeparatorChar) Then sPath &= IO.Path.DirectorySeparatorChar
 
         Dim oEx As New clsShellExec3 '// support class to launch file with it's associated application
         '// without blocking the current application
