@@ -309,7 +309,8 @@ Public Class FileParser
                bIsStartOfRecord = True
             End If
          Next
-         If bIsStartOfRecord Then
+         ' An item still open at the last line (an unclosed quote) ends the record there.
+         If bIsStartOfRecord OrElse miLineIndex >= msLines.GetUpperBound(0) Then
             bDoneReadingFile = True
          Else
             bIsItemWithinQuotes = True
