@@ -533,11 +533,11 @@ Err_Renamed:
                                         End If
 
                                     End If
-                                Case Constants.Custom.FieldText_Enum.FirstCaps
+                                Case Constants.Custom.FieldText_Enum.AllCaps
                                     If (Not mbDisableAutotext) Then
                                         KeyAscii = Asc(sChar.ToUpper())
                                     End If
-                                Case Constants.Custom.FieldText_Enum.FirstCaps
+                                Case Constants.Custom.FieldText_Enum.LowerCase
                                     If (Not mbDisableAutotext) Then
                                         KeyAscii = Asc(sChar.ToLower())
                                     End If
@@ -560,7 +560,7 @@ Err_Renamed:
                                 KeyAscii = 0
                             End If
 
-                        Case Constants.Custom.FieldType_Enum.FloatValue
+                        Case Constants.Custom.FieldType_Enum.IntValue
 
                             If (sValidSignedNumberChars.Contains(sChar)) Then
                                 ' all is good, keep it

@@ -699,10 +699,8 @@ myerror:
                         Text1.Text = "False"
                     End If
                     KeyAscii = 0
-                ' Entity, Group and User fields, like any type not listed, accept keys unchanged.
-                Case FieldType_Enum.TextValue
-                Case FieldType_Enum.TextValue
-                Case FieldType_Enum.TextValue
+                ' Entity, Group and User fields have no member in DorvaZa's FieldType_Enum; like any
+                ' type not listed, they accept keys unchanged.
             End Select
             ' key ascii 46 decimal point 08 backspace
             If ((KeyAscii > 0) AndAlso (Not mbDisableAutotext)) Then

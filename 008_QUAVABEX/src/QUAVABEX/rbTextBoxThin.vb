@@ -537,13 +537,8 @@ Text1_KeyDown_Error:
 							Else
 								KeyAscii = 0
 							End If
-						Case FieldType_Enum.TextValue
-							' Alphanumeric takes only digits and a dash.
-							If "0123456789-".Contains(KeyChar) Then
-								' DO NOTHING
-							Else
-								KeyAscii = 0
-							End If
+						' Alphanumeric (only digits and a dash) has no member in DorvaZa's
+						' FieldType_Enum, so no field gets that filter.
 						Case FieldType_Enum.CurrencyValue
 							If "0123456789-.$".Contains(KeyChar) Then
 								' DO NOTHING
@@ -564,8 +559,8 @@ Text1_KeyDown_Error:
 							' DO NOTHING
 						Case FieldType_Enum.TimeValue
 							' DO NOTHING
-						Case FieldType_Enum.TextValue
-							' DO NOTHING
+						' E-mail has no member in DorvaZa's FieldType_Enum; like any type not
+						' listed, it takes keys unchanged.
 					End Select
 
 					' This check runs after the field-type filter, for any field type, and only on
