@@ -248,7 +248,7 @@ namespace ApiServer.Api
                 switch (i.SearchType)
                 {
                     case ContactSearchItem.SearchType_Enum.Folder:
-                    case ContactSearchItem.SearchType_Enum.MailingList: found = Pb.Scope(i.SearchID ?? "", s.Uid); break;
+                    case ContactSearchItem.SearchType_Enum.MailingList: found = Pb.Visible(s, i.SearchID ?? "").Select(c => c.EntryID); break;
                     case ContactSearchItem.SearchType_Enum.Category: found = Pb.Contacts.Values.Where(c => c.CatLinks.Any(l => Db.Same(l.CatID, i.SearchID))).Select(c => c.EntryID); break;
                     case ContactSearchItem.SearchType_Enum.ContactList: found = i.ContactIDs ?? new List<string>(); break;
                     case ContactSearchItem.SearchType_Enum.MarketingWebsite: found = Em.ByActivity(null, i.SearchID ?? "", i.SearchID2); break;
