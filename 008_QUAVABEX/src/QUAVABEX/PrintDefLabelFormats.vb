@@ -1,5 +1,8 @@
 Namespace QUAVABEX
-Public Class PrintDefLabelFormats
+''' <summary>
+''' The saved formats of T's print type, loaded through PrintDef.
+''' </summary>
+Public Class PrintDefFormats(Of T As {PrintDefFormatBase, New})
 
     Private _ErrorDescription As String
     Public Property ErrorDescription() As String
@@ -12,9 +15,9 @@ Public Class PrintDefLabelFormats
     End Property
 
 
-    Private _Formats As List(Of QUAVABEX.PrintDefLabelFormat)
-    Public Property Formats() As List(Of QUAVABEX.PrintDefLabelFormat)
-        Set(ByVal value As List(Of QUAVABEX.PrintDefLabelFormat))
+    Private _Formats As List(Of T)
+    Public Property Formats() As List(Of T)
+        Set(ByVal value As List(Of T))
             _Formats = value
         End Set
         Get
@@ -23,7 +26,7 @@ Public Class PrintDefLabelFormats
     End Property
 
     ''' <summary>
-    ''' Loads the saved label formats, including ones the current user does not own. Returns 0 on
+    ''' Loads the saved formats, including ones the current user does not own. Returns 0 on
     ''' success, -101 when the request fails, -102 when permission is denied and -1501 on an
     ''' exception. ErrorDescription holds the reason, or is cleared on success. Formats is replaced
     ''' only on success, so a failed call leaves the old list.
@@ -37,7 +40,7 @@ Public Class PrintDefLabelFormats
             rqGetList.sid = ApiCredentials.gApiSid
             rqGetList.tzid = TimeZoneInfo.Local.Id
             rqGetList.OwnerUid = ApiCredentials.gApiUid
-            rqGetList.PrintType = 2
+            rqGetList.PrintType = New T().PrintType
             rqGetList.IncludeUnowned = True
             rqGetList.IncludeDeleted = bIncludeDeleted
             Dim cGetList As New OaApiClient.PrintDef.GetList(ApiHttpClient.gApiHttpClient)
@@ -52,11 +55,11 @@ Public Class PrintDefLabelFormats
                     sUserError = "Permission denied"
                     iReturn = -102
                 Else
-                    Formats = New List(Of QUAVABEX.PrintDefLabelFormat)
+                    Formats = New List(Of T)
                     ' A missing PrintDefs list gives an empty Formats list, not Nothing.
                     If (resB.PrintDefs?.Count > 0) Then
                         For Each iB As DorvaZa.PrintDef.PrintDefItem In resB.PrintDefs
-                            Dim rPr As New QUAVABEX.PrintDefLabelFormat With {
+                            Dim rPr As New T With {
                                 .PrintID = iB.PrintID,
                                 .IsDeleted = iB.IsDeleted,
                                 .OwnerUid = iB.OwnerUid,
@@ -65,7 +68,7 @@ Public Class PrintDefLabelFormats
                             }
                             ' The result is not checked, so an item whose settings fail to parse
                             ' is still added with whatever fields were read.
-                            rPr.ConvertFromSettings(iB.Settings)
+                            rPr.SetSettings(iB.Settings)
                             Formats.Add(rPr)
                         Next
                     End If
@@ -85,7 +88,7 @@ Public Class PrintDefLabelFormats
     Public Function GetLoadedCategories(Optional bIncludeDeleted As Boolean = False) As List(Of String)
         Dim gl As New List(Of String)
         If (Formats IsNot Nothing) Then
-            For Each iC As QUAVABEX.PrintDefLabelFormat In _Formats
+            For Each iC As T In _Formats
                 If ((bIncludeDeleted = True) OrElse (iC.IsDeleted = False)) Then
                     ' Names that differ only in case count as one, and the first spelling seen is
                     ' kept.
@@ -98,5 +101,9 @@ Public Class PrintDefLabelFormats
         Return gl
     End Function
 
+End Class
+
+Public Class PrintDefLabelFormats
+    Inherits PrintDefFormats(Of QUAVABEX.PrintDefLabelFormat)
 End Class
 End Namespace

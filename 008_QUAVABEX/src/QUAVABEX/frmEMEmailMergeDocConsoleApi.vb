@@ -18,14 +18,6 @@ Public Class frmEMEmailMergeDocConsoleApi
         End Get
     End Property
 
-    'changed flag
-    Private mbChanged As Boolean
-    Public ReadOnly Property Changed As Boolean
-        Get
-            Return mbChanged
-        End Get
-    End Property
-
     'Selected flag
     Private mbOK As Boolean
     Public ReadOnly Property OK As Boolean
@@ -137,7 +129,6 @@ Public Class frmEMEmailMergeDocConsoleApi
         ' Results are reset on every setup call so a reused form does not report a selection from
         ' an earlier run.
         msErrorDescription = ""
-        mbChanged = False
         mbOK = False
         msSelectedID = ""
         msSelectedName = ""
@@ -296,7 +287,6 @@ Public Class frmEMEmailMergeDocConsoleApi
     ''' Reloads after a change and highlights sSelectID.
     ''' </summary>
     Private Function myReload(sSelectID As String) As Integer
-        mbChanged = True
         Dim iRet As Integer = myLoadItems()
         If iRet = 0 Then iRet = myLoadList(sSelectID)
         Return iRet
