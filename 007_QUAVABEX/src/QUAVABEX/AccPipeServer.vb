@@ -165,7 +165,13 @@ Public Class AccPipeServer
             Dim len As Integer = ioStream.ReadByte() * 256
             len += ioStream.ReadByte()
             Dim inBuffer(len - 1) As Byte
-            Dim iBytes As Integer = ioStream.Read(inBuffer, 0, len)
+            ' A pipe read may return fewer bytes than asked: read until the stated length has come.
+            Dim iBytes As Integer = 0, iRead As Integer
+            Do While iBytes < len
+                iRead = ioStream.Read(inBuffer, iBytes, len - iBytes)
+                If iRead <= 0 Then Exit Do
+                iBytes += iRead
+            Loop
             Return streamEncoding.GetString(inBuffer)
         End Function
 

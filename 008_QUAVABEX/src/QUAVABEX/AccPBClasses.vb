@@ -332,7 +332,13 @@ Public MustInherit Class AccPipeClient
                 len = len + ioStream.ReadByte
                 If len > 0 Then
                     Dim inBuffer = Array.CreateInstance(GetType(Byte), len)
-                    ioStream.Read(inBuffer, 0, len)
+                    ' A pipe read may return fewer bytes than asked: read until the stated length has come.
+                    Dim iGot As Integer = 0, iRead As Integer
+                    Do While iGot < len
+                        iRead = ioStream.Read(inBuffer, iGot, len - iGot)
+                        If iRead <= 0 Then Exit Do
+                        iGot += iRead
+                    Loop
                     Return streamEncoding.GetString(inBuffer)
                 Else
                     Return ""
