@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.IO.Pipes
 Imports System.Net
 Imports System.Net.Sockets
 Imports System.Text
@@ -26,12 +27,60 @@ Public Module PipeFrames
         Loop
         Return Encoding.Unicode.GetString(b)
     End Function
+
+    ''' <summary>
+    ''' Serves one request on a suite pipe as the programs' pipe servers do: says "I am pipeName",
+    ''' reads the request and answers reply. The task's result is the request.
+    ''' </summary>
+    Public Function ServeOnce(pipeName As String, reply As String) As Tasks.Task(Of String)
+        Dim server As New NamedPipeServerStream(pipeName, PipeDirection.InOut, 1)
+        Return Tasks.Task.Run(Function()
+                                  Using server
+                                      server.WaitForConnection()
+                                      WriteFrame(server, "I am " & pipeName)
+                                      Dim request = ReadFrame(server)
+                                      WriteFrame(server, reply)
+                                      Return request
+                                  End Using
+                              End Function)
+    End Function
 End Module
+
+''' <summary>A class's non-public members, reached by name as its own code reaches them.</summary>
+Public Module PrivateMembers
+    ''' <summary>Calls o's non-public method sName (an event handler, say) with args; its result.</summary>
+    Public Function CallPrivate(o As Object, sName As String, ParamArray args() As Object) As Object
+        Return o.GetType().GetMethod(sName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(o, args)
+    End Function
+
+    ''' <summary>The value of o's property or field sName, public or not.</summary>
+    Public Function Member(Of T)(o As Object, sName As String) As T
+        Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance
+        Dim p As Reflection.PropertyInfo = o.GetType().GetProperty(sName, flags)
+        If p IsNot Nothing Then Return CType(p.GetValue(o), T)
+        Return CType(o.GetType().GetField(sName, flags).GetValue(o), T)
+    End Function
+End Module
+
+''' <summary>A test class whose tests each have a folder of their own under the temp folder, deleted after.</summary>
+Public MustInherit Class TempFolderTests
+    Implements IDisposable
+
+    Protected ReadOnly msDir As String = Path.Combine(Path.GetTempPath(), "tests-" & Guid.NewGuid().ToString("N"))
+
+    Protected Sub New()
+        Directory.CreateDirectory(msDir)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Directory.Delete(msDir, True)
+    End Sub
+End Class
 
 #If STANDIN Then
 ''' <summary>
 ''' Starts the web API stand-in (stubs/ApiServer) in this process on a free loopback port and points
-''' the client's API calls at it. The calendar's and the phone book's test fixtures share it.
+''' the client's API calls at it, for the stand-in fixture of both programs' tests.
 ''' </summary>
 Public Module StandInServer
     Public Sub Start()
@@ -55,41 +104,6 @@ Public Module StandInServer
         QUAVABEX.ApiHttpClient.InitializeHttpClient()
     End Sub
 
-    ''' <summary>
-    ''' Runs a job while the user answers the modal dialogs it shows: each is handed once to answer,
-    ''' after the tick, so that dialogs the answer opens get theirs too. A dialog that answer doesn't
-    ''' know (it returns False), or one still open 10 s after its answer, is closed and fails the test.
-    ''' Under Mono a dialog that ends with Hide can leave the window under it disabled; the programs'
-    ''' starts enable it again once idle, a test's start doesn't, so each dialog is enabled first.
-    ''' </summary>
-    Public Sub Answering(ByVal answer As Func(Of Form, Boolean), ByVal job As Action)
-        Dim seen As New Dictionary(Of Form, Integer)
-        Dim unexpected As New List(Of String)
-        Using t As New System.Windows.Forms.Timer With {.Interval = 100}
-            AddHandler t.Tick,
-                Sub()
-                    For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal AndAlso x.Visible).ToList()
-                        If Not seen.ContainsKey(f) Then
-                            seen(f) = 0
-                            f.BeginInvoke(Sub()
-                                              f.Enabled = True
-                                              If Not answer(f) Then
-                                                  unexpected.Add(f.Text & ": " & String.Join(" ", f.Controls.Find("txtMsg", True).Select(Function(c) c.Text)))
-                                                  f.Close()
-                                              End If
-                                          End Sub)
-                        Else
-                            seen(f) += 1
-                            If seen(f) = 100 Then unexpected.Add(f.Text & " stayed open") : f.Enabled = True : f.Close()
-                        End If
-                    Next
-                End Sub
-            t.Start()
-            job()
-        End Using
-        Xunit.Assert.Empty(unexpected)
-    End Sub
-
     ''' <summary>Lets the forms run until cond holds, at most 15 s; whether it held.</summary>
     Public Function WaitFor(ByVal cond As Func(Of Boolean)) As Boolean
         Dim dEnd As Date = Now.AddSeconds(15)
@@ -100,12 +114,12 @@ Public Module StandInServer
         Return cond()
     End Function
 
-#If PHONEBOOK Then
-    ''' <summary>A request of the logged-in session, as the phone book's API calls fill it.</summary>
+    ''' <summary>A request of the logged-in session, as the programs' API calls fill it.</summary>
     Public Function Req(Of T As {DorvaZa.ApiRequest, New})() As T
         Return New T With {.aid = QUAVABEX.ApiCredentials.gApiAid, .sid = QUAVABEX.ApiCredentials.gApiSid, .tzid = TimeZoneInfo.Local.Id}
     End Function
 
+#If PHONEBOOK Then
     ''' <summary>A contact made to test on, through the phone book's Contact/NewContact call; its entry id.</summary>
     Public Function NewContact(ByVal sFirst As String, ByVal sLast As String, Optional ByVal sCompany As String = Nothing,
                                Optional ByVal sCity As String = "Springfield", Optional ByVal sState As String = "",
@@ -129,56 +143,27 @@ Public Module StandInServer
     End Function
 
     ''' <summary>
-    ''' The phone book's main window as its start makes it (set up, shown, loaded; MAIN1.gDbmainFrm;
-    ''' under Mono the start's Idle handler that enables windows again under a hidden dialog), with
-    ''' the given contacts as its search result, the first one active.
+    ''' The phone book's main window as its start makes it (MAIN1.gDbmainFrm set up, shown, loaded,
+    ''' its startup search run; under Mono the start's Idle handler that enables windows again under
+    ''' a hidden dialog), with the given contacts, if any, as its search result, the first one active.
+    ''' Dispose it after, don't close it: closing it is the program's exit, which logs out.
     ''' </summary>
     Public Function MainForm(ParamArray sEntryIDs() As String) As QUAVABEX.DbmainFrm
         RemoveHandler Application.Idle, enableAfterDialog
         AddHandler Application.Idle, enableAfterDialog
-        turns.Clear()
         Dim frm As New QUAVABEX.DbmainFrm
+        QUAVABEX.MAIN1.gDbmainFrm = frm
+        AddHandler frm.Disposed, Sub() If QUAVABEX.MAIN1.gDbmainFrm Is frm Then QUAVABEX.MAIN1.gDbmainFrm = Nothing
         frm.SetupForm()
         frm.Show()
         Xunit.Assert.Equal(0, frm.InitializePB(False))
-        QUAVABEX.MAIN1.gDbmainFrm = frm
+        Xunit.Assert.Equal(0, frm.InitialSearch())
         frm.AppStatus = QUAVABEX.MAIN1.accPBStatus_Normal
         If sEntryIDs.Length > 0 Then Xunit.Assert.Equal(0, frm.SRDisplay.SearchByEntryIDList(sEntryIDs.ToList(), "test", False))
         Return frm
     End Function
     Private ReadOnly enableAfterDialog As EventHandler = CType([Delegate].CreateDelegate(GetType(EventHandler),
         GetType(QUAVABEX.DbmainFrm).Assembly.GetType("QUAVABEX.modFormsAfterDialog").GetMethod("EnableFormsAfterDialog", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)), EventHandler)
-
-    ''' <summary>
-    ''' Answers the next window of type T that the program shows and enables (a dialog's own message
-    ''' loop runs the answer), as its user would; answers of one type take their turns in the order
-    ''' given, one that fails closes its window, and one still waiting after a minute, or when the
-    ''' next main window is made, is dropped. Call it before the handler that shows the window.
-    ''' </summary>
-    Public Sub Answer(Of T As Form)(ByVal answer As Action(Of T))
-        Dim tmr As New System.Windows.Forms.Timer With {.Interval = 100, .Tag = GetType(T)}
-        Dim dEnd As Date = Now.AddSeconds(60)
-        turns.Add(tmr)
-        AddHandler tmr.Tick,
-            Sub()
-                If turns.FirstOrDefault(Function(x) x.Tag Is GetType(T)) IsNot tmr Then
-                    If Not turns.Contains(tmr) Then tmr.Dispose()
-                    Return
-                End If
-                Dim f As T = Application.OpenForms.OfType(Of T)().LastOrDefault(Function(x) x.Visible AndAlso x.Enabled)
-                If f Is Nothing AndAlso Now < dEnd Then Return
-                tmr.Dispose()
-                turns.Remove(tmr)
-                If f Is Nothing Then Return
-                Try
-                    answer(f)
-                Catch
-                    f.Close()
-                End Try
-            End Sub
-        tmr.Start()
-    End Sub
-    Private ReadOnly turns As New List(Of System.Windows.Forms.Timer)
 
     ''' <summary>
     ''' The links the program hands to the desktop's opener (xdg-open) while the action runs: an
@@ -205,26 +190,40 @@ Public Module StandInServer
         End Try
     End Function
 
-    ''' <summary>
-    ''' Runs a job on the phone book's main form, set up and shown as its start (MAIN1) does. The form
-    ''' is disposed, not closed: closing it is the program's exit, which logs out.
-    ''' </summary>
-    Public Sub OnMainForm(ByVal job As Action(Of QUAVABEX.DbmainFrm))
-        Using frm As New QUAVABEX.DbmainFrm
-            QUAVABEX.MAIN1.gDbmainFrm = frm
-            Try
-                frm.SetupForm()
-                frm.Show()
-                Xunit.Assert.Equal(0, frm.InitializePB(False))
-                Xunit.Assert.Equal(0, frm.InitialSearch())
-                job(frm)
-            Finally
-                QUAVABEX.MAIN1.gDbmainFrm = Nothing
-            End Try
-        End Using
-    End Sub
 #End If
 End Module
+
+''' <summary>
+''' Starts the web API stand-in (stubs/ApiServer) in this process and logs in as its "admin" user
+''' the way the programs' starts do (AccLogin4.LoginWeb with a default login, so no dialog is
+''' shown); logs out after the tests of the collection "StandIn".
+''' </summary>
+Public Class StandInFixture
+    Implements IDisposable
+
+    Public Const Account As String = "demo"
+    Public Const AdminUser As String = "admin"
+    Public Const Password As String = "demo1234"
+
+    Public Sub New()
+        StandInServer.Start()
+        Xunit.Assert.Equal(0, LogIn(AdminUser))
+    End Sub
+
+    ''' <summary>The program's own login: 0 on success, and the session then fills ApiCredentials.</summary>
+    Public Function LogIn(ByVal sUser As String) As Integer
+        Return QUAVABEX.AccLogin4.LoginWeb(101, 0, False, Account, sUser, Password, True, False, "", False, 1, False)
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        QUAVABEX.AccLogin4.LogoutWeb()
+    End Sub
+End Class
+
+<Xunit.CollectionDefinition("StandIn")>
+Public Class StandInCollection
+    Implements Xunit.ICollectionFixture(Of StandInFixture)
+End Class
 
 ''' <summary>
 ''' Answers a program's modal dialog while a test runs a job through the program's own module: each time
@@ -248,10 +247,11 @@ Public Class DialogAnswer(Of T As System.Windows.Forms.Form)
     End Sub
 
     Private Sub Tick(sender As Object, e As EventArgs) Handles mTimer.Tick
-        ' A form the program hides and shows again (reused dialogs) is answered each time it shows.
+        ' A form the program hides and shows again (reused dialogs) is answered each time it shows
+        ' modal; shown modeless (a progress window, say) it is left to the program.
         mShown.RemoveAll(Function(f) Not f.Visible)
         For Each f As T In System.Windows.Forms.Application.OpenForms.OfType(Of T)().ToList()
-            If f.Visible AndAlso Not mShown.Contains(f) AndAlso mPick(f) Then
+            If f.Visible AndAlso f.Modal AndAlso Not mShown.Contains(f) AndAlso mPick(f) Then
                 mShown.Add(f)
                 ' Run from the dialog's own message loop, not inside this tick, so that a dialog
                 ' the answer opens is answered in turn.
@@ -300,49 +300,58 @@ Public Module FormControls
     End Function
 End Module
 
-#If PHONEBOOK Then
-''' <summary>The phone book's message boxes (frmMsg) as a test meets them.</summary>
+''' <summary>The programs' message boxes (frmMsg) as a test meets them.</summary>
 Public Module Messages
-    ''' <summary>Answers each message box as the user would, Yes where it asks, else Close, and keeps its text.</summary>
-    Public Function AnswerMessages(texts As List(Of String)) As IDisposable
+    ''' <summary>
+    ''' Answers each message box as the user would, Yes where it asks, else Close. Given texts, it keeps
+    ''' the text of each there; given none, a message that only tells fails the test.
+    ''' </summary>
+    Public Function AnswerMessages(Optional texts As List(Of String) = Nothing) As IDisposable
         Return New DialogAnswer(Of QUAVABEX.frmMsg)(
             Sub(f)
-                texts.Add(f.txtMsg.Text.Trim())
-                Click(f, If(Ctl(Of System.Windows.Forms.Button)(f, "cmdYes").Visible, "cmdYes", "cmdClose"))
+                Dim bAsks As Boolean = Ctl(Of System.Windows.Forms.Button)(f, "cmdYes").Visible
+                If texts IsNot Nothing Then
+                    texts.Add(f.txtMsg.Text.Trim())
+                ElseIf Not bAsks Then
+                    Throw New Exception(f.txtMsg.Text.Trim())
+                End If
+                Click(f, If(bAsks, "cmdYes", "cmdClose"))
             End Sub)
     End Function
 End Module
 
-''' <summary>
-''' The phone book's main window, made and loaded as its start does (DbmainFrm.SetupForm, Show,
-''' InitializePB, InitialSearch, Sub Main's idle handler), on the stand-in fixture's login. A class
-''' fixture: the jobs of one test class run on it. It is disposed after, not closed: closing it runs
-''' the program's exit, which ends the process.
-''' </summary>
-Public Class MainFormFixture
-    Implements IDisposable
-
-    Public ReadOnly Main As New QUAVABEX.DbmainFrm
-
-    ''' <summary>The handler the program's Sub Main adds to Application.Idle under Mono.</summary>
-    Private ReadOnly mIdle As EventHandler = CType([Delegate].CreateDelegate(GetType(EventHandler),
-        GetType(QUAVABEX.DbmainFrm).Assembly.GetType("QUAVABEX.modFormsAfterDialog").GetMethod("EnableFormsAfterDialog", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)), EventHandler)
-
-    Public Sub New()
-        QUAVABEX.gDbmainFrm = Main
-        AddHandler System.Windows.Forms.Application.Idle, mIdle
-        Main.SetupForm()
-        Main.Show()
-        Xunit.Assert.Equal(0, Main.InitializePB(False))
-        Xunit.Assert.Equal(0, Main.InitialSearch())
-        Main.AppStatus = QUAVABEX.MAIN1.accPBStatus_Normal
+#If CALENDAR Then
+''' <summary>The calendar's main form and its dialogs driven as a user would.</summary>
+Public Module CalendarUi
+    ''' <summary>
+    ''' Runs a job on the calendar's main form, set up as the program's start (mMainCal.MainStartup)
+    ''' does, without showing it, on a UI thread of its own, as the program does. The program's
+    ''' questions are answered Yes; each other dialog the job opens is handed to answer. Any other
+    ''' message, or a dialog with no answer, fails the test.
+    ''' </summary>
+    Public Sub OnMainForm(ByVal job As Action(Of QUAVABEX.frmAccCalMain), Optional ByVal answer As Action(Of Form) = Nothing)
+        Dim failure As Exception = Nothing
+        Dim t As New Thread(
+            Sub()
+                Try
+                    Using messages = AnswerMessages(),
+                          dialogs As New DialogAnswer(Of Form)(If(answer, Sub(f) Throw New Exception(f.GetType().Name & " was not expected")),
+                                                               Function(f) Not TypeOf f Is QUAVABEX.frmAccCalMain AndAlso Not TypeOf f Is QUAVABEX.frmMsg),
+                          frm As New QUAVABEX.frmAccCalMain
+                        frm.SetupFormBasics()
+                        Xunit.Assert.Equal(0, frm.InitializeCal())
+                        Xunit.Assert.Equal(0, frm.SetupFormFull())
+                        job(frm)
+                    End Using
+                Catch ex As Exception
+                    failure = ex
+                End Try
+            End Sub)
+        t.SetApartmentState(ApartmentState.STA)
+        t.Start()
+        t.Join()
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
     End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        RemoveHandler System.Windows.Forms.Application.Idle, mIdle
-        QUAVABEX.gDbmainFrm = Nothing
-        Main.Dispose()
-    End Sub
-End Class
+End Module
 #End If
 #End If

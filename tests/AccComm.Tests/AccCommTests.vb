@@ -1,25 +1,8 @@
-Imports System.IO.Pipes
 Imports System.Runtime.InteropServices
-Imports System.Text
 Imports System.Threading
-Imports System.Threading.Tasks
 Imports System.Windows.Forms
 
 Public Class AccCommTests
-
-    ' One request on a suite pipe: says "I am <pipe>", reads the request, answers reply.
-    Private Shared Function ServeOnce(pipeName As String, reply As String) As Task(Of String)
-        Dim server As New NamedPipeServerStream(pipeName, PipeDirection.InOut, 1)
-        Return Task.Run(Function()
-                            Using server
-                                server.WaitForConnection()
-                                WriteFrame(server, "I am " & pipeName)
-                                Dim request = ReadFrame(server)
-                                WriteFrame(server, reply)
-                                Return request
-                            End Using
-                        End Function)
-    End Function
 
     <Fact>
     Public Sub ShellExecuteOpen_StartsProgramWithParamsInWorkingDirectory()

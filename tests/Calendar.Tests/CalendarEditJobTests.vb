@@ -1,7 +1,3 @@
-Imports System.Reflection
-Imports System.Threading
-Imports Timer = System.Windows.Forms.Timer
-
 ''' <summary>
 ''' The calendar's edit jobs that open dialogs: each through the main form's menu or link handler
 ''' with its dialogs answered as a user would, checked in the stand-in's store or in what the
@@ -12,10 +8,7 @@ Public Class CalendarEditJobTests
     Private ReadOnly fx As StandInFixture
 
     Public Sub New(fixture As StandInFixture)
-        fx = fixture
-        If ApiCredentials.gApiUid Is Nothing OrElse Not AccLogin4.gCurrentUser.LoggedIn Then
-            Assert.Equal(0, fx.LogIn(StandInFixture.AdminUser))
-        End If
+        fx = fixture.LoggedIn()
     End Sub
 
     <Fact>
@@ -113,8 +106,8 @@ Public Class CalendarEditJobTests
         Dim dDay As Date = Date.Today.AddDays(54)
         OnMainForm(Sub(frm)
                        ' The colour key panel's "new" link, then a day's colour link.
-                       InvokeHandler(frm, "rbWebColorKey_ExecuteCommand2", New ExecuteCommand2EventArgs("daycolorkeynew", "", "", "", False, 0, 0))
-                       InvokeHandler(frm, "rbWebDayWeek_ExecuteCommand2", New ExecuteCommand2EventArgs("actdaycolorsedit", "", "", dDay.ToString("yyyyMMdd"), False, 0, 0))
+                       CallPrivate(frm, "rbWebColorKey_ExecuteCommand2", Nothing, New ExecuteCommand2EventArgs("daycolorkeynew", "", "", "", False, 0, 0))
+                       CallPrivate(frm, "rbWebDayWeek_ExecuteCommand2", Nothing, New ExecuteCommand2EventArgs("actdaycolorsedit", "", "", dDay.ToString("yyyyMMdd"), False, 0, 0))
                    End Sub,
                    Sub(f)
                        If TypeOf f Is frmDayColorEditApi Then
@@ -122,7 +115,7 @@ Public Class CalendarEditJobTests
                        Else
                            ' The key clicked in the dialog's own key panel.
                            Dim sKey As String = ApiServer.Cal.Colors.Values.Single(Function(k) k.ColorName = "Payday").ColorID
-                           InvokeHandler(f, "rbWebColorKey_ExecuteCommand", New ExecuteCommandEventArgs("daycolorkeyselect", sKey, "", ""))
+                           CallPrivate(f, "rbWebColorKey_ExecuteCommand", Nothing, New ExecuteCommandEventArgs("daycolorkeyselect", sKey, "", ""))
                        End If
                        Click(f, "cmdSave")
                    End Sub)
@@ -171,11 +164,10 @@ Public Class CalendarEditJobTests
 
     <Fact>
     Public Sub ContactDroppedOnADay_NewTaskForTheContact()
-        Dim contact = ApiServer.Pb.[New](ApiServer.Db.Session(ApiCredentials.gApiSid))
-        contact.Name = New DorvaZa.Contact.NameItem With {.First = "Erin", .Last = "Evans", .Company = ""}
+        Dim sContact As String = fx.NewContact("Erin", "Evans")
         Dim dDay As Date = Date.Today.AddDays(56)
         ' A phone-book contact dropped on the day: New Task, a subject, OK.
-        OnMainForm(Sub(frm) Assert.Equal(0, FrmAccCalMainModDragDrop.DropOnDate(frm, "actlookup", contact.EntryID, "", "", "", dDay, False)),
+        OnMainForm(Sub(frm) Assert.Equal(0, FrmAccCalMainModDragDrop.DropOnDate(frm, "actlookup", sContact, "", "", "", dDay, False)),
                    Sub(f)
                        If TypeOf f Is frmNewEvent Then
                            f.Controls.OfType(Of Button)().Single(Function(b) b.Text = "New &Task").PerformClick()
@@ -186,7 +178,7 @@ Public Class CalendarEditJobTests
                    End Sub)
         Dim task = ApiServer.Cal.Tasks.Values.Single(Function(t) t.Subject = "Call Erin")
         Assert.Equal(dDay, task.StartDate)
-        Assert.Equal(contact.EntryID, task.ContactList.Single().EntryID)
+        Assert.Equal(sContact, task.ContactList.Single().EntryID)
     End Sub
 
     ' ---- helpers ----
@@ -202,75 +194,6 @@ Public Class CalendarEditJobTests
     ''' A link in one of the category panel's pages, as its browser reports it to the main form.
     ''' </summary>
     Private Shared Sub CatLink(ByVal frm As frmAccCalMain, ByVal sCommand As String, ByVal sID As String)
-        InvokeHandler(frm, "rbWebCat_ExecuteCommand2", New ExecuteCommand2EventArgs(sCommand, sID, "", "", False, 0, 0))
+        CallPrivate(frm, "rbWebCat_ExecuteCommand2", Nothing, New ExecuteCommand2EventArgs(sCommand, sID, "", "", False, 0, 0))
     End Sub
 End Class
-
-''' <summary>
-''' The calendar's main form and its dialogs driven as a user would: the dialogs a job opens are
-''' answered by the test, the program's questions with Yes.
-''' </summary>
-Friend Module CalendarUi
-    ''' <summary>
-    ''' Runs a form's handler of a browser's command event: the code a link in that (under Mono
-    ''' blank) browser runs.
-    ''' </summary>
-    Public Sub InvokeHandler(ByVal f As Form, ByVal sHandler As String, ByVal e As EventArgs)
-        f.GetType().GetMethod(sHandler, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {Nothing, e})
-    End Sub
-
-    ''' <summary>
-    ''' Runs a job on a set-up main form on a UI thread of its own, as the program does. Each dialog
-    ''' the job opens is handed once to answer; the program's questions are answered Yes, and any
-    ''' other message is an error.
-    ''' </summary>
-    Public Sub OnMainForm(ByVal job As Action(Of frmAccCalMain), Optional ByVal answer As Action(Of Form) = Nothing)
-        Dim failure As Exception = Nothing
-        Dim messages As New List(Of String)
-        Dim t As New Thread(
-            Sub()
-                Dim seen As New HashSet(Of Form)
-                Dim watch As New Timer With {.Interval = 100}
-                AddHandler watch.Tick,
-                    Sub()
-                        For Each f In Application.OpenForms.OfType(Of Form)().Where(Function(x) x.Visible AndAlso Not TypeOf x Is frmAccCalMain AndAlso seen.Add(x)).ToList()
-                            Dim yes = f.Controls.Find("cmdYes", True).FirstOrDefault()
-                            If TypeOf f Is frmMsg AndAlso yes IsNot Nothing AndAlso yes.Visible Then
-                                CType(yes, Button).PerformClick()
-                            ElseIf TypeOf f Is frmMsg OrElse answer Is Nothing Then
-                                messages.Add(f.GetType().Name & ": " & String.Join(" ", f.Controls.OfType(Of Control)().Select(Function(c) c.Text)))
-                                f.Close()
-                            Else
-                                ' Posted, so that a dialog the answer opens in turn is answered too.
-                                f.BeginInvoke(Sub()
-                                                  Try
-                                                      answer(f)
-                                                  Catch ex As Exception
-                                                      messages.Add(f.GetType().Name & ": " & ex.ToString())
-                                                      f.Close()
-                                                  End Try
-                                              End Sub)
-                            End If
-                        Next
-                    End Sub
-                watch.Start()
-                Try
-                    Using frm As New frmAccCalMain
-                        ' Set up as the program's start does (mMainCal.MainStartup), without showing it.
-                        frm.SetupFormBasics()
-                        Assert.Equal(0, frm.InitializeCal())
-                        Assert.Equal(0, frm.SetupFormFull())
-                        job(frm)
-                    End Using
-                Catch ex As Exception
-                    failure = ex
-                End Try
-                watch.Stop()
-            End Sub)
-        t.SetApartmentState(ApartmentState.STA)
-        t.Start()
-        t.Join()
-        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
-        Assert.Empty(messages)
-    End Sub
-End Module

@@ -1,7 +1,3 @@
-Imports System.Reflection
-Imports System.Threading
-Imports Timer = System.Windows.Forms.Timer
-
 ''' <summary>
 ''' The calendar's item jobs through the program's own API helpers and the main form's item
 ''' commands (the code a day view link or its context menu runs), checked in the stand-in's store.
@@ -11,15 +7,12 @@ Public Class CalendarItemTests
     Private ReadOnly fx As StandInFixture
 
     Public Sub New(fixture As StandInFixture)
-        fx = fixture
-        If ApiCredentials.gApiUid Is Nothing OrElse Not AccLogin4.gCurrentUser.LoggedIn Then
-            Assert.Equal(0, fx.LogIn(StandInFixture.AdminUser))
-        End If
+        fx = fixture.LoggedIn()
     End Sub
 
     <Fact>
     Public Sub NewAndEditedItems_KeepContactCategoriesAndChanges()
-        Dim sContact As String = NewContact("Carol", "Customer")
+        Dim sContact As String = fx.NewContact("Carol", "Customer")
         Dim sCat As String = NewCat("Clients")
         Dim dDay As Date = Date.Today.AddDays(20)
         Dim sError As String = ""
@@ -65,7 +58,7 @@ Public Class CalendarItemTests
     <Fact>
     Public Sub ItemMenu_StatusMoveCopyConvertLinkAndDelete()
         Dim dDay As Date = Date.Today.AddDays(30)
-        Dim sContact As String = NewContact("Dan", "Dealer")
+        Dim sContact As String = fx.NewContact("Dan", "Dealer")
         Dim sApptID As String = fx.NewAppt(dDay.AddHours(10), "Review")
         Dim sText As String = Nothing
         OnMainForm(
@@ -126,8 +119,8 @@ Public Class CalendarItemTests
 
         Dim sRepeatID As String = AddRepeat(sApptID, pattern)
         Assert.Equal(4, Standups(dMonday).Count)
-        Dim stopReq As New DorvaZa.CalRepeat.EditStopDateRequest With {.aid = ApiCredentials.gApiAid, .sid = ApiCredentials.gApiSid,
-            .tzid = TimeZoneInfo.Local.Id, .RepeatID = sRepeatID, .NewOccurCount = 6}
+        Dim stopReq = Req(Of DorvaZa.CalRepeat.EditStopDateRequest)()
+        stopReq.RepeatID = sRepeatID : stopReq.NewOccurCount = 6
         Dim stopApi As New OaApiClient.CalRepeat.EditStopDate(ApiHttpClient.gApiHttpClient)
         Assert.Equal(0, stopApi.DoAction(stopReq))
         Assert.Equal(dMonday.AddDays(35), stopApi.ResultObject.NewStopDate)
@@ -194,12 +187,6 @@ Public Class CalendarItemTests
 
     ' ---- helpers ----
 
-    Private Shared Function NewContact(ByVal sFirst As String, ByVal sLast As String) As String
-        Dim c = ApiServer.Pb.[New](ApiServer.Db.Session(ApiCredentials.gApiSid))
-        c.Name = New DorvaZa.Contact.NameItem With {.First = sFirst, .Last = sLast, .Company = ""}
-        Return c.EntryID
-    End Function
-
     Private Shared Function NewCat(ByVal sName As String) As String
         Dim cat As New DorvaZa.CalCat.CalCatEditItem With {.OwnerUid = ApiCredentials.gApiUid, .CatName = sName}
         cat.CalCatID = ApiServer.Cal.Cats.Add(cat)
@@ -207,10 +194,10 @@ Public Class CalendarItemTests
     End Function
 
     Private Shared Function AddRepeat(ByVal sApptID As String, ByVal pattern As DorvaZa.CalRepeat.RepeatPattern) As String
-        Dim req As New DorvaZa.CalRepeat.AddRequest With {.aid = ApiCredentials.gApiAid, .sid = ApiCredentials.gApiSid,
-            .tzid = TimeZoneInfo.Local.Id, .ApptID = sApptID, .Pattern = pattern}
+        Dim r = Req(Of DorvaZa.CalRepeat.AddRequest)()
+        r.ApptID = sApptID : r.Pattern = pattern
         Dim api As New OaApiClient.CalRepeat.Add(ApiHttpClient.gApiHttpClient)
-        Assert.Equal(0, api.DoAction(req))
+        Assert.Equal(0, api.DoAction(r))
         Return api.ResultObject.RepeatID
     End Function
 
@@ -226,51 +213,8 @@ Public Class CalendarItemTests
         OnMainForm(
             Sub(frm)
                 Dim e As New ReminderItemEventArgs(sReminderID, Nothing, bAppt, False, Not bAppt, Date.Today, iMinutes, iDays, 0, 0)
-                Dim m = GetType(frmAccCalMain).GetMethod(If(bAppt, "myReminderSnoozeAppt", "myReminderSnoozeTask"), BindingFlags.Instance Or BindingFlags.NonPublic)
-                iRet = CInt(m.Invoke(frm, {e}))
+                iRet = CInt(CallPrivate(frm, If(bAppt, "myReminderSnoozeAppt", "myReminderSnoozeTask"), e))
             End Sub)
         Return iRet
     End Function
-
-    ''' <summary>
-    ''' Runs item commands on a set-up main form on a UI thread of its own, as the program does.
-    ''' </summary>
-    Friend Shared Sub OnMainForm(ByVal job As Action(Of frmAccCalMain))
-        Dim failure As Exception = Nothing
-        Dim messages As New List(Of String)
-        Dim t As New Thread(
-            Sub()
-                ' The user's answer to the program's questions: Yes. Any other message is an error.
-                Dim answer As New Timer With {.Interval = 100}
-                AddHandler answer.Tick,
-                    Sub()
-                        For Each f In Application.OpenForms.OfType(Of frmMsg)().Where(Function(m) m.Visible).ToList()
-                            Dim yes = f.Controls.Find("cmdYes", True).FirstOrDefault()
-                            If yes IsNot Nothing AndAlso yes.Visible Then
-                                CType(yes, Button).PerformClick()
-                            Else
-                                messages.Add(String.Join(" ", f.Controls.OfType(Of Control)().Select(Function(c) c.Text)))
-                                f.Close()
-                            End If
-                        Next
-                    End Sub
-                answer.Start()
-                Try
-                    Using frm As New frmAccCalMain
-                        ' Set up as the program's start does (mMainCal.MainStartup), without showing it.
-                        frm.SetupFormBasics()
-                        Assert.Equal(0, frm.InitializeCal())
-                        Assert.Equal(0, frm.SetupFormFull())
-                        job(frm)
-                    End Using
-                Catch ex As Exception
-                    failure = ex
-                End Try
-            End Sub)
-        t.SetApartmentState(ApartmentState.STA)
-        t.Start()
-        t.Join()
-        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
-        Assert.Empty(messages)
-    End Sub
 End Class

@@ -9,10 +9,7 @@ Public Class CalendarJobTests
     Private ReadOnly fx As StandInFixture
 
     Public Sub New(fixture As StandInFixture)
-        fx = fixture
-        If ApiCredentials.gApiUid Is Nothing OrElse Not AccLogin4.gCurrentUser.LoggedIn Then
-            Assert.Equal(0, fx.LogIn(StandInFixture.AdminUser))
-        End If
+        fx = fixture.LoggedIn()
     End Sub
 
     <Fact>
@@ -75,7 +72,7 @@ Public Class CalendarJobTests
     <Fact>
     Public Sub SessionWatch_ShowsTheAccountsNotice()
         ' The stand-in's account is unpaid: the first check (8 s after the start) shows the notice.
-        CalendarItemTests.OnMainForm(
+        OnMainForm(
             Sub(frm)
                 frm.Show()
                 frm.StartValidateSession()
@@ -92,7 +89,7 @@ Public Class CalendarJobTests
     Public Sub DayView_ShowsStoredAppointmentAndFreeSlots()
         Dim dDay As Date = Date.Today.AddDays(3)
         fx.NewAppt(dDay.AddHours(10), "Dentist")
-        CalendarItemTests.OnMainForm(
+        OnMainForm(
             Sub(frm)
                 frm.SetFocusDate(dDay, True)
                 Dim day As DayResult = frm.mViewDay(0)
@@ -110,7 +107,7 @@ Public Class CalendarJobTests
             dWednesday = dWednesday.AddDays(1)
         End While
         fx.NewAppt(dWednesday.AddHours(15), "Weekly review")
-        CalendarItemTests.OnMainForm(
+        OnMainForm(
             Sub(frm)
                 frm.SetFocusDate(dWednesday, True)
                 frm.mnuViewWeek_Click(Nothing, EventArgs.Empty)
@@ -139,7 +136,7 @@ Public Class CalendarJobTests
     Public Sub AnotherUsersCalendar_ShowsTheirDay()
         Dim dDay As Date = Date.Today.AddDays(5)
         fx.NewAppt(dDay.AddHours(11), "Bob's client call", fx.BobUid)
-        CalendarItemTests.OnMainForm(
+        OnMainForm(
             Sub(frm)
                 frm.Show()
                 frm.SetFocusDate(dDay, True)

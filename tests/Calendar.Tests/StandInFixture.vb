@@ -1,31 +1,25 @@
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' Starts the web API stand-in (stubs/ApiServer) in this process and logs in as its "admin" user
-''' the way the calendar does at its start (AccLogin4.LoginWeb with a default login, so no dialog is
-''' shown).
+''' The calendar's side of the stand-in fixture: its second user and the items its tests start from.
 ''' </summary>
-Public Class StandInFixture
-    Implements IDisposable
-
-    Public Const Account As String = "demo"
-    Public Const AdminUser As String = "admin"
+Partial Public Class StandInFixture
     Public Const BobUser As String = "bob"
-    Public Const Password As String = "demo1234"
 
     Public ReadOnly Property BobUid As String
-
-    Public Sub New()
-        StandInServer.Start()
-        LogIn(AdminUser)
-        BobUid = ApiServer.Db.Acc.Users.First(Function(u) u.UserName = BobUser).UserID
-    End Sub
+        Get
+            Return ApiServer.Db.Acc.Users.First(Function(u) u.UserName = BobUser).UserID
+        End Get
+    End Property
 
     ''' <summary>
-    ''' The calendar's own login: 0 on success, and the session then fills ApiCredentials.
+    ''' The fixture, logged in again as "admin" where a test before ended logged out.
     ''' </summary>
-    Public Function LogIn(ByVal sUser As String) As Integer
-        Return AccLogin4.LoginWeb(101, 0, False, Account, sUser, Password, True, False, "", False, 1, False)
+    Public Function LoggedIn() As StandInFixture
+        If ApiCredentials.gApiUid Is Nothing OrElse Not AccLogin4.gCurrentUser.LoggedIn Then
+            Assert.Equal(0, LogIn(AdminUser))
+        End If
+        Return Me
     End Function
 
     ''' <summary>
@@ -44,6 +38,15 @@ Public Class StandInFixture
     End Function
 
     ''' <summary>
+    ''' A phone-book contact of the stand-in (the calendar makes none itself); its entry id.
+    ''' </summary>
+    Public Function NewContact(ByVal sFirst As String, ByVal sLast As String) As String
+        Dim c = ApiServer.Pb.[New](ApiServer.Db.Session(ApiCredentials.gApiSid))
+        c.Name = New DorvaZa.Contact.NameItem With {.First = sFirst, .Last = sLast, .Company = ""}
+        Return c.EntryID
+    End Function
+
+    ''' <summary>
     ''' The logged-in user's calendar settings, read from the server as the calendar does.
     ''' </summary>
     Public Function Settings() As AccCalUserSettingsNet
@@ -51,13 +54,4 @@ Public Class StandInFixture
         Assert.Equal(0, s.GetSettings())
         Return s
     End Function
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        AccLogin4.LogoutWeb()
-    End Sub
-End Class
-
-<CollectionDefinition("StandIn")>
-Public Class StandInCollection
-    Implements ICollectionFixture(Of StandInFixture)
 End Class

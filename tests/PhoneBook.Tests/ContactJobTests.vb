@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports ApiServer
 Imports QUAVABEX
 
@@ -9,12 +8,17 @@ Imports QUAVABEX
 ''' </summary>
 <Collection("StandIn")>
 Public Class ContactJobTests
-    Implements IClassFixture(Of MainFormFixture)
+    Implements IDisposable
 
-    Private ReadOnly mMain As DbmainFrm
+    Private ReadOnly fx As StandInFixture
+    Private ReadOnly mMain As DbmainFrm = MainForm()
 
-    Public Sub New(fixture As StandInFixture, main As MainFormFixture)
-        mMain = main.Main
+    Public Sub New(fixture As StandInFixture)
+        fx = fixture
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        mMain.Dispose()
     End Sub
 
     ''' <summary>Selects the contact in the search result, as a search or a history pick does.</summary>
@@ -34,7 +38,7 @@ Public Class ContactJobTests
             AccLogin4.LogoutWeb()
             Assert.Null(Db.Session(sSid))
         Finally
-            Assert.Equal(0, AccLogin4.LoginWeb(101, 0, False, StandInFixture.Account, StandInFixture.AdminUser, StandInFixture.Password, True, False, "", False, 1, False))
+            Assert.Equal(0, fx.LogIn(StandInFixture.AdminUser))
         End Try
         Dim saved As New AccPBUserSettingsNet With {.UserID = ApiCredentials.gApiUid}
         Assert.Equal(0, saved.GetSettings())
@@ -47,8 +51,7 @@ Public Class ContactJobTests
         ' start; the test runs the timer's handler.
         mMain.StartValidateSession()
         Try
-            Dim watch As Object = GetType(DbmainFrm).GetField("mValidateSession", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(mMain)
-            watch.GetType().GetMethod("mTimerValidate_Tick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(watch, {Nothing, EventArgs.Empty})
+            CallPrivate(Member(Of Object)(mMain, "mValidateSession"), "mTimerValidate_Tick", Nothing, EventArgs.Empty)
         Finally
             mMain.StopValidateSession()
         End Try

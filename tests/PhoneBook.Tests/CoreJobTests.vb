@@ -40,9 +40,10 @@ Public Class CoreJobTests
     End Sub
 
     Private Shared Function ContactFirst(sEid As String) As String
-        Dim req As New DorvaZa.Contact.EditGetRequest With {.aid = ApiCredentials.gApiAid, .sid = ApiCredentials.gApiSid, .tzid = TimeZoneInfo.Local.Id, .EntryID = sEid}
+        Dim r = Req(Of DorvaZa.Contact.EditGetRequest)()
+        r.EntryID = sEid
         Dim api As New OaApiClient.Contact.EditGet(ApiHttpClient.gApiHttpClient)
-        Assert.Equal(0, api.DoAction(req))
+        Assert.Equal(0, api.DoAction(r))
         Return api.ResultObject.Name.First
     End Function
 
@@ -59,12 +60,11 @@ Public Class CoreJobTests
     Public Sub DashboardShowsTheContactTheResultsShow()
         ' The dashboard follows the search result's active contact.
         Dim sEid As String = NewContact("Dan", "Dashboard", "Panel Works", bMyPB:=True)
-        OnMainForm(
-            Sub(frm)
-                frm.SRDisplay.SearchByLastNameLike("Dashboard", False, AccPBSRDisplay.SearchResultIndex_Enum.Current, False, False)
-                Assert.True(WaitFor(Function() frm.DashboardLoadedRecordID = sEid))
-                Assert.Equal("Dan Dashboard - Personal Dashboard", frm.lblDashboardTitleBar.Text)
-            End Sub)
+        Using frm = MainForm()
+            frm.SRDisplay.SearchByLastNameLike("Dashboard", False, AccPBSRDisplay.SearchResultIndex_Enum.Current, False, False)
+            Assert.True(WaitFor(Function() frm.DashboardLoadedRecordID = sEid))
+            Assert.Equal("Dan Dashboard - Personal Dashboard", frm.lblDashboardTitleBar.Text)
+        End Using
     End Sub
 
     <Fact>

@@ -16,14 +16,14 @@ Public Class DataToolJobTests
         Dim sEid As String = NewContact("Dana", "Datasheet")
         Dim sName As String = "Sheet " & Guid.NewGuid().ToString("N")
         Dim sField As String = NewCustomField(sName)
-        Using frm = MainForm(sEid)
-            Answer(Of frmDataSheetEditApi)(
-                Sub(f)
-                    Dim sheet = Ctl(Of Control)(f, "RbDataSheet1")
-                    Dim i As Integer = Enumerable.Range(0, 12).First(Function(n) Ctl(Of TextBox)(sheet, "txtLabel" & n).Text = sName)
-                    Ctl(Of TextBox)(sheet, "txtValue" & i).Text = "Blue"
-                    Ctl(Of Button)(f, "cmdSave").PerformClick()
-                End Sub)
+        Using frm = MainForm(sEid),
+              sheet As New DialogAnswer(Of frmDataSheetEditApi)(
+                  Sub(f)
+                      Dim values = Ctl(Of Control)(f, "RbDataSheet1")
+                      Dim i As Integer = Enumerable.Range(0, 12).First(Function(n) Ctl(Of TextBox)(values, "txtLabel" & n).Text = sName)
+                      Ctl(Of TextBox)(values, "txtValue" & i).Text = "Blue"
+                      Click(f, "cmdSave")
+                  End Sub)
             DbMainModContactDataSheetNet.EditContactDataSheet(frm)
         End Using
         Dim item = ApiDataSheet.GetContactDataSheets(sEid, ApiCredentials.gApiUid, False).DataSheets.Single()
@@ -34,8 +34,7 @@ Public Class DataToolJobTests
     <Fact>
     Public Sub ContactOwnerToUnownedClearsTheOwner()
         Dim sEid As String = NewContact("Otto", "Owner")
-        Using frm = MainForm(sEid)
-            Answer(Of frmMsg)(Sub(f) Ctl(Of Button)(f, "cmdYes").PerformClick())
+        Using frm = MainForm(sEid), messages = AnswerMessages()
             DbMainModOwnerForContact.SetContactOwnerToNoOwner(frm)
         End Using
         Assert.Equal("{00000000-0000-0000-0000-000000000100}", ApiContactItem.GetContactNameOnly(sEid, "", False).OwnerUid)
@@ -48,16 +47,14 @@ Public Class DataToolJobTests
         Dim sOld As String = Guid.NewGuid().ToString("N") & ".example"
         Dim sIn As String = NewContact("Gil", "Groupmail", sEmail:="gil@" & sOld)
         Dim sOut As String = NewContact("Gus", "Groupmail", sEmail:="gus@" & sOld)
-        Using frm = MainForm(sIn)
-            Answer(Of frmGroupChangeEmailApi)(
-                Sub(f)
-                    Ctl(Of TextBox)(f, "txtFrom").Text = sOld
-                    Ctl(Of TextBox)(f, "txtTo").Text = "new.example"
-                    Ctl(Of Button)(f, "cmdCurrentSR").PerformClick()
-                End Sub)
-            Answer(Of frmMsg)(Sub(f) Ctl(Of Button)(f, "cmdYes").PerformClick())
-            Answer(Of frmMsg)(Sub(f) Ctl(Of Button)(f, "cmdYes").PerformClick())
-            Answer(Of frmMsg)(Sub(f) f.Close())
+        Using frm = MainForm(sIn),
+              change As New DialogAnswer(Of frmGroupChangeEmailApi)(
+                  Sub(f)
+                      Ctl(Of TextBox)(f, "txtFrom").Text = sOld
+                      Ctl(Of TextBox)(f, "txtTo").Text = "new.example"
+                      Click(f, "cmdCurrentSR")
+                  End Sub),
+              messages = AnswerMessages(New List(Of String))
             DbMainModGroupChangeApi.GroupEmailDomainChangeApi(frm)
         End Using
         Assert.Equal("gil@new.example", ApiContactItem.GetContactEmails(sIn).Emails.Single().Address)
@@ -71,17 +68,16 @@ Public Class DataToolJobTests
         Dim sName As String = "Group " & Guid.NewGuid().ToString("N")
         Dim sField As String = NewCustomField(sName)
         Dim sEids = {NewContact("Cal", "Customset"), NewContact("Cy", "Customset")}
-        Using frm = MainForm(sEids)
-            Answer(Of frmClearFieldData)(
-                Sub(f)
-                    Dim lst = Ctl(Of ListBox)(f, "lstFields")
-                    lst.SelectedItem = lst.Items.Cast(Of Object)().Single(Function(x) x.ToString() = sName)
-                    Ctl(Of RadioButton)(f, "optClear1").Checked = True
-                    Ctl(Of TextBox)(f, "txtSet").Text = "Gold"
-                    Ctl(Of Button)(f, "cmdOK").PerformClick()
-                End Sub)
-            Answer(Of frmMsg)(Sub(f) Ctl(Of Button)(f, "cmdYes").PerformClick())
-            Answer(Of frmMsg)(Sub(f) f.Close())
+        Using frm = MainForm(sEids),
+              fields As New DialogAnswer(Of frmClearFieldData)(
+                  Sub(f)
+                      Dim lst = Ctl(Of ListBox)(f, "lstFields")
+                      lst.SelectedItem = lst.Items.Cast(Of Object)().Single(Function(x) x.ToString() = sName)
+                      Ctl(Of RadioButton)(f, "optClear1").Checked = True
+                      Ctl(Of TextBox)(f, "txtSet").Text = "Gold"
+                      Click(f, "cmdOK")
+                  End Sub),
+              messages = AnswerMessages(New List(Of String))
             DbMainModCustomFields.myGroupChangeCustomFields(frm)
         End Using
         For Each sEid In sEids
@@ -94,10 +90,7 @@ Public Class DataToolJobTests
     <Fact>
     Public Sub GroupDeleteDeletesEveryContactOfTheResult()
         Dim sEids = {NewContact("Del", "Groupdelete"), NewContact("Dot", "Groupdelete")}
-        Using frm = MainForm(sEids)
-            Answer(Of frmMsg)(Sub(f) Ctl(Of Button)(f, "cmdYes").PerformClick())
-            Answer(Of frmMsg)(Sub(f) Ctl(Of Button)(f, "cmdYes").PerformClick())
-            Answer(Of frmMsg)(Sub(f) f.Close())
+        Using frm = MainForm(sEids), messages = AnswerMessages(New List(Of String))
             DbMainModGroupDeleteApi.GroupDelete(frm)
             Assert.Equal(0, frm.SRDisplay.ContactCount())
         End Using
@@ -110,10 +103,10 @@ Public Class DataToolJobTests
     Public Sub MergeTwoContactsKeepsTheChosenOne()
         Dim sKeep As String = NewContact("Ann", "Mergetwo")
         Dim sGone As String = NewContact("Bea", "Mergetwo", sEmail:="bea@merge.example")
-        Using frm = MainForm(sKeep, sGone)
+        Using frm = MainForm(sKeep, sGone),
+              merge As New DialogAnswer(Of MergeTwoContactsForm)(Sub(f) Click(f, "cmdKeep1")),
+              messages = AnswerMessages()
             frm.SRDisplay.SetAllChecked()
-            Answer(Of MergeTwoContactsForm)(Sub(f) Ctl(Of Button)(f, "cmdKeep1").PerformClick())
-            Answer(Of frmMsg)(Sub(f) Ctl(Of Button)(f, "cmdYes").PerformClick())
             DbMainModDupMergeNet.MergeTwoContactsNet(frm)
             Assert.Equal({sKeep}, frm.SRDisplay.CurrentSearchResult.GetEntryIDListCollection().ToArray())
         End Using
@@ -130,8 +123,7 @@ Public Class DataToolJobTests
             .PageWidth = 8.5F, .PageHeight = 11.0F, .PrintWidth = 7.5F, .PrintHeight = 10.0F, .PrintLeftMargin = 0.5F, .PrintTopMargin = 0.5F}
         Assert.Equal(0, fmt.SaveAsNew())
         IO.File.Delete(AccPrintPBFile.oaPrnFile())
-        Using frm = MainForm(sEid)
-            Answer(Of frmPrintWizard20)(Sub(f) Ctl(Of Button)(f, "cmdFinish").PerformClick())
+        Using frm = MainForm(sEid), wizard As New DialogAnswer(Of frmPrintWizard20)(Sub(f) Click(f, "cmdFinish"))
             DbMainModPrint.myPrintSR(frm)
             Assert.Contains("Printreport", IO.File.ReadAllText(AccPrintPBFile.oaPrnFile()))
         End Using
@@ -141,15 +133,15 @@ Public Class DataToolJobTests
     <Fact>
     Public Sub ZipLookupShowsTheZipOfTheCity()
         Dim sShown As String = Nothing
-        Using frm = MainForm()
-            Answer(Of frmZipLookupNet)(
-                Sub(f)
-                    Ctl(Of TextBox)(f, "txtCity").Text = "Hoboken"
-                    Ctl(Of TextBox)(f, "txtState").Text = "NJ"
-                    Ctl(Of Button)(f, "btnByCity").PerformClick()
-                    sShown = Ctl(Of TextBox)(f, "txtResult").Text
-                    Ctl(Of Button)(f, "btnClose").PerformClick()
-                End Sub)
+        Using frm = MainForm(),
+              lookup As New DialogAnswer(Of frmZipLookupNet)(
+                  Sub(f)
+                      Ctl(Of TextBox)(f, "txtCity").Text = "Hoboken"
+                      Ctl(Of TextBox)(f, "txtState").Text = "NJ"
+                      Click(f, "btnByCity")
+                      sShown = Ctl(Of TextBox)(f, "txtResult").Text
+                      Click(f, "btnClose")
+                  End Sub)
             DbMainModZipcode.ZipcodeUtility(frm)
         End Using
         Assert.Equal("Hoboken, NJ 07030 - Hudson County  [Preferred] Standard", sShown)
@@ -159,9 +151,9 @@ Public Class DataToolJobTests
     <Fact>
     Public Sub AddMissingZipFillsTheAddress()
         Dim sEid As String = NewContact("Zoe", "Zipmissing", sCity:="Hoboken", sState:="NJ", sZip:="")
-        Using frm = MainForm(sEid)
-            Answer(Of frmFindZipcodesNet)(Sub(f) Ctl(Of Button)(f, "cmdOK").PerformClick())
-            Answer(Of frmMsg)(Sub(f) f.Close())
+        Using frm = MainForm(sEid),
+              find As New DialogAnswer(Of frmFindZipcodesNet)(Sub(f) Click(f, "cmdOK")),
+              messages = AnswerMessages(New List(Of String))
             DbMainModZipcode.FindZipcodes(frm)
         End Using
         Assert.Equal("07030", ApiContactItem.GetContactAddresses(sEid).Addresses.Single().Zip)
@@ -172,8 +164,7 @@ Public Class DataToolJobTests
     Public Sub MapStreetOpensTheMapOfTheAddress()
         Dim sEid As String = NewContact("Max", "Mapstreet", sCity:="Boston", sState:="MA", sZip:="02108")
         Dim opened As String()
-        Using frm = MainForm(sEid)
-            Answer(Of frmMapAddressPin)(Sub(f) Ctl(Of Button)(f, "cmdOK").PerformClick())
+        Using frm = MainForm(sEid), pin As New DialogAnswer(Of frmMapAddressPin)(Sub(f) Click(f, "cmdOK"))
             opened = OpenedByDesktop(Sub() DbMainModWeb.myWebMap(frm, 0, "", ""))
         End Using
         Assert.Equal({"https://www.openstreetmap.org/search?query=1%20Test%20St%2C%20Boston%2C%20MA%2C%2002108"}, opened)
@@ -184,13 +175,13 @@ Public Class DataToolJobTests
     Public Sub NewCalendarTaskIsLinkedToTheContact()
         Dim sEid As String = NewContact("Tia", "Calendartask")
         Dim sSubject As String = "Call " & Guid.NewGuid().ToString("N")
-        Using frm = MainForm(sEid)
-            Answer(Of CalNewActionForm)(Sub(f) Ctl(Of Button)(f, "btnTask").PerformClick())
-            Answer(Of CalNewTaskForm)(
-                Sub(f)
-                    Ctl(Of TextBox)(f, "txtSubject").Text = sSubject
-                    Ctl(Of Button)(f, "cmdOK").PerformClick()
-                End Sub)
+        Using frm = MainForm(sEid),
+              action As New DialogAnswer(Of CalNewActionForm)(Sub(f) Click(f, "btnTask")),
+              newTask As New DialogAnswer(Of CalNewTaskForm)(
+                  Sub(f)
+                      Ctl(Of TextBox)(f, "txtSubject").Text = sSubject
+                      Click(f, "cmdOK")
+                  End Sub)
             Assert.Equal(0, DbMainModCalendarNet.NewActionNet(frm))
         End Using
         Dim task = ApiServer.Cal.Tasks.Values.Single(Function(t) t.Subject = sSubject)
@@ -202,15 +193,15 @@ Public Class DataToolJobTests
     <Fact>
     Public Sub AdminSearchByCreatorFindsTheUsersContacts()
         Dim sEid As String = NewContact("Ada", "Adminsearch")
-        Using frm = MainForm()
-            Answer(Of frmSearchByUserNet)(
-                Sub(f)
-                    Dim lst = Ctl(Of ListBox)(f, "lstUsers")
-                    lst.SelectedItem = lst.Items.Cast(Of AccListBoxItem)().Single(Function(x) x.ItemKey = ApiCredentials.gApiUid)
-                    Ctl(Of RadioButton)(f, "optUser1").Checked = True
-                    Ctl(Of CheckBox)(f, "chkAllContacts").Checked = True
-                    Ctl(Of Button)(f, "cmdSearch").PerformClick()
-                End Sub)
+        Using frm = MainForm(),
+              search As New DialogAnswer(Of frmSearchByUserNet)(
+                  Sub(f)
+                      Dim lst = Ctl(Of ListBox)(f, "lstUsers")
+                      lst.SelectedItem = lst.Items.Cast(Of AccListBoxItem)().Single(Function(x) x.ItemKey = ApiCredentials.gApiUid)
+                      Ctl(Of RadioButton)(f, "optUser1").Checked = True
+                      Ctl(Of CheckBox)(f, "chkAllContacts").Checked = True
+                      Click(f, "cmdSearch")
+                  End Sub)
             DbmainModAdmin.AdminSearchByUser(frm)
             Assert.NotEqual(-1, frm.SRDisplay.EntryIDIndex(sEid))
         End Using
@@ -221,16 +212,19 @@ Public Class DataToolJobTests
     <Fact>
     Public Sub NewCustomFieldReachesTheMainWindow()
         Dim sName As String = "Field " & Guid.NewGuid().ToString("N")
-        Using frm = MainForm()
-            Answer(Of CustomFieldsForm)(Sub(f) Ctl(Of Button)(f, "cmdCreateNew").PerformClick())
-            Answer(Of CustomFieldsForm)(Sub(f) Ctl(Of Button)(f, "cmdDone").PerformClick())
-            Answer(Of NewCustomFieldForm)(
-                Sub(f)
-                    Ctl(Of TextBox)(f, "txtFieldName").Text = sName
-                    Ctl(Of Button)(f, "cmdCreate").PerformClick()
-                End Sub)
-            Answer(Of frmMsg)(Sub(f) Ctl(Of Button)(f, "cmdYes").PerformClick())
-            Answer(Of EditCustomFieldForm)(Sub(f) Ctl(Of Button)(f, "cmdCancel").PerformClick())
+        Using frm = MainForm(),
+              fields As New DialogAnswer(Of CustomFieldsForm)(
+                  Sub(f)
+                      Click(f, "cmdCreateNew")
+                      Click(f, "cmdDone")
+                  End Sub),
+              field As New DialogAnswer(Of NewCustomFieldForm)(
+                  Sub(f)
+                      Ctl(Of TextBox)(f, "txtFieldName").Text = sName
+                      Click(f, "cmdCreate")
+                  End Sub),
+              messages = AnswerMessages(),
+              edit As New DialogAnswer(Of EditCustomFieldForm)(Sub(f) Click(f, "cmdCancel"))
             DbMainModFieldsNet.FieldsCustomEditNet(frm)
             Assert.Contains(sName, frm.mContactEditFields.CustomFields.Select(Function(c) c.FieldName))
         End Using
@@ -240,21 +234,21 @@ Public Class DataToolJobTests
     ''' merge field for the whole account.</summary>
     <Fact>
     Public Sub MergeFieldMappingIsSaved()
-        Using frm = MainForm()
-            Answer(Of frmInputBox)(
-                Sub(f)
-                    Ctl(Of TextBox)(f, "txtInput").Text = "8"
-                    Ctl(Of Button)(f, "cmdOK").PerformClick()
-                End Sub)
-            Answer(Of frmAccMergeMappings)(Sub(f) Ctl(Of Button)(f, "cmdNumber").PerformClick())
-            Answer(Of frmAccMergeMappings)(
-                Sub(f)
-                    Ctl(Of ListBox)(f, "lstMapping").SelectedIndex = 1
-                    Dim lst = Ctl(Of ListBox)(f, "lstFields")
-                    lst.SelectedItem = lst.Items.Cast(Of AccListBoxItem)().Single(Function(x) x.ItemKey = "PNA_Last")
-                    Ctl(Of Button)(f, "cmdChange").PerformClick()
-                    Ctl(Of Button)(f, "cmdOK").PerformClick()
-                End Sub)
+        Using frm = MainForm(),
+              count As New DialogAnswer(Of frmInputBox)(
+                  Sub(f)
+                      Ctl(Of TextBox)(f, "txtInput").Text = "8"
+                      Click(f, "cmdOK")
+                  End Sub),
+              mappings As New DialogAnswer(Of frmAccMergeMappings)(
+                  Sub(f)
+                      Click(f, "cmdNumber")
+                      Ctl(Of ListBox)(f, "lstMapping").SelectedIndex = 1
+                      Dim lst = Ctl(Of ListBox)(f, "lstFields")
+                      lst.SelectedItem = lst.Items.Cast(Of AccListBoxItem)().Single(Function(x) x.ItemKey = "PNA_Last")
+                      Click(f, "cmdChange")
+                      Click(f, "cmdOK")
+                  End Sub)
             DbmainModAdmin.myAdminCustomFields(frm)
         End Using
         Dim r = Req(Of DorvaZa.ListItems.GetListRequest)()
@@ -269,15 +263,18 @@ Public Class DataToolJobTests
     <Fact>
     Public Sub NewReturnAddressIsSaved()
         Dim sDesc As String = "Office " & Guid.NewGuid().ToString("N")
-        Using frm = MainForm()
-            Answer(Of frmRetAddr1Api)(Sub(f) Ctl(Of Button)(f, "btnNew").PerformClick())
-            Answer(Of frmRetAddr1Api)(Sub(f) Ctl(Of Button)(f, "btnClose").PerformClick())
-            Answer(Of frmRetAddr2Api)(
-                Sub(f)
-                    Ctl(Of TextBox)(f, "txtDesc").Text = sDesc
-                    Ctl(Of TextBox)(f, "txtReturnAddress").Text = "1 Main St" & Environment.NewLine & "Boston, MA 02108"
-                    Ctl(Of Button)(f, "btnOK").PerformClick()
-                End Sub)
+        Using frm = MainForm(),
+              list As New DialogAnswer(Of frmRetAddr1Api)(
+                  Sub(f)
+                      Click(f, "btnNew")
+                      Click(f, "btnClose")
+                  End Sub),
+              address As New DialogAnswer(Of frmRetAddr2Api)(
+                  Sub(f)
+                      Ctl(Of TextBox)(f, "txtDesc").Text = sDesc
+                      Ctl(Of TextBox)(f, "txtReturnAddress").Text = "1 Main St" & Environment.NewLine & "Boston, MA 02108"
+                      Click(f, "btnOK")
+                  End Sub)
             DbMainModOptions.myPrefReturnAddressApi(frm)
         End Using
         Dim r = Req(Of DorvaZa.ListItems.GetListRequest)()
@@ -296,8 +293,9 @@ Public Class DataToolJobTests
             ids.Add(New AccItemID With {.ItemID = "PNA_Last", .ItemData = "Historysearch"})
             DbMainModSearch.mySearchAllContacts(frm, "Last Name Historysearch", ids)
             frm.SRDisplay.ClearSearchResult()
-            Answer(Of frmHistorySearchItemsNet)(Sub(f) Ctl(Of Button)(f, "cmdSearch").PerformClick())
-            DbMainModHistory.SelectHistorySearch(frm)
+            Using history As New DialogAnswer(Of frmHistorySearchItemsNet)(Sub(f) Click(f, "cmdSearch"))
+                DbMainModHistory.SelectHistorySearch(frm)
+            End Using
             Assert.Equal({sEid}, frm.SRDisplay.CurrentSearchResult.GetEntryIDListCollection().ToArray())
         End Using
     End Sub

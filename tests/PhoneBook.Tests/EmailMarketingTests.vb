@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports QUAVABEX
 Imports QUAVABEX.ApiEmailService
 
@@ -115,10 +114,10 @@ Public Class EmailMarketingTests
             frm.Websites = ApiEWebsiteList.GetWebsiteListAccessEditFolderContactsAsList()
             frm.DefaultWebsiteID = msWebsiteID
             Assert.Equal(0, frm.SetupForm())
-            Dim lst As CheckedListBox = CType(GetType(frmEMEditContactWebsiteLinksApi).GetField("_lstFolders", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(frm), CheckedListBox)
+            Dim lst As CheckedListBox = Member(Of CheckedListBox)(frm, "_lstFolders")
             Assert.Equal("Mail Test Ltd - Subscribes", lst.Items(0).ToString())
             lst.SetItemChecked(0, True)
-            GetType(frmEMEditContactWebsiteLinksApi).GetMethod("btnSave_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, {Nothing, EventArgs.Empty})
+            CallPrivate(frm, "btnSave_Click", Nothing, EventArgs.Empty)
             Assert.Equal(DorvaZa.Constants.EmWebsiteContactLink.FolderType_Enum.Subscribe, CType(frm.AddList.Single().FolderType, DorvaZa.Constants.EmWebsiteContactLink.FolderType_Enum))
             Assert.NotNull(ApiContactWebsiteLink.ContactAddLinks(sEid, frm.AddList))
         End Using
@@ -135,7 +134,7 @@ Public Class EmailMarketingTests
             Assert.Equal(0, frm.SetupForm())
             iDays = CInt(frm.numExpireSentEmailDays.Value) + If(frm.numExpireSentEmailDays.Value < frm.numExpireSentEmailDays.Maximum, 1, -1)
             frm.numExpireSentEmailDays.Value = iDays
-            GetType(frmEMOptionsApi).GetMethod("btnSave_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, {Nothing, EventArgs.Empty})
+            CallPrivate(frm, "btnSave_Click", Nothing, EventArgs.Empty)
             Assert.True(frm.IsSaved)
         End Using
         Assert.Equal(iDays, ApiOptions.GetSingleEmailSettings("").ExpireSentEmailDays)

@@ -21,28 +21,25 @@ Public Class ToolsAndAdminJobTests
         ' CONTACT > Edit Contact Links > Create New: find the other contact, then describe the relation.
         Dim sThis As String = NewContact("Lina", "Linkthis", sCity:="Boston", sState:="MA", sZip:="02108")
         Dim sPicked As String = NewContact("Pete", "Linkpicked", sCity:="Boston", sState:="MA", sZip:="02108")
-        OnMainForm(
-            Sub(frm)
-                Answering(
-                    Function(f)
-                        If TypeOf f Is frmEditContactLinksApi Then
-                            Ctl(Of Button)(f, "cmdCreateNew").PerformClick()
-                            f.Enabled = True ' as after any dialog (see Answering)
-                            Ctl(Of Button)(f, "cmdClose").PerformClick()
-                        ElseIf TypeOf f Is frmFindContactNet Then
-                            Ctl(Of TextBox)(f, "txtLast").Text = "Linkpicked"
-                            Ctl(Of Button)(f, "btnSearch").PerformClick()
-                            Ctl(Of Button)(f, "btnOK").PerformClick()
-                        ElseIf TypeOf f Is frmInterRel2 Then
-                            Ctl(Of ComboBox)(f, "cboRel").Text = "advises"
-                            Ctl(Of Button)(f, "cmdDone").PerformClick()
-                        Else
-                            Return False
-                        End If
-                        Return True
-                    End Function,
-                    Sub() Assert.Equal(0, DbMainModContactEditLinks.EditContactLinks(frm, sThis)))
-            End Sub)
+        Using frm = MainForm(),
+              links As New DialogAnswer(Of frmEditContactLinksApi)(
+                  Sub(f)
+                      Click(f, "cmdCreateNew")
+                      Click(f, "cmdClose")
+                  End Sub),
+              find As New DialogAnswer(Of frmFindContactNet)(
+                  Sub(f)
+                      Ctl(Of TextBox)(f, "txtLast").Text = "Linkpicked"
+                      Click(f, "btnSearch")
+                      Click(f, "btnOK")
+                  End Sub),
+              relation As New DialogAnswer(Of frmInterRel2)(
+                  Sub(f)
+                      Ctl(Of ComboBox)(f, "cboRel").Text = "advises"
+                      Click(f, "cmdDone")
+                  End Sub)
+            Assert.Equal(0, DbMainModContactEditLinks.EditContactLinks(frm, sThis))
+        End Using
         Dim link = ApiContactLink.GetContactLinks(sThis).ContactLinks.Single()
         Assert.Equal({sPicked, sThis, "advises"}, {link.EntryIDA, link.EntryIDB, link.Description})
     End Sub
@@ -54,20 +51,17 @@ Public Class ToolsAndAdminJobTests
         Dim sRiver As String = NewContact("Hank", "Zipdist", sCity:="Hoboken", sState:="NJ", sZip:="07030-1234")
         Dim sFar As String = NewContact("Fay", "Zipdist", sCity:="Chicago", sState:="IL", sZip:="60601")
         Dim found As List(Of String) = Nothing
-        OnMainForm(
-            Sub(frm)
-                Answering(
-                    Function(f)
-                        If Not TypeOf f Is frmSearchByZipDistance Then Return False
-                        Ctl(Of TextBox)(f, "txtZipCode").Text = "10001"
-                        Ctl(Of TextBox)(f, "txtDistance").Text = "5"
-                        Ctl(Of Button)(f, "btnFindZips").PerformClick()
-                        Ctl(Of Button)(f, "cmdSearch").PerformClick()
-                        Return True
-                    End Function,
-                    Sub() DbMainModSearch.ZipDistance(frm))
-                found = frm.CurrentSREidList()
-            End Sub)
+        Using frm = MainForm(),
+              search As New DialogAnswer(Of frmSearchByZipDistance)(
+                  Sub(f)
+                      Ctl(Of TextBox)(f, "txtZipCode").Text = "10001"
+                      Ctl(Of TextBox)(f, "txtDistance").Text = "5"
+                      Click(f, "btnFindZips")
+                      Click(f, "cmdSearch")
+                  End Sub)
+            DbMainModSearch.ZipDistance(frm)
+            found = frm.CurrentSREidList()
+        End Using
         Assert.Contains(sNear, found)
         Assert.Contains(sRiver, found)
         Assert.DoesNotContain(sFar, found)
@@ -91,24 +85,16 @@ Public Class ToolsAndAdminJobTests
         Dim sOld As String = NewContact("Dora", "Dupmatch", sCity:="Boston", sState:="MA", sZip:="02108", sEmail:="dora@dup.example")
         Dim sNew As String = NewContact("Dorothy", "Dupmatch", sCity:="Boston", sState:="MA", sZip:="02108", sEmail:="DORA@dup.example")
         Dim sOther As String = NewContact("Dan", "Dupmatch", sCity:="Boston", sState:="MA", sZip:="02108", sEmail:="dan@dup.example")
-        OnMainForm(
-            Sub(frm)
-                Answering(
-                    Function(f)
-                        If TypeOf f Is DupAutoMergeForm Then
-                            Ctl(Of RadioButton)(f, "radEmail").Checked = True
-                            Ctl(Of Button)(f, "cmdOK").PerformClick()
-                        ElseIf TypeOf f Is frmMsg AndAlso Ctl(Of Button)(f, "cmdYes").Visible Then
-                            Ctl(Of Button)(f, "cmdYes").PerformClick()
-                        ElseIf TypeOf f Is DupAutoMergeStatusForm Then
-                            Ctl(Of Button)(f, "btnClose").PerformClick()
-                        Else
-                            Return False
-                        End If
-                        Return True
-                    End Function,
-                    Sub() Assert.Equal(0, DbMainModDupAutoMergeNet.DupContactAutoMerge(frm)))
-            End Sub)
+        Using frm = MainForm(),
+              merge As New DialogAnswer(Of DupAutoMergeForm)(
+                  Sub(f)
+                      Ctl(Of RadioButton)(f, "radEmail").Checked = True
+                      Click(f, "cmdOK")
+                  End Sub),
+              messages = AnswerMessages(),
+              status As New DialogAnswer(Of DupAutoMergeStatusForm)(Sub(f) Click(f, "btnClose"))
+            Assert.Equal(0, DbMainModDupAutoMergeNet.DupContactAutoMerge(frm))
+        End Using
         ' The newer of the two is merged into the older one and deleted.
         Dim ids As New AccItemIDs
         ids.Add(New AccItemID With {.ItemID = "PNA_Last", .ItemData = "Dupmatch"})
@@ -133,21 +119,11 @@ Public Class ToolsAndAdminJobTests
     <Fact>
     Public Sub WebSiteAndDialGoToTheDesktopOpener()
         ' CONTACT > Go To Contact Web Site / Dial Phone hand the URL or tel: to the desktop (xdg-open here).
-        If Environment.OSVersion.Platform = PlatformID.Win32NT Then Return
-        Dim sDir As String = IO.Path.Combine(IO.Path.GetTempPath(), "pbopen" & Guid.NewGuid().ToString("N"))
-        IO.Directory.CreateDirectory(sDir)
-        Dim sLog As String = IO.Path.Combine(sDir, "opened.txt")
-        IO.File.WriteAllText(IO.Path.Combine(sDir, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" >> '" & sLog & "'" & vbLf)
-        Process.Start("chmod", "+x " & IO.Path.Combine(sDir, "xdg-open")).WaitForExit()
-        Dim sPath As String = Environment.GetEnvironmentVariable("PATH")
-        Environment.SetEnvironmentVariable("PATH", sDir & ":" & sPath)
-        Try
-            Assert.Equal(0, New clsShellExec3().StartProcessAndWait(10, "tel:2125550101"))
-            Assert.Equal(0, New clsShellExec3().StartProcessAndWait(10, "http://www.acme.example/a b"))
-        Finally
-            Environment.SetEnvironmentVariable("PATH", sPath)
-        End Try
-        Assert.Equal({"tel:2125550101", "http://www.acme.example/a b"}, IO.File.ReadAllLines(sLog))
+        Assert.Equal({"tel:2125550101", "http://www.acme.example/a b"}, OpenedByDesktop(
+            Sub()
+                Assert.Equal(0, New clsShellExec3().StartProcessAndWait(10, "tel:2125550101"))
+                Assert.Equal(0, New clsShellExec3().StartProcessAndWait(10, "http://www.acme.example/a b"))
+            End Sub))
     End Sub
 
 End Class

@@ -1,8 +1,5 @@
 Imports System.Configuration
 Imports System.IO
-Imports System.IO.Pipes
-Imports System.Reflection
-Imports System.Text
 
 ''' <summary>
 ''' The tool bar's jobs through its own classes: scripts saved with IxreriaScriptFile and run by
@@ -10,16 +7,7 @@ Imports System.Text
 ''' the phone book pipe request. One collection: the store is the program's one My.Settings.
 ''' </summary>
 Public Class SelvenoTests
-    Implements IDisposable
-    Private ReadOnly msDir As String = Path.Combine(Path.GetTempPath(), "selveno-tests-" & Guid.NewGuid.ToString("N"))
-
-    Public Sub New()
-        Directory.CreateDirectory(msDir)
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Directory.Delete(msDir, True)
-    End Sub
+    Inherits TempFolderTests
 
     Private Function WriteScript(ByVal sName As String, ByVal sVars As String(), ByVal sCode As String()) As String
         Dim f As New IxreriaScriptFile
@@ -182,31 +170,23 @@ Public Class SelvenoTests
         Dim sText As String = "Mr. John Q. Smith" & vbCrLf & "Acme Widgets Inc." & vbCrLf & "12 Main Street" & vbCrLf &
             "Springfield, IL 62704" & vbCrLf & "Phone: 555-123-4567" & vbCrLf & "Direct: 555-1234567" & vbCrLf & "john@acme.example" & vbCrLf & "www.acme.example"
         Dim args As Object() = {sText, New String(0) {}}
-        Dim iLines As Integer = CInt(myCall(m, "ParseLines", args))
+        Dim iLines As Integer = CInt(CallPrivate(m, "ParseLines", args))
         Assert.Equal(8, iLines)
-        myCall(m, "LinesToData", {iLines, args(1), 0})
+        CallPrivate(m, "LinesToData", iLines, args(1), 0)
         Assert.Equal("John", m.gName.NFirst)
         Assert.Equal("Smith", m.gName.NLast)
         Assert.Equal(1, m.gAddrNum)
         Assert.Equal("12 Main Street", m.gAddr(0).Street1)
         Assert.Equal("Springfield", m.gAddr(0).City)
         Assert.Equal("62704", m.gAddr(0).Zip)
-        Dim p As AccIXRERIAContact.PhoneType() = CType(myField(m, "gPhone"), AccIXRERIAContact.PhoneType())
+        Dim p As AccIXRERIAContact.PhoneType() = Member(Of AccIXRERIAContact.PhoneType())(m, "gPhone")
         Assert.Equal("555", p(0).PACode)
         Assert.Equal("123-4567", p(0).PNum)
         Assert.Equal("555-1234567", p(1).PNum)
         Assert.Equal("", p(1).PExt)
-        Assert.Equal("john@acme.example", CType(myField(m, "gEmail"), AccIXRERIAContact.EmailType())(0).EAddr)
-        Assert.Equal("www.acme.example", CType(myField(m, "gWeb"), AccIXRERIAContact.WebType())(0).WAddr)
+        Assert.Equal("john@acme.example", Member(Of AccIXRERIAContact.EmailType())(m, "gEmail")(0).EAddr)
+        Assert.Equal("www.acme.example", Member(Of AccIXRERIAContact.WebType())(m, "gWeb")(0).WAddr)
     End Sub
-
-    Private Shared Function myCall(ByVal o As Object, ByVal sName As String, ByVal args As Object()) As Object
-        Return o.GetType().GetMethod(sName, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(o, args)
-    End Function
-
-    Private Shared Function myField(ByVal o As Object, ByVal sName As String) As Object
-        Return o.GetType().GetField(sName, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(o)
-    End Function
 
     ''' <summary>
     ''' A phone book request goes over the pipe (oapipepb; here a pipe of its own) as NUL, module,
@@ -215,24 +195,14 @@ Public Class SelvenoTests
     ''' </summary>
     <Fact>
     Public Sub PhoneBookRequest_GoesOverThePipe()
-        Dim sRequest As String = Nothing
         Dim sPipe As String = "selveno-test-" & Guid.NewGuid.ToString("N")
-        Using server As New NamedPipeServerStream(sPipe, PipeDirection.InOut, 1)
-            Dim th As New Threading.Thread(Sub()
-                                               server.WaitForConnection()
-                                               WriteFrame(server, "I am " & sPipe)
-                                               sRequest = ReadFrame(server)
-                                               WriteFrame(server, "OK:7")
-                                           End Sub)
-            th.Start()
-            Dim c As New AccPipeClientToPB
-            c.CheckServerWindowText = False
-            c.ConnectTo = sPipe
-            Assert.Equal(0, c.ExecuteAPICommand("NEWENTRY 1"))
-            th.Join(5000)
-            Assert.Equal("OK:7", c.Result)
-        End Using
-        Assert.Equal(Chr(0) & Process.GetCurrentProcess.MainModule.ModuleName & ":oapb:api:NEWENTRY 1", sRequest)
+        Dim server = ServeOnce(sPipe, "OK:7")
+        Dim c As New AccPipeClientToPB
+        c.CheckServerWindowText = False
+        c.ConnectTo = sPipe
+        Assert.Equal(0, c.ExecuteAPICommand("NEWENTRY 1"))
+        Assert.Equal("OK:7", c.Result)
+        Assert.Equal(Chr(0) & Process.GetCurrentProcess.MainModule.ModuleName & ":oapb:api:NEWENTRY 1", server.Result)
     End Sub
 
 End Class

@@ -6,34 +6,13 @@ Imports Xunit
 ' Drives the editor form's own file, password and compile code (its private members, as the
 ' menu handlers call them). The forms need a display: run under xvfb-run.
 Public Class EditorFileTests
-    Implements IDisposable
-
-    Private ReadOnly msDir As String = Path.Combine(Path.GetTempPath(), "csedit-tests-" & Guid.NewGuid().ToString("N"))
-
-    Public Sub New()
-        Directory.CreateDirectory(msDir)
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Directory.Delete(msDir, True)
-    End Sub
+    Inherits TempFolderTests
 
     Private Shared Function NewEditor() As csedit.frmCSEditor
         Dim ed As New csedit.frmCSEditor
         ' The Load event allocates the recent-files list before any open or save.
         CallPrivate(ed, "myLoadMRU")
         Return ed
-    End Function
-
-    Private Shared Function CallPrivate(o As Object, sName As String, ParamArray args() As Object) As Object
-        Return o.GetType().GetMethod(sName, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(o, args)
-    End Function
-
-    Private Shared Function Member(Of T)(o As Object, sName As String) As T
-        Dim flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance
-        Dim p As PropertyInfo = o.GetType().GetProperty(sName, flags)
-        If p IsNot Nothing Then Return CType(p.GetValue(o), T)
-        Return CType(o.GetType().GetField(sName, flags).GetValue(o), T)
     End Function
 
     Private Shared Sub SetField(o As Object, sName As String, value As Object)
