@@ -23,7 +23,7 @@ passed=0; failed=0
 for proj in $(dotnet sln All.sln list | grep -E '^tests' | tr '\\' '/'); do
   dir=$(dirname "$proj"); name=$(basename "$proj"); name=${name%.*}
   dll="$dir/bin/Debug/net48/$name.dll"
-  out=$(timeout 900 mono "$RUNNER" "$dll" -noshadow -parallel none 2>&1)
+  out=$(timeout -k 10 900 mono "$RUNNER" "$dll" -noshadow -parallel none 2>&1)
   echo "$out" | grep -E -A8 '\[FAIL\]|Total:' | head -60
   total=$(echo "$out" | sed -n 's/.*Total: \([0-9]*\), Errors: \([0-9]*\), Failed: \([0-9]*\), Skipped: \([0-9]*\).*/\1 \2 \3 \4/p' | tail -1)
   if [ -z "$total" ]; then echo "$name: the runner gave no summary"; echo "$out" | tail -20; failed=$((failed+1)); continue; fi
