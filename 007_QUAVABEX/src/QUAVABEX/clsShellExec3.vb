@@ -42,7 +42,8 @@ Public Class clsShellExec3
       ' The path is quoted so that spaces in it are not read as the start of arguments. sParams is
       ' appended unquoted.
       Dim sShell As String = """" & sFile & """"
-      If myMonoHost(sFile).Length > 0 Then sShell = """" & myMonoHost(sFile) & """ " & sShell
+      Dim sHost As String = myMonoHost(sFile)
+      If sHost.Length > 0 Then sShell = """" & sHost & """ " & sShell
       If sParams.Length > 0 Then
         sShell &= " " & sParams
       End If
@@ -88,6 +89,7 @@ PROC_ERR:
       msErrorDescription = "Unable to launch the file. FileName is blank."
     Else
       oProcess = New System.Diagnostics.Process()
+      Dim sHost As String = myMonoHost(sFile)
       With oProcess.StartInfo
         .FileName = sFile
         .UseShellExecute = True
@@ -101,9 +103,9 @@ PROC_ERR:
           .FileName = "xdg-open"
           .Arguments = """" & sFile.Trim(""""c) & """"
           .UseShellExecute = False
-        ElseIf myMonoHost(sFile).Length > 0 Then
+        ElseIf sHost.Length > 0 Then
           .Arguments = """" & sFile.Trim(""""c) & """ " & sParams
-          .FileName = myMonoHost(sFile)
+          .FileName = sHost
           .UseShellExecute = False
         End If
       End With
