@@ -14,6 +14,8 @@ namespace ApiServer
         public bool IsAdmin;
         /// <summary>The user's half of the e-mail marketing and desktop sync switches (Options/FeatureStatus).</summary>
         public bool IsDisableEmailMarketingUser, IsDisableOutlookSyncUser;
+        /// <summary>Whether the user has set up and confirmed login recovery (Session/RecoveryStatus).</summary>
+        public DorvaZa.Session.RecoveryStatusResult Recovery;
         public List<string> ProxyTo = new List<string>();
     }
 
@@ -28,6 +30,9 @@ namespace ApiServer
         public string MapSearchUrl, MapDirectionsUrl;
         /// <summary>The account's feature switches (Options/FeatureStatus); a true flag turns a feature off.</summary>
         public DorvaZa.Options.FeatureStatusResult Features;
+        /// <summary>What Session/Login allows to be kept for auto login, and its message after a login (none unless given).</summary>
+        public bool AutoLoginAccount, AutoLoginUser, AutoLoginPassword;
+        public string InfoMessage = "";
     }
 
     public class Sess

@@ -86,6 +86,9 @@ namespace ApiServer
 
         /// <summary>Where a folder shows: public root, or its owner's My Folders (and the shared root for those it is shared with).</summary>
         public static string Root(FolderRec f) => f.IsPublic ? NullGuid + "/2" : f.OwnerUid + "/201";
+        /// <summary>Who may put contacts in and out of a folder and its lists: a public one everyone unless read-only (then the administrator and
+        /// those with full access), another all but those it is shared with read-only.</summary>
+        public static bool MayLink(FolderRec f, Sess s) => f.IsPublic ? !f.IsAccessReadOnly || s.User.IsAdmin || f.AccessFullUserIDs.Any(u => Db.Same(u, s.Uid)) : !f.AccessReadOnlyUserIDs.Any(u => Db.Same(u, s.Uid));
         public static bool SharedWith(FolderRec f, string uid) => new[] { f.AccessFullUserIDs, f.AccessEditLinksOnlyUserIDs, f.AccessReadOnlyUserIDs }.Any(l => l.Any(x => Db.Same(x, uid)));
         public static IEnumerable<FolderRec> InRoot(string root, string uid) => Folders.Values.Where(f =>
             root.EndsWith("/1") && root.StartsWith(NullGuid) ? !f.IsPublic && SharedWith(f, uid) : Db.Same(Root(f), root));

@@ -223,12 +223,15 @@ namespace ApiServer.Api
         public static object MyFolderCreate(MyFolderCreateRequest r, Sess s) => new MyFolderCreateResult { FolderID = New(s, r.Name, false, string.IsNullOrEmpty(r.UserID) ? null : r.UserID).FolderID };
         public static object PublicCreate(PublicCreateRequest r, Sess s) => new PublicCreateResult { FolderID = New(s, r.Name, true).FolderID };
 
+        /// <summary>Who may edit a folder (and its lists): a public one the administrator, another the owner and those with full access.</summary>
+        public static bool MayEdit(FolderRec f, Sess s) => f != null && (f.IsPublic ? s.User.IsAdmin : Db.Same(f.OwnerUid, s.Uid) || f.AccessFullUserIDs.Any(u => Db.Same(u, s.Uid)));
+
         static T EditGet<T>(string id, Sess s) where T : ResultBaseEditGet, new()
         {
             var f = Pb.Folders.Get(id);
-            if (f == null) return new T { FolderID = id ?? "", CanEdit = true };
+            if (f == null) return new T { FolderID = id ?? "", NotFound = true };
             var g = Cal.Convert<T>(f);
-            g.CanEdit = f.IsPublic ? s.User.IsAdmin : Db.Same(f.OwnerUid, s.Uid) || f.AccessFullUserIDs.Any(u => Db.Same(u, s.Uid));
+            g.CanEdit = MayEdit(f, s);
             return g;
         }
         public static object MyFolderEditGet(MyFolderEditGetRequest r, Sess s) => EditGet<MyFolderEditGetResult>(r.FolderID, s);
@@ -298,16 +301,16 @@ namespace ApiServer.Api
         public static object MyListCreate(MyListCreateRequest r, Sess s) => new MyListCreateResult { ListID = New(s, r.Name, r.FolderID, r.ParentListID).ListID };
         public static object PublicCreate(PublicCreateRequest r, Sess s) => new PublicCreateResult { ListID = New(s, r.Name, r.FolderID, r.ParentListID).ListID };
 
-        static T EditGet<T>(string id) where T : ResultBaseEditGet, new()
+        static T EditGet<T>(string id, Sess s) where T : ResultBaseEditGet, new()
         {
             var l = Pb.Lists.Get(id);
             if (l == null) return new T { ListID = id, NotFound = true };
             var g = Cal.Convert<T>(l);
-            g.CanEdit = true;
+            g.CanEdit = Folder.MayEdit(Pb.Folders.Get(l.FolderID), s);
             return g;
         }
-        public static object MyListEditGet(MyListEditGetRequest r, Sess s) => EditGet<MyListEditGetResult>(r.ListID);
-        public static object PublicEditGet(PublicEditGetRequest r, Sess s) => EditGet<PublicEditGetResult>(r.ListID);
+        public static object MyListEditGet(MyListEditGetRequest r, Sess s) => EditGet<MyListEditGetResult>(r.ListID, s);
+        public static object PublicEditGet(PublicEditGetRequest r, Sess s) => EditGet<PublicEditGetResult>(r.ListID, s);
 
         static bool Rename(string id, string name, Sess s)
         {
@@ -377,13 +380,17 @@ namespace ApiServer.Api
 
     public static class ContactFolderLinks
     {
-        /// <summary>Puts one contact in and out of folders, lists and phone books named by UniqueID.</summary>
+        /// <summary>Puts one contact in and out of folders, lists and phone books named by UniqueID; a folder or list whose contacts
+        /// the caller may not change is left as it is and listed as denied.</summary>
         public static object Update(UpdateRequest r, Sess s)
         {
             bool changed = false;
-            foreach (var u in r.AddUniqueIDs ?? new List<string>()) changed |= Pb.Of(Pb.Key(u)).Add(r.EntryID);
-            foreach (var u in r.RemoveUniqueIDs ?? new List<string>()) changed |= Pb.Of(Pb.Key(u)).Remove(r.EntryID);
-            return new UpdateResult { EntryID = r.EntryID, IsChanged = changed, DeniedFolderUniqueIDs = new List<string>() };
+            var add = r.AddUniqueIDs ?? new List<string>(); var remove = r.RemoveUniqueIDs ?? new List<string>();
+            Func<string, bool> may = u => !(Pb.Folders.Get(Pb.Lists.Get(Pb.Key(u))?.FolderID ?? Pb.Key(u)) is FolderRec f) || Pb.MayLink(f, s);
+            foreach (var u in add.Where(may)) changed |= Pb.Of(Pb.Key(u)).Add(r.EntryID);
+            foreach (var u in remove.Where(may)) changed |= Pb.Of(Pb.Key(u)).Remove(r.EntryID);
+            var denied = add.Concat(remove).Where(u => !may(u)).ToList();
+            return new UpdateResult { EntryID = r.EntryID, IsChanged = changed, PermissionDenied = denied.Count > 0, FolderDenied = denied.Count > 0, DeniedFolderUniqueIDs = denied };
         }
     }
 }

@@ -68,7 +68,7 @@ namespace ApiServer.Api
             foreach (var x in roots.Where(x => x.CanHaveFolders || x.IsSharedFolders))
                 x.Folders = Pb.InRoot(x.UniqueID, s.Uid).Where(f => (r.IncludeDeleted || !f.IsDeleted) && (eid == null || Pb.Of(f.FolderID).Contains(eid))).OrderBy(f => f.Name).Select(f =>
                 {
-                    bool edit = f.IsPublic ? !f.IsAccessReadOnly || s.User.IsAdmin || f.AccessFullUserIDs.Any(u => Db.Same(u, s.Uid)) : !f.AccessReadOnlyUserIDs.Any(u => Db.Same(u, s.Uid));
+                    bool edit = Pb.MayLink(f, s);
                     bool manage = f.IsPublic ? s.User.IsAdmin : !x.IsSharedFolders || f.AccessFullUserIDs.Any(u => Db.Same(u, s.Uid));
                     var uid = x.UniqueID + ":" + f.FolderID + "/300";
                     return new FolderItem { FolderID = f.FolderID, Name = f.Name, UniqueID = uid, IsDeleted = f.IsDeleted, IsInactive = r.IncludeInactiveFolderStatus && ItemList.Flag(s, "Inactive", f.FolderID),

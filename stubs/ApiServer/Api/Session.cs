@@ -22,7 +22,7 @@ namespace ApiServer.Api
                 IsSuccess = true, AccountID = s.Aid, UserID = u.UserID, SessionID = s.Sid, UserFirstName = u.First, UserLastName = u.Last,
                 IsAdmin = u.IsAdmin, UserCountLimit = Db.Acc.Users.Count, WasLoggedIn = was,
                 PhoneBookName = r.GetPhoneBookName ? Db.Acc.PhoneBookName : null,
-                AutoLoginAccount = true, AutoLoginUser = true, AutoLoginPassword = true, InfoMessage = ""
+                AutoLoginAccount = Db.Acc.AutoLoginAccount, AutoLoginUser = Db.Acc.AutoLoginUser, AutoLoginPassword = Db.Acc.AutoLoginPassword, InfoMessage = Db.Acc.InfoMessage
             };
         }
 
@@ -37,7 +37,7 @@ namespace ApiServer.Api
             return a;
         }
 
-        public static object RecoveryStatus(RecoveryStatusRequest r, Sess s) => new RecoveryStatusResult();
+        public static object RecoveryStatus(RecoveryStatusRequest r, Sess s) => Db.Copy(s.User.Recovery) ?? new RecoveryStatusResult();
     }
 }
 
