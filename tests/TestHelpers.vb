@@ -102,6 +102,10 @@ Public Module StandInServer
             End Try
         Next
         QUAVABEX.ApiHttpClient.InitializeHttpClient()
+#If PHONEBOOK Then
+        ' As the phone book's start does before its login.
+        QUAVABEX.modFormsAfterDialog.StartEnableFormsAfterDialog()
+#End If
     End Sub
 
     ''' <summary>Lets the forms run until cond holds, at most 15 s; whether it held.</summary>
@@ -144,13 +148,10 @@ Public Module StandInServer
 
     ''' <summary>
     ''' The phone book's main window as its start makes it (MAIN1.gDbmainFrm set up, shown, loaded,
-    ''' its startup search run; under Mono the start's Idle handler that enables windows again under
-    ''' a hidden dialog), with the given contacts, if any, as its search result, the first one active.
+    ''' its startup search run), with the given contacts, if any, as its search result, the first one active.
     ''' Dispose it after, don't close it: closing it is the program's exit, which logs out.
     ''' </summary>
     Public Function MainForm(ParamArray sEntryIDs() As String) As QUAVABEX.DbmainFrm
-        RemoveHandler Application.Idle, enableAfterDialog
-        AddHandler Application.Idle, enableAfterDialog
         Dim frm As New QUAVABEX.DbmainFrm
         QUAVABEX.MAIN1.gDbmainFrm = frm
         AddHandler frm.Disposed, Sub() If QUAVABEX.MAIN1.gDbmainFrm Is frm Then QUAVABEX.MAIN1.gDbmainFrm = Nothing
@@ -162,8 +163,6 @@ Public Module StandInServer
         If sEntryIDs.Length > 0 Then Xunit.Assert.Equal(0, frm.SRDisplay.SearchByEntryIDList(sEntryIDs.ToList(), "test", False))
         Return frm
     End Function
-    Private ReadOnly enableAfterDialog As EventHandler = CType([Delegate].CreateDelegate(GetType(EventHandler),
-        GetType(QUAVABEX.DbmainFrm).Assembly.GetType("QUAVABEX.modFormsAfterDialog").GetMethod("EnableFormsAfterDialog", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)), EventHandler)
 
     ''' <summary>
     ''' The links the program hands to the desktop's opener (xdg-open) while the action runs: an

@@ -8,9 +8,13 @@ Public Class AccCommTests
     Public Sub ShellExecuteOpen_StartsProgramWithParamsInWorkingDirectory()
         Dim dir = Path.Combine(Path.GetTempPath(), "acc-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(dir)
-        Assert.Equal(0, AccCommModule.ShellExecuteOpen("touch", "opened.txt", dir, False, 0))
-        SpinWait.SpinUntil(Function() File.Exists(Path.Combine(dir, "opened.txt")), 5000)
-        Assert.True(File.Exists(Path.Combine(dir, "opened.txt")))
+        Try
+            Assert.Equal(0, AccCommModule.ShellExecuteOpen("touch", "opened.txt", dir, False, 0))
+            SpinWait.SpinUntil(Function() File.Exists(Path.Combine(dir, "opened.txt")), 5000)
+            Assert.True(File.Exists(Path.Combine(dir, "opened.txt")))
+        Finally
+            Directory.Delete(dir, True)
+        End Try
     End Sub
 
     <Fact>

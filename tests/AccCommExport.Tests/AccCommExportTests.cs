@@ -50,9 +50,16 @@ namespace AccCommExport.Tests
         {
             string dir = Path.Combine(Path.GetTempPath(), "acce-" + Guid.NewGuid().ToString("N"));
             Directory.CreateDirectory(dir);
-            Assert.Equal(0, AccCommModule.ShellExecuteOpen("touch", "opened.txt", dir, true, 500));
-            SpinWait.SpinUntil(() => File.Exists(Path.Combine(dir, "opened.txt")), 5000);
-            Assert.True(File.Exists(Path.Combine(dir, "opened.txt")));
+            try
+            {
+                Assert.Equal(0, AccCommModule.ShellExecuteOpen("touch", "opened.txt", dir, true, 500));
+                SpinWait.SpinUntil(() => File.Exists(Path.Combine(dir, "opened.txt")), 5000);
+                Assert.True(File.Exists(Path.Combine(dir, "opened.txt")));
+            }
+            finally
+            {
+                Directory.Delete(dir, true);
+            }
         }
 
         [Fact]

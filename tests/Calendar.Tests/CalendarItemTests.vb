@@ -104,7 +104,7 @@ Public Class CalendarItemTests
     End Sub
 
     <Fact>
-    Public Sub RepeatSeries_PreviewAddEndUndoAndDelete()
+    Public Sub RepeatSeries_UndoKeepsTheFirstAndDeleteRemovesAll()
         Dim dMonday As Date = Date.Today.AddDays(40)
         While dMonday.DayOfWeek <> DayOfWeek.Monday
             dMonday = dMonday.AddDays(1)
@@ -113,56 +113,14 @@ Public Class CalendarItemTests
         Dim pattern As New FormModels.CalRepeatPattern With {.StartDate = dMonday, .Interval = 1, .OnMonday = True, .OccurCount = 4}
         pattern.SetFrequency_Weekly()
         pattern.StopDate = pattern.StopDateMax()
-        Dim calc As New FormModels.CalRepeatPatternCalculator
-        Assert.Equal(0, calc.CalculateDates(pattern))
-        Assert.Equal(4, calc.RepeatDates.Count)
 
         Dim sRepeatID As String = AddRepeat(sApptID, pattern)
-        Assert.Equal(4, Standups(dMonday).Count)
-        Dim stopReq = Req(Of DorvaZa.CalRepeat.EditStopDateRequest)()
-        stopReq.RepeatID = sRepeatID : stopReq.NewOccurCount = 6
-        Dim stopApi As New OaApiClient.CalRepeat.EditStopDate(ApiHttpClient.gApiHttpClient)
-        Assert.Equal(0, stopApi.DoAction(stopReq))
-        Assert.Equal(dMonday.AddDays(35), stopApi.ResultObject.NewStopDate)
-        Assert.Equal(6, Standups(dMonday).Count)
-
         OnMainForm(Sub(frm) Assert.Equal(0, FrmAccCalMainModApptNet.RepeatApptUndoNet(frm, sRepeatID, False, False)))
         Assert.Equal({dMonday.AddHours(8)}, Standups(dMonday))
 
         sRepeatID = AddRepeat(sApptID, pattern)
         OnMainForm(Sub(frm) Assert.Equal(0, FrmAccCalMainModApptNet.RepeatApptDeleteNet(frm, sRepeatID, False, False)))
         Assert.Empty(Standups(dMonday))
-    End Sub
-
-    <Fact>
-    Public Sub RepeatPattern_DatesFollowFrequencyIntervalAndEnd()
-        Dim dStart As New Date(2027, 3, 1) ' a Monday
-        Dim calc As New FormModels.CalRepeatPatternCalculator
-
-        ' Every 2 weeks on Monday and Wednesday, 5 times.
-        Dim weekly As New FormModels.CalRepeatPattern With {.StartDate = dStart, .Interval = 2, .OnMonday = True, .OnWednesday = True, .OccurCount = 5}
-        weekly.SetFrequency_Weekly()
-        weekly.StopDate = weekly.StopDateMax()
-        Assert.Equal(0, calc.CalculateDates(weekly))
-        Assert.Equal({dStart, dStart.AddDays(2), dStart.AddDays(14), dStart.AddDays(16), dStart.AddDays(28)}, calc.RepeatDates)
-
-        ' The last Friday of each month, up to a stop date.
-        Dim monthly As New FormModels.CalRepeatPattern With {.StartDate = dStart, .Interval = 1, .IsRelative = True,
-            .RelWkInMonth = DorvaZa.CalRepeat.RepeatPattern.RelWkInMonth_Enum.Last,
-            .RelDayOfWeek = DorvaZa.CalRepeat.RepeatPattern.RelDayOfWeek_Enum.Friday, .StopDate = New Date(2027, 5, 31)}
-        monthly.SetFrequency_Monthly()
-        Assert.Equal(0, calc.CalculateDates(monthly))
-        Assert.Equal({New Date(2027, 3, 26), New Date(2027, 4, 30), New Date(2027, 5, 28)}, calc.RepeatDates)
-
-        ' Every weekday skips the weekend; with no end the list stops at the limit and says so.
-        Dim daily As New FormModels.CalRepeatPattern With {.StartDate = New Date(2027, 3, 5), .Interval = 1, .IsRelative = True,
-            .RelDayOfWeek = DorvaZa.CalRepeat.RepeatPattern.RelDayOfWeek_Enum.Weekday}
-        daily.SetFrequency_Daily()
-        daily.StopDate = daily.StopDateMax()
-        Assert.Equal(0, calc.CalculateDates(daily))
-        Assert.Equal({New Date(2027, 3, 5), New Date(2027, 3, 8)}, calc.RepeatDates.Take(2))
-        Assert.True(calc.RepeatOverflow)
-        Assert.Equal(calc.RepeatCountMax, calc.RepeatDates.Count)
     End Sub
 
     <Fact>

@@ -192,6 +192,38 @@ Public Class ContactJobTests
     End Sub
 
     <Fact>
+    Public Sub J15_NewFolderAndAListInItAreMadeAndShownInTheFolderTree()
+        ' With all folders shown, FOLDERS > New Folder in the user's own folders, then New List with
+        ' that folder selected.
+        mMain.cboFolders.SelectedItem = "Show All Folders"
+        Dim sRoot As String = AccFolderUniqueID.MyFoldersRootUniqueID(ApiCredentials.gApiUid)
+        Using messages = AnswerMessages(),
+              folder As New DialogAnswer(Of frmNewFolderNet)(
+                  Sub(f)
+                      Dim roots = Ctl(Of TreeView)(f, "tvRoots")
+                      roots.SelectedNode = roots.Nodes(sRoot)
+                      Ctl(Of TextBox)(f, "txtName").Text = "Suppliers"
+                      Click(f, "cmdOK")
+                  End Sub)
+            DbMainModFolders.NewFolderNet(mMain)
+        End Using
+        Dim sFolderID As String = Pb.Folders.Values.Single(Function(x) x.Name = "Suppliers").FolderID
+        Dim sFolder As String = AccFolderUniqueID.MyFolderUniqueID(ApiCredentials.gApiUid, sFolderID)
+        mMain.tvFolders.SelectedNode = mMain.tvFolders.Nodes.Find(sFolder, True).Single()
+        Using messages = AnswerMessages(),
+              list As New DialogAnswer(Of frmNewListNet)(
+                  Sub(f)
+                      Ctl(Of TextBox)(f, "txtName").Text = "Local Suppliers"
+                      Click(f, "cmdOK")
+                  End Sub)
+            DbMainModFolders.NewFolderListNet(mMain, "", "")
+        End Using
+        Dim made = Pb.Lists.Values.Single(Function(x) x.Name = "Local Suppliers")
+        Assert.Equal(sFolderID, made.FolderID)
+        Assert.Single(mMain.tvFolders.Nodes.Find(AccFolderUniqueID.ListUniqueID(sFolder, made.ListID), True))
+    End Sub
+
+    <Fact>
     Public Sub J16_ContactIsPutInMyPhoneBookFromItsFolderChecks()
         Dim sEid As String = Selected(NewContact("Flo", "Foldered"))
         Dim sMyPB As String = AccFolderUniqueID.MyPBRootUniqueID(ApiCredentials.gApiUid)

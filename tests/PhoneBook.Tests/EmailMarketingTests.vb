@@ -57,25 +57,43 @@ Public Class EmailMarketingTests
 
     <Fact>
     Public Sub J38_J40_ConsolesDeleteAndUndelete()
-        Dim bAll As Boolean
-        Dim oDel As New OaApiClient.EVerifiedEmail.Delete(ApiHttpClient.gApiHttpClient)
-        Dim rqDel = Req(Of DorvaZa.EVerifiedEmail.DeleteRequest)() : rqDel.VerifiedEmailID = msVerifiedEmailID
-        Dim sid As String = msVerifiedEmailID
-        Try
-            Assert.Equal(0, oDel.DoAction(rqDel))
-            Assert.True(oDel.ResultObject.IsSaved)
-            Assert.False(ApiEVerifiedEmailConsole.IsVerifiedEmailIDFound(ApiEVerifiedEmailConsole.GetVerifiedEmailConsoleAccessViewAsList(False, bAll), sid))
-            Assert.True(ApiEVerifiedEmailConsole.IsVerifiedEmailIDFound(ApiEVerifiedEmailConsole.GetVerifiedEmailConsoleAccessViewAsList(True, bAll), sid))
-            ' A deleted sender can't be sent from.
-            Assert.True(ApiESendCampaign.GetVerifiedEmailCheck(sid, "").IsDeleted)
-        Finally
-            Dim oUn As New OaApiClient.EVerifiedEmail.Undelete(ApiHttpClient.gApiHttpClient)
-            Dim rqUn = Req(Of DorvaZa.EVerifiedEmail.UndeleteRequest)() : rqUn.VerifiedEmailID = sid
-            Assert.Equal(0, oUn.DoAction(rqUn))
-        End Try
-        Assert.True(ApiEVerifiedEmailConsole.IsVerifiedEmailIDFound(ApiEVerifiedEmailConsole.GetVerifiedEmailConsoleAccessViewAsList(False, bAll), sid))
-        ' The documents console lists the data file's documents.
-        Assert.True(ApiEEmailMergeDocConsole.IsEmailMergeDocIDFound(ApiEEmailMergeDocConsole.GetEmailMergeDocConsoleAccessViewAsList(False, bAll), WelcomeDocID))
+        ' MARKETING > Console > Campaigns, and its Verified Emails console.
+        Dim rqQuick = Req(Of DorvaZa.ESendCampaign.CreateQuickRequest)()
+        rqQuick.Name = "Console test" : rqQuick.WebsiteID = msWebsiteID : rqQuick.VerifiedEmailID = msVerifiedEmailID : rqQuick.EmailMergeDocID = WelcomeDocID
+        Dim quick As New OaApiClient.ESendCampaign.CreateQuick(ApiHttpClient.gApiHttpClient)
+        Assert.Equal(0, quick.DoAction(rqQuick))
+        Using campaigns As New frmEMCampaignConsoleApi
+            Assert.Equal(0, campaigns.SetupForEdit(""))
+            DeleteAndUndelete(campaigns, quick.ResultObject.CampaignID)
+        End Using
+        Using senders As New frmEMVerifiedEmailConsoleApi
+            Assert.Equal(0, senders.SetupForEdit())
+            DeleteAndUndelete(senders, msVerifiedEmailID)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Deletes the item through the console's Delete, confirmed, then brings it back through Undelete,
+    ''' picked in the console of deleted items; checks the console's rows after each.
+    ''' </summary>
+    Private Shared Sub DeleteAndUndelete(Of T As Form)(console As T, sID As String)
+        Dim rows = Function(f As Form) Member(Of CYVEVEXControls.cyvevexListView)(f, "lvwItems")
+        Dim keys = Function() Enumerable.Range(0, rows(console).ListCount()).Select(Function(i) rows(console).ItemKey(i)).ToList()
+        console.Show()
+        Assert.True(rows(console).SelectRow(sID))
+        Using messages = AnswerMessages()
+            Member(Of ToolStripButton)(console, "tsbDelete").PerformClick()
+        End Using
+        Assert.DoesNotContain(sID, keys())
+        Using messages = AnswerMessages(),
+              pick As New DialogAnswer(Of T)(
+                  Sub(f)
+                      Assert.True(rows(f).SelectRow(sID))
+                      Member(Of ToolStripButton)(f, "tsbOK").PerformClick()
+                  End Sub)
+            Member(Of ToolStripButton)(console, "tsbUndelete").PerformClick()
+        End Using
+        Assert.Contains(sID, keys())
     End Sub
 
     <Fact>

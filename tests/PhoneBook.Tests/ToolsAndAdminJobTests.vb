@@ -68,15 +68,32 @@ Public Class ToolsAndAdminJobTests
     End Sub
 
     <Fact>
-    Public Sub RightsPresetsAreReadAsTheirOwnLevel()
-        ' User Right Settings shows each user's level and picks the preset option from UserLevel.
-        Dim api As New OaApiClient.Rights.GetLevels(ApiHttpClient.gApiHttpClient)
-        Assert.Equal(0, api.DoAction(Req(Of DorvaZa.Rights.GetLevelsRequest)()))
-        Dim lv = api.ResultObject
-        Assert.True(ApiRights.IsUserLevelReadOnly(New DorvaZa.Rights.UserRights With {.UserLevel = lv.ReadonlyRights.UserLevel}))
-        Assert.True(ApiRights.IsUserLevelStandard(New DorvaZa.Rights.UserRights With {.UserLevel = lv.StandardRights.UserLevel}))
-        Assert.True(ApiRights.IsUserLevelPower(New DorvaZa.Rights.UserRights With {.UserLevel = lv.PowerRights.UserLevel}))
-        Assert.True(ApiRights.IsUserLevelMaxRights(New DorvaZa.Rights.UserRights With {.UserLevel = lv.MaxRights.UserLevel}))
+    Public Sub UserRightSettingsSavesThePresetPickedForTheUser()
+        ' J50: FILE > Administrator > User Right Settings: pick bob, Modify, the Power preset, Save, Done.
+        Dim bob = ApiServer.Db.Acc.Users.Single(Function(u) u.UserName = "bob")
+        Try
+            Using frm = MainForm(),
+                  messages = AnswerMessages(),
+                  admin As New DialogAnswer(Of frmAdminOptApi)(
+                      Sub(f)
+                          Dim users = Ctl(Of ListBox)(f, "lstUsers")
+                          users.SelectedItem = users.Items.Cast(Of AccListBoxItem)().Single(Function(i) i.ItemKey = bob.UserID)
+                          Click(f, "cmdModify")
+                          Click(f, "cmdDone")
+                      End Sub),
+                  rights As New DialogAnswer(Of frmUserRightsOptApi)(
+                      Sub(f)
+                          Ctl(Of RadioButton)(f, "optAssign2").Checked = True
+                          Click(f, "cmdSave")
+                      End Sub)
+                DbmainModAdmin.myAdminUserSettings(frm)
+            End Using
+            Dim saved = ApiServer.Api.Rights.Of(bob)
+            Assert.Equal(ApiRights.UserLevelPower(), saved.UserLevel)
+            Assert.True(saved.Contact_GroupDelete AndAlso saved.ImportData)
+        Finally
+            ApiServer.Pb.PerUser.Remove(bob.UserID & "|Rights")
+        End Try
     End Sub
 
     <Fact>
