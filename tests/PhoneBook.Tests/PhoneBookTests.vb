@@ -2,6 +2,7 @@ Imports System.Reflection
 Imports System.Threading
 Imports QUAVABEX
 
+<Collection("StandIn")>
 Public Class PhoneBookTests
 
     ''' <summary>Sends one command the way the Office add-ins do and pumps the main form's messages until the answer comes.</summary>
@@ -26,6 +27,14 @@ Public Class PhoneBookTests
                 Assert.Equal("OK:NORMAL", AskPhoneBook("GETSTATUS"))
                 ' A blank command is refused with the prefix the add-ins test for errors.
                 Assert.Equal("ERROR:Command is blank", AskPhoneBook(""))
+                ' A macro's new entry, once saved, is that contact: its id, and a second save updates it.
+                For Each sCmd As String In {"NEWENTRY", "SETNAME FIRST=Macro", "SETNAME LAST=Pipe"} : AskPhoneBook(sCmd) : Next
+                Assert.Equal("OK:0", AskPhoneBook("SAVEENTRY"))
+                Dim sEid As String = AskPhoneBook("GETNAME ENTRYID").Substring(3)
+                AskPhoneBook("SETNAME LAST=Piper")
+                Assert.Equal("OK:0", AskPhoneBook("SAVEENTRY"))
+                Assert.Equal({sEid}, ApiServer.Pb.Contacts.Where(Function(c) c.Value.Name.First = "Macro").Select(Function(c) c.Key))
+                Assert.Equal("Piper", ApiServer.Pb.Contacts(sEid).Name.Last)
             Finally
                 frm.StopPipeServer()
             End Try

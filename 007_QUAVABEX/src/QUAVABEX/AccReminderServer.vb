@@ -2,7 +2,8 @@ Imports QUAVABEX
 
 Namespace QUAVABEX
 ''' <summary>
-''' Runs the reminders form on a separate thread with its own message loop. The form, settings and
+''' Runs the reminders form on a separate thread with its own message loop (under Mono on the
+''' calendar's UI thread, see StartServer). The form, settings and
 ''' events are Shared, so all instances control one form per process.
 ''' </summary>
 Public Class AccReminderServer
@@ -112,6 +113,14 @@ Public Class AccReminderServer
             ' Any earlier form and thread are shut down first, so at most one reminder thread
             ' exists.
             StopServer()
+            If Environment.OSVersion.Platform <> PlatformID.Win32NT Then
+                ' Mono freezes when a second thread runs a message loop and a window scrolls (its
+                ' issue 20598), so there the form runs on the calling (the calendar's UI) thread,
+                ' shown once as Application.Run would; its own timer drives the checks.
+                mfrmReminders2 = New frmReminders2(msOwnerUid, mReminderSoundMode, msReminderSoundFile)
+                mfrmReminders2.Show()
+                Return 0
+            End If
             mServer = New System.Threading.Thread(New System.Threading.ParameterizedThreadStart(AddressOf ServerThread))
             mServer.Priority = System.Threading.ThreadPriority.BelowNormal
             mServer.Start()
@@ -163,25 +172,25 @@ Public Class AccReminderServer
 
     '   The class shares the form's events
     Private Shared Sub mfrmReminders_DismissAll(Sender As Object, e As ReminderDismissAllEventArgs) Handles mfrmReminders2.DismissAll
-        ' The event is re-raised synchronously on whatever thread the form raised it on. No
-        ' marshalling to the subscriber's thread happens here.
-        RaiseEvent DismissAll(Sender, e)
+        ' The event is re-raised on the form's thread once the form's button handler has ended (it
+        ' keeps the form busy until then, and a subscriber on that thread calls the form back).
+        DirectCast(Sender, Form).BeginInvoke(Sub() RaiseEvent DismissAll(Sender, e))
     End Sub
 
     Private Shared Sub mfrmReminders_DismissAndOpenItem(Sender As Object, e As ReminderItemEventArgs) Handles mfrmReminders2.DismissAndOpenItem
-        RaiseEvent DismissAndOpenItem(Sender, e)
+        DirectCast(Sender, Form).BeginInvoke(Sub() RaiseEvent DismissAndOpenItem(Sender, e))
     End Sub
 
     Private Shared Sub mfrmReminders_DismissItem(Sender As Object, e As ReminderItemEventArgs) Handles mfrmReminders2.DismissItem
-        RaiseEvent DismissItem(Sender, e)
+        DirectCast(Sender, Form).BeginInvoke(Sub() RaiseEvent DismissItem(Sender, e))
     End Sub
 
     Private Shared Sub mfrmReminders_OpenItem(Sender As Object, e As ReminderItemEventArgs) Handles mfrmReminders2.OpenItem
-        RaiseEvent OpenItem(Sender, e)
+        DirectCast(Sender, Form).BeginInvoke(Sub() RaiseEvent OpenItem(Sender, e))
     End Sub
 
     Private Shared Sub mfrmReminders_SnoozeItem(Sender As Object, e As ReminderItemEventArgs) Handles mfrmReminders2.SnoozeItem
-        RaiseEvent SnoozeItem(Sender, e)
+        DirectCast(Sender, Form).BeginInvoke(Sub() RaiseEvent SnoozeItem(Sender, e))
     End Sub
 
 End Class

@@ -722,7 +722,10 @@ Public Class AccApiPhoneBookCommApi
     Private Function SaveDataNew() As Integer
 
         Dim helper As New NewContactEditHelperApi
-        Return helper.NewContactEdit(MyParentForm, DbMainModContactNewNet.NewContactModelApi(mApiContact), True)
+        Dim iRtn As Integer = helper.NewContactEdit(MyParentForm, DbMainModContactNewNet.NewContactModelApi(mApiContact), True)
+        ' The entry becomes the new contact, so GETNAME ENTRYID gives its id and a later SAVEENTRY updates it.
+        If iRtn = 0 AndAlso helper.Saved Then pbCommLoadEntry(helper.NewEntryID)
+        Return iRtn
 
     End Function
 

@@ -309,7 +309,8 @@ Public Class FileParser
                bIsStartOfRecord = True
             End If
          Next
-         ' An item still open at the last line (an unclosed quote) ends the record there.
+         ' An item still open at the last line (an unclosed quote) ends the record there, as its
+         ' last field (after the loop).
          If bIsStartOfRecord OrElse miLineIndex >= msLines.GetUpperBound(0) Then
             bDoneReadingFile = True
          Else
@@ -319,6 +320,7 @@ Public Class FileParser
             miLineIndex += 1
          End If
       Loop
+      If Not bIsStartOfRecord Then colRecord.Add(sItem.Trim().Substring(1).Replace(Chr(34) & Chr(34), Chr(34)))
 
       Return colRecord.ToArray
    End Function
