@@ -119,8 +119,8 @@ Public Module AccCommModule
         Finally
             ' Finally also runs after the Catch, so the exception path still gets the prefix. A
             ' description already carrying it is not prefixed twice.
-            If RetCode <> 0 AndAlso sErrDesc.StartsWith("ERROR:") = False Then
-                Result = "ERROR:" & sErrDesc
+            If RetCode <> 0 Then
+                Result = If(sErrDesc.StartsWith("ERROR:"), sErrDesc, "ERROR:" & sErrDesc)
             End If
         End Try
         Return Result
