@@ -132,9 +132,9 @@ Err_GetKeyValueInt:
                 Case cHKEY_CURRENT_USER
                     ' Creates the full key path, including intermediate keys, if any part is
                     ' missing.
-                    My.Computer.Registry.CurrentUser.CreateSubKey(KeyName)
+                    My.Computer.Registry.CurrentUser.CreateSubKey(KeyName).Close()
                 Case cHKEY_LOCAL_MACHINE
-                    My.Computer.Registry.LocalMachine.CreateSubKey(KeyName)
+                    My.Computer.Registry.LocalMachine.CreateSubKey(KeyName).Close()
             End Select
             ' A String is stored as a registry string. SetKeyValueInt passes an Integer, which is
             ' stored as a DWORD.
@@ -158,9 +158,9 @@ Err_SetKeyValue:
         If IsValidKeyName(KeyName) Then
             Select Case msKeyRoot
                 Case cHKEY_CURRENT_USER
-                    My.Computer.Registry.CurrentUser.CreateSubKey(KeyName)
+                    My.Computer.Registry.CurrentUser.CreateSubKey(KeyName).Close()
                 Case cHKEY_LOCAL_MACHINE
-                    My.Computer.Registry.LocalMachine.CreateSubKey(KeyName)
+                    My.Computer.Registry.LocalMachine.CreateSubKey(KeyName).Close()
             End Select
             My.Computer.Registry.SetValue(msKeyRoot & mcKeySeparator & KeyName, ValueName, ValueData)
             SetKeyValueInt = True
@@ -188,6 +188,7 @@ Err_SetKeyValueInt:
                 Case cHKEY_LOCAL_MACHINE
                     My.Computer.Registry.LocalMachine.DeleteSubKey(KeyName)
             End Select
+            DeleteKey = True
         Else
             msErrorDescription = "KeyName is not valid: " & KeyName
         End If
@@ -211,6 +212,7 @@ Err_DeleteKey:
                 Case cHKEY_LOCAL_MACHINE
                     My.Computer.Registry.LocalMachine.DeleteSubKeyTree(KeyName)
             End Select
+            DeleteKeyTree = True
         Else
             msErrorDescription = "KeyName is not valid: " & KeyName
         End If
@@ -225,21 +227,26 @@ Err_DeleteKeyTree:
     Public Function DeleteValue(ByVal KeyName As String, ByVal ValueName As String) As Boolean
         On Error GoTo Err_DeleteValue
         DeleteValue = False
+        Dim loReg As RegistryKey = Nothing
 
         If IsValidKeyName(KeyName) Then
             Select Case msKeyRoot
                 Case cHKEY_CURRENT_USER
                     ' OpenSubKey returns Nothing for a missing key, so this call raises. A missing
                     ' value raises too, and both go to ErrorDescription.
-                    My.Computer.Registry.CurrentUser.OpenSubKey(KeyName, True).DeleteValue(ValueName)
+                    loReg = My.Computer.Registry.CurrentUser.OpenSubKey(KeyName, True)
+                    loReg.DeleteValue(ValueName)
                 Case cHKEY_LOCAL_MACHINE
-                    My.Computer.Registry.LocalMachine.OpenSubKey(KeyName, True).DeleteValue(ValueName)
+                    loReg = My.Computer.Registry.LocalMachine.OpenSubKey(KeyName, True)
+                    loReg.DeleteValue(ValueName)
             End Select
+            DeleteValue = True
         Else
             msErrorDescription = "KeyName is not valid: " & KeyName
         End If
 
 Exit_DeleteValue:
+        If loReg IsNot Nothing Then loReg.Close()
         Exit Function
 Err_DeleteValue:
         msErrorDescription = "Error in DeleteValue: " & Err.Description
