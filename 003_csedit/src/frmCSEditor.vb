@@ -228,7 +228,7 @@ Public Class frmCSEditor
 
     ''' <summary>
     ''' Returns True when the current document may be dropped. That is when nothing changed, the
-    ''' user answers No, or the save returns 0. Cancel returns False.
+    ''' user answers No, or the save returns 0 and leaves no unsaved edits. Cancel returns False.
     ''' </summary>
     Private Function myExitSaveChanges() As Boolean
         Dim bReturnValue As Boolean = False
@@ -237,7 +237,7 @@ Public Class frmCSEditor
             If mbChanged Then
                 Dim oReturnValue As MsgBoxResult = MsgBox("Save the changes?", MsgBoxStyle.YesNoCancel, mcTitleBar)
                 If oReturnValue = MsgBoxResult.Yes Then
-                    If myFileSave(False) = 0 Then
+                    If myFileSave(False) = 0 And Not mbChanged Then
                         bReturnValue = True
                     End If
                 ElseIf oReturnValue = MsgBoxResult.No Then
@@ -401,6 +401,7 @@ Public Class frmCSEditor
                         iReturnValue = myDoSave(sFileName)
                     End If
                 End If
+                bCancelled = mbChanged
             End If
 
             If iReturnValue = 0 And Not bCancelled Then
@@ -464,6 +465,7 @@ Public Class frmCSEditor
                         iReturnValue = myDoSave(sFileName)
                     End If
                 End If
+                bCancelled = mbChanged
             End If
 
             ' Every following step runs only while no save failed and nothing was cancelled. Until

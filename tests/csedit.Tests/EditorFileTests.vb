@@ -104,4 +104,29 @@ Public Class EditorFileTests
             Assert.Equal(If(sTyped = "wrong", 1, 0), iMessages)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub NewKeepsTheEditsWhenTheirSaveIsCancelled()
+        Using ed As csedit.frmCSEditor = NewEditor()
+            Member(Of TextBox)(ed, "txtCode").Text = "ASSIGN I, 1"
+            ' Answers Yes to "save the changes?", then cancels the file name dialog.
+            Using answer As New Timer With {.Interval = 100}
+                AddHandler answer.Tick,
+                    Sub()
+                        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                            If f IsNot ed AndAlso f.Modal Then
+                                Dim yes As Button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes")
+                                If yes IsNot Nothing Then yes.PerformClick() Else f.Close()
+                            End If
+                        Next
+                    End Sub
+                answer.Start()
+                CallPrivate(ed, "myFileNew")
+                answer.Stop()
+            End Using
+
+            Assert.Equal("ASSIGN I, 1", Member(Of TextBox)(ed, "txtCode").Text)
+            Assert.True(Member(Of Boolean)(ed, "mbChanged"))
+        End Using
+    End Sub
 End Class
