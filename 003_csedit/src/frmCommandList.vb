@@ -42,7 +42,7 @@ Public Class frmCommandList
             End If
 
         Catch ex As Exception
-
+            MsgBox(ex.ToString)
         End Try
     End Sub
 
