@@ -223,7 +223,7 @@ Public Class AccIXRERIAMenus
         Case IXRERIAMenuType_Enum.Calendar
       End Select
     Catch ex As Exception
-      msErrorDescription = "Error in LoadMenus: " & msErrorDescription
+      msErrorDescription = "Error in LoadMenus: " & ex.Message
     End Try
   End Function
 End Class
