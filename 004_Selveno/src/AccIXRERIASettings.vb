@@ -106,18 +106,20 @@ Public Class AccIXRERIASettings
 
   Private Sub myRunAtStartupOn(ByVal ApplicationName As String, ByVal ApplicationPath As String)
     Try
-      Dim RegKey As RegistryKey = Registry.CurrentUser.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run")
+      Using RegKey As RegistryKey = Registry.CurrentUser.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run")
       RegKey.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True)
       RegKey.SetValue(ApplicationName, ApplicationPath)
+      End Using
     Catch
     End Try
   End Sub
   Private Sub myRunAtStartupOff(ByVal ApplicationName As String)
     Try
-      Dim RegKey As RegistryKey = Registry.CurrentUser.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run")
+      Using RegKey As RegistryKey = Registry.CurrentUser.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run")
       RegKey.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True)
       ' False makes a missing value a no-op instead of an error.
       RegKey.DeleteValue(ApplicationName, False)
+      End Using
     Catch
     End Try
   End Sub
@@ -125,13 +127,14 @@ Public Class AccIXRERIASettings
   Private Function myRunAtStartupStatus(ByVal ApplicationName As String) As Boolean
     Dim bAnswer As Boolean = False
     Try
-      Dim RegKey As RegistryKey = Registry.CurrentUser.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run")
+      Using RegKey As RegistryKey = Registry.CurrentUser.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run")
       RegKey.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", False)
       Dim oAnswer As Object = RegKey.GetValue(ApplicationName)
       If oAnswer IsNot nothing Then
         ' An empty value counts as not registered.
         bAnswer = (oAnswer.ToString.Length > 0)
       End If
+      End Using
     Catch
     End Try
     return bAnswer
