@@ -142,6 +142,7 @@ Public Class IxreriaScriptCompiler
     Public Sub ClearData()
         CompilerErrors = ""
         mScriptVariables = Nothing
+        mScriptCodeLines = Nothing
     End Sub
     ''' <summary>
     ''' Return codes are -1000 when there is no script file and -101 for a duplicate variable or an
@@ -157,8 +158,8 @@ Public Class IxreriaScriptCompiler
         Try
             ErrorDescription = ""
 
-            ' ClearData resets only the error text and the variables. Code lines are replaced when
-            ' a code section is present, and labels are replaced in the label pass.
+            ' ClearData resets the error text, the variables and the code lines. Labels are
+            ' replaced in the label pass.
             ClearData()
 
             If ScriptFile Is Nothing Then
