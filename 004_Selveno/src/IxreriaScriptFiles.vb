@@ -298,7 +298,7 @@ Public Class IxreriaScriptFile
             If String.IsNullOrWhiteSpace(ScriptFileName) Then
                 SaveFile = -1001
                 ErrorDescription = "No file name given."
-            ElseIf Not Directory.Exists(Path.GetDirectoryName(ScriptFileName)) Then
+            ElseIf Not Directory.Exists(Path.GetDirectoryName(Path.GetFullPath(ScriptFileName))) Then
                 SaveFile = -1002
                 ErrorDescription = "The path to the file does not exist."
             End If

@@ -96,6 +96,19 @@ Public Class SelvenoTests
     End Sub
 
     <Fact>
+    Public Sub SaveFile_TakesABareNameAsTheCurrentFolder()
+        Dim sOld As String = Environment.CurrentDirectory
+        Environment.CurrentDirectory = msDir
+        Try
+            Dim f As New IxreriaScriptFile With {.ScriptFileName = "bare.ixreria", .Title = "bare", .CodeSection = {"END"}}
+            Assert.Equal(0, f.SaveFile())
+        Finally
+            Environment.CurrentDirectory = sOld
+        End Try
+        Assert.True(File.Exists(Path.Combine(msDir, "bare.ixreria")))
+    End Sub
+
+    <Fact>
     Public Sub RunScript_ErrorsStopUnlessErrGo()
         Dim sError As String = ""
         Assert.NotEqual(0, RunScript(WriteScript("len", {"STRING S", "INTEGER N"}, {"LENGTH N, S"}), sError))
