@@ -104,7 +104,7 @@ Public Class clsActiveApp
 
             Dim hwndThisAppOwner As IntPtr = hwndThisApp
             counter = 0 '----- initialize counter
-            hWndOwner = GetWindow(hWndOwner, GW_OWNER) '----- get handle of owner
+            hWndOwner = GetWindow(hwndThisApp, GW_OWNER) '----- get handle of owner
             Do Until hWndOwner = IntPtr.Zero Or counter >= iBadChain
                 hwndThisAppOwner = hWndOwner
                 hWndOwner = GetWindow(hWndOwner, GW_OWNER)
@@ -160,12 +160,13 @@ Public Class clsActiveApp
             If hwndActiveApp <> IntPtr.Zero Then '----- active app found?
                 GetWindowThreadProcessId(hwndActiveApp, pId) '----- get process id of active app process
                 If pId <> 0 Then
-                    Dim p As Process = Process.GetProcessById(pId) '----- get process by id
+                    Using p As Process = Process.GetProcessById(pId) '----- get process by id
                     If p IsNot Nothing Then
                         ' Reading another process's main module can throw. That goes to the Catch,
                         ' returning -325 with AppIsActive still False.
                         mbAppIsActive = p.MainModule.ModuleName.ToLower().Equals(sExe.ToLower()) '----- is active process equal to sExe
                     End If
+                    End Using
                 End If
             End If
         Catch ex As Exception
