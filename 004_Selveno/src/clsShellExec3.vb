@@ -126,6 +126,7 @@ ShellError:
 
 ExitRoutine:
         On Error Resume Next
+        If oProcess IsNot Nothing Then oProcess.Dispose()
         oProcess = Nothing
         myShellExecuteOpen = liRetVal
         Exit Function
