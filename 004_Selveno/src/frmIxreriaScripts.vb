@@ -171,7 +171,7 @@ Public Class frmIxreriaScripts
     Private Function myAskForFileNameToOpen() As String
         Dim sFileName As String = ""
         Try
-            Dim oOpenFileDialog As New OpenFileDialog()
+            Using oOpenFileDialog As New OpenFileDialog()
             oOpenFileDialog.Filter = "Script Files|*.ixreria|All Files|*.*"
             oOpenFileDialog.Title = "Select a Script File"
 
@@ -179,6 +179,7 @@ Public Class frmIxreriaScripts
             ' treats as no file.
             oOpenFileDialog.ShowDialog(Me)
             sFileName = oOpenFileDialog.FileName
+            End Using
 
         Catch
             ' Any failure also gives "", so callers need only a blank check.
@@ -270,7 +271,7 @@ Public Class frmIxreriaScripts
     ''' <returns></returns>
     ''' <remarks></remarks>
     Private Function myLaunchEditor(ByVal sFile As String) As Integer
-        ' 0 when the editor was started, -101 when csedit.exe is missing.
+        ' 0 when the editor was started, -101 when csedit.exe is missing, -1 when it fails to start.
         Dim iAns As Integer = 0
         Try
             ' The editor is expected in the same folder as the application.
@@ -297,6 +298,7 @@ Public Class frmIxreriaScripts
 
         Catch ex As Exception
             MsgBox(ex.ToString, MsgBoxStyle.OkOnly, mcTitle)
+            iAns = -1
         End Try
         Return iAns
     End Function
