@@ -357,7 +357,7 @@ Public MustInherit Class GenericBase(Of tRequest As {New, ApiRequest}, tResult A
                         Me.ResultObject = JsonConvert.DeserializeObject(Of tResult)(Me.ResultRaw)
                     End If
                 Else
-                    Me.ParseError(Me.ResultRaw, System.Reflection.MethodInfo.GetCurrentMethod().Name)
+                    Me.ParseError(Me.ResultRaw, NameOf(DoActionAsync))
                     iResult = -201
                 End If
             End Using
@@ -367,7 +367,7 @@ Public MustInherit Class GenericBase(Of tRequest As {New, ApiRequest}, tResult A
             If bCouldNotConnect Then
                 Me.SetPostFailedError(ex.ToString)
             Else
-                Me.SetMethodFailedError(System.Reflection.MethodInfo.GetCurrentMethod().Name, ex.ToString)
+                Me.SetMethodFailedError(NameOf(DoActionAsync), ex.ToString)
             End If
         End Try
         ' Stays 0 unless one of the failure branches set it.
