@@ -205,6 +205,7 @@ Public Class AccApiCalendarComm
                     mbFormHidden = False
                     MyParentForm.SetBounds(mlFormLeft, mlFormTop, 0, 0, BoundsSpecified.Location)
                     If mbFormMax Then
+                        MyParentForm.WindowState = FormWindowState.Maximized
                     End If
                 End If
                 sRet = "1"
