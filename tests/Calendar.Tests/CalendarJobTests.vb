@@ -163,6 +163,23 @@ Public Class CalendarJobTests
         Assert.Equal(2, again.ShowTaskSortOrder)
     End Sub
 
+    <Fact>
+    Public Sub Preferences_RefusedSaveReportsAndIsSentAgain()
+        Dim settings = fx.Settings()
+        Dim iStart As Integer = If(settings.ScheduleStartHour = 7, 6, 7)
+        settings.ScheduleStartHour = iStart
+        AccLogin4.LogoutWeb()
+        Try
+            Assert.NotEqual(0, settings.SaveSettings())
+            Assert.NotEqual("", settings.ErrorDescription)
+        Finally
+            Assert.Equal(0, fx.LogIn(StandInFixture.AdminUser))
+        End Try
+
+        Assert.Equal(0, settings.SaveSettings())
+        Assert.Equal(iStart, fx.Settings().ScheduleStartHour)
+    End Sub
+
     Private Shared Function FindControl(Of T As Control)(ByVal parent As Control) As T
         For Each c As Control In parent.Controls
             If TypeOf c Is T Then Return DirectCast(c, T)

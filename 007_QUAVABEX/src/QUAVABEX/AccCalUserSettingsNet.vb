@@ -19,7 +19,7 @@ Namespace QUAVABEX
     Public Property ErrorDescription As String
     ''' <summary>
     ''' Set by any setter that stores a new value. SaveSettings does nothing while it is False.
-    ''' GetSettings and SaveSettings clear it when they finish.
+    ''' GetSettings clears it when it finishes, and SaveSettings when every save succeeds.
     ''' </summary>
     Public Property IsChanged As Boolean
 
@@ -969,7 +969,7 @@ Namespace QUAVABEX
     End Function
 
     ''' <summary>
-    ''' Joins the IDs with single spaces and trims the result, so empty trailing slots disappear:
+    ''' Joins the IDs with single spaces and trims the end of the result, so empty trailing slots disappear:
     ''' "A", "", "", "" gives "A". An ID containing a space would be split into two slots on load.
     ''' </summary>
     Private Function SaveShowColumnMRUUserID() As String
@@ -984,7 +984,7 @@ Namespace QUAVABEX
         sSave = sSave & sDel & msShowColumnMRUUserID(i)
         sDel = " "
       Next i
-      Return sSave.Trim
+      Return sSave.TrimEnd
     End Function
 
     ' service properties
@@ -1173,6 +1173,12 @@ Namespace QUAVABEX
         .EventPrintOpts = msEventPrintOpts
         .SearchResultPrintOpts = msSearchResultPrintOpts
         .DayCalcMoves = msDayCalcMoves
+        For i As Integer = 0 To mcShowColumnMRUMax - 1
+          .ShowColumnMRUApptStatus(i) = mlShowColumnMRUApptStatus(i)
+          .ShowColumnMRUUserID(i) = msShowColumnMRUUserID(i)
+        Next i
+        .ShowColumnMRUUserCount = mlShowColumnMRUUserCount
+        .ShowTaskSortOrder = miShowTaskSortOrder
         ' Must come last because the setters above raise obj.IsChanged whenever a value differed.
         ' When this object is unchanged, obj ends with False even if values were copied in, and
         ' obj.SaveSettings then sends nothing.
@@ -1632,7 +1638,7 @@ Namespace QUAVABEX
                   msShowColumnMRUApptStatusOld = SaveShowColumnMRUApptStatus()
 
                 Case ITEMKEY_ShowColumnMRUUserID
-                  Dim sStr As String = sRes.Trim
+                  Dim sStr As String = sRes.TrimEnd
                   Dim aStr As String()
                   Dim i As Integer
                   Dim iUbound As Integer
@@ -1709,231 +1715,231 @@ Namespace QUAVABEX
           ' later ones, and its code is returned.
           If (mbShowDaysFromToday <> mbShowDaysFromTodayOld) Then
             iRC = SaveSettingBoolean(ITEMKEY_ShowDaysFromToday, mbShowDaysFromToday)
-            mbShowDaysFromTodayOld = mbShowDaysFromToday
+            If iRC = 0 Then mbShowDaysFromTodayOld = mbShowDaysFromToday
           End If
         End If
 
         If iRC = 0 Then
           If (mbShowDaysFromJan1 <> mbShowDaysFromJan1Old) Then
             iRC = SaveSettingBoolean(ITEMKEY_ShowDaysFromJan1, mbShowDaysFromJan1)
-            mbShowDaysFromJan1Old = mbShowDaysFromJan1
+            If iRC = 0 Then mbShowDaysFromJan1Old = mbShowDaysFromJan1
           End If
         End If
 
         If iRC = 0 Then
           If (mbShow24HourClock <> mbShow24HourClockOld) Then
             iRC = SaveSettingBoolean(ITEMKEY_Show24HourClock, mbShow24HourClock)
-            mbShow24HourClockOld = mbShow24HourClock
+            If iRC = 0 Then mbShow24HourClockOld = mbShow24HourClock
           End If
         End If
 
         If iRC = 0 Then
           If (mbNewApptStartTimeAlert <> mbNewApptStartTimeAlertOld) Then
             iRC = SaveSettingBoolean(ITEMKEY_NewApptStartTimeAlert, mbNewApptStartTimeAlert)
-            mbNewApptStartTimeAlertOld = mbNewApptStartTimeAlert
+            If iRC = 0 Then mbNewApptStartTimeAlertOld = mbNewApptStartTimeAlert
           End If
         End If
 
         If iRC = 0 Then
           If (mbUseSmallFont <> mbUseSmallFontOld) Then
             iRC = SaveSettingBoolean(ITEMKEY_UseSmallFont, mbUseSmallFont)
-            mbUseSmallFontOld = mbUseSmallFont
+            If iRC = 0 Then mbUseSmallFontOld = mbUseSmallFont
           End If
         End If
 
         If iRC = 0 Then
           If (mlApptDuration <> mlApptDurationOld) Then
             iRC = SaveSettingLongPos(ITEMKEY_ApptDuration, mlApptDuration)
-            mlApptDurationOld = mlApptDuration
+            If iRC = 0 Then mlApptDurationOld = mlApptDuration
           End If
         End If
 
         If iRC = 0 Then
           If (mlAddMinutesStart <> mlAddMinutesStartOld) Then
             iRC = SaveSettingLongPos(ITEMKEY_AddMinutesStart, mlAddMinutesStart)
-            mlAddMinutesStartOld = mlAddMinutesStart
+            If iRC = 0 Then mlAddMinutesStartOld = mlAddMinutesStart
           End If
         End If
 
         If iRC = 0 Then
           If (mlAddMinutesEnd <> mlAddMinutesEndOld) Then
             iRC = SaveSettingLongPos(ITEMKEY_AddMinutesEnd, mlAddMinutesEnd)
-            mlAddMinutesEndOld = mlAddMinutesEnd
+            If iRC = 0 Then mlAddMinutesEndOld = mlAddMinutesEnd
           End If
         End If
 
         If iRC = 0 Then
           If (miScheduleStartHour <> mlScheduleStartHourOld) Then
             iRC = SaveSettingLongPos(ITEMKEY_ScheduleStartHour, miScheduleStartHour)
-            mlScheduleStartHourOld = miScheduleStartHour
+            If iRC = 0 Then mlScheduleStartHourOld = miScheduleStartHour
           End If
         End If
 
         If iRC = 0 Then
           If (miScheduleEndHour <> mlScheduleEndHourOld) Then
             iRC = SaveSettingLongPos(ITEMKEY_ScheduleEndHour, miScheduleEndHour)
-            mlScheduleEndHourOld = miScheduleEndHour
+            If iRC = 0 Then mlScheduleEndHourOld = miScheduleEndHour
           End If
         End If
 
         If iRC = 0 Then
           If (miScheduleTimeInterval <> mlScheduleTimeIntervalOld) Then
             iRC = SaveSettingLongPos(ITEMKEY_ScheduleTimeInterval, miScheduleTimeInterval)
-            mlScheduleTimeIntervalOld = miScheduleTimeInterval
+            If iRC = 0 Then mlScheduleTimeIntervalOld = miScheduleTimeInterval
           End If
         End If
 
         If iRC = 0 Then
           If (mlTodayTaskDaysBackCount <> mlTodayTaskDaysBackCountOld) Then
             iRC = SaveSettingLongPos(ITEMKEY_TodayTaskDaysBackCount, mlTodayTaskDaysBackCount)
-            mlTodayTaskDaysBackCountOld = mlTodayTaskDaysBackCount
+            If iRC = 0 Then mlTodayTaskDaysBackCountOld = mlTodayTaskDaysBackCount
           End If
         End If
 
         If iRC = 0 Then
           If (mlTodayTaskDaysAheadCount <> mlTodayTaskDaysAheadCountOld) Then
             iRC = SaveSettingLongPos(ITEMKEY_TodayTaskDaysAheadCount, mlTodayTaskDaysAheadCount)
-            mlTodayTaskDaysAheadCountOld = mlTodayTaskDaysAheadCount
+            If iRC = 0 Then mlTodayTaskDaysAheadCountOld = mlTodayTaskDaysAheadCount
           End If
         End If
 
         If iRC = 0 Then
           If (mbShowMediumPriority <> mbShowMediumPriorityOld) Then
             iRC = SaveSettingBoolean(ITEMKEY_ShowMediumPriority, mbShowMediumPriority)
-            mbShowMediumPriorityOld = mbShowMediumPriority
+            If iRC = 0 Then mbShowMediumPriorityOld = mbShowMediumPriority
           End If
         End If
 
         If iRC = 0 Then
           If (mbShowSubPriority <> mbShowSubPriorityOld) Then
             iRC = SaveSettingBoolean(ITEMKEY_ShowSubPriority, mbShowSubPriority)
-            mbShowSubPriorityOld = mbShowSubPriority
+            If iRC = 0 Then mbShowSubPriorityOld = mbShowSubPriority
           End If
         End If
 
         If iRC = 0 Then
           If (mbStartOnMonday <> mbStartOnMondayOld) Then
             iRC = SaveSettingBoolean(ITEMKEY_StartOnMonday, mbStartOnMonday)
-            mbStartOnMondayOld = mbStartOnMonday
+            If iRC = 0 Then mbStartOnMondayOld = mbStartOnMonday
           End If
         End If
 
         If iRC = 0 Then
           If (mbShowAssignedEvents <> mbShowAssignedEventsOld) Then
             iRC = SaveSettingBoolean(ITEMKEY_ShowAssignedEvents, mbShowAssignedEvents)
-            mbShowAssignedEventsOld = mbShowAssignedEvents
+            If iRC = 0 Then mbShowAssignedEventsOld = mbShowAssignedEvents
           End If
         End If
 
         If iRC = 0 Then
           If (mbShowAssignedBy <> mbShowAssignedByOld) Then
             iRC = SaveSettingBoolean(ITEMKEY_ShowAssignedBy, mbShowAssignedBy)
-            mbShowAssignedByOld = mbShowAssignedBy
+            If iRC = 0 Then mbShowAssignedByOld = mbShowAssignedBy
           End If
         End If
 
         If iRC = 0 Then
           If (mbShowCreatedBy <> mbShowCreatedByOld) Then
             iRC = SaveSettingBoolean(ITEMKEY_ShowCreatedBy, mbShowCreatedBy)
-            mbShowCreatedByOld = mbShowCreatedBy
+            If iRC = 0 Then mbShowCreatedByOld = mbShowCreatedBy
           End If
         End If
 
         If iRC = 0 Then
           If (mbShowTodayTaskDaysBack <> mbShowTodayTaskDaysBackOld) Then
             iRC = SaveSettingBoolean(ITEMKEY_ShowTodayTaskDaysBack, mbShowTodayTaskDaysBack)
-            mbShowTodayTaskDaysBackOld = mbShowTodayTaskDaysBack
+            If iRC = 0 Then mbShowTodayTaskDaysBackOld = mbShowTodayTaskDaysBack
           End If
         End If
 
         If iRC = 0 Then
           If (mbShowTodayTaskDaysAhead <> mbShowTodayTaskDaysAheadOld) Then
             iRC = SaveSettingBoolean(ITEMKEY_ShowTodayTaskDaysAhead, mbShowTodayTaskDaysAhead)
-            mbShowTodayTaskDaysAheadOld = mbShowTodayTaskDaysAhead
+            If iRC = 0 Then mbShowTodayTaskDaysAheadOld = mbShowTodayTaskDaysAhead
           End If
         End If
 
         If iRC = 0 Then
           If (mbShowContactsSeparateDay <> mbShowContactsSeparateDayOld) Then
             iRC = SaveSettingBoolean(ITEMKEY_ShowContactsSeparateDay, mbShowContactsSeparateDay)
-            mbShowContactsSeparateDayOld = mbShowContactsSeparateDay
+            If iRC = 0 Then mbShowContactsSeparateDayOld = mbShowContactsSeparateDay
           End If
         End If
 
         If iRC = 0 Then
           If (mbShowContactsSeparateWeek <> mbShowContactsSeparateWeekOld) Then
             iRC = SaveSettingBoolean(ITEMKEY_ShowContactsSeparateWeek, mbShowContactsSeparateWeek)
-            mbShowContactsSeparateWeekOld = mbShowContactsSeparateWeek
+            If iRC = 0 Then mbShowContactsSeparateWeekOld = mbShowContactsSeparateWeek
           End If
         End If
 
         If iRC = 0 Then
           If (mbShowContactsSeparateColumn <> mbShowContactsSeparateColumnOld) Then
             iRC = SaveSettingBoolean(ITEMKEY_ShowContactsSeparateColumn, mbShowContactsSeparateColumn)
-            mbShowContactsSeparateColumnOld = mbShowContactsSeparateColumn
+            If iRC = 0 Then mbShowContactsSeparateColumnOld = mbShowContactsSeparateColumn
           End If
         End If
 
         If iRC = 0 Then
           If (mbShowCatsDay <> mbShowCatsDayOld) Then
             iRC = SaveSettingBoolean(ITEMKEY_ShowCatsDay, mbShowCatsDay)
-            mbShowCatsDayOld = mbShowCatsDay
+            If iRC = 0 Then mbShowCatsDayOld = mbShowCatsDay
           End If
         End If
 
         If iRC = 0 Then
           If (mbShowCatsWeek <> mbShowCatsWeekOld) Then
             iRC = SaveSettingBoolean(ITEMKEY_ShowCatsWeek, mbShowCatsWeek)
-            mbShowCatsWeekOld = mbShowCatsWeek
+            If iRC = 0 Then mbShowCatsWeekOld = mbShowCatsWeek
           End If
         End If
 
         If iRC = 0 Then
           If (mbShowCatsColumn <> mbShowCatsColumnOld) Then
             iRC = SaveSettingBoolean(ITEMKEY_ShowCatsColumn, mbShowCatsColumn)
-            mbShowCatsColumnOld = mbShowCatsColumn
+            If iRC = 0 Then mbShowCatsColumnOld = mbShowCatsColumn
           End If
         End If
 
         If iRC = 0 Then
           If (mbShowCommentDay <> mbShowCommentDayOld) Then
             iRC = SaveSettingBoolean(ITEMKEY_ShowCommentDay, mbShowCommentDay)
-            mbShowCommentDayOld = mbShowCommentDay
+            If iRC = 0 Then mbShowCommentDayOld = mbShowCommentDay
           End If
         End If
 
         If iRC = 0 Then
           If (mbShowCommentWeek <> mbShowCommentWeekOld) Then
             iRC = SaveSettingBoolean(ITEMKEY_ShowCommentWeek, mbShowCommentWeek)
-            mbShowCommentWeekOld = mbShowCommentWeek
+            If iRC = 0 Then mbShowCommentWeekOld = mbShowCommentWeek
           End If
         End If
 
         If iRC = 0 Then
           If (mbShowCommentColumn <> mbShowCommentColumnOld) Then
             iRC = SaveSettingBoolean(ITEMKEY_ShowCommentColumn, mbShowCommentColumn)
-            mbShowCommentColumnOld = mbShowCommentColumn
+            If iRC = 0 Then mbShowCommentColumnOld = mbShowCommentColumn
           End If
         End If
 
         If iRC = 0 Then
           If (mbShowMiniCalPrev <> mbShowMiniCalPrevOld) Then
             iRC = SaveSettingBoolean(ITEMKEY_ShowMiniCalPrev, mbShowMiniCalPrev)
-            mbShowMiniCalPrevOld = mbShowMiniCalPrev
+            If iRC = 0 Then mbShowMiniCalPrevOld = mbShowMiniCalPrev
           End If
         End If
 
         If iRC = 0 Then
           If (mbShowMiniCalNext <> mbShowMiniCalNextOld) Then
             iRC = SaveSettingBoolean(ITEMKEY_ShowMiniCalNext, mbShowMiniCalNext)
-            mbShowMiniCalNextOld = mbShowMiniCalNext
+            If iRC = 0 Then mbShowMiniCalNextOld = mbShowMiniCalNext
           End If
         End If
 
         If iRC = 0 Then
           If (mbNewReminderRelative <> mbNewReminderRelativeOld) Then
             iRC = SaveSettingBoolean(ITEMKEY_NewReminderRelative, mbNewReminderRelative)
-            mbNewReminderRelativeOld = mbNewReminderRelative
+            If iRC = 0 Then mbNewReminderRelativeOld = mbNewReminderRelative
           End If
         End If
 
@@ -1943,98 +1949,98 @@ Namespace QUAVABEX
             ' SaveSettingLong, which keeps the sign. Through SaveSettingLongPos, -15 would be
             ' stored as "" and load back as 0.
             iRC = SaveSettingLong(ITEMKEY_NewReminderTime, mlNewReminderTime)
-            mlNewReminderTimeOld = mlNewReminderTime
+            If iRC = 0 Then mlNewReminderTimeOld = mlNewReminderTime
           End If
         End If
 
         If iRC = 0 Then
           If (mlReminderSoundMode <> mlReminderSoundModeOld) Then
             iRC = SaveSettingLongPos(ITEMKEY_ReminderSoundMode, CInt(mlReminderSoundMode))
-            mlReminderSoundModeOld = mlReminderSoundMode
+            If iRC = 0 Then mlReminderSoundModeOld = mlReminderSoundMode
           End If
         End If
 
         If iRC = 0 Then
           If (msReminderSoundFile <> msReminderSoundFileOld) Then
             iRC = SaveSettingString(ITEMKEY_ReminderSoundFile, msReminderSoundFile)
-            msReminderSoundFileOld = msReminderSoundFile
+            If iRC = 0 Then msReminderSoundFileOld = msReminderSoundFile
           End If
         End If
 
         If iRC = 0 Then
           If (msReminderSoundPath <> msReminderSoundPathOld) Then
             iRC = SaveSettingString(ITEMKEY_ReminderSoundPath, msReminderSoundPath)
-            msReminderSoundPathOld = msReminderSoundPath
+            If iRC = 0 Then msReminderSoundPathOld = msReminderSoundPath
           End If
         End If
 
         If iRC = 0 Then
           If (mlDefaultCalValue <> mlDefaultCalValueOld) Then
             iRC = SaveSettingLongPos(ITEMKEY_DefaultCalValue, CInt(mlDefaultCalValue))
-            mlDefaultCalValueOld = mlDefaultCalValue
+            If iRC = 0 Then mlDefaultCalValueOld = mlDefaultCalValue
           End If
         End If
 
         If iRC = 0 Then
           If (msDefaultCalUid <> msDefaultCalUidOld) Then
             iRC = SaveSettingString(ITEMKEY_DefaultCalUid, msDefaultCalUid)
-            msDefaultCalUidOld = msDefaultCalUid
+            If iRC = 0 Then msDefaultCalUidOld = msDefaultCalUid
           End If
         End If
 
         If iRC = 0 Then
           If (msDefaultCalMRUUid <> msDefaultCalMRUUidOld) Then
             iRC = SaveSettingString(ITEMKEY_DefaultCalMRUUid, msDefaultCalMRUUid)
-            msDefaultCalMRUUidOld = msDefaultCalMRUUid
+            If iRC = 0 Then msDefaultCalMRUUidOld = msDefaultCalMRUUid
           End If
         End If
 
         If iRC = 0 Then
           If (mlDefaultViewValue <> mlDefaultViewValueOld) Then
             iRC = SaveSettingLongPos(ITEMKEY_DefaultViewValue, CInt(mlDefaultViewValue))
-            mlDefaultViewValueOld = mlDefaultViewValue
+            If iRC = 0 Then mlDefaultViewValueOld = mlDefaultViewValue
           End If
         End If
 
         If iRC = 0 Then
           If (mlDefaultViewMRU <> mlDefaultViewMRUOld) Then
             iRC = SaveSettingLongPos(ITEMKEY_DefaultViewMRU, CInt(mlDefaultViewMRU))
-            mlDefaultViewMRUOld = mlDefaultViewMRU
+            If iRC = 0 Then mlDefaultViewMRUOld = mlDefaultViewMRU
           End If
         End If
 
         If iRC = 0 Then
           If (msMonthPrintOpts <> msMonthPrintOptsOld) Then
             iRC = SaveSettingString(ITEMKEY_MonthPrintOpts, msMonthPrintOpts)
-            msMonthPrintOptsOld = msMonthPrintOpts
+            If iRC = 0 Then msMonthPrintOptsOld = msMonthPrintOpts
           End If
         End If
 
         If iRC = 0 Then
           If (msEventPrintOpts <> msEventPrintOptsOld) Then
             iRC = SaveSettingString(ITEMKEY_EventPrintOpts, msEventPrintOpts)
-            msEventPrintOptsOld = msEventPrintOpts
+            If iRC = 0 Then msEventPrintOptsOld = msEventPrintOpts
           End If
         End If
 
         If iRC = 0 Then
           If (msSearchResultPrintOpts <> msSearchResultPrintOptsOld) Then
             iRC = SaveSettingString(ITEMKEY_SearchResultPrintOpts, msSearchResultPrintOpts)
-            msSearchResultPrintOptsOld = msSearchResultPrintOpts
+            If iRC = 0 Then msSearchResultPrintOptsOld = msSearchResultPrintOpts
           End If
         End If
 
         If iRC = 0 Then
           If (msDayCalcMoves <> msDayCalcMovesOld) Then
             iRC = SaveSettingString(ITEMKEY_DayCalcMoves, msDayCalcMoves)
-            msDayCalcMovesOld = msDayCalcMoves
+            If iRC = 0 Then msDayCalcMovesOld = msDayCalcMoves
           End If
         End If
 
         If iRC = 0 Then
           If (mlShowColumnMRUUserCount <> mlShowColumnMRUUserCountOld) Then
             iRC = SaveSettingLongPos(ITEMKEY_ShowColumnMRUUserCount, mlShowColumnMRUUserCount)
-            mlShowColumnMRUUserCountOld = mlShowColumnMRUUserCount
+            If iRC = 0 Then mlShowColumnMRUUserCountOld = mlShowColumnMRUUserCount
           End If
         End If
 
@@ -2045,7 +2051,7 @@ Namespace QUAVABEX
           sRes = SaveShowColumnMRUUserID()
           If sRes <> msShowColumnMRUUserIDOld Then
             iRC = SaveSettingString(ITEMKEY_ShowColumnMRUUserID, sRes)
-            msShowColumnMRUUserIDOld = sRes
+            If iRC = 0 Then msShowColumnMRUUserIDOld = sRes
           End If
         End If
 
@@ -2055,24 +2061,24 @@ Namespace QUAVABEX
           sRes = SaveShowColumnMRUApptStatus()
           If sRes <> msShowColumnMRUApptStatusOld Then
             iRC = SaveSettingString(ITEMKEY_ShowColumnMRUApptStatus, sRes)
-            msShowColumnMRUApptStatusOld = sRes
+            If iRC = 0 Then msShowColumnMRUApptStatusOld = sRes
           End If
         End If
 
         If iRC = 0 Then
           If (miShowTaskSortOrder <> mlShowTaskSortOrderOld) Then
             iRC = SaveSettingLongPos(ITEMKEY_ShowTaskSortOrder, miShowTaskSortOrder)
-            mlShowTaskSortOrderOld = miShowTaskSortOrder
+            If iRC = 0 Then mlShowTaskSortOrderOld = miShowTaskSortOrder
           End If
         End If
 
-        IsChanged = False
+        If iRC = 0 Then IsChanged = False
         Return iRC
       Catch ex As Exception
         iRC = -199
         sErrorText = ex.ToString
       Finally
-        ErrorDescription = sErrorText
+        If sErrorText.Length > 0 Then ErrorDescription = sErrorText
       End Try
       Return iRC
     End Function
