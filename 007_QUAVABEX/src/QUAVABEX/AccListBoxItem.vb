@@ -135,7 +135,7 @@ Public Class AccListBoxItem
     ''' are equal.
     ''' </summary>
     Public Overrides Function Equals(obj As Object) As Boolean
-        Return obj.ToString = m_ItemString
+        Return obj IsNot Nothing AndAlso obj.ToString = m_ItemString
     End Function
 End Class
 End Namespace
