@@ -751,8 +751,8 @@ HandleErr:
 
                 If sHeader.Length > 0 Then
                     sHeads = sHeads + sEsc + "HI" + lF.ToString + " "
-                    sHeader = sEsc + "TP1 " + sZS + sHeader
-                    sHeads = sHeads + sEsc + "HC" + sHeader.Length.ToString + " " + sHeader
+                    Dim sHeadTemp As String = sEsc + "TP1 " + sZS + sHeader
+                    sHeads = sHeads + sEsc + "HC" + sHeadTemp.Length.ToString + " " + sHeadTemp
                     sHeads = sHeads + sEsc + "ML" + iPageLeft.ToString + " "
                     sHeads = sHeads + sEsc + "MW" + iPageWidth.ToString + " "
                     ' Same placement rule as the header in MyPrintFileInitFull: box top, less the
@@ -1509,11 +1509,13 @@ HandleErr:
         End With
 
         '  Set the insert line
-        Dim sPrefixAfterNewline As String = sILAppt + sZS
-        ' After "A" + newline + "B" + newline, each new line gets the prefix, and the prefix left
-        ' at the end is removed.
-        sResult = sResult.Replace(Environment.NewLine, Environment.NewLine + sPrefixAfterNewline)
-        If sResult.EndsWith(sPrefixAfterNewline) Then sResult = sResult.Substring(0, sResult.Length - sPrefixAfterNewline.Length)
+        If Not bMonth Then
+            Dim sPrefixAfterNewline As String = sILAppt + sZS
+            ' After "A" + newline + "B" + newline, each new line gets the prefix, and the prefix left
+            ' at the end is removed.
+            sResult = sResult.Replace(Environment.NewLine, Environment.NewLine + sPrefixAfterNewline)
+            If sResult.EndsWith(sPrefixAfterNewline) Then sResult = sResult.Substring(0, sResult.Length - sPrefixAfterNewline.Length)
+        End If
 
         Return sResult
     End Function
@@ -1532,7 +1534,7 @@ HandleErr:
                 ' Same month: only the end day number prints. The leading space in " d" stops .NET
                 ' from reading "d" as the short-date format.
                 sMultiDayRange = " (" + dStart.ToString("MMM d") + " to " + dEndInclusive.ToString(" d") + ")"
-            ElseIf dStart.Year = dEndInclusive.Year OrElse dStart < dEndInclusive.AddDays(-360) Then
+            ElseIf dStart.Year = dEndInclusive.Year OrElse dStart > dEndInclusive.AddDays(-360) Then
                 sMultiDayRange = " (" + dStart.ToString("MMM d") + " to " + dEndInclusive.ToString("MMM d") + ")"
             Else
                 sMultiDayRange = " (" + dStart.ToString("MMM d, yyyy") + " to " + dEndInclusive.ToString("MMM d, yyyy") + ")"
@@ -1658,7 +1660,7 @@ HandleErr:
     End Function
 
     Private Function MyPrintCalMonthsWizNew(uPrintDef As QUAVABEX.PrintDefCalFormat, ByVal uPrintCalWizOpt As QUAVABEX.AccPrintSettingsCal, ByVal sPrintFile As String, frm As frmStopPrint) As Integer
-        On Error Resume Next
+        On Error GoTo HandleErr
         Dim RetVal As Integer
         Dim iPrintFile As Integer
         Dim bPrintOpen As Boolean
@@ -1886,7 +1888,7 @@ HandleErr:
     End Function
 
     Private Function MyPrintCalWeeksWizNew(uPrintDef As PrintDefCalFormat, uPrintCalWizOpt As AccPrintSettingsCal, sPrintFile As String, frm As frmStopPrint) As Integer
-        On Error Resume Next
+        On Error GoTo HandleErr
         Dim RetVal As Integer
         Dim iPrintFile As Integer
         Dim bPrintOpen As Boolean
