@@ -136,7 +136,7 @@ Public MustInherit Class AccPrintSettingsBase
             If nReturn = 0 AndAlso msSettings <> msSettings_Old Then
 
                 nReturn = mySaveSettingString(ITEMKEY_Settings, msSettings)
-                msSettings_Old = msSettings
+                If nReturn = 0 Then msSettings_Old = msSettings Else sError = ErrorDescription
             End If
 
 
