@@ -85,8 +85,11 @@ Public NotInheritable Class ApiContactEmailItem
 			lst = New List(Of Contact.EmailItem)
 		Else
 			If lst.Count > 0 Then
-				For Each obj In lst
+				For i As Integer = 0 To lst.Count - 1
+					Dim obj As Contact.EmailItem = lst(i)
+					If obj Is Nothing Then ClearItem(obj)
 					CleanItem(obj)
+					lst(i) = obj
 				Next
 			End If
 		End If
