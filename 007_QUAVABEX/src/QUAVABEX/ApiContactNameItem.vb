@@ -235,7 +235,7 @@ Public NotInheritable Class ApiContactNameItem
 	''' <summary>
 	''' The result has the form "Last Post, Title First Middle". Last "L", Post "Jr", Title "Dr"
 	''' with bUseTitle, and First "F" give "L Jr, Dr F". The comma is added only when Last or Post
-	''' is set. name must not be Nothing.
+	''' is set and a later part follows. name must not be Nothing.
 	''' </summary>
 	Public Shared Function FormatFullLastFirst(ByVal name As Contact.NameItem, Optional ByVal bUseTitle As Boolean = False) As String
 		Dim s As String = ""
@@ -245,10 +245,10 @@ Public NotInheritable Class ApiContactNameItem
 		If Not String.IsNullOrEmpty(name.Post) Then s = (s & " " & name.Post).Trim
 
 		'Append a comma
-		If s.Length > 0 Then s &= ", "
+		If s.Length > 0 AndAlso (Not String.IsNullOrEmpty(name.First) OrElse Not String.IsNullOrEmpty(name.Middle) OrElse (bUseTitle AndAlso Not String.IsNullOrEmpty(name.Title))) Then s &= ","
 
 		'Add Title, First, and Middle
-		If bUseTitle AndAlso (Not String.IsNullOrEmpty(name.Title)) Then s &= name.Title.Trim
+		If bUseTitle AndAlso (Not String.IsNullOrEmpty(name.Title)) Then s = (s & " " & name.Title.Trim).Trim
 
 		If Not String.IsNullOrEmpty(name.First) Then s = (s & " " & name.First).Trim
 		If Not String.IsNullOrEmpty(name.Middle) Then s = (s & " " & name.Middle).Trim
