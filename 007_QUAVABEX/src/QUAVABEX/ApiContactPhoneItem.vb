@@ -88,14 +88,16 @@ Namespace QUAVABEX
         End Function
         ''' <summary>
         ''' ByRef so a null list comes back as an empty list the caller can loop over. Null entries
-        ''' stay null in the list.
+        ''' are replaced by cleared items.
         ''' </summary>
         Public Shared Sub CleanList(ByRef lst As List(Of PhoneItem))
             If lst Is Nothing Then
                 lst = New List(Of PhoneItem)
             ElseIf lst.Count > 0 Then
-                For Each obj In lst
+                For i As Integer = 0 To lst.Count - 1
+                    Dim obj As PhoneItem = lst(i)
                     CleanItem(obj)
+                    lst(i) = obj
                 Next
             End If
         End Sub
@@ -231,7 +233,7 @@ Namespace QUAVABEX
             If Not (phones?.Count > 0) Then Return Nothing
 
             For Each p In phones
-                If p.RecordID.Equals(sRecordID, StringComparison.OrdinalIgnoreCase) Then Return p
+                If p IsNot Nothing AndAlso p.RecordID IsNot Nothing AndAlso p.RecordID.Equals(sRecordID, StringComparison.OrdinalIgnoreCase) Then Return p
             Next
             Return Nothing
         End Function
