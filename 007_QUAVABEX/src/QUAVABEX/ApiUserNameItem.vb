@@ -9,7 +9,7 @@ Namespace QUAVABEX
         ''' </summary>
         Public Shared Function FormatName(obj As UserNameItem) As String
             FormatName = FirstAndLastName(obj)
-            If obj.IsDisabled Then
+            If obj IsNot Nothing AndAlso obj.IsDisabled Then
                 FormatName &= " (inactive)"
             End If
         End Function
