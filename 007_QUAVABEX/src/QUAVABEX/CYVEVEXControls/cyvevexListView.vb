@@ -83,7 +83,7 @@ Public Class cyvevexListView
         If mbBeginUpdateOn Then
             mbBeginUpdateOn = False
             ' Reattaching the sorter sorts all loaded rows in one pass.
-            mListView.ListViewItemSorter = mlvwColumnSorter    'restore to sort
+            If mbSortingEnabled Then mListView.ListViewItemSorter = mlvwColumnSorter    'restore to sort
             Me.EndUpdate()
         End If
     End Sub  'cyvevexListView.EndLoading
@@ -813,7 +813,7 @@ ErrorHandler:
             lCount = mListView.Columns.Count
             If lCount > 0 Then
                 'redefined column (if exists)
-                If lColumn < 0 OrElse lColumn >= lCount Then lColumn = lCount
+                If lColumn < 0 OrElse lColumn >= lCount Then lColumn = lCount Else lColumn = lColumn + 1
 
                 lTotWidth = 0
 
