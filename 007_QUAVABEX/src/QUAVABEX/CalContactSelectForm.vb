@@ -327,7 +327,6 @@ ExitHere:
 
         If sMsg.Length > 0 Then
             modMsgBox.ShowMsgBoxSmall(Me, Environment.NewLine & sMsg, "Search", False, False)
-            oaMsgBox(Me, sMsg)
         End If
 
         lstAdd.Focus()
