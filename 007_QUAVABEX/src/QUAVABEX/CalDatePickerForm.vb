@@ -17,6 +17,8 @@ Public Class CalDatePickerForm
             Me.mCustomDate = dCustomDate.Date
             Me.btnCustom.Text = Me.mCustomDate.ToString("MMM d yyyy")
             Me.btnCustom.Visible = True
+        Else
+            Me.btnCustom.Visible = False
         End If
         With calDate
             .MinDate = #1/1/1900#
