@@ -286,12 +286,12 @@ Namespace QUAVABEX
 
             'Set default values if there are no date values yet
             With dStart
-                ' A start outside 1900 to 2099, such as an unset Date in year 1, is replaced with
-                ' now. The end is then reset too.
+                ' A start or end outside 1900 to 2099, such as an unset Date in year 1, is replaced
+                ' with now. The end is then reset too.
                 If .Year < 1900 _
                 OrElse .Year > 2099 _
-                OrElse .Year < 1900 _
-                OrElse .Year > 2099 Then
+                OrElse dEnd.Year < 1900 _
+                OrElse dEnd.Year > 2099 Then
 
                     dStart = DateTime.Now
                     dEnd = dStart 'default end date to the start date
