@@ -725,7 +725,11 @@ Public Class CalEditTaskForm
 
     Private Sub SetupCompleteDate()
         If mModel.Status = 1 Then
-            Me.dtpCompleteDate.Value = mModel.CompleteDate.Date
+            Dim dComplete As Date = mModel.CompleteDate.Date
+            If dComplete < Me.dtpCompleteDate.MinDate OrElse dComplete > Me.dtpCompleteDate.MaxDate Then
+                dComplete = Date.Now.Date
+            End If
+            Me.dtpCompleteDate.Value = dComplete
             ShowCompleteDate(True)
         Else
             ' Tasks that are not complete get today in the hidden picker. Switching the status to
