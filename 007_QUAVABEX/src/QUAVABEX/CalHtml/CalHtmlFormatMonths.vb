@@ -178,7 +178,7 @@ Public Class CalHtmlFormatMonths
             If iMonthIndex < months.Count Then
                 'Add page break.    Note IE DOES NOT recognize page break
                 'This line WAS justtd.  does NOT product a proper <tr>.
-                sMonth = $"<p style=""page-break-after='always'"">{sMonth}</p>"
+                sMonth = $"<p style=""page-break-after: always"">{sMonth}</p>"
             End If
 
             sBodyTags &= sMonth
@@ -590,7 +590,7 @@ Public Class CalHtmlFormatMonths
                 If s0.Length = 0 Then
                     s0 = FormatNameNet(uLink)
                 Else
-                    s0 &= $"{FormatNameNet(uLink)}; "
+                    s0 &= $"; {FormatNameNet(uLink)}"
                 End If
             Next
             If s0.Length > 0 Then
