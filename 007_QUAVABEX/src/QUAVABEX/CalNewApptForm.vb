@@ -41,9 +41,9 @@ Public Class CalNewApptForm
 
         mbIsApptDateSetup = False
 
-        ' A start year outside 1900-2099 resets both start and end to now, matching the picker
+        ' A start or end year outside 1900-2099 resets both start and end to now, matching the picker
         ' range set below.
-        If dStart.Year < 1900 OrElse dStart.Year > 2099 OrElse dStart.Year < 1900 OrElse dStart.Year > 2099 Then
+        If dStart.Year < 1900 OrElse dStart.Year > 2099 OrElse dEnd.Year < 1900 OrElse dEnd.Year > 2099 Then
             'out of range
             dStart = Date.Now
             dEnd = dStart
