@@ -76,7 +76,7 @@ Public Class CalReassignTaskHelper
 
                 ' DoEdit is set only when the save succeeded or was skipped, never after a failed
                 ' save.
-                If iReturn = 0 Then
+                If iReturn = 0 AndAlso String.IsNullOrEmpty(ErrorDescription) Then
                     'Set the DoEdit result
                     DoEdit = uModel.Result_Edit
                 End If
