@@ -154,6 +154,17 @@ Public Class CalRepeatApptEditStopDateHelper
 		End If
 
 		Dim uResult = uSaveClient.ResultObject
+		If uResult Is Nothing Then
+			Throw New Exception("Unable to make the change." &
+					Environment.NewLine &
+					Environment.NewLine &
+					"Result object is nothing")
+		ElseIf uResult.PermissionDenied Then
+			Throw New Exception("Unable to make the change." &
+					Environment.NewLine &
+					Environment.NewLine &
+					"Permission denied")
+		End If
 		' These values come from the service's reply, not from the form.
 		StartDate = uResult.StartDate
 		NewStopDate = uResult.NewStopDate
