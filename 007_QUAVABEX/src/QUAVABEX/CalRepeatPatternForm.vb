@@ -12,8 +12,8 @@ Public Class CalRepeatPatternForm
     Private mModel As FormModels.CalRepeatPattern
 
     ''' <summary>
-    ''' Returns 0 on success, -22 when no model is given, and -23 when the start or stop year is
-    ''' outside 1900-2099. ErrorDescription holds the reason.
+    ''' Returns 0 on success, -22 when no model is given, and -23 when the start year, or a stop
+    ''' year below the model's maximum stop date, is outside 1900-2099. ErrorDescription holds the reason.
     ''' </summary>
     Public Function SetupForm(Model As FormModels.CalRepeatPattern) As Integer
         Dim iRtn As Integer
@@ -40,6 +40,10 @@ Public Class CalRepeatPatternForm
                 If dStartDate.Year < 1900 OrElse dStartDate.Year > 2099 Then
                     iRtn = -23
                     ErrorDescription = "The Start Date for the repeat event is invalid: " & dStartDate.ToString("MMM d, yyyy")
+                ElseIf dStopDate >= mModel.StopDateMax Then
+                    ' A stop date at the model's maximum means no end date or an end by count, so
+                    ' the calendar shows the start date instead.
+                    dStopDate = dStartDate
                 ElseIf dStopDate.Year < 1900 OrElse dStopDate.Year > 2099 Then
                     iRtn = -23
                     ErrorDescription = "The Stop Date for the repeat event is invalid: " & dStopDate.ToString("MMM d, yyyy")
@@ -93,6 +97,7 @@ Public Class CalRepeatPatternForm
             End If
 
         Catch ex As Exception
+            iRtn = -1
             ErrorDescription = "Unable to setup form RepeatAppt. " & ex.ToString
         End Try
 
@@ -226,6 +231,8 @@ Public Class CalRepeatPatternForm
                     SetComboIndex(cboMonthRelDayOfWeek, .RelDayOfWeek)
                 End If
                 If .Setting_UpdateEndDateOnly Then
+                    optMonthAbsolute.Enabled = False
+                    optMonthRelative.Enabled = False
                     spinIntervalMonth.Enabled = False
                     cboMonthRelWkInMonth.Enabled = False
                     cboMonthRelDayOfWeek.Enabled = False
@@ -264,10 +271,10 @@ Public Class CalRepeatPatternForm
             If .OccurCount > 0 Then
                 spinOccurCount.Value = .OccurCount
                 optEndCount.Checked = True
-            ' A stop date in 2099 or earlier means the series ends by date. A later one is shown
-            ' as having no end date.
-            ElseIf .StopDate.Year <= 2099 Then
-                Cal.FocusDate = .StopDate.Date
+            ' A stop date before the model's maximum and in 2099 or earlier means the series ends
+            ' by date. Otherwise it is shown as having no end date.
+            ElseIf .StopDate < .StopDateMax AndAlso .StopDate.Year <= 2099 Then
+                Cal.FocusDate = If(.StopDate < .StartDate, .StartDate, .StopDate).Date
                 optEndByDate.Checked = True
             Else
                 optEndNone.Checked = True
