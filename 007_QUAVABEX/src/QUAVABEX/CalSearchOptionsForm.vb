@@ -210,7 +210,7 @@ Public Class CalSearchOptionsForm
 		'  set calendar parameters:
 		With calFrom
 			.MinDate = New Date(1900, 1, 1)
-			.MaxDate = New Date(2100, 1, 31)
+			.MaxDate = New Date(2099, 12, 31)
 			.MinDate = New Date(1900, 1, 1)
 			.FocusDate = mToday
 		End With
