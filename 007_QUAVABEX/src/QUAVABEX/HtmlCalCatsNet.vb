@@ -183,7 +183,7 @@ Public Class HtmlCalCatsNet
 
             sName = $"{cStyleStartCalCatHeading}{sName}{cStyleEnd}"
             If mbCalCatCloseHyperlinksOn Then
-                Dim sXButton = $"<span style='color:white;background-color:#666666;padding:3px;font-weight:bold;border-radius:3px;'>&nbsp;X&nbsp;</span></a>&nbsp;</span>"
+                Dim sXButton = $"<span style='color:white;background-color:#666666;padding:3px;font-weight:bold;border-radius:3px;'>&nbsp;X&nbsp;</span>"
                 sFuncs = CreateHyperlink("calcatclose", sXButton,,,,, uCalCats.OwnerUid)
             Else
                 sFuncs = ""
