@@ -249,7 +249,7 @@ Namespace QUAVABEX
                             iDayColorCount += 1
                         End If
                         '        pad the name to a constant width to have the colors all match up
-                        If sCol.Length < 13 Then sCol = sCol & Space(17 - sCol.Length)
+                        If sCol.Length < 17 Then sCol = sCol & Space(17 - sCol.Length)
                         sCol = HTMLReplace(sCol, False)
                         ' Spaces are replaced by cSpace only within the first 17 characters.
                         ' Anything after position 17 is appended unchanged.
