@@ -1,6 +1,8 @@
 Option Strict On
 Option Explicit On
 
+Imports System.Globalization
+
 Namespace QUAVABEX
 Partial Public MustInherit Class PrintDefFormatBaseEx
     Inherits PrintDefFormatBase
@@ -103,7 +105,8 @@ Partial Public MustInherit Class PrintDefFormatBaseEx
     ''' </summary>
     Public Function ConvertToSettings() As String
         Dim cSep As String = Convert.ToChar(1)
-        Dim sSettingsTemp As String = Join(New String() {CInt(SizeUnits).ToString, PageHeight.ToString, PageWidth.ToString, NumAcross.ToString, NumDown.ToString, FormHeight.ToString, FormWidth.ToString, TopMargin.ToString, SideMargin.ToString, VertPitch.ToString, HorizPitch.ToString, CInt(Orient).ToString, PrintHeight.ToString, PrintWidth.ToString, PrintLeftMargin.ToString, PrintTopMargin.ToString, HeaderTopMargin.ToString, FooterTopMargin.ToString, ColNum.ToString, ColSpace.ToString, TabStop.ToString}, cSep)
+        Dim ci As CultureInfo = CultureInfo.InvariantCulture
+        Dim sSettingsTemp As String = Join(New String() {CInt(SizeUnits).ToString, PageHeight.ToString(ci), PageWidth.ToString(ci), NumAcross.ToString, NumDown.ToString, FormHeight.ToString(ci), FormWidth.ToString(ci), TopMargin.ToString(ci), SideMargin.ToString(ci), VertPitch.ToString(ci), HorizPitch.ToString(ci), CInt(Orient).ToString, PrintHeight.ToString(ci), PrintWidth.ToString(ci), PrintLeftMargin.ToString(ci), PrintTopMargin.ToString(ci), HeaderTopMargin.ToString(ci), FooterTopMargin.ToString(ci), ColNum.ToString, ColSpace.ToString(ci), TabStop.ToString(ci)}, cSep)
         ' Needs every font slot filled, which ClearValues makes sure of.
         For ix As Integer = 0 To 4
             sSettingsTemp = sSettingsTemp + cSep + mFonts(ix).FontName + cSep + mFonts(ix).FontSizeAsString + cSep + mFonts(ix).FontBoldAsString + cSep + mFonts(ix).FontItalicAsString
