@@ -580,6 +580,7 @@ Public Class oaPrintText2
 
         Catch ex As Exception
             'Trap Not Found error.
+            mDrawingFont = New System.Drawing.Font(FontFamily.GenericSansSerif, If(mPointSize > 0, mPointSize, 12), FontStyle.Regular, GraphicsUnit.Point)
             Exit Sub
         End Try
     End Sub
