@@ -166,6 +166,7 @@ Public Class CalEditCatForm
 				lblNoColor.Visible = False
 			Else 
 				picColor.Visible = False
+				lblColor2.Visible = False
 				lblNoColor.Visible = True
 				
 			End If 
