@@ -120,7 +120,8 @@ Public Class QUAVABEXPrintDocument
 
    ''' <summary>
    ''' Returns 0 on success, 99 when no file is named, -100 when the file cannot be opened, -101
-   ''' when it is empty, or the code from page counting. Print and ShowDialog raise the BeginPrint
+   ''' when it is empty, -102 when an exception is raised, or the code from page counting. Print
+   ''' and ShowDialog raise the BeginPrint
    ''' and PrintPage handlers before they return, so the file opened here is still open for them.
    ''' The Finally closes it whatever happened.
    ''' </summary>
@@ -217,6 +218,7 @@ Public Class QUAVABEXPrintDocument
       Catch ex As Exception
          ' ex.ToString includes the stack trace.
          msErrorDescription = "Unable to print the document: " & ex.ToString
+         lngRet = -102
 
       Finally
          Try
@@ -906,8 +908,8 @@ bFileOpenForBinary_ERROR:
                      ' leftover units go one each to the first columns or rows. Example: width 802
                      ' over 3 columns gives 267 each with remainder 1, so the widths are 268, 267
                      ' and 267.
-                     Dim gridWidth As Integer = CType(mVPages(mCurrIndex(OAPRNT_VPAGE)).lngWidth / colCol, Integer)
-                     Dim gridHeight As Integer = CType(mVPages(mCurrIndex(OAPRNT_VPAGE)).lngHeight / colRows, Integer)
+                     Dim gridWidth As Integer = mVPages(mCurrIndex(OAPRNT_VPAGE)).lngWidth \ colCol
+                     Dim gridHeight As Integer = mVPages(mCurrIndex(OAPRNT_VPAGE)).lngHeight \ colRows
                      Dim remainderWidth As Integer = mVPages(mCurrIndex(OAPRNT_VPAGE)).lngWidth - gridWidth * colCol
                      Dim remainderHeight As Integer = mVPages(mCurrIndex(OAPRNT_VPAGE)).lngHeight - gridHeight * colRows
 
@@ -1173,8 +1175,8 @@ bFileOpenForBinary_ERROR:
                      mPrintLine.DrawType = OAPRNT_VPAGE
                      If mPrintLine.Disable = 0 And mPrintRegion.PrintBlank = 0 Then
                         If mbDoPrint Then
-                           DrawOALine(mPrintLine.StartX - mPrintRegion.HorzOffset, mPrintLine.StartY - mPrintRegion.VertOffset,
-                                      mPrintLine.EndX - mPrintRegion.HorzOffset, mPrintLine.EndY - mPrintRegion.VertOffset,
+                           DrawOALine(mPrintLine.StartX, mPrintLine.StartY,
+                                      mPrintLine.EndX, mPrintLine.EndY,
                                       mPrintLine.lngWidth, uGraphics)
                         End If
                      End If
@@ -2057,7 +2059,7 @@ PrintNextPage_ERROR:
          .lngWidth1 = .lngWidth
          .lngWidth2 = .lngWidth
          .Top = hd.TMarg - .VertOffset
-         .lngHeight = hd.lngWidth
+         .lngHeight = hd.lngHeight
          .RIndent = 0
          .ColNum = 1
          .ColLeft = .LeftX
@@ -2083,7 +2085,7 @@ PrintNextPage_ERROR:
          .lngWidth1 = .lngWidth
          .lngWidth2 = .lngWidth
          .Top = ft.TMarg - .VertOffset
-         .lngHeight = ft.lngWidth
+         .lngHeight = ft.lngHeight
          .RIndent = 0
          .ColNum = 1
          .ColLeft = .LeftX
@@ -2182,8 +2184,7 @@ PrintNextPage_ERROR:
          iLngth = GetCommand(PrnStr.Substring(iPos), lngCommand, lngNParam)
          If lngCommand = OAPRNC_ZP Then
             'Print page number within sentence.
-            lngPageNum += lngNParam
-            PrnStr = PrnStr.Substring(0, iPos) & lngPageNum.ToString & PrnStr.Substring(iPos + iLngth)
+            PrnStr = PrnStr.Substring(0, iPos) & (lngPageNum + lngNParam).ToString & PrnStr.Substring(iPos + iLngth)
          End If
          iPos = PrnStr.IndexOf(sESC, iPos + 1)
       Loop
