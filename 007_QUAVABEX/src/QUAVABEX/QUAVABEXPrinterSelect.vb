@@ -67,6 +67,7 @@ Public Class QUAVABEXPrinterSelect
     Public Function GetPrinterWithDialog(ByRef uOwnerForm As Windows.Forms.Form, ByVal sKey As String) As Integer
         Dim lRet As Int32
         Dim bHadWaitCursor As Boolean
+        Dim dlgPrinter As System.Windows.Forms.PrintDialog
 
         On Error GoTo INIT_ERROR
         mbDialogCanceled = False
@@ -85,7 +86,7 @@ Public Class QUAVABEXPrinterSelect
         End If
 
         If lRet = QUAVABEXError.success Then
-            Dim dlgPrinter As New System.Windows.Forms.PrintDialog
+            dlgPrinter = New System.Windows.Forms.PrintDialog
             With dlgPrinter
                 .PrinterSettings = mPrinterSettings
                 ' Only printer choice and copies matter here; page ranges, selection and
@@ -110,6 +111,10 @@ INIT_EXIT:
 
         If bHadWaitCursor Then
             Cursor.Current = Cursors.WaitCursor
+        End If
+
+        If dlgPrinter Is Nothing = False Then
+            dlgPrinter.Dispose()
         End If
 
         GetPrinterWithDialog = lRet
