@@ -123,8 +123,8 @@ PROC_ERR:
       ' Val reads the leading number of whatever is stored, so "12abc" gives 12 and text with no
       ' number gives 0. A number beyond the Integer range raises an overflow, and the function
       ' then returns False.
-      lData = CInt(Val(My.Computer.Registry.GetValue(
-        (msKeyRoot & mcKeySeparator & KeyName), ValueName, iDefault)))
+      lData = CInt(Val(If(My.Computer.Registry.GetValue(
+        (msKeyRoot & mcKeySeparator & KeyName), ValueName, iDefault), iDefault)))
       ValueData = lData
       bResult = True
     Else
@@ -151,10 +151,10 @@ PROC_ERR:
         Case cHKEY_CURRENT_USER
           ' CreateSubKey also creates any missing parent keys, so SetValue below always has a key
           ' to write to.
-          My.Computer.Registry.CurrentUser.CreateSubKey(KeyName)
+          My.Computer.Registry.CurrentUser.CreateSubKey(KeyName).Close()
 
         Case cHKEY_LOCAL_MACHINE
-          My.Computer.Registry.LocalMachine.CreateSubKey(KeyName)
+          My.Computer.Registry.LocalMachine.CreateSubKey(KeyName).Close()
       End Select
 
       My.Computer.Registry.SetValue(
@@ -182,10 +182,10 @@ PROC_ERR:
     If IsValidKeyName(KeyName) Then
       Select Case msKeyRoot
         Case cHKEY_CURRENT_USER
-          My.Computer.Registry.CurrentUser.CreateSubKey(KeyName)
+          My.Computer.Registry.CurrentUser.CreateSubKey(KeyName).Close()
 
         Case cHKEY_LOCAL_MACHINE
-          My.Computer.Registry.LocalMachine.CreateSubKey(KeyName)
+          My.Computer.Registry.LocalMachine.CreateSubKey(KeyName).Close()
       End Select
 
       ' An Integer passed to SetValue is stored as a DWORD value, not as text.
@@ -270,16 +270,19 @@ PROC_ERR:
     On Error GoTo PROC_ERR
 
     Dim bResult As Boolean = False
+    Dim oKey As Microsoft.Win32.RegistryKey = Nothing
 
     If IsValidKeyName(KeyName) Then
       Select Case msKeyRoot
         Case cHKEY_CURRENT_USER
           ' OpenSubKey gives Nothing for a missing key, and DeleteValue raises an error for a
           ' missing value. Either case returns False.
-          My.Computer.Registry.CurrentUser.OpenSubKey(KeyName, True).DeleteValue(ValueName)
+          oKey = My.Computer.Registry.CurrentUser.OpenSubKey(KeyName, True)
+          oKey.DeleteValue(ValueName)
 
         Case cHKEY_LOCAL_MACHINE
-          My.Computer.Registry.LocalMachine.OpenSubKey(KeyName, True).DeleteValue(ValueName)
+          oKey = My.Computer.Registry.LocalMachine.OpenSubKey(KeyName, True)
+          oKey.DeleteValue(ValueName)
       End Select
       bResult = True
     Else
@@ -288,6 +291,7 @@ PROC_ERR:
 
 PROC_EXIT:
     On Error Resume Next
+    If oKey IsNot Nothing Then oKey.Close()
     Return bResult
 
 PROC_ERR:
