@@ -127,6 +127,7 @@ PROC_ERR:
 
 PROC_EXIT:
     On Error Resume Next
+    If oProcess IsNot Nothing Then oProcess.Dispose()
     oProcess = Nothing
     Return lResult
 
