@@ -692,6 +692,8 @@ L1:
                         Exit For
                     End If
                 Next
+                ' As with the view data, a successful reload counts as modified.
+                If lRetVal = 0 Then bShowCalCats = True
             End If
         End If
 
