@@ -454,7 +454,7 @@ LocalError:
 LocalExit:
         On Error Resume Next
         'For errors loading initially-do not show an error or the form
-        If lRc <> 0 Then
+        If lRc <> 0 AndAlso Not Me.Visible Then
             Me.Hide()
         End If
         Exit Sub
