@@ -212,6 +212,11 @@ ProcError:
     Private Function myCreateContextMenu(ByRef uContextMenu As ContextMenuStrip, ByRef uMainMenu As ToolStripMenuItem) As Integer
         Try
             mContextMainMenu = Nothing
+            If Not mContextMenu Is Nothing Then
+                If Me.ContextMenuStrip Is mContextMenu Then Me.ContextMenuStrip = Nothing
+                mContextMenu.Dispose()
+                mContextMenu = Nothing
+            End If
             uContextMenu = New ContextMenuStrip()
             With uContextMenu
 
