@@ -125,6 +125,26 @@ Public Class CalendarEditJobTests
     End Sub
 
     <Fact>
+    Public Sub DayColorLinks_MonthlyRepeatFromThe31stKeepsThe31st()
+        ' A day's colour repeated every month until two months on, from a 31st before a 30-day month.
+        Dim dDay As Date = New Date(Date.Today.Year + 1, 3, 31)
+        Dim key As New DorvaZa.CalDayColor.DayColorItem With {.OwnerUid = ApiCredentials.gApiUid, .ColorName = "Rent", .ColorBack = &HFF, .ColorFore = 0}
+        key.ColorID = ApiServer.Cal.Colors.Add(key)
+        OnMainForm(Sub(frm)
+                       CallPrivate(frm, "rbWebDayWeek_ExecuteCommand2", Nothing, New ExecuteCommand2EventArgs("actdaycolorsedit", "", "", dDay.ToString("yyyyMMdd"), False, 0, 0))
+                   End Sub,
+                   Sub(f)
+                       CallPrivate(f, "rbWebColorKey_ExecuteCommand", Nothing, New ExecuteCommandEventArgs("daycolorkeyselect", key.ColorID, "", ""))
+                       Ctl(Of ComboBox)(f, "cboRepeat").SelectedIndex = 1
+                       Ctl(Of rbCalendar4)(f, "calDate").FocusDate = dDay.AddMonths(2)
+                       Ctl(Of RadioButton)(f, "optRepeat2").Checked = True
+                       Click(f, "cmdSave")
+                   End Sub)
+        Assert.Equal({dDay, dDay.AddMonths(1), dDay.AddMonths(2)},
+                     ApiServer.Cal.ColorDates.Where(Function(l) l.ColorID = key.ColorID).Select(Function(l) l.ColorDate).OrderBy(Function(d) d))
+    End Sub
+
+    <Fact>
     Public Sub PrintWizard_CreatesANewFormat()
         ' File > Print Wizard > Days: Create New, named in the format dialog, then Cancel the wizard.
         OnMainForm(Sub(frm)

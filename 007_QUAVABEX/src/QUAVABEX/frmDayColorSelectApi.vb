@@ -219,11 +219,13 @@ ErrorHandler:
                         Loop
                     Case 1 'Every month
                         Dim deDate As DateTime = deDateStart.AddMonths(1)
+                        Dim iMonths As Integer = 1
                         Do While deDate <= deDateStop
                             uDates.Add(deDate)
-                            ' Each step adds to the previous result, so a clamped day stays
-                            ' clamped: Jan 31 gives Feb 28, then Mar 28.
-                            deDate = deDate.AddMonths(1)
+                            ' Each step counts from the start date, so a clamped day is not
+                            ' carried on: Jan 31 gives Feb 28, then Mar 31.
+                            iMonths += 1
+                            deDate = deDateStart.AddMonths(iMonths)
                             If (uDates.Count > mcDaysMax) Then
                                 bTooMany = True
                                 Exit Do
