@@ -14,6 +14,7 @@ Public Class frmExit
 		On Error Resume Next
 		
 		Timer1.Enabled = False
+		bCancel = False
 		mlSeconds = 15
 		SetTimeLeft()
 		Timer1.Interval = 1000
