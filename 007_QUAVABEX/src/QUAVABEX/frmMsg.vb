@@ -44,6 +44,7 @@ Public Class frmMsg
 	Public Sub SetupForm(sMsg As String, Optional sTitle As String = Nothing)
 		On Error Resume Next
 		YesClicked = False
+		NoClicked = False
 
 		If (String.IsNullOrWhiteSpace(sTitle)) Then
 			Me.Text = My.Application.Info.ProductName
