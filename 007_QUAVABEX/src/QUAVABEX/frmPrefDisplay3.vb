@@ -652,6 +652,7 @@ LocalErr:
         Me.Hide()
     End Sub
     Private Sub btnPlayAlarm_Click(ByVal Sender As System.Object, ByVal e As EventArgs) Handles btnPlayAlarm.Click
+        On Error Resume Next
         Dim sPlayer As New System.Media.SoundPlayer
         With sPlayer
             ' SoundPlayer.Play returns at once and plays the sound in the background.
