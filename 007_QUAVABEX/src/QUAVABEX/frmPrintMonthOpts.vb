@@ -19,6 +19,8 @@ Partial Public Class frmPrintMonthOpts
 
         With uOpts
             chkBlankPages.Checked = .BlankPages
+            fraDay.Visible = Not (chkBlankPages.Checked)
+            fraItem.Visible = Not (chkBlankPages.Checked)
 
             chkAllDayEvents.Checked = .AllDayEvents
             chkAppts.Checked = .Appts
