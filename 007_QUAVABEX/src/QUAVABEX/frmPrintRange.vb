@@ -134,7 +134,7 @@ End Sub
 
         With calFrom
             .MinDate = New Date(1900, 1, 1)
-            .MaxDate = New Date(2100, 1, 31)
+            .MaxDate = New Date(2099, 12, 31)
             .MinDate = New Date(1900, 1, 1)
             .FocusDate = d
         End With
