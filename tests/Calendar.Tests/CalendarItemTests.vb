@@ -143,6 +143,27 @@ Public Class CalendarItemTests
         Assert.Equal(dBefore, alarm())
     End Sub
 
+    <Fact>
+    Public Sub ReminderWindow_ShowsAnItemTomorrowAsTomorrow()
+        ' The alarm of tomorrow's 9 o'clock appointment rang today: the window tells when it is due.
+        Dim sApptID As String = fx.NewAppt(Date.Today.AddDays(1).AddHours(9), "Dentist")
+        Dim sReminderID As String = Guid.NewGuid().ToString("B")
+        ApiServer.Cal.Appts(sApptID).ReminderList.Add(New DorvaZa.CalEdit.CalReminderItem With {
+            .ReminderID = sReminderID, .OwnerUid = ApiCredentials.gApiUid, .AlarmDate = Date.Today})
+        OnMainForm(
+            Sub(frm)
+                Dim reminders As New frmReminders2(ApiCredentials.gApiUid, AccReminderServer.ReminderSoundMode_Enum.None, "")
+                Try
+                    Assert.Equal(0, CInt(CallPrivate(reminders, "myShowUserRemindersApi", True)))
+                    Dim grid = Member(Of QUAVABEX.CYVEVEXControls.cyvevexListView)(reminders, "gridList")
+                    Dim iRow As Integer = Enumerable.Range(0, grid.RowCount).Single(Function(i) grid.ItemKey(i) = sReminderID)
+                    Assert.Contains("Tomorrow", Enumerable.Range(0, grid.ColumnCount).Select(Function(c) grid.ItemText(iRow, c)))
+                Finally
+                    reminders.CloseForm()
+                End Try
+            End Sub)
+    End Sub
+
     ' ---- helpers ----
 
     Private Shared Function NewCat(ByVal sName As String) As String

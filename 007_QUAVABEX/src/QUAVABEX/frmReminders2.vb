@@ -128,6 +128,10 @@ Public Class frmReminders2
 			e.Cancel = True
 			Me.WindowState = FormWindowState.Normal
 			Me.Hide()
+		Else
+			mbStopTimer = True
+			timerReminderLoop.Enabled = False
+			timerReminderLoop.Dispose()
 		End If
 	End Sub
 	Public ReadOnly Property ErrorDescription() As String
@@ -273,7 +277,7 @@ Public Class frmReminders2
 					asCols(miColumn_Date) = .StartDate.ToString("ddd") & " " & .StartDate.ToShortDateString & " " & .StartDate.ToLongTimeString
 				End If
 				uWhenDateNoTime = .StartDate.Date
-				iDiffDays = DateDiff(DateInterval.Day, uNow, uWhenDateNoTime)
+				iDiffDays = DateDiff(DateInterval.Day, uNow.Date, uWhenDateNoTime)
 				' Same-day timed items show a signed minute distance. 90 minutes ahead gives "in 1
 				' hour, 30 min.", 150 minutes past gives "2 hours ago", and a zero minute
 				' difference gives "Now".
