@@ -144,16 +144,30 @@ Partial Public Class rbButtonThin
         Dim w As Integer
         Dim h As Integer
         Dim lIndex As Integer
+        Dim lw As Integer
+        Dim sCaption As String
+        Dim saParts() As String
+        Dim i As Integer
 
         If msCaption.Length > 0 Then
 
-            ' Only the first "&" is dropped, as only that one is printed as an access key.
-            lIndex = msCaption.IndexOf("&"c)
-            If lIndex >= 0 Then
-                StringSize(msCaption.Substring(0, lIndex) & msCaption.Substring(lIndex + 1), w, h)
-            Else
-                StringSize(msCaption, w, h)
-            End If
+            ' Only the first "&" of each line is dropped, as only that one is printed as an access key.
+            saParts = Split(msCaption, "<cr>")
+            For i = 0 To UBound(saParts)
+                sCaption = saParts(i)
+                If sCaption.Length > 0 Then
+                    lw = 0
+                    lIndex = sCaption.IndexOf("&"c)
+                    If lIndex >= 0 Then
+                        StringSize(sCaption.Substring(0, lIndex) & sCaption.Substring(lIndex + 1), lw, h)
+                    Else
+                        StringSize(sCaption, lw, h)
+                    End If
+                    If lw > w Then
+                        w = lw
+                    End If
+                End If
+            Next i
 
             ' Adds 2 pixels each side, matching the 2 pixel margin used for left and right
             ' alignment.
