@@ -36,6 +36,7 @@ Friend Class rbCalMonth
    Private msMyUid As String
    Private msShowUid As String
    Private msByUid As String
+   Private mbMonthLoaded As Boolean   'did the last fetch succeed?
 
 #Region " UserControl code "
 
@@ -164,9 +165,11 @@ MyErrorHandler:
       OrElse miSelectedYear <> iEnumYear _
       OrElse miSelectedMonth <> iEnumMonth _
       OrElse msShowUid <> sShowUid _
+      OrElse Not mbMonthLoaded _
       Then
          ' The state is updated before the request. After a -104 the same month is fetched again
-         ' only with bRefresh.
+         ' on the next call.
+         mbMonthLoaded = False
          msMyUid = sMyUid
          msShowUid = sShowUid
          miSelectedYear = iEnumYear
@@ -198,6 +201,7 @@ MyErrorHandler:
             ErrorDescription = oMonth.HttpError.Message
          Else
             mMonth2 = oMonth.ResultObject
+            mbMonthLoaded = True
          End If
 
       End If
