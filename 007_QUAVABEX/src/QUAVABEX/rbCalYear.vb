@@ -258,7 +258,6 @@ SelectYear_Error:
             If bRefresh = False AndAlso mlSelectedYear = lYear Then
                 'already selected
             Else
-                mlSelectedYear = lYear
                 ' DirectCast throws when the parent form is not a frmAccCalMain, and the handler
                 ' then returns -823 before any request is sent. A parent of Nothing passes the
                 ' cast unchanged.
@@ -300,6 +299,7 @@ SelectYear_Error:
                 If mDayColors Is Nothing Then
                     mDayColors = New List(Of DorvaZa.CalColorDate.ColorDateItem)
                 End If
+                mlSelectedYear = lYear
 
             End If
         End If
