@@ -180,6 +180,25 @@ Public Class CalendarJobTests
         Assert.Equal(iStart, fx.Settings().ScheduleStartHour)
     End Sub
 
+    <Fact>
+    Public Sub MiniCalendar_ClickOnAPreviousMonthDayGoesToThatDay()
+        Using frm As New Form, cal As New rbCalendar4 With {.Dock = DockStyle.Fill, .ShowPrevMonth = True}
+            frm.Controls.Add(cal)
+            ' February, the shorter month, shows January's last days greyed before its first.
+            cal.FocusDate = New Date(2025, 2, 10)
+            frm.Show()
+            Application.DoEvents()
+            Dim dClicked As Date
+            AddHandler cal.ClickOnPrevMonth, Sub(s, e) dClicked = e.dDate
+            Dim i As Integer = Enumerable.Range(0, 42).First(Function(n) Member(Of Integer())(cal, "mlMonthAdjust")(n) = -1 AndAlso Member(Of String())(cal, "msNumber")(n) = "31")
+            Dim cl = Member(Of Integer())(cal, "cl"), ct = Member(Of Integer())(cal, "ct")
+            Dim click As New MouseEventArgs(MouseButtons.Left, 1, cl(i Mod 7) + 2, ct(i \ 7) + 2, 0)
+            CallPrivate(cal, "rbCalendar4_MouseDown", cal, click)
+            CallPrivate(cal, "rbCalendar4_MouseUp", cal, click)
+            Assert.Equal(New Date(2025, 1, 31), dClicked)
+        End Using
+    End Sub
+
     Private Shared Function FindControl(Of T As Control)(ByVal parent As Control) As T
         For Each c As Control In parent.Controls
             If TypeOf c Is T Then Return DirectCast(c, T)

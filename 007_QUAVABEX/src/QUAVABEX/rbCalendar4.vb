@@ -48,6 +48,7 @@ Partial Public Class rbCalendar4
     Private mbOKtoPaint As Boolean
     Private mbOKtoRefresh As Boolean
     Private mbJustLeft_lstYear As Boolean
+    Private mYearListFont As System.Drawing.Font
     Private mbShowPrevMonth As Boolean = False
     Private mbShowNextMonth As Boolean = False
 
@@ -602,7 +603,10 @@ Partial Public Class rbCalendar4
                     Dim mStrSize As SizeF
                     Dim iW As Integer
 
-                    .Font = New System.Drawing.Font(.Font.FontFamily, Me.Font.SizeInPoints, .Font.Style, System.Drawing.GraphicsUnit.Point)
+                    Dim oldYearFont As System.Drawing.Font = mYearListFont
+                    mYearListFont = New System.Drawing.Font(.Font.FontFamily, Me.Font.SizeInPoints, .Font.Style, System.Drawing.GraphicsUnit.Point)
+                    .Font = mYearListFont
+                    If oldYearFont IsNot Nothing Then oldYearFont.Dispose()
                     Using myGraphics As Graphics = .CreateGraphics()
                         myGraphics.TextRenderingHint = Drawing.Text.TextRenderingHint.ClearTypeGridFit
                         Dim myFormat As StringFormat = New StringFormat(StringFormat.GenericTypographic)
@@ -675,7 +679,7 @@ Partial Public Class rbCalendar4
         ' The timer clears the flag about 1000 ms later, after the click that caused the Leave has
         ' been handled.
         mbJustLeft_lstYear = True
-        mTimer_JustLeft_lstYear = New Timer()
+        If mTimer_JustLeft_lstYear Is Nothing Then mTimer_JustLeft_lstYear = New Timer()
         mTimer_JustLeft_lstYear.Enabled = False
         mTimer_JustLeft_lstYear.Interval = 1000
         mTimer_JustLeft_lstYear.Enabled = True
@@ -719,8 +723,8 @@ Partial Public Class rbCalendar4
 
                 ElseIf mlMonthAdjust(i) = -1 Then
                     dDate2 = New Date(dFocusDate.Year, dFocusDate.Month, 1)
-                    dDate2 = dDate2.AddDays(lDay - 1)
-                    dDate = dDate2.AddMonths(-1)
+                    dDate2 = dDate2.AddMonths(-1)
+                    dDate = dDate2.AddDays(lDay - 1)
                     RaiseEvent ClickOnPrevMonth(Me, New ClickOnPrevMonthEventArgs(dDate))
 
                 ElseIf mlMonthAdjust(i) = 1 Then
