@@ -347,8 +347,8 @@ Partial Friend Class rbCalendarTrio
 
     Private mbSuspended As Boolean
     ''' <summary>
-    ''' The flag is set here and read only here. myResume acts on the caller's token, not on the
-    ''' flag.
+    ''' The flag is set and read here. myResume acts on the caller's token and clears the flag
+    ''' when it resumes.
     ''' </summary>
     Private Function mySuspend() As Boolean
         'returns TRUE if we actually suspended now
@@ -372,6 +372,8 @@ Partial Friend Class rbCalendarTrio
             calPrev.ResumeLayout(True)
 
             Me.ResumeLayout(True)
+
+            mbSuspended = False
         End If
     End Sub
 
