@@ -232,8 +232,8 @@ Public Class rbControlBase
             g.TextRenderingHint = TextRenderingHint.ClearTypeGridFit
 
             Using sf As StringFormat = New StringFormat(StringFormat.GenericTypographic)
-                Using pena As New Pen(ForeColor)
-                    g.DrawString(s, Font, pena.Brush, CType(iLeft, Single), CType(iTop, Single), sf)
+                Using pena As New SolidBrush(ForeColor)
+                    g.DrawString(s, Font, pena, CType(iLeft, Single), CType(iTop, Single), sf)
                 End Using
             End Using
         End Using
@@ -250,7 +250,7 @@ Public Class rbControlBase
             g.TextRenderingHint = TextRenderingHint.ClearTypeGridFit
 
             Using sf As StringFormat = New StringFormat(StringFormat.GenericTypographic)
-                Using pena As New Pen(ForeColor)
+                Using pena As New SolidBrush(ForeColor)
                     Dim f As Font
                     If iPointSize > 0 Then
                         If bIsBold Then
@@ -266,7 +266,7 @@ Public Class rbControlBase
                         End If
                     End If
 
-                    g.DrawString(s, f, pena.Brush, CType(iLeft, Single), CType(iTop, Single), sf)
+                    g.DrawString(s, f, pena, CType(iLeft, Single), CType(iTop, Single), sf)
 
                     f.Dispose()
                 End Using
@@ -298,9 +298,9 @@ Public Class rbControlBase
             g.TextRenderingHint = TextRenderingHint.ClearTypeGridFit
 
             Using sf As StringFormat = New StringFormat(StringFormat.GenericTypographic)
-                Using pena As New Pen(iColor)
+                Using pena As New SolidBrush(iColor)
 
-                    g.DrawString(s, Font, pena.Brush, CType(iLeft, Single), CType(iTop, Single), sf)
+                    g.DrawString(s, Font, pena, CType(iLeft, Single), CType(iTop, Single), sf)
                 End Using
             End Using
         End Using
@@ -327,7 +327,7 @@ Public Class rbControlBase
             g.TextRenderingHint = TextRenderingHint.ClearTypeGridFit
 
             Using sf As StringFormat = New StringFormat(StringFormat.GenericTypographic)
-                Using pena As New Pen(iColor)
+                Using pena As New SolidBrush(iColor)
                     Dim f As Font
                     If iPointSize > 0 Then
                         If bIsBold Then
@@ -343,7 +343,7 @@ Public Class rbControlBase
                         End If
                     End If
 
-                    g.DrawString(s, f, pena.Brush, CType(iLeft, Single), CType(iTop, Single), sf)
+                    g.DrawString(s, f, pena, CType(iLeft, Single), CType(iTop, Single), sf)
 
                     f.Dispose()
                 End Using
@@ -371,10 +371,11 @@ Public Class rbControlBase
         End If
 
         If bNeedUpdate Then
+            Dim fNewSize As Single = If(iPointSize > 4, iPointSize, Font.SizeInPoints)
             If bIsBold Then
-                Font = New Font(Font.FontFamily, iPointSize, FontStyle.Bold, GraphicsUnit.Point, 0)
+                Font = New Font(Font.FontFamily, fNewSize, FontStyle.Bold, GraphicsUnit.Point, 0)
             Else
-                Font = New Font(Font.FontFamily, iPointSize, FontStyle.Regular, GraphicsUnit.Point, 0)
+                Font = New Font(Font.FontFamily, fNewSize, FontStyle.Regular, GraphicsUnit.Point, 0)
             End If
         End If
 
