@@ -83,6 +83,7 @@ Partial Public Class rbWebBrowser
 
     'global for temp
     Private mContextMainMenu As ToolStripMenuItem = Nothing
+    Private mShownContextMenu As ContextMenuStrip = Nothing
 
 #Region "  Properties, etc"
     Public ReadOnly Property Document() As System.Windows.Forms.HtmlDocument
@@ -259,7 +260,8 @@ Partial Public Class rbWebBrowser
                 sData = "<html><body style='background-color: white'></body></html>"
             End If
             ' The parent is disabled while the document is rewritten. It is re-enabled by the 1 ms
-            ' timer tick, which runs only after the current message has been handled.
+            ' timer tick, which runs only after the current message has been handled, or at once
+            ' if the write fails.
             If Not Web.Parent Is Nothing Then Web.Parent.Enabled = False
             With Web
                 .Document.OpenNew(True)
@@ -278,6 +280,7 @@ Partial Public Class rbWebBrowser
             RaiseEvent Written(Me)
         Catch ex As System.Exception
             msErrorDescription = ex.ToString()
+            If Web IsNot Nothing AndAlso Web.Parent IsNot Nothing Then Web.Parent.Enabled = True
             WriteWebBrowser2 = -44 'IDS_ERROR_EXCEPTION
         End Try
 
@@ -319,6 +322,7 @@ Partial Public Class rbWebBrowser
 
         Catch ex As System.Exception
             msErrorDescription = ex.ToString()
+            If Web IsNot Nothing AndAlso Web.Parent IsNot Nothing Then Web.Parent.Enabled = True
         End Try
     End Sub
 
@@ -381,9 +385,9 @@ Partial Public Class rbWebBrowser
             lPos = s.IndexOf("</style>")
             If lPos > 0 Then
                 If ZoomUsingFontSize = True Then
-                    s = s.Substring(0, lPos) & "body {font-size: " & Me.Zoom.ToString("F1") & "em;}" & s.Substring(lPos)
+                    s = s.Substring(0, lPos) & "body {font-size: " & Me.Zoom.ToString("F1", System.Globalization.CultureInfo.InvariantCulture) & "em;}" & s.Substring(lPos)
                 Else
-                    s = s.Substring(0, lPos) & "body {zoom: " & Me.Zoom.ToString("F1") & ";}" & s.Substring(lPos)
+                    s = s.Substring(0, lPos) & "body {zoom: " & Me.Zoom.ToString("F1", System.Globalization.CultureInfo.InvariantCulture) & ";}" & s.Substring(lPos)
                 End If
             End If
         Catch ex As Exception
@@ -470,7 +474,10 @@ Partial Public Class rbWebBrowser
             iRetVal = myCreateContextMenu(myContextMenu, uMainMenu)
             If iRetVal = 0 Then
                 If Not (myContextMenu Is Nothing) Then
+                    Dim oldContextMenu As ContextMenuStrip = mShownContextMenu
+                    mShownContextMenu = myContextMenu
                     Me.ContextMenuStrip = myContextMenu
+                    If oldContextMenu IsNot Nothing Then oldContextMenu.Dispose()
                     Me.ContextMenuStrip.Show(Me, MouseX, MouseY)
                 End If
             End If
@@ -586,7 +593,7 @@ Partial Public Class rbWebBrowser
 
     ''' <summary>
     ''' A right press runs the command at once, unless text is selected. A left press only arms the
-    ''' command, which then runs from MouseUp or turns into a drag.
+    ''' command, which then runs from MouseUp or Web_Navigating, or turns into a drag.
     ''' </summary>
     Private Sub WebDoc2_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.HtmlElementEventArgs) Handles WebDoc2.MouseDown
         Dim Elem As System.Windows.Forms.HtmlElement
@@ -667,8 +674,8 @@ Partial Public Class rbWebBrowser
     End Sub
     ''' <summary>
     ''' The state is copied and cleared first, so every exit path leaves no press or drag armed. A
-    ''' left click on a command runs on release, and only when no drag started and the release is
-    ''' over the same link as the press.
+    ''' left click on a command runs on release only while hyperlinks are disabled, when no drag
+    ''' started and the release is over the same link as the press; otherwise Web_Navigating runs it.
     ''' </summary>
     Private Sub WebDoc2_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.HtmlElementEventArgs) Handles WebDoc2.MouseUp
         Dim Elem As System.Windows.Forms.HtmlElement
@@ -686,7 +693,7 @@ Partial Public Class rbWebBrowser
                         Elem = WebDoc2.GetElementFromPoint(e.ClientMousePosition)
                         If Elem IsNot Nothing Then
                             sUpLink = ElementLink(Elem)
-                            If msLeftMouseLink = sUpLink Then
+                            If msLeftMouseLink = sUpLink AndAlso mbDisableHyperlinks Then
                                 ProcessMouseClick(Elem, False, e.MousePosition.X, e.MousePosition.Y)
                             End If
                         End If
@@ -1111,8 +1118,10 @@ L1:
             End If
         End If
 
+        Dim webParent As Control = Web.Parent
         Web.Parent = Me.ParentForm
         Web.ShowPrintPreviewDialog()
+        Web.Parent = webParent
 
         ' leaves record in registry for a long time
 
@@ -1147,8 +1156,8 @@ L1:
             .AllowWebBrowserDrop = False
             .ScriptErrorsSuppressed = True
             .Navigate(New Uri(mstrAboutBlank))
-            ' WebDoc2 is assigned only here, and the mouse, focus and context-menu handlers all
-            ' depend on it.
+            ' WebDoc2 is assigned here and again after each completed load, and the mouse, focus
+            ' and context-menu handlers all depend on it.
             WebDoc2 = .Document
 
         End With
@@ -1249,8 +1258,8 @@ L1:
     Private Sub Web_Navigating(ByVal sender As Object, ByVal e As WebBrowserNavigatingEventArgs) Handles Web.Navigating
 
         ' While hyperlinks are disabled, every navigation is cancelled and this handler raises no
-        ' command. A left click on a command link still reaches the host through MouseUp and
-        ' ProcessMouseClick, which do not check this flag for commands.
+        ' command. A left click on a command link then reaches the host through MouseUp and
+        ' ProcessMouseClick instead.
         e.Cancel = mbDisableHyperlinks
         If mbDisableHyperlinks Then Return
 
@@ -1287,6 +1296,10 @@ L1:
             End If
 
         End If
+    End Sub
+
+    Private Sub Web_DocumentCompleted(ByVal sender As Object, ByVal e As WebBrowserDocumentCompletedEventArgs) Handles Web.DocumentCompleted
+        WebDoc2 = Web.Document
     End Sub
 End Class
 End Namespace
