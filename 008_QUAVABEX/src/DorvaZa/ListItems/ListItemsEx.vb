@@ -97,7 +97,7 @@ Public Class ListItemsEx
       Try
       If Me.Selection?.Count > 0 Then
          sLookFor = sValue
-         Return Me.Selection.Find(Function(p) p.Equals(sLookFor, StringComparison.OrdinalIgnoreCase)) IsNot Nothing
+         Return Me.Selection.Find(Function(p) String.Equals(p, sLookFor, StringComparison.OrdinalIgnoreCase)) IsNot Nothing
       Else
          Return False
       End If
