@@ -74,7 +74,7 @@ Public Class ReturnAddressEx
          If Not String.IsNullOrWhiteSpace(sDesc) Then
             Dim sLookFor As String = sDesc & vbTab
             For iMyCount As Integer = 0 To Me.Selection.Count - 1
-               If Me.Selection(iMyCount).ToUpper.StartsWith(sLookFor, StringComparison.OrdinalIgnoreCase) Then
+               If Me.Selection(iMyCount) IsNot Nothing AndAlso Me.Selection(iMyCount).ToUpper.StartsWith(sLookFor, StringComparison.OrdinalIgnoreCase) Then
                   blReturnValue = True
                   lIndex = iMyCount
                   Exit For
