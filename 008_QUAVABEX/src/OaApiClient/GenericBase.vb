@@ -109,7 +109,7 @@ Public MustInherit Class GenericBase(Of tRequest As {New, ApiRequest}, tResult A
                 Else
                     ' No abort argument is passed here, so an ApiAbortError reply is handled like
                     ' any other error and never ends the application.
-                    Me.ParseError(Me.ResultRaw, MethodBase.GetCurrentMethod().Name)
+                    Me.ParseError(Me.ResultRaw, "DoActionAsync")
                     iResult = -201
                 End If
             End Using
@@ -118,7 +118,7 @@ Public MustInherit Class GenericBase(Of tRequest As {New, ApiRequest}, tResult A
             If bPostFailure = True Then
                 Me.SetPostFailedError(ex.ToString)
             Else
-                Me.SetMethodFailedError(MethodBase.GetCurrentMethod().Name, ex.ToString)
+                Me.SetMethodFailedError("DoActionAsync", ex.ToString)
             End If
         End Try
         Return iResult
