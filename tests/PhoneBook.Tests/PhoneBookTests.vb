@@ -35,6 +35,13 @@ Public Class PhoneBookTests
                 Assert.Equal("OK:0", AskPhoneBook("SAVEENTRY"))
                 Assert.Equal({sEid}, ApiServer.Pb.Contacts.Where(Function(c) c.Value.Name.First = "Macro").Select(Function(c) c.Key))
                 Assert.Equal("Piper", ApiServer.Pb.Contacts(sEid).Name.Last)
+                ' Notes positions count from 1, and a range may reach the last character.
+                AskPhoneBook("SETNOTES Hello")
+                Assert.Equal("OK:Hello", AskPhoneBook("GETNOTES RANGE 1 5"))
+                ' A new entry saved through the select save is made too.
+                For Each sCmd As String In {"NEWENTRY", "SETNAME FIRST=Selmacro", "SETNAME LAST=Pipe"} : AskPhoneBook(sCmd) : Next
+                Assert.Equal("OK:0", AskPhoneBook("SAVEENTRYSELECT"))
+                Assert.Single(ApiServer.Pb.Contacts.Values.Where(Function(c) c.Name.First = "Selmacro"))
             Finally
                 frm.StopPipeServer()
             End Try

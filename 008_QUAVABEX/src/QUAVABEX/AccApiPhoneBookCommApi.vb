@@ -781,8 +781,12 @@ Public Class AccApiPhoneBookCommApi
             bIsExistingEntry = True
         End If
 
-        '= Save all the data
-        lRetVal = SaveDataSelect()
+        '= Save all the data: a new entry through the new-contact request
+        If bIsExistingEntry Then
+            lRetVal = SaveDataSelect()
+        Else
+            lRetVal = SaveDataNew()
+        End If
 
         '= refresh the display if existing entry
         If lRetVal = 0 Then
@@ -880,7 +884,7 @@ Public Class AccApiPhoneBookCommApi
                         Dim lIdx As Integer = ApiContact.Addresses.Count
                         For lPos = lIdx To lItem
                             uAddrItem = New DorvaZa.Contact.AddressItem
-                            uAddrItem.Order = lIdx
+                            uAddrItem.Order = lPos
                             ApiContact.Addresses.Add(uAddrItem)
                         Next
                     End If
@@ -1107,7 +1111,7 @@ Public Class AccApiPhoneBookCommApi
                         Dim lIdx As Integer = ApiContact.Emails.Count
                         For lPos = lIdx To lItem
                             uEmailItem = New DorvaZa.Contact.EmailItem
-                            uEmailItem.Order = lIdx
+                            uEmailItem.Order = lPos
                             ApiContact.Emails.Add(uEmailItem)
                         Next
                     End If
@@ -1160,7 +1164,7 @@ Public Class AccApiPhoneBookCommApi
                         Dim lIdx As Integer = ApiContact.Webs.Count
                         For lPos = lIdx To lItem
                             uWebItem = New DorvaZa.Contact.WebItem
-                            uWebItem.Order = lIdx
+                            uWebItem.Order = lPos
                             ApiContact.Webs.Add(uWebItem)
                         Next
                     End If
@@ -1282,7 +1286,7 @@ Public Class AccApiPhoneBookCommApi
                         Dim lIdx As Integer = ApiContact.Phones.Count
                         For lPos = lIdx To lItem
                             uPhoneItem = New DorvaZa.Contact.PhoneItem
-                            uPhoneItem.Order = lIdx
+                            uPhoneItem.Order = lPos
                             ApiContact.Phones.Add(uPhoneItem)
                         Next
                     End If
@@ -1598,7 +1602,7 @@ Public Class AccApiPhoneBookCommApi
                                 lEnd = Val(sArgs.Substring(lPos + 1).Trim)
                                 If lStart <= lEnd Then
                                     If lStart > 0 Then
-                                        msCommandResult = ApiContact.Notes.Substring(lStart, lEnd - lStart + 1)
+                                        msCommandResult = ApiContact.Notes.Substring(lStart - 1, lEnd - lStart + 1)
                                     End If
                                 End If
                             End If
@@ -2204,7 +2208,7 @@ errhandler:
         sEntryID = ""
         sRetVal = ""
 
-        If msExportFileName.Length > 0 Then
+        If Not String.IsNullOrEmpty(msExportFileName) Then
             myKillFile(msExportFileName)
             If myFileOpenForOutput(msExportFileName, hFile) Then
                 bFileOpened = True
@@ -2308,7 +2312,7 @@ errhandler:
         sEntryID = ""
         sExport = ""
 
-        If msExportFileName.Length > 0 Then
+        If Not String.IsNullOrEmpty(msExportFileName) Then
             myKillFile(msExportFileName)
             If myFileOpenForOutput(msExportFileName, hFile) Then
                 bFileOpened = True
