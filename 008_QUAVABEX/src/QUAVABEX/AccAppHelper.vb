@@ -485,6 +485,7 @@ Module AccAppHelper
 
             If iReply = 0 Then
                 If bAlreadyExists = False AndAlso bOpened = False Then
+                    iReply = -104
                     sErrDesc = "Could not switch back to, or execute, your Word Processor: " & System.Environment.NewLine & sFilePath & System.Environment.NewLine & "Please go to the menu 'File|Options|Word Processor Path' and set the location of your word processor."
                 End If
             End If
