@@ -300,12 +300,12 @@ Namespace QUAVABEX
                                     If (ipart = "-") Then
                                         ipart = "-0"
                                     End If
-                                    ' The integral part is lowered by one so the stored fraction
+                                    ' Unless the fraction is zero, the integral part is lowered by one so the stored fraction
                                     ' can be 1 minus the real fraction, and both still add back to
                                     ' the original value. For -12.25: 10^14 - 12 - 1 =
                                     ' 99999999999987, and the fraction becomes 0.75, stored as
                                     ' "-999999999999987.75".
-                                    fv = 1.0E+14 + CDbl(ipart) - 1
+                                    fv = 1.0E+14 + CDbl(ipart) - If(fv = CDbl(ipart), 0, 1)
                                     value = "-9" & Format(fv, mFloatFormat)
                                     If (fpart.Length > 0) Then
                                         fv = 1 - CDbl(fpart)
@@ -349,7 +349,7 @@ Namespace QUAVABEX
         Public Property FieldValueAsFloat As Double
             Get
                 ' This parses the display text, such as "12,345.5", rather than the stored string.
-                Return (CDbl(Me.FieldValueAsFloatText))
+                Return (If(Me.FieldValueAsFloatText.Length = 0, 0.0, CDbl(Me.FieldValueAsFloatText)))
             End Get
             Set(value As Double)
                 Me.FieldValueAsFloatText = String.Format("{0}", value)
@@ -431,7 +431,7 @@ Namespace QUAVABEX
 
         Public Property FieldValueAsCurrency As Decimal
             Get
-                Return (CDec(Me.FieldValueAsCurrencyText))
+                Return (If(Me.FieldValueAsCurrencyText.Length = 0, 0D, CDec(Me.FieldValueAsCurrencyText)))
             End Get
             Set(value As Decimal)
                 Me.FieldValueAsCurrencyText = value.ToString()
@@ -689,7 +689,7 @@ Namespace QUAVABEX
                                         If (ipart = "-") Then
                                             ipart = "-0"
                                         End If
-                                        fv = 1.0E+14 + CDbl(ipart) - 1
+                                        fv = 1.0E+14 + CDbl(ipart) - If(fv = CDbl(ipart), 0, 1)
                                         value = "-9" & Format(fv, mFloatFormat)
                                         If (fpart.Length > 0) Then
                                             fv = 1 - CDbl(fpart)
