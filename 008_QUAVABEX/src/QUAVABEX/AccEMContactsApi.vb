@@ -119,7 +119,7 @@ Public Class AccEMContactsApi
       miSelectTypes = Nothing
 
       ' lRet starts at 0, so the service is called only when this check passes.
-      If iSelectCount <= 0 OrElse sSelectIDs Is Nothing OrElse iSelectTypes Is Nothing OrElse iSelectCount - 1 > sSelectIDs.GetUpperBound(0) OrElse iSelectCount - 1 > iSelectTypes.GetUpperBound(0) Then
+      If iSelectCount <= 0 OrElse sSelectIDs Is Nothing OrElse sSelectIDs2 Is Nothing OrElse iSelectTypes Is Nothing OrElse bSelectIsRemove Is Nothing OrElse iSelectCount - 1 > sSelectIDs.GetUpperBound(0) OrElse iSelectCount - 1 > sSelectIDs2.GetUpperBound(0) OrElse iSelectCount - 1 > iSelectTypes.GetUpperBound(0) OrElse iSelectCount - 1 > bSelectIsRemove.GetUpperBound(0) Then
         lRet = -512
         Me.ErrorDescription = "Unable to get the contacts. Selection values are invalid."
       Else
