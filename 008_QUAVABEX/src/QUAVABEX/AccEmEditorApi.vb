@@ -111,7 +111,8 @@ Public Class AccEmEditorApi
 #Region " Private Methods "
 
   ''' <summary>
-  ''' Returns 0 on success, -101 for an HTTP failure, -102 when permission is denied, and -1001 on
+  ''' Returns 0 on success, -101 for an HTTP failure, -102 when permission is denied, -103 when the
+  ''' token is not created, and -1001 on
   ''' an exception. Errors are shown to the user in a message box from Finally and are not stored in
   ''' ErrorDescription.
   ''' </summary>
@@ -145,6 +146,9 @@ Public Class AccEmEditorApi
           Else
             If uResults.IsCreated Then
               sTokenID = uResults.TokenID
+            Else
+              lRet = -103
+              sMsg = "Token not created"
             End If
           End If
         End If
