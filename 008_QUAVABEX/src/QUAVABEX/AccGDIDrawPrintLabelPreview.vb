@@ -308,7 +308,9 @@ Public Class AccGDIDrawPrintLabelPreview
                 MyDrawArrowHead(bmpgfx, picbox, lsFaceTextXPos, pcty2 - 1, ARROW_DOWN)
 
                 'Paint picture to the screen and move graphics from the bitmap back to the picture object
+                Dim oldImage As System.Drawing.Image = picbox.Image
                 picbox.Image = gdib
+                If oldImage IsNot Nothing Then oldImage.Dispose()
             End Using
         End Using
 
@@ -473,6 +475,7 @@ Public Class AccGDIDrawPrintLabelPreview
 
                 ' label width ' =--- this bit is new
                 desc = " Label Width "
+                GDIGraphics.StringSize(bmpgfx, picbox.Font, desc, lsFaceTextWidthA, lsFaceTextHeightA)
                 lsFaceTextXPos = pctx1 + (pctx2 - pctx1) \ 2 - lsFaceTextWidthA \ 2 'take away half width of the text
                 lsFaceTextYPos = pcty2 + 3   'take the height of the text (for plotting)
 
@@ -507,7 +510,9 @@ Public Class AccGDIDrawPrintLabelPreview
                 MyDrawArrowHead(bmpgfx, picbox, lsFaceTextXPos, pcty2 - 1, ARROW_DOWN)
 
                 'Paint picture to the screen and move graphics from the bitmap back to the picture object
+                Dim oldImage As System.Drawing.Image = picbox.Image
                 picbox.Image = gdib
+                If oldImage IsNot Nothing Then oldImage.Dispose()
             End Using
         End Using
 
