@@ -39,13 +39,13 @@ Module AccLogin4
         ' return -2 with bUserCanceled = True
         '
         Dim lRc As Integer = 0
+        Dim frmLoginx As frmLogin4 = Nothing
         Try
             Dim sErrorDescription As String = ""
             Dim sHowToResolve As String = ""
             Dim sPostLoginMsg As String = ""
             Dim bDoLogin As Boolean
             Dim bLoginSuccessful As Boolean = False
-            Dim frmLoginx As frmLogin4 = Nothing
             Dim bSaveLoginAccount As Boolean
             Dim bSaveLoginUserName As Boolean
             Dim bSaveLoginPassword As Boolean
@@ -350,6 +350,14 @@ Module AccLogin4
         Catch ex As Exception
             ' Any exception maps to -734, including failures in building or showing the form.
             lRc = -734
+            If frmLoginx IsNot Nothing Then
+                Try
+                    frmLoginx.ForceClose = True
+                    frmLoginx.Close()
+                Catch
+                End Try
+                frmLoginx = Nothing
+            End If
             ' return with login failure
         Finally
             ' Runs on every path, so a wait cursor never outlives the call.
