@@ -76,7 +76,7 @@ Public Class AccLoginRecovery
         Try
             Dim oRegistry As New clsRegistry2()
             oRegistry.SetKeyRootToCurrentUser()
-            oRegistry.SetKeyValue(cKeyName, myValueName(), Date.Now.ToString("yyyyMMdd"))
+            oRegistry.SetKeyValue(cKeyName, myValueName(), Date.Now.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture))
         Catch
 
         End Try
