@@ -346,6 +346,8 @@ Public Class AccMenuCommandInput
 
         Dim iReturn As Integer
         mbUseNameTitle = bUseNameTitle
+        msCSZFormat = sCSZFormat
+        msDefaultCountry = sDefaultCountry
         msMenuCommand = sCommand
         iReturn = myParseCommand()
 
