@@ -96,7 +96,7 @@ Public Class AccMenuInitDocs
                                 Try
                                     File.Delete(Path.Combine(sDestPath, sFilePath))
                                 Catch
-                                    Exit For
+                                    Continue For
                                     'do nothing, we don't want to bother the user with an error (likely because a file is in use and we cannot remove it)
                                 End Try
                             End If
