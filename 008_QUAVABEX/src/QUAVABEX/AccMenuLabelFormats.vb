@@ -58,7 +58,7 @@ Public Class AccMenuLabelFormats
                 lWidth = 1
                 lHeight = 1
             End If
-            Return lHeight
+            Return lWidth
         End Get
     End Property  'CellsAcross(ByVal lIndex As Integer) As String (read-only property)
 
@@ -71,7 +71,7 @@ Public Class AccMenuLabelFormats
                 lWidth = 1
                 lHeight = 1
             End If
-            Return lWidth
+            Return lHeight
         End Get
     End Property  'CellsDown(ByVal lIndex As Integer) As String (read-only property)
 End Class
