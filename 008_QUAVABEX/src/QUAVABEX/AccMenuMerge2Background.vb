@@ -193,6 +193,7 @@ L1:     sRandomFileName = ""
             mMerge = New AccMenuMerge2DataFile()
             With mMerge
                 .MergeSettings = mMergeSettings
+                If (Canceled) Then .CancelMerge = True
                 If (mMergeSettings.IsNoContact) Then
                     iReturnValue = .CreateForNoContact()
                 ElseIf (mMergeSettings.IsQuick) Then
@@ -229,7 +230,7 @@ L1:     sRandomFileName = ""
     Private Sub f_StopClicked() Handles mProgressForm.StopClicked
         If (Not mWorker Is Nothing) Then
             Canceled = True
-            mMerge.CancelMerge = True
+            If (mMerge IsNot Nothing) Then mMerge.CancelMerge = True
         End If
     End Sub
     ''' <summary>
