@@ -60,6 +60,7 @@ Namespace QUAVABEX
 
                 If (iRet = 0) Then
                     iRet = Me.myCreateMergeData
+                    If (iRet <> 0) Then sMsg = Me.ErrorDescription
                 End If
 
             Catch ex As Exception
