@@ -112,19 +112,19 @@ Public Class AccMenuMerge2DataFile
                 .MergeSettings = MergeSettings
                 iReturnValue = .CreateBlankRecords(MergeSettings.DocInsertBlankCount, iTotalCount + 1)
                 If (iReturnValue <> 0) Then
-                    Dim sErrorDescription As String = .ErrorDescription
+                    ErrorDescription = .ErrorDescription
                 End If
             End With
         End If
 
         Dim iZeroContact As AccMenuMerge2ContactApi = Nothing
-        If (sEntryIDList Is Nothing) Then
+        If (sEntryIDList Is Nothing AndAlso iReturnValue = 0) Then
             iZeroContact = New AccMenuMerge2ContactApi
             With iZeroContact
                 .MergeSettings = MergeSettings
                 iReturnValue = .CreateBlankRecords(1, iTotalCount + 1)
                 If (iReturnValue <> 0) Then
-                    Dim sErrorDescription As String = .ErrorDescription
+                    ErrorDescription = .ErrorDescription
                 End If
             End With
         End If
