@@ -1348,7 +1348,7 @@ DrawDisplay_Error:
     Public Function ToggleActiveChecked(Optional ByVal Index As SearchResultIndex_Enum = SearchResultIndex_Enum.Current) As Boolean
         On Error Resume Next
         If Index >= 0 AndAlso Index <= SearchResultIndex_Max Then
-            ToggleActiveChecked = ToggleCheckedByIndex(mlSRActiveEntry(mSRIndex(Index)), SearchResultIndex_Enum.Current)
+            ToggleActiveChecked = ToggleCheckedByIndex(mlSRActiveEntry(mSRIndex(Index)), Index)
         End If
     End Function
     ''' <summary>
@@ -1495,7 +1495,7 @@ DrawDisplay_Error:
         On Error Resume Next
         If Index >= 0 AndAlso Index <= SearchResultIndex_Max Then
             lSRIndex = mSRIndex(Index)
-            RemoveActiveEntry = RemoveEntryByIndex(mlSRActiveEntry(lSRIndex), SearchResultIndex_Enum.Current)
+            RemoveActiveEntry = RemoveEntryByIndex(mlSRActiveEntry(lSRIndex), Index)
         End If
     End Function
     ''' <summary>
@@ -1958,7 +1958,7 @@ DrawDisplay_Error:
         ' folder marker, checkbox and highlight positions
         Dim lMarkerX1 As Int32 = 2
         Dim lMarkerX2 As Int32 = lMarkerX1 + mlSRStringHeight - 5
-        If lMarkerX2 Mod 1 = 0 Then lMarkerX2 += 1
+        If lMarkerX2 Mod 2 = 0 Then lMarkerX2 += 1
         Dim lMarkerMid As Int32 = (lMarkerX1 + lMarkerX2 - 1) \ 2
         Dim lMarkerY1 As Int32
         Dim lMarkerY2 As Int32
