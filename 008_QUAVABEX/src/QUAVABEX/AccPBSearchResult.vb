@@ -868,7 +868,7 @@ Public Class AccPBSearchResult
          ' edits through UpdateName do not reach the other result.
          rstContacts = uSearchResult.CopyOfContacts()
          If Not uSearchResult.IsSortedByLastName Then
-            SortByLast()
+            SortByLast(True)
          End If
          mbIsSortedByCompany = False
          mbIsSortedByName = False
@@ -883,7 +883,7 @@ Public Class AccPBSearchResult
       ' Only this list is checked, and it is not updated until step 2. An ID that appears twice in
       ' uSearchResult and is missing here is therefore added twice.
       For Each contactAdd As ResultContact In uSearchResult.rstContacts
-         Dim contactThatIsInResult As ResultContact = rstContacts.Find(Function(p) p.id.Equals(contactAdd.id))
+         Dim contactThatIsInResult As ResultContact = FindContactByID(rstContacts, contactAdd.id)
          If contactThatIsInResult Is Nothing Then
             'found a contact that is not in the result so add this one
             contactsForAdding.Add(contactAdd)
@@ -921,6 +921,10 @@ labError:
       ErrorDescription = "MergeAll failed. " & Err.Description
       MergeAll = -321
       Resume Labbyexit
+   End Function
+
+   Private Shared Function FindContactByID(ByVal contacts As List(Of ResultContact), ByVal sEntryID As String) As ResultContact
+      Return contacts.Find(Function(p) p.id.Equals(sEntryID))
    End Function
 
    Private Function CopyOfContacts() As List(Of ResultContact)
@@ -1562,7 +1566,7 @@ Label1:
 
       'for items not found on the server we will add blank strings
       For Each sEntryID In sEntryIDs
-         If Not String.IsNullOrWhiteSpace(sEntryID) Then
+         If lReturnValue = 0 AndAlso Not String.IsNullOrWhiteSpace(sEntryID) Then
             If Not muColorDatas.IsKeyValid(sEntryID) Then
                Dim oData As New AccPBColumnData
                oData.EntryID = sEntryID
@@ -2238,9 +2242,9 @@ labError:
                   Case "PNA_First"
                      SortByFirst()
                   Case "PNA_Company"
-                     SortByCompanyListing()
+                     SortByCompanyListing(True)
                   Case Else
-                     SortByEntryID(mbSortByDescending(0))
+                     SortByEntryID(mbSortByDescending(0), True)
                End Select
 
             Else
@@ -2394,15 +2398,14 @@ labError:
 
          If rstContacts?.Count > 1 Then
             ' The entry ID is the final tie-breaker, so contacts with equal names still get a
-            ' fixed order, because List.Sort is not stable. CompareTo is called on the left item's
-            ' field, so that field must not be Nothing. String.CompareTo compares with the current
-            ' culture.
+            ' fixed order, because List.Sort is not stable. Names are compared with String.Compare,
+            ' which accepts Nothing and compares with the current culture.
             rstContacts.Sort(Function(x, y)
-                                Dim retVal As Int32 = x.ln.CompareTo(y.ln)
+                                Dim retVal As Int32 = String.Compare(x.ln, y.ln)
                                 If retVal = 0 Then
-                                   retVal = x.fn.CompareTo(y.fn)
+                                   retVal = String.Compare(x.fn, y.fn)
                                    If retVal = 0 Then
-                                      retVal = x.co.CompareTo(y.co)
+                                      retVal = String.Compare(x.co, y.co)
                                       If retVal = 0 Then
                                          retVal = x.id.CompareTo(y.id)
                                       End If
@@ -2426,11 +2429,11 @@ labError:
 
          If rstContacts?.Count > 1 Then
             rstContacts.Sort(Function(x, y)
-                                Dim retVal As Int32 = x.fn.CompareTo(y.fn)
+                                Dim retVal As Int32 = String.Compare(x.fn, y.fn)
                                 If retVal = 0 Then
-                                   retVal = x.ln.CompareTo(y.ln)
+                                   retVal = String.Compare(x.ln, y.ln)
                                    If retVal = 0 Then
-                                      retVal = x.co.CompareTo(y.co)
+                                      retVal = String.Compare(x.co, y.co)
                                       If retVal = 0 Then
                                          retVal = x.id.CompareTo(y.id)
                                       End If
@@ -2456,11 +2459,11 @@ labError:
 
          If rstContacts?.Count > 1 Then
             rstContacts.Sort(Function(x, y)
-                                Dim retVal As Int32 = x.co.CompareTo(y.co)
+                                Dim retVal As Int32 = String.Compare(x.co, y.co)
                                 If retVal = 0 Then
-                                   retVal = x.ln.CompareTo(y.ln)
+                                   retVal = String.Compare(x.ln, y.ln)
                                    If retVal = 0 Then
-                                      retVal = x.fn.CompareTo(y.fn)
+                                      retVal = String.Compare(x.fn, y.fn)
                                       If retVal = 0 Then
                                          retVal = x.id.CompareTo(y.id)
                                       End If
