@@ -218,7 +218,7 @@ PROC_ERR_HANDLER:
 
         retValue = .GetSettings()
         If (retValue <> 0) Then
-          _ErrorDescription = Err.Description
+          _ErrorDescription = .ErrorDescription
         End If
       End With
 
@@ -366,7 +366,7 @@ PROC_ERR_HANDLER:
           retValue = -632
           _ErrorDescription = "The selected print format could not be found."
         Else
-          MyPrintLabelsWithStopForm(oPrintFormat, oLabelSettings, oCommDefaultPrinter, bUserCanceled)
+          retValue = MyPrintLabelsWithStopForm(oPrintFormat, oLabelSettings, oCommDefaultPrinter, bUserCanceled)
         End If
       End If
     End If
@@ -487,8 +487,9 @@ PROC_ERR_HANDLER:
           .PercentOff()
           .SetMessage("Printing Labels")
           iRetValue = oQuavabexPrint.PrintDocument(Nothing)
-          ' A nonzero result from PrintDocument is treated like a user stop.
+          ' A nonzero result from PrintDocument is treated like a user stop and returned with its text.
           If iRetValue Then
+            _ErrorDescription = oQuavabexPrint.ErrorDescription
             bUserCanceled = True
           ElseIf .Stopped Then
             bUserCanceled = True
