@@ -224,6 +224,7 @@ L1:
         mFolderCacheNet = Nothing
         mCategoryCache = Nothing
         mFields = Nothing
+        mbPrintSuccess = False
         msPrintText = sPrintText
         msUserID = sUserID
         mPrintPBWizardMode = AccPrintPBWizardModeEnum.ReviewContact
@@ -2164,7 +2165,12 @@ L1:
         If iRC = 0 Then
             'Do the printing if bOK = True
             If bOK = True Then
-                iRC = MyPrintWithStopForm(PSTOP_PrintText, Nothing, uPrintPBSettings, uPrinterSettings, False, msPrintText)
+                Dim bUserCanceled As Boolean
+                iRC = MyPrintWithStopForm(PSTOP_PrintText, Nothing, uPrintPBSettings, uPrinterSettings, bUserCanceled, msPrintText)
+                mbPrintSuccess = (iRC = 0 AndAlso bUserCanceled = False)
+                If mbPrintSuccess = True Then
+                    msPrintSuccessInfo = $"Format=:, Printer={uPrinterSettings?.PrinterName}"
+                End If
             End If
         End If
 L0:
