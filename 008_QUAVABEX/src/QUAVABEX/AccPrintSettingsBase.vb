@@ -216,7 +216,7 @@ Public MustInherit Class AccPrintSettingsBase
         ' result stays 0.
         If msSettings <> msSettings_Old Then
           mySaveSettings = mySaveSettingString(ITEMKEY_Settings, msSettings)
-          msSettings_Old = msSettings
+          If mySaveSettings = 0 Then msSettings_Old = msSettings Else sError = ErrorDescription
 
         End If
 
