@@ -577,7 +577,8 @@ Public Class AccPrintSettingsPB
 		Set(value As Integer)
 			If miFolderCount = value Then Exit Property
 
-			' This only moves the count. The indexer below grows the array itself.
+			' This moves the count and makes room for it in the array. The indexer below also grows the array.
+			If value > 0 AndAlso (msFolderIDs Is Nothing OrElse msFolderIDs.Length < value) Then ReDim Preserve msFolderIDs(value - 1)
 			miFolderCount = value
 		End Set
 	End Property
