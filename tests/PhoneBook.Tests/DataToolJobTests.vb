@@ -129,6 +129,20 @@ Public Class DataToolJobTests
         End Using
     End Sub
 
+    ''' <summary>J32: printing a contact's review text with two copies writes the text on each
+    ''' copy's page.</summary>
+    <Fact>
+    Public Sub PrintTextRepeatsTheTextOnEachCopy()
+        Dim sFile As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".txt")
+        Try
+            Assert.Equal(0, AccPrintText.PrintText("Rita Review", 0, sFile, 2))
+            Dim sText As String = IO.File.ReadAllText(sFile)
+            Assert.Equal(2, sText.Split({"Rita Review"}, StringSplitOptions.None).Length - 1)
+        Finally
+            IO.File.Delete(sFile)
+        End Try
+    End Sub
+
     ''' <summary>J44: TOOLS > ZIP Lookup by city and state shows the ZIP code with its county.</summary>
     <Fact>
     Public Sub ZipLookupShowsTheZipOfTheCity()

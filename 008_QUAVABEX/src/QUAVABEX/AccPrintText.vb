@@ -93,7 +93,7 @@ Module AccPrintText
         sPrn = sCtrlChar & "VE "         'end latest paragraph
 
         For lCopy = 2 To lNumCopies
-            sPrn = sPrn & sCtrlChar & "ZR "      'force a break (start a new page)
+            sPrn = sPrn & sCtrlChar & "ZR " & sPrintText & sCtrlChar & "VE "     'force a break (start a new page), then the text again
         Next
 
         sPrn = sPrn & sCtrlChar & "ZE "         'print end of file
