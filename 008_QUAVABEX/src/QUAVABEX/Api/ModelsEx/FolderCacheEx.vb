@@ -100,6 +100,7 @@ Public NotInheritable Class FolderCacheMailingListsEx
   ''' alone.
   ''' </summary>
   Public Shared Function ClearIsMailingListUser(ByVal fc As Cache) As Boolean
+    Dim fChanged As Boolean
     If (fc?.Roots?.Count > 0) Then
       Dim ids As New Generic.List(Of String)
       For Each rt As RootItem In fc.Roots
@@ -107,16 +108,18 @@ Public NotInheritable Class FolderCacheMailingListsEx
           For Each f As FolderItem In rt.Folders
             If (f.IsMailingListUser) Then
               f.IsMailingListUser = False
+              fChanged = True
             End If
           Next
         End If
       Next
     End If
 
-    Return False
+    Return fChanged
   End Function
 
   Public Shared Function ClearIsMailingListCompany(ByVal fc As Cache) As Boolean
+    Dim fChanged As Boolean
     If (fc?.Roots?.Count > 0) Then
       Dim ids As New Generic.List(Of String)
       For Each rt As RootItem In fc.Roots
@@ -124,13 +127,14 @@ Public NotInheritable Class FolderCacheMailingListsEx
           For Each f As FolderItem In rt.Folders
             If (f.IsMailingListCompany) Then
               f.IsMailingListCompany = False
+              fChanged = True
             End If
           Next
         End If
       Next
     End If
 
-    Return False
+    Return fChanged
   End Function
 
   ''' <summary>
@@ -319,6 +323,7 @@ Public NotInheritable Class FolderCacheKeyFoldersEx
 
 
   Public Shared Function ClearIsKeyFolderUser(ByVal fc As Cache) As Boolean
+    Dim fChanged As Boolean
     If (fc?.Roots?.Count > 0) Then
       Dim ids As New Generic.List(Of String)
       For Each rt As RootItem In fc.Roots
@@ -326,16 +331,18 @@ Public NotInheritable Class FolderCacheKeyFoldersEx
           For Each f As FolderItem In rt.Folders
             If (f.IsKeyFolderUser) Then
               f.IsKeyFolderUser = False
+              fChanged = True
             End If
           Next
         End If
       Next
     End If
 
-    Return False
+    Return fChanged
   End Function
 
   Public Shared Function ClearIsKeyFolderCompany(ByVal fc As Cache) As Boolean
+    Dim fChanged As Boolean
     If (fc?.Roots?.Count > 0) Then
       Dim ids As New Generic.List(Of String)
       For Each rt As RootItem In fc.Roots
@@ -343,13 +350,14 @@ Public NotInheritable Class FolderCacheKeyFoldersEx
           For Each f As FolderItem In rt.Folders
             If (f.IsKeyFolderCompany) Then
               f.IsKeyFolderCompany = False
+              fChanged = True
             End If
           Next
         End If
       Next
     End If
 
-    Return False
+    Return fChanged
   End Function
 
   ''' <summary>
