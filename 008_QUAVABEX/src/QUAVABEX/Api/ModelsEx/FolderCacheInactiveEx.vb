@@ -85,7 +85,9 @@ Namespace QUAVABEX.Api.ModelsEx
 
         Else
           'clear all inactive
-          Return ClearAllInactive(fc)
+          Dim lHadInactive As Boolean = GetInactiveIDs(fc).Count > 0
+          ClearAllInactive(fc)
+          Return lHadInactive
 
         End If
 
