@@ -66,8 +66,10 @@ Namespace QUAVABEX
                 lst = New List(Of AddressItem)
             Else
                 If lst.Count > 0 Then
-                    For Each item In lst
+                    For i As Integer = 0 To lst.Count - 1
+                        Dim item As AddressItem = lst(i)
                         CleanItem(item)
+                        lst(i) = item
                     Next
                 End If
             End If
