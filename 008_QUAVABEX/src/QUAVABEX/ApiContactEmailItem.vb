@@ -94,8 +94,9 @@ Namespace QUAVABEX
                 lst = New List(Of EmailItem)
             Else
                 If lst.Count > 0 Then
-                    For Each item In lst
-                        CleanItem(item)
+                    For i As Integer = 0 To lst.Count - 1
+                        If lst(i) Is Nothing Then lst(i) = New EmailItem
+                        CleanItem(lst(i))
                     Next
                 End If
             End If
