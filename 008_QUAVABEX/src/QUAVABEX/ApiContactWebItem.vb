@@ -78,8 +78,14 @@ Namespace QUAVABEX
                 lst = New List(Of WebItem)
             Else
                 If lst.Count > 0 Then
-                    For Each item In lst
-                        CleanItem(item)
+                    For i As Integer = 0 To lst.Count - 1
+                        Dim item As WebItem = lst(i)
+                        If item Is Nothing Then
+                            ClearItem(item)
+                            lst(i) = item
+                        Else
+                            CleanItem(item)
+                        End If
                     Next
                 End If
             End If
