@@ -9,7 +9,7 @@ Public NotInheritable Class ApiEScore
 #Region "GetSummary"
 
     ''' <summary>
-    ''' Only a failed HTTP call sets sError and returns Nothing here. The result's permission flag
+    ''' A failed HTTP call, or a missing result for a full summary, sets sError and returns Nothing here. The result's permission flag
     ''' is not checked.
     ''' </summary>
     Public Shared Function GetSummary(ByVal sWebsiteID As String, ByVal bGetTotalOnly As Boolean, Optional ByRef sError As String = Nothing) As EScore.GetSummaryResult
@@ -28,6 +28,10 @@ Public NotInheritable Class ApiEScore
         End If
         ' For total-only requests the month list is left as returned. Otherwise a null list
         ' becomes empty so callers can iterate it.
+        If (bGetTotalOnly = False AndAlso oAct.ResultObject Is Nothing) Then
+            sError = "Unable to load the website scores."
+            Return Nothing
+        End If
         If (bGetTotalOnly = False AndAlso oAct.ResultObject.Months Is Nothing) Then
             oAct.ResultObject.Months = New List(Of EScore.SummaryMonthItem)
         End If
