@@ -17,7 +17,7 @@ Public NotInheritable Class ApiEVerifiedEmailList
         Return GetVerifiedEmailListAsList(1, sError)
     End Function
     Public Shared Function GetVerifiedEmailListAllAsList(Optional ByRef sError As String = Nothing) As System.Collections.Generic.List(Of DorvaZa.EVerifiedEmail.ListItem)
-        Return GetVerifiedEmailListAsList(1, sError)
+        Return GetVerifiedEmailListAsList(-1, sError)
     End Function
     Public Shared Function GetVerifiedEmailListAccessView(Optional ByRef sError As String = Nothing) As DorvaZa.EVerifiedEmail.GetListResult
         Return GetVerifiedEmailList(0, sError)
@@ -26,7 +26,7 @@ Public NotInheritable Class ApiEVerifiedEmailList
         Return GetVerifiedEmailList(1, sError)
     End Function
     Public Shared Function GetVerifiedEmailListAll(Optional ByRef sError As String = Nothing) As DorvaZa.EVerifiedEmail.GetListResult
-        Return GetVerifiedEmailList(1, sError)
+        Return GetVerifiedEmailList(-1, sError)
     End Function
     Private Shared Function GetVerifiedEmailListAsList(ByVal iUserAccess As Integer, _
                                       ByRef sError As String) _
