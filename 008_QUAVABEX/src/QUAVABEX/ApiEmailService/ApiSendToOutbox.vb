@@ -310,7 +310,7 @@ Public Class ApiSendToOutbox
                   If (iRet = 0) Then
                         ' Covers a server abort and a caller stop, including a stop set during the
                         ' last progress event after the group was already closed.
-                        If (mbAborted OrElse Me.StopSend) Then
+                        If (mbAborted OrElse Me.StopSend) AndAlso Not String.IsNullOrEmpty(msOutboxGroupID) Then
                               oAbortReq = New DorvaZa.EmailService.OutboxGroupAbortRequest
                               oAbortReq.aid = ApiCredentials.gApiAid
                               oAbortReq.sid = ApiCredentials.gApiSid
