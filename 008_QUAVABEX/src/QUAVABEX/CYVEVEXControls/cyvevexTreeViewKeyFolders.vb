@@ -243,12 +243,12 @@ Public Class cyvevexTreeViewKeyFolders
                             End If
                         End If
                     End If
-                    nodItem = Nothing
-                    If nodParent Is Nothing Then
+                    If nodItem.Parent Is Nothing Then
                         mTreeView.Nodes.RemoveByKey(key:=sKey)
                     Else
-                        nodParent.Nodes.RemoveByKey(key:=sKey)
+                        nodItem.Parent.Nodes.RemoveByKey(key:=sKey)
                     End If
+                    nodItem = Nothing
                 End If
                 If nodParent IsNot Nothing Then
                     ' Only the direct parent is removed, and only once it has no children left;
