@@ -33,7 +33,8 @@ Public Class cyvevexTreeViewSelect
                     Dim Y As Integer = eventArgs.Y
                     ' ok.  let's convert the coordinates to the active form coordinates.
                     Dim control_screen_point As Point = Me.PointToScreen(New Point(0, 0))
-                    Dim form_screen_point As Point = Me.FindForm().PointToScreen(New Point(Me.ClientRectangle.Left, Me.ClientRectangle.Top))
+                    Dim host_form As Form = Me.FindForm()
+                    Dim form_screen_point As Point = If(host_form Is Nothing, control_screen_point, host_form.PointToScreen(New Point(Me.ClientRectangle.Left, Me.ClientRectangle.Top)))
                     ' Converts to the form's client coordinates. Example: tree at screen
                     ' (300,200), form client at (100,50) and click at (10,20) give (210,170).
                     X = control_screen_point.X - form_screen_point.X + X
@@ -43,6 +44,7 @@ Public Class cyvevexTreeViewSelect
                 End If
             End If
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 
@@ -72,6 +74,7 @@ Public Class cyvevexTreeViewSelect
             End If
             '
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 
@@ -108,6 +111,7 @@ Public Class cyvevexTreeViewSelect
             ' nothing.
             mySelectNode(e.Node)
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 
@@ -131,6 +135,7 @@ Public Class cyvevexTreeViewSelect
             End If
             '
         Catch ex As Exception
+            Throw
         Finally
             ' RESET NodeClickMouse
             msNodeMouseClickNodeName = ""
