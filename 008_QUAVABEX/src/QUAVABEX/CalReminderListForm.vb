@@ -42,6 +42,7 @@ Public Class CalReminderListForm
             mList.Add(R)
             LoadList()
         End If
+        f.Dispose()
     End Sub
 
     Private Sub cmdDelete_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdDelete.Click
