@@ -31,7 +31,9 @@ Public Class CatEditPropsHelperApi
 			
 			Dim oResult As DorvaZa.Cat.PropertiesResult = Nothing
 			Dim oApi As New OaApiClient.Cat.Properties(ApiHttpClient.gApiHttpClient)
-			If oApi.DoAction(oRequest) <> 0 Then
+			If iRtn <> 0 Then
+				' The ID was rejected above, so no request is sent.
+			ElseIf oApi.DoAction(oRequest) <> 0 Then
 				ErrorDescription = oApi.HttpError.Message
 				iRtn = -101
 			Else
