@@ -626,7 +626,7 @@ Partial Public Class DbmainFrm
                 mbDraggingSRSeparator = True
 
                 picSize.Tag = nSeparator.ToString
-                picSize.Left = mSRDisplay.SeparatorInPixels(nSeparator)
+                picSize.Left = panelSR.Left + mSRDisplay.SeparatorInPixels(nSeparator)
                 picSize.Width = 1
                 picSize.Top = 0
                 picSize.Height = panelSR.Height - picSize.Top
