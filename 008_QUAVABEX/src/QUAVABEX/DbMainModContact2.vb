@@ -8,7 +8,7 @@ Module DbMainModContact2
     ''' used instead. bCancel is True only when the pick list was shown and closed without OK.
     ''' </summary>
     Public Function GetEmailAddressNew(mainform As DbmainFrm, Optional sEntryID As String = "", Optional bDoMsg As Boolean = True, Optional bSelectWhenMoreThanOne As Boolean = False, Optional ByRef bCancel As Boolean = False) As String
-        On Error Resume Next
+        On Error GoTo PROC_ERR
 
         Dim iRetc As Integer
         Dim sAddress As String = ""
@@ -117,7 +117,7 @@ PROC_ERR:
     ''' Returns the first trimmed address containing "@", or an empty string.
     ''' </summary>
     Public Function GetEmailAddressNew2(mainform As DbmainFrm, sEntryID As String, Optional bDoMsg As Boolean = True) As String
-        On Error Resume Next
+        On Error GoTo PROC_ERR
 
         Dim iRetc As Integer
         Dim sAddress As String = ""
@@ -187,7 +187,7 @@ PROC_ERR:
     '
     Public Function GotoContactWebsiteNew(mainform As DbmainFrm) As Integer
 
-        On Error Resume Next
+        On Error GoTo PROC_ERR
 
         Dim iRetc As Integer
         Dim sErrDesc As String = ""
