@@ -26,8 +26,7 @@ Module DbMainModContactDataSheetNet
         sEntryID = mainform.SRDisplay.ActiveEntryID(AccPBSRDisplay.SearchResultIndex_Enum.Current)
         If Not AccGuidHelper.IsValidGuid(sEntryID, "B") Then
             iRetc = -1
-            ' This message is shown directly here. sErrDesc is never displayed by this routine, so
-            ' later failures end without a message.
+            ' This message is shown directly here. Later lookup failures show sErrDesc below.
             MAIN1.oaMsgBox(mainform, "You must select a contact.", "")
         End If
 
@@ -48,6 +47,10 @@ Module DbMainModContactDataSheetNet
             If gdr Is Nothing Then
                 iRetc = -102
             End If
+        End If
+
+        If iRetc <> ERR_NONE AndAlso iRetc <> -1 Then
+            MAIN1.oaMsgBox(mainform, sErrDesc, "")
         End If
 
         If iRetc = ERR_NONE Then
@@ -80,8 +83,9 @@ PROC_EXIT:
         Exit Sub
 
 PROC_ERR:
-        ' Any run-time error ends the routine without a message. PROC_EXIT still restores the
+        ' Any run-time error is shown to the user. PROC_EXIT still restores the
         ' cursor and the busy state.
+        MAIN1.oaMsgBox(mainform, Err.Description, "")
         Resume PROC_EXIT
 
     End Sub
