@@ -10,7 +10,7 @@ Module DbMainModContactDelete
     ''' </summary>
     Public Sub DeleteSelectedContactNew(mainform As DbmainFrm, Optional bDoMsg As Boolean = True)
 
-        On Error Resume Next
+        On Error GoTo PROC_ERR
 
         'just deletes from the Phone Book
         Dim iRetc As Integer
@@ -94,6 +94,10 @@ Module DbMainModContactDelete
             End If
         End If
 
+PROC_EXIT:
+
+        On Error Resume Next
+
         If bDoMsg Then
             If sErrDesc.Length > 0 Then
                 MAIN1.oaMsgBox(mainform, sErrDesc, "")
@@ -103,6 +107,14 @@ Module DbMainModContactDelete
         ' The busy state and the cursor are restored on every path.
         gBusyOff(bBusyOn)
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+
+        Exit Sub
+
+PROC_ERR:
+
+        sErrDesc = "Unable to delete the contact. " & Err.Description
+        iRetc = -12
+        Resume PROC_EXIT
 
     End Sub
 
