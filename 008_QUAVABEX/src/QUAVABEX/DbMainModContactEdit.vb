@@ -11,8 +11,8 @@ Module DbMainModContactEdit
 
     ''' <summary>
     ''' An invalid or null sEntryID falls back to the active contact of the Current Search Result.
-    ''' Returns -1 when there is none, or otherwise the setup code. On Error Resume Next means a
-    ''' failing line is skipped and the next one runs.
+    ''' Returns -1 when there is none, -512 when the setup raises an error, or otherwise the setup
+    ''' code. On Error Resume Next means a failing line is skipped and the next one runs.
     ''' </summary>
     Public Function EditContactApi(mainform As DbmainFrm,
                                 Optional sEntryID As String = "",
@@ -58,6 +58,8 @@ Module DbMainModContactEdit
                 'Get the Data for this EntryID
                 'or from active
                 'lets see how changing to a point query works
+                ' Stays nonzero when the setup raises an error under Resume Next.
+                iRetval = -512
                 If bIsActiveContact Then
                     ' The active contact is set up without uNewData, which is used only when an
                     ' EntryID is passed in.
@@ -143,8 +145,8 @@ ExitHere:
 
     ''' <summary>
     ''' Uses the same active-contact fallback as EditContactApi, and returns -1 when there is no
-    ''' contact, or otherwise the ReviewEntry code. If the user chose to edit, the editor opens
-    ''' after the review form is disposed.
+    ''' contact, -512 when ReviewEntry raises an error, or otherwise the ReviewEntry code. If the
+    ''' user chose to edit, the editor opens after the review form is disposed.
     ''' </summary>
     Public Function ReviewContact(mainform As DbmainFrm,
                                   Optional sEntryID As String = "",
@@ -179,6 +181,8 @@ ExitHere:
         If iRetval = 0 Then
             Using oForm As New frmContactReviewNet
                 With oForm
+                    ' Stays nonzero when ReviewEntry raises an error under Resume Next.
+                    iRetval = -512
                     iRetval = .ReviewEntry(sEntryID)
                     If iRetval = 0 Then
                         'Do Print, before DO events in ShowDialog 
