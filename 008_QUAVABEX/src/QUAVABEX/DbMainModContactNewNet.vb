@@ -75,10 +75,10 @@ Friend Module DbMainModContactNewNet
                 & Environment.NewLine _
                 & ex.ToString(), "")
 
+        Finally
+            gBusyOff(bBusy)
+            mainform.ActiveControl = mainform.panelSR
         End Try
-
-        gBusyOff(bBusy)
-        mainform.ActiveControl = mainform.panelSR
         Return iErrorCode
 
     End Function
@@ -212,10 +212,10 @@ Friend Module DbMainModContactNewNet
                 & Environment.NewLine _
                 & ex.ToString(), "")
 
+        Finally
+            gBusyOff(bBusy)
+            mainform.ActiveControl = mainform.panelSR
         End Try
-
-        gBusyOff(bBusy)
-        mainform.ActiveControl = mainform.panelSR
         Return iErrorCode
 
 
@@ -237,10 +237,10 @@ Friend Module DbMainModContactNewNet
                 model.Company = con.Name.Company
             End If
 
-            ' Only the first address is used, and only if it is not empty. A null list makes the
-            ' comparison null, which If treats as false. The address company overwrites the
+            ' Only the first address is used, and only if it is not empty. A null list is
+            ' skipped. The address company overwrites the
             ' company taken from Name.
-            If con.Addresses?.Count > 0 AndAlso
+            If con.Addresses IsNot Nothing AndAlso con.Addresses.Count > 0 AndAlso
                     con.Addresses.Item(0) IsNot Nothing AndAlso
                     Not ApiContactAddressItem.IsEmpty(con.Addresses(0), True) Then
                 With con.Addresses.Item(0)
@@ -295,11 +295,11 @@ Friend Module DbMainModContactNewNet
             End If
 
             ' Only the first email and the first website are taken.
-            If con.Emails?.Count > 0 AndAlso
+            If con.Emails IsNot Nothing AndAlso con.Emails.Count > 0 AndAlso
                      con.Emails.Item(0) IsNot Nothing Then
                 model.Email = con.Emails(0).Address
             End If
-            If con.Webs?.Count > 0 AndAlso
+            If con.Webs IsNot Nothing AndAlso con.Webs.Count > 0 AndAlso
                     con.Webs.Item(0) IsNot Nothing Then
                 model.Website = con.Webs(0).Address
             End If
