@@ -361,7 +361,7 @@ Module DbMainModDashboard
         Dim bReload As Boolean = True
 
         Select Case lCmd
-            Case "contactdatasheet", "contactmailinglist", "contactfolders", "contactcats", "contactintel"
+            Case "contactdatasheet", "contactmailinglist", "contactfolders", "contactcats"
                 gPBUserSettings.DashboardPanel1 = lCmd
             Case "dsedit"
                 bReload = False
@@ -437,7 +437,7 @@ Module DbMainModDashboard
         Dim bReload As Boolean = True
 
         Select Case lCmd
-            Case "contactactions", "contactnotes", "contactprinotes", "contactpanels", "contactlinks", "contactlog", "contactdoclinks"
+            Case "contactactions", "contactnotes", "contactprinotes", "contactpanels", "contactlinks", "contactlog", "contactdoclinks", "contactintel"
                 gPBUserSettings.DashboardPanel2 = lCmd
 
 
