@@ -34,7 +34,12 @@ Module DbMainModEmailSend
             ' The email is logged only when SendEmail returns 0 and Sent is True, so a cancelled
             ' send writes no log.
             If sendEmail.SendEmail(mainform, sEntryID, "") = 0 Then
-                If sendEmail.Sent Then LogSentEmail3(sendEmail.SentEmailID)
+                If sendEmail.Sent Then
+                    Dim sLogError As String = ""
+                    If Not LogSentEmail3(sendEmail.SentEmailID, sLogError) Then
+                        oaMsgBox(mainform, If(String.IsNullOrEmpty(sLogError), "Unable to log the sent email.", sLogError))
+                    End If
+                End If
             End If
 
         Catch ex As Exception
