@@ -206,7 +206,10 @@ Module DbMainModGroupChangeApi
                     Dim apiaction_call As New OaApiClient.Contact.ChangeAddress(ApiHttpClient.gApiHttpClient)
                     ' A failed call, a denied permission or IsChanged = False all count as not
                     ' changed. No message is shown per contact; only the final count reflects it.
-                    If apiaction_call.DoAction(apicall_req) = 0 Then
+                    ' The code stays nonzero when the call raises an error under Resume Next.
+                    Dim iRetc As Integer = -1
+                    iRetc = apiaction_call.DoAction(apicall_req)
+                    If iRetc = 0 Then
                         'call succeeded
                         Dim apicall_result = apiaction_call.ResultObject
                         If apicall_result.PermissionDenied = False Then
@@ -676,7 +679,10 @@ L1:     oaMsgBox(mainform, "Unexpected Error: " & Err.Description)
                     apicall_req.SelectFromItem = selectFromItem
                     apicall_req.SelectToItem = selectToItem
                     Dim apiaction_call As New OaApiClient.Contact.ChangePhone(ApiHttpClient.gApiHttpClient)
-                    If apiaction_call.DoAction(apicall_req) = 0 Then
+                    ' The code stays nonzero when the call raises an error under Resume Next.
+                    Dim iRetc As Integer = -1
+                    iRetc = apiaction_call.DoAction(apicall_req)
+                    If iRetc = 0 Then
                         'call succeeded
                         Dim apicall_result = apiaction_call.ResultObject
                         If apicall_result.PermissionDenied = False Then
