@@ -106,7 +106,7 @@ Module DbMainModMisc
         Dim s As String = ""
         Try
 
-            Dim Form As New frmOptionsAddInApi
+            Using Form As New frmOptionsAddInApi
             ' A non-zero SetupForm result means the settings could not be loaded. The dialog is
             ' not shown, and the form's ErrorDescription is reported instead.
             If Form.SetupForm(mainform.mAddinSettings, mainform.mAddinDeprecated) = 0 Then
@@ -114,14 +114,12 @@ Module DbMainModMisc
                 ' The add-in menu is rebuilt only when the user saved changes. A non-zero result
                 ' leaves its message in s.
                 If Form.Saved Then
-                    If mainform.mySetupAddInMenu(s) <> 0 Then
-                        oaMsgBox(mainform, s, "")
-                    End If
+                    mainform.mySetupAddInMenu(s)
                 End If
             Else
                 s = Form.ErrorDescription
             End If
-            Form = Nothing
+            End Using
 
         Catch ex As Exception
             s = ex.ToString
