@@ -110,7 +110,9 @@ Module DbMainModSearch
 
             Dim cList As List(Of String)
             cList = SearchContactRefApi(sRefFirst, sRefLast, sRefCompany)
-            If cList.Count = 0 Then
+            If cList Is Nothing Then
+                oaMsgBox(mainform, "Unable to search for the contact references." & System.Environment.NewLine & Err.Description, "")
+            ElseIf cList.Count = 0 Then
                 oaMsgBox(mainform, "No contacts were found that match your request.", "")
             Else
                 ' adjust SR
