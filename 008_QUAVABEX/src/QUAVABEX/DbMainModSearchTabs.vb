@@ -299,8 +299,9 @@ Module DbMainModSearchTabs
     End Sub
 
     ''' <summary>
-    ''' Returns 0 on success and -654 when an exception was caught. Other non-zero values come from
-    ''' myGetOptionsEM or LoadSearchCampaigns, with the reason left in ErrorDescription.
+    ''' Returns 0 on success, -101 when the list could not be fetched and -654 when an exception was
+    ''' caught. Other non-zero values come from myGetOptionsEM or LoadSearchCampaigns, with the
+    ''' reason left in ErrorDescription. Each step runs only when the ones before it succeeded.
     ''' </summary>
     Public Function myLoadSearchCampaigns(mainform As DbmainFrm, bReload As Boolean, Optional sDefaultID As String = "") As Integer
         Dim iRet As Integer
@@ -322,7 +323,7 @@ Module DbMainModSearchTabs
             End If
 
             'Step 2: get OptionsEM
-            iRet = DbMainModEmailMarketing.myGetOptionsEM(mainform)
+            If iRet = 0 Then iRet = DbMainModEmailMarketing.myGetOptionsEM(mainform)
 
             'Step 3: Populate comboCampaign & related.
             If iRet = 0 Then
@@ -473,6 +474,7 @@ Module DbMainModSearchTabs
 
 
             'Step 2: Populate comboCampaignGroup & related.
+            If iRet = 0 Then
             Dim cls As New AccEMLoadSearchCampaignsApi
             cls.CampaignGroupListAccessView = mainform.mCampaignGroupListAccessView
             cls.TreeViewControl = mainform.tvCampaignGroups
@@ -481,6 +483,7 @@ Module DbMainModSearchTabs
             iRet = cls.LoadSearchCampaignGroups(bReload, sDefaultID)
             If iRet <> 0 Then mainform.ErrorDescription = cls.ErrorDescription
             cls = Nothing
+            End If
 
         Catch ex As Exception
             iRet = -654
