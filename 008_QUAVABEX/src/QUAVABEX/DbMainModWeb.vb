@@ -142,7 +142,7 @@ ErrorHandler:
         '                2 - a static map is being requested.
 
         Dim iReply As Integer
-        On Error Resume Next
+        On Error GoTo ErrorHandler
 
         Dim sErrDesc As String = ""
 
