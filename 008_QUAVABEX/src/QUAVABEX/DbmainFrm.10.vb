@@ -560,7 +560,7 @@ ErrorTrap:
 	' ErrorConvert is reached this way too, so the error is still shown and the wait message still
 	' hidden.
 	iReturn = -331
-	sError = "Error initializing the phone book: " & Err.ToString
+	sError = "Error initializing the phone book: " & Err.Description
 	Resume ErrorConvert
 End Function
 Public Function LoadContactEditFields(ByRef sError As String) As Integer
