@@ -39,7 +39,7 @@ Partial Public Class DbmainFrm
             mnuFile_LoginRecoverySetup.Visible = Not gCurrentUser.IsLoginRecoveryDisabled
 
             'batch changes
-            Dim bbatch As Boolean = gPBUserRights.ContactOwner_AssignAny
+            Dim bbatch As Boolean = (gPBUserRights.ContactOwner_AssignAny And (Not bReadOnly))
             mnuFile_ContactOwner.Visible = bbatch
             mnuFile_ContactOwnerSep.Visible = bbatch
             mnuFile_ContactOwner.Visible = bbatch
