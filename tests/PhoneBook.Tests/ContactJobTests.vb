@@ -260,6 +260,32 @@ Public Class ContactJobTests
     End Sub
 
     <Fact>
+    Public Sub J17_MailingListOptionsAskedForOpenAfterTheListsChange()
+        Dim rq = Req(Of DorvaZa.Folder.MyFolderCreateRequest)()
+        rq.UserID = ApiCredentials.gApiUid : rq.Name = "Bulletin"
+        Dim api As New OaApiClient.Folder.MyFolderCreate(ApiHttpClient.gApiHttpClient)
+        Assert.Equal(0, api.DoAction(rq))
+        Dim sFolder As String = AccFolderUniqueID.MyFolderUniqueID(ApiCredentials.gApiUid, api.ResultObject.FolderID)
+        Dim ml = Req(Of DorvaZa.ItemList.MailingListsSaveRequest)()
+        ml.UniqueFolderIDs = New List(Of String) From {sFolder}
+        Assert.Equal(0, New OaApiClient.ItemList.MailingListsSave(ApiHttpClient.gApiHttpClient).DoAction(ml))
+        Assert.Equal(0, mMain.LoadFolderCacheNet())
+        Selected(NewContact("Mia", "Mailoptions"))
+        ' The contact's mailing lists, a list ticked and "show the mailing list options" asked for.
+        Dim iOptions As Integer
+        Using options As New DialogAnswer(Of frmMailingListOptionsNet)(Sub(f) iOptions += 1),
+              lists As New DialogAnswer(Of frmMailingListEditNet)(
+                  Sub(f)
+                      Ctl(Of CYVEVEXControls.cyvevexTreeViewKeyFolders)(f, "rtvMy").SetCheckboxValue(sFolder, True)
+                      Ctl(Of CheckBox)(f, "chkShowOptions").Checked = True
+                      Click(f, "cmdSave")
+                  End Sub)
+            DbMainModContact.EditContactMailingListsNet(mMain)
+        End Using
+        Assert.Equal(1, iOptions)
+    End Sub
+
+    <Fact>
     Public Sub J18_ActivityLogEntryIsAdded()
         Dim sEid As String = NewContact("Lou", "Logged")
         Using logs As New DialogAnswer(Of frmEditActivityLogsApi)(

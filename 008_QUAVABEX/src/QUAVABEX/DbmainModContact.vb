@@ -295,7 +295,7 @@ ErrorHandler:
 
         If iReturn = 0 Then
             If bUpdateMailingListOptions Then
-                bUpdatedFolderLinks = bUpdatedFolderLinks OrElse DbMainModOptions.MailingListOptions(mainform)
+                bUpdatedFolderLinks = DbMainModOptions.MailingListOptions(mainform) OrElse bUpdatedFolderLinks
             End If
         End If
 
