@@ -5,13 +5,18 @@ Public Class DupAutoMergeStatusForm
     Private mbDone As Boolean
 
     Public Sub ShowForm(ByVal fParent As Form)
-        ' Repeat calls do nothing; mShowing is never cleared, so the lists are emptied only once.
+        ' Repeat calls while showing do nothing; mShowing is cleared when the Close button hides the form.
         If mShowing = True Then
             Exit Sub
         End If
 
         Me.Icon = My.Resources.ico101
         mShowing = True
+        bStop = False
+        mbDone = False
+        lblStopping.Visible = False
+        btnStop.Visible = True
+        btnClose.Visible = False
         ListBox1.Items.Clear()
         ListBox2.Items.Clear()
 
@@ -91,6 +96,7 @@ Public Class DupAutoMergeStatusForm
     Private Sub btnClose_Click(sender As Object, e As EventArgs) Handles btnClose.Click
         ' Hide keeps the form and its lists for reuse.
         Me.Hide()
+        mShowing = False
     End Sub
 
     Private Sub btnShowFailReason_Click(sender As Object, e As EventArgs) Handles btnShowFailReason.Click
