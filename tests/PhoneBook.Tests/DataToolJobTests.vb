@@ -244,6 +244,34 @@ Public Class DataToolJobTests
         End Using
     End Sub
 
+    ''' <summary>J52: File > Fields > Custom, Edit, a new field name with an ampersand is saved as typed.</summary>
+    <Fact>
+    Public Sub CustomFieldRenamedWithAnAmpersandKeepsTheName()
+        Dim sField As String = NewCustomField("Field " & Guid.NewGuid().ToString("N"))
+        Dim sName As String = "R&D " & Guid.NewGuid().ToString("N")
+        Using frm = MainForm(),
+              fields As New DialogAnswer(Of CustomFieldsForm)(
+                  Sub(f)
+                      Ctl(Of CYVEVEXControls.cyvevexListView)(f, "rbGrid1").SelectRow(sField)
+                      Click(f, "cmdEdit")
+                      Click(f, "cmdDone")
+                  End Sub),
+              edit As New DialogAnswer(Of EditCustomFieldForm)(
+                  Sub(f)
+                      Click(f, "cmdEditName")
+                      Click(f, "cmdSave")
+                  End Sub),
+              name As New DialogAnswer(Of frmInputBox)(
+                  Sub(f)
+                      Ctl(Of TextBox)(f, "txtInput").Text = sName
+                      Click(f, "cmdOK")
+                  End Sub),
+              messages = AnswerMessages()
+            DbMainModFieldsNet.FieldsCustomEditNet(frm)
+        End Using
+        Assert.Equal(sName, ApiServer.Api.Fields.Custom.Get(sField).FieldName)
+    End Sub
+
     ''' <summary>J53: File > Administrator > Acc Menu Custom Fields saves the field mapped to a custom
     ''' merge field for the whole account.</summary>
     <Fact>

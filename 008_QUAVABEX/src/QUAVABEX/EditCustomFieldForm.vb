@@ -35,6 +35,7 @@ Public Class EditCustomFieldForm
 			Me.Saved = False
 			If AccGuidHelper.IsValidGuidAndNotNullGuid(sFieldID, "B") = False Then
 				ErrorDescription = "Invalid FieldID"
+				Return -113
 			Else
 				msFieldID = sFieldID
 			End If
@@ -302,7 +303,7 @@ Public Class EditCustomFieldForm
 			If String.IsNullOrWhiteSpace(sValue) Then
 				oaMsgBox(Me, "You must enter a value to make the change.", "")
 			Else
-				Me.lblFieldName.Text = sValue.Trim.Replace("&", "&&")
+				Me.lblFieldName.Text = sValue.Trim
 			End If
 		End If
 
@@ -421,17 +422,21 @@ Public Class EditCustomFieldForm
 				i2 = 0
 			End If
 			' Dropdowns count as changed when the count differs or any item is missing from the
-			' loaded list. Order is not compared; lstDropdown is sorted anyway.
+			' loaded list. Each loaded item matches only once, so a duplicate counts as missing.
+			' Order is not compared; lstDropdown is sorted anyway.
 			If items.Count <> i2 Then
 				req.SaveDropdowns = True
 				req.Dropdowns = items
 			ElseIf items.Count > 0 Then
+				Dim remaining As New List(Of DorvaZa.Fields.DropdownItem)(Me.mField.Dropdowns)
 				For Each item As DorvaZa.Fields.DropdownItem In items
-					If Me.IsDropdownItemFound(item) = False Then
+					Dim iMatch As Integer = remaining.FindIndex(Function(d) d.ListValue = item.ListValue AndAlso d.Description = item.Description)
+					If iMatch < 0 Then
 						req.SaveDropdowns = True
 						req.Dropdowns = items
 						Exit For
 					End If
+					remaining.RemoveAt(iMatch)
 				Next
 			End If
 		End If
