@@ -33,6 +33,7 @@ Partial Public Class EditPanelFormApi
             Saved = False
             If AccGuidHelper.IsValidGuidAndNotNullGuid(sPanelID, "B") = False Then
                 ErrorDescription = "Invalid PanelID"
+                EditPanel = -113
             Else
                 msPanelID = sPanelID
             End If
