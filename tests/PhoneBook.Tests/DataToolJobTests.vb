@@ -272,6 +272,45 @@ Public Class DataToolJobTests
         Assert.Equal(sName, ApiServer.Api.Fields.Custom.Get(sField).FieldName)
     End Sub
 
+    ''' <summary>J52: File > Fields > Standard, Edit, a dropdown item deleted and another one added
+    ''' again in its place saves the changed list.</summary>
+    <Fact>
+    Public Sub StandardFieldDropdownWithAnItemRepeatedIsSaved()
+        Dim sField As String = DorvaZa.Constants.QuavabexConst.StandardFieldID.Web_Type
+        Dim oField = ApiServer.Api.Fields.Standard(sField)
+        Dim oldList = oField.Dropdowns
+        Try
+            Using frm = MainForm(),
+                  fields As New DialogAnswer(Of StandardFieldsForm)(
+                      Sub(f)
+                          Ctl(Of CYVEVEXControls.cyvevexListView)(f, "rbGrid1").SelectRow(sField)
+                          Click(f, "cmdEdit")
+                          Click(f, "cmdDone")
+                      End Sub),
+                  edit As New DialogAnswer(Of EditStandardFieldForm)(
+                      Sub(f)
+                          Ctl(Of TabControl)(f, "TabControl1").SelectedTab = Ctl(Of TabPage)(f, "TabPageDropdown")
+                          Dim lst = Ctl(Of ListBox)(f, "lstDropdown")
+                          lst.SelectedIndex = lst.Items.Cast(Of Object)().ToList().FindIndex(Function(x) x.ToString().StartsWith("Other"))
+                          Click(f, "cmdDDDelete")
+                          Click(f, "cmdDDAdd")
+                          Click(f, "cmdSave")
+                      End Sub),
+                  item As New DialogAnswer(Of AddFieldDropdownForm)(
+                      Sub(f)
+                          Ctl(Of TextBox)(f, "txtValue").Text = "Business"
+                          Ctl(Of TextBox)(f, "txtDescription").Text = "Business"
+                          Click(f, "cmdSave")
+                      End Sub),
+                  messages = AnswerMessages()
+                DbMainModFieldsNet.FieldsStandardEditNet(frm)
+            End Using
+            Assert.Equal({"Business", "Business", "Personal"}, ApiServer.Api.Fields.Standard(sField).Dropdowns.Select(Function(d) d.ListValue).OrderBy(Function(s) s).ToArray())
+        Finally
+            oField.Dropdowns = oldList
+        End Try
+    End Sub
+
     ''' <summary>J53: File > Administrator > Acc Menu Custom Fields saves the field mapped to a custom
     ''' merge field for the whole account.</summary>
     <Fact>

@@ -226,12 +226,16 @@ Public Class EditStandardFieldForm
                 req.Dropdowns = List
             ElseIf List.Count > 0 Then
                 'check each dropdown item in the new list to see if it also exists in the original list
+                'each original item can be matched only once, so duplicates are counted
+                Dim Remaining As New List(Of DropdownItem)(mField.Dropdowns)
                 For Each DropdownItem As DropdownItem In List
-                    If Not IsDropdownItemFound(DropdownItem) Then
+                    Dim matchIndex As Integer = Remaining.FindIndex(Function(item) item.ListValue = DropdownItem.ListValue AndAlso item.Description = DropdownItem.Description)
+                    If matchIndex < 0 Then
                         req.SaveDropdowns = True
                         req.Dropdowns = List
                         Exit For
                     End If
+                    Remaining.RemoveAt(matchIndex)
                 Next
             End If
         End If
