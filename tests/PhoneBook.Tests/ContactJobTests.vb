@@ -95,6 +95,20 @@ Public Class ContactJobTests
     End Sub
 
     <Fact>
+    Public Sub J08_TextPastedWithALineBreakStaysOnOneLineAndKeepsTheCaret()
+        ' "Suite 4", a line break and "Floor 2" pasted after "Rear " in a new-contact field.
+        Using tb As New FieldTextBox With {.Text = "Rear "}
+            Dim iChanges As Integer
+            AddHandler tb.Change, Sub(s, e) iChanges += 1
+            tb.SelectionStart = 5
+            tb.SelectedText = "Suite 4" & vbCrLf & "Floor 2"
+            Assert.Equal("Rear Suite 4Floor 2", tb.Text)
+            Assert.Equal(tb.Text.Length, tb.SelectionStart)
+            Assert.Equal(1, iChanges)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub J09_NewContactFromTheSelectedOneKeepsTheCopiedParts()
         Selected(NewContact("Cole", "Copysource", "Copy Works", sCity:="Austin", sState:="TX", sZip:="73301"))
         Using copy As New DialogAnswer(Of NewCopyContactForm)(

@@ -39,6 +39,7 @@ Public Class FieldTextBox : Inherits TextBox
                 mListItems = value 'generic list
             End If
             Call UpdateDropArrow()
+            If Not mListBox Is Nothing Then mListBox.Dispose()
             mListBox = Nothing  'recreate when asked for the first time
         End Set
         Get
@@ -97,10 +98,13 @@ Public Class FieldTextBox : Inherits TextBox
 
         ' Keeps the field single-line. A CRLF pair is removed first, then any lone CR or LF, and
         ' tabs become spaces.
-        If Me.Text.Contains(Environment.NewLine) Then Me.Text = Me.Text.Replace(Environment.NewLine, "")
-        If Me.Text.Contains(Chr(13)) Then Me.Text = Me.Text.Replace(Chr(13), "")
-        If Me.Text.Contains(Chr(10)) Then Me.Text = Me.Text.Replace(Chr(10), "")
-        If Me.Text.Contains(Chr(9)) Then Me.Text = Me.Text.Replace(Chr(9), " ")
+        Dim sClean As String = Me.Text.Replace(Environment.NewLine, "").Replace(Chr(13), "").Replace(Chr(10), "").Replace(Chr(9), " ")
+        If sClean <> Me.Text Then
+            Dim iPos As Integer = Me.SelectionStart - (Me.Text.Length - sClean.Length)
+            Me.Text = sClean
+            Me.SelectionStart = Math.Max(0, iPos)
+            Exit Sub
+        End If
 
         RaiseEvent Change(Me, e)
 
@@ -231,6 +235,7 @@ Public Class FieldTextBox : Inherits TextBox
                 'width: widen to fit the widest item
                 Dim MaxItemWidth, ItemWidth As Integer
                 For i As Integer = 0 To lst.Items.Count - 1
+                    ItemWidth = TextRenderer.MeasureText(lst.GetItemText(lst.Items(i)), lst.Font).Width
                     If MaxItemWidth < ItemWidth Then
                         MaxItemWidth = ItemWidth
                     End If
@@ -277,8 +282,9 @@ Public Class FieldTextBox : Inherits TextBox
                 'look for the best match in order to select the correct item
                 Dim FieldText As String = Me.Text.ToUpper
 
-                For i As Integer = 0 To mListItems.Count - 1
-                    Dim sText As String = mListItems(i).ListValue.ToUpper
+                For i As Integer = 0 To lst.Items.Count - 1
+                    Dim li As AccListBoxItem = lst.Items(i)
+                    Dim sText As String = mListItems(li.ItemData).ListValue.ToUpper
                     If sText = FieldText Then
                         ' The whole text is matched without regard to case.
                         lst.SelectedIndex = i
