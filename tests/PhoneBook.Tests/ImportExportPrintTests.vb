@@ -52,6 +52,16 @@ Public Class ImportExportPrintTests
         Assert.Equal(-802, New Import.FileParser With {.FileName = sFile}.LoadFile())
     End Sub
 
+    ''' <summary>J30: an area-number phone column with a "+1-" country prefix gives the area code and
+    ''' the number, without a leading dash.</summary>
+    <Fact>
+    Public Sub ImportParserSplitsAPlusOneAreaNumberPhone()
+        Dim p As New Import.ContactParser()
+        Assert.Equal(0, p.ParseContact({"Phone_PhoneAreaNumber:0"}, {"+1-415-555-0100"}, {"Phone"}))
+        Assert.Equal("415", p.Contact.Phones(0).AreaCode)
+        Assert.Equal("555-0100", p.Contact.Phones(0).Number)
+    End Sub
+
     ''' <summary>J31: the address-list export writes the header and one line per contact in the
     ''' chosen format, and refuses to overwrite a file.</summary>
     <Fact>

@@ -267,7 +267,7 @@ Public Class ContactParser
             Dim sPrefix As String = ""
             If Not String.IsNullOrWhiteSpace(sHeader) Then
                 Select Case sHeader.Trim.ToLower
-                    Case "note", "notes"
+                    Case "note", "notes", "my notes", "personal notes", "private notes"
 
                     Case Else
                         sPrefix = sHeader.Trim & ": "
@@ -275,9 +275,9 @@ Public Class ContactParser
             End If
 
             If String.IsNullOrWhiteSpace(Me.Contact.MyNotes) Then
-                Me.Contact.MyNotes = InsertCR(sValue)
+                Me.Contact.MyNotes = InsertCR(sPrefix & sValue)
             Else
-                Dim sMyNewNote As String = InsertCR(sValue)
+                Dim sMyNewNote As String = InsertCR(sPrefix & sValue)
                 If Not String.IsNullOrWhiteSpace(sMyNewNote) Then
                     Me.Contact.MyNotes &= Environment.NewLine & sMyNewNote
                 End If
@@ -703,11 +703,13 @@ Public Class ContactParser
     Private Sub ParsePhoneAreaNumber(ByVal sValue As String, ByVal item As DorvaZa.ContactImport.ImportPhone, ByVal sHeader As String)
         If Not String.IsNullOrWhiteSpace(sValue) Then
             With item
-                ' A leading "1-", "1 " or "+1" is dropped; all are two characters. A dash at index
+                ' A leading "+1-", "1-", "1 " or "+1" is dropped. A dash at index
                 ' 3 then splits off a 3-character area: "1-415-555-0100" gives area 415 and number
                 ' 555-0100. If the value is shorter than 7 characters or has no dash there, the
                 ' whole value is the number.
-                If sValue.StartsWith("1-") OrElse sValue.StartsWith("1 ") OrElse sValue.StartsWith("+1") Then
+                If sValue.StartsWith("+1-") Then
+                    sValue = sValue.Substring(3).Trim
+                ElseIf sValue.StartsWith("1-") OrElse sValue.StartsWith("1 ") OrElse sValue.StartsWith("+1") Then
                     sValue = sValue.Substring(2).Trim
                 End If
 
