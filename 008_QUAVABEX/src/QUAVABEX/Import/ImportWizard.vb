@@ -847,7 +847,7 @@ Public Class ImportWizard
                         If AccLogin4.gCurrentUser.IsUserType_QUAVABEX Then
                             Dim sAccountName = AccLogin4.gCurrentUser.AccountName
                             If sAccountName.StartsWith("quavabex:", StringComparison.OrdinalIgnoreCase) Then
-                                sAccountName = sAccountName.Substring(4)
+                                sAccountName = sAccountName.Substring("quavabex:".Length)
                             End If
                             sLogDetailsFor_AccLogin4 = "Account: " & sAccountName & Environment.NewLine & Environment.NewLine
                         End If
