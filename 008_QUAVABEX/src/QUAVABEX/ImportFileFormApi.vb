@@ -191,7 +191,7 @@ Public Class ImportFileFormApi
             Dim s As String = CType(cboLogs.SelectedItem, AccListBoxItem).ItemDescription
             Dim pos = s.IndexOf("<data")
             ' Only the text before the first "<data" is shown. Text without it is shown whole.
-            If pos > 0 Then
+            If pos >= 0 Then
                 txtLogDetail.Text = s.Substring(0, pos)
             Else
                 txtLogDetail.Text = s
