@@ -478,21 +478,20 @@ Public Class ImportMappingsFormApi
 
     Private Function CustomFieldsOK(bDoMsg As Boolean) As Boolean
         With rblvwFileRecord
-            Dim sCustomFieldsMapped As String = ""
+            Dim sCustomFieldsMapped As New HashSet(Of String)(StringComparer.Ordinal)
             For iRow As Integer = 0 To .Items.Count - 1
                 Dim sFieldID As String = .ItemText(iRow, 0)
                 If Not String.IsNullOrWhiteSpace(sFieldID) Then
                     ' Only field IDs beginning with "Custom_" (case-sensitive) are limited to one
                     ' row each. Other field IDs may be mapped to several rows.
                     If sFieldID.StartsWith("Custom_") Then
-                        If sCustomFieldsMapped.Contains(sFieldID) Then
+                        If Not sCustomFieldsMapped.Add(sFieldID) Then
                             If bDoMsg Then
                                 Dim sFieldName As String = .ItemText(iRow, 2)
                                 oaMsgBox(Me, String.Format("You can't map a custom field more than once. The field '{0}' is mapped more than once.", sFieldName), "")
                             End If
                             Return False
                         End If
-                        sCustomFieldsMapped &= " " & sFieldID
                     End If
                 End If
             Next
