@@ -4,6 +4,7 @@ Public Class ImportOptionsForm
     Dim mbImportHasEmails As Boolean
     Dim mbOKPressed As Boolean
     Dim mbBackPressed As Boolean
+    Dim msHeadingText As String
     Public Property ErrorDescription As String
 
     ReadOnly Property Canceled() As Boolean
@@ -50,7 +51,12 @@ Public Class ImportOptionsForm
 
             mbImportHasEmails = bImportHasEmails
             Me.Icon = My.Resources.ico101
+            If msHeadingText Is Nothing Then
+                msHeadingText = lblHeading.Text
+            End If
             If bImportHasEmails Then
+                GroupBoxDups.Visible = True
+                lblHeading.Text = msHeadingText
                 chkMergeAddress.Visible = bImportHasAddresses
                 chkMergeCategory.Visible = bImportHasCats
                 chkMergePhone.Visible = bImportHasPhones
