@@ -486,6 +486,10 @@ ExitProc:
         If lErr <> 0 Then
             If bCleanupOnError Then
                 myKillFile(sNewPath & "\" & sNewFile)
+                If lNewIndex >= 0 Then
+                    mlCount = lNewIndex
+                    lNewIndex = -1
+                End If
             End If
         End If
         NewFormat = lErr
