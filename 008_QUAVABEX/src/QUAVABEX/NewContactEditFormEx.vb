@@ -491,6 +491,7 @@ Public Class NewContactEditFormEx
         txtCity.DisableAutoText = bDisable
         txtState.DisableAutoText = bDisable
         txtZip.DisableAutoText = bDisable
+        txtCounty.DisableAutoText = bDisable
         txtCountry.DisableAutoText = bDisable
 
     End Sub
