@@ -116,6 +116,7 @@ Public Class NewCopyContactForm
 
     Private Sub CopyModelToForm()
         With mModel
+            chkAddToMyPB.Checked = .AddToMyPB
             txtTitle.Text = .Title
             txtFirst.Text = .FirstName
             txtMiddle.Text = .MiddleName
