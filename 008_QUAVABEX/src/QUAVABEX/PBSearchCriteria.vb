@@ -166,6 +166,7 @@ Public Class PBSearchCriteria
             If oB.IsValidTypedValue(sText) Then
                 oB.FieldValueFormatted = sText
                 sText = oB.FieldValueFormatted
+                uSearch.ItemData = sText
             Else
                 bBad = True
             End If
