@@ -82,6 +82,7 @@ Public Class PanelsFormApi
             If LoadPanelListView = 0 Then
 
                 rbGrid1.BeginUpdate()
+                Try
 
                 For Each uPanel As PanelListItem In mPanels
                     Dim sPanelID As String
@@ -126,8 +127,9 @@ Public Class PanelsFormApi
                     End If
                 Next
 
-
+                Finally
                 rbGrid1.EndUpdate()
+                End Try
 
             End If
 
@@ -220,7 +222,8 @@ Public Class PanelsFormApi
                 End If
 
                 If Not .IsSaved Then
-                    CreateNew = 0
+                    ErrorDescription = "The panel was not saved."
+                    Return -101
 
                 Else
                     sNewPanelID = .PanelID
