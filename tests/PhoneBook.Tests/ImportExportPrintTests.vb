@@ -104,6 +104,23 @@ Public Class ImportExportPrintTests
         Assert.Equal(0, fmt.DeleteByPrintID())
     End Sub
 
+    ''' <summary>J32: a label format's settings written where the decimal separator is a comma
+    ''' read back with their fractions.</summary>
+    <Fact>
+    Public Sub LabelFormatSettingsKeepFractionsUnderACommaCulture()
+        Dim ci As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            Dim fmt As New PrintDefLabelFormat With {.LabelWidth = 2.63F, .PageWidth = 8.5F, .SideMargin = 0.19F}
+            fmt.Frame_Contact.FrameWidth = 2.5F
+            Dim back As New PrintDefLabelFormat
+            Assert.Equal(0, back.ConvertFromSettings(fmt.ConvertToSettings()))
+            Assert.Equal({2.63F, 8.5F, 0.19F, 2.5F}, {back.LabelWidth, back.PageWidth, back.SideMargin, back.Frame_Contact.FrameWidth})
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = ci
+        End Try
+    End Sub
+
     ''' <summary>J34: the Word merge data file has a header row naming as many fields as each
     ''' contact record holds, then one record per contact.</summary>
     <Fact>

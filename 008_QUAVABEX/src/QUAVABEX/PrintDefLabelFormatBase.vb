@@ -193,25 +193,25 @@ Public MustInherit Class PrintDefLabelFormatBase
     Public Function ConvertToSettings() As String
         Dim ch As String = Convert.ToChar(1)
         Dim sSet As String = Convert.ToInt32(SizeUnits).ToString() & ch &
-            _PageHeight.ToString() & ch &
-            _PageWidth.ToString() & ch &
+            _PageHeight.ToString(System.Globalization.CultureInfo.InvariantCulture) & ch &
+            _PageWidth.ToString(System.Globalization.CultureInfo.InvariantCulture) & ch &
             _NumAcross.ToString() & ch &
             _NumDown.ToString() & ch &
-            _LabelHeight.ToString() & ch &
-            _LabelWidth.ToString() & ch &
-            _TopMargin.ToString() & ch &
-            _SideMargin.ToString() & ch &
-            _VertPitch.ToString() & ch &
-            _HorizPitch.ToString()
+            _LabelHeight.ToString(System.Globalization.CultureInfo.InvariantCulture) & ch &
+            _LabelWidth.ToString(System.Globalization.CultureInfo.InvariantCulture) & ch &
+            _TopMargin.ToString(System.Globalization.CultureInfo.InvariantCulture) & ch &
+            _SideMargin.ToString(System.Globalization.CultureInfo.InvariantCulture) & ch &
+            _VertPitch.ToString(System.Globalization.CultureInfo.InvariantCulture) & ch &
+            _HorizPitch.ToString(System.Globalization.CultureInfo.InvariantCulture)
         ' Covers the same 3 frames as mcFrameCount.
         For i As Integer = 0 To 2
             Dim pdf As PrintDefLabelFormatFrame = mFrames(i)
             sSet &=
                 ch & pdf.IsActiveAsString &
-                ch & pdf.FrameWidth.ToString() &
-                ch & pdf.FrameHeight.ToString() &
-                ch & pdf.LeftMargin.ToString() &
-                ch & pdf.TopMargin.ToString() &
+                ch & pdf.FrameWidth.ToString(System.Globalization.CultureInfo.InvariantCulture) &
+                ch & pdf.FrameHeight.ToString(System.Globalization.CultureInfo.InvariantCulture) &
+                ch & pdf.LeftMargin.ToString(System.Globalization.CultureInfo.InvariantCulture) &
+                ch & pdf.TopMargin.ToString(System.Globalization.CultureInfo.InvariantCulture) &
                 ch & pdf.Font.FontName &
                 ch & pdf.Font.FontSize.ToString() &
                 ch & pdf.Font.FontBoldAsString &
