@@ -125,6 +125,22 @@ Partial Public Class apiContactCustomThin
         mlPanelCount = 0
 
         Panel1.Controls.Clear()
+        If mcboFields IsNot Nothing Then
+            For Each cbo In mcboFields
+                If cbo IsNot Nothing Then
+                    RemoveHandler cbo.LostFocus, AddressOf Me.cboField_LostFocus
+                    RemoveHandler cbo.Validating, AddressOf Me.cboField_Validating
+                    cbo.Dispose()
+                End If
+            Next
+        End If
+        If mlblFields IsNot Nothing Then
+            For Each lbl In mlblFields
+                If lbl IsNot Nothing Then
+                    lbl.Dispose()
+                End If
+            Next
+        End If
         mlblFields = Nothing
         mcboFields = Nothing
 
@@ -286,7 +302,7 @@ Partial Public Class apiContactCustomThin
                     For Each fld In pnl.FieldIDs
                         ' Each panel keeps only IDs that appear in the joined string of editable
                         ' field IDs, in the panel's own order.
-                        If msPanelFieldIDs(0).Contains(fld) Then
+                        If (cSep & msPanelFieldIDs(0) & cSep).Contains(cSep & fld & cSep) Then
                             If sFieldIDs.Length > 0 Then
                                 sFieldIDs &= cSep & fld
                             Else
@@ -628,6 +644,7 @@ Partial Public Class apiContactCustomThin
             VScrollBar1.SmallChange = 1
             VScrollBar1.LargeChange = lControlsPerPage
             VScrollBar1.Value = lStartIndex
+            miScroll_LastValue = lStartIndex
             VScrollBar1.Visible = True
         Else
             VScrollBar1.Visible = False
@@ -850,7 +867,7 @@ ThrowErr:
         sFieldIDs = msPanelFieldIDs(lPanelIndex)
 
         For i = 0 To miFieldCount - 1
-            If sFieldIDs.Contains(mcboFields(i).FieldID) = True Then
+            If (cSep & sFieldIDs & cSep).Contains(cSep & mcboFields(i).FieldID & cSep) = True Then
                 mcboFields(i).Text = ""
                 StoreValue(mcboFields(i))
             End If
