@@ -304,6 +304,8 @@ Partial Public Class apiContactDataThin
 				' Assigning the strip to ContextMenuStrip also makes it the control's right-click
 				' menu until the next popup replaces it.
 				Me.ContextMenuStrip = uContextMenu
+				If mShownContextMenu IsNot Nothing AndAlso mShownContextMenu IsNot uContextMenu Then mShownContextMenu.Dispose()
+				mShownContextMenu = uContextMenu
 				Me.ContextMenuStrip.Show(Me, MouseX, MouseY)
 			End If
 		Catch ex As Exception
@@ -349,6 +351,7 @@ Partial Public Class apiContactDataThin
 		End Try
 	End Function
 	Private mContextMainMenu As ToolStripMenuItem = Nothing
+	Private mShownContextMenu As ContextMenuStrip = Nothing
 
 
 	Private Sub DisplayPopupMenuPhone(ByVal iMouseX As Integer, ByVal iMouseY As Integer)
