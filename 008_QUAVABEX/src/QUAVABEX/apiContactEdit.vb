@@ -342,7 +342,7 @@ ErrorHandler:
                     If sLogins.Length > 0 Then
                         sMeProxies &= "Proxies to you are:" & Environment.NewLine & sLogins
                     Else
-                        sMeProxies = "There are no proxies to you."
+                        sMeProxies &= "There are no proxies to you."
                     End If
                 Else
                     sMeProxies = "You are a proxy to the owner."
