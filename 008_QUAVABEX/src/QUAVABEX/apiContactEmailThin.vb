@@ -279,6 +279,7 @@ ExitProc:
 
 ErrorHandler:
         RefreshData = -621
+        Locked = bKeepLocked
         Resume ExitProc
 
     End Function
