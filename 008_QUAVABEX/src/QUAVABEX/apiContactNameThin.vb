@@ -601,6 +601,8 @@ Public Class apiContactNameThin
         'Is the code triggered by mouse click?
         'Skip the code trigger by data change.
         If mbLoading Then Exit Sub
+        If mbLocked OrElse Not mbEnabled Then Exit Sub
+        If mItemObject Is Nothing Then Exit Sub
 
         Dim bIsCompanyLinked As Boolean = chkCompLinked.Checked
 
@@ -647,8 +649,8 @@ Public Class apiContactNameThin
 
         ' set up the enable states
         cboField0.Enabled = mbEnabled
-        ' chkCompLinked is not part of this loop, so disabling the panel leaves the checkbox
-        ' usable.
+        ' The company-link checkbox is usable only while the panel is enabled and not locked.
+        chkCompLinked.Enabled = mbEnabled AndAlso Not mbLocked
         cboField1.Enabled = mbEnabled
         cboField2.Enabled = mbEnabled
         cboField3.Enabled = mbEnabled
