@@ -1146,7 +1146,7 @@ ErrProc:
             ' assignments has a target.
             mItemObject(Index) = pItemObject
             With mItemObject(Index)
-                Locked(Index) = True
+                LockItemFields(Index, True)
                 Select Case Index
                     Case 0
                         cboField0.Text = .Type
@@ -1175,7 +1175,7 @@ ErrProc:
                 End Select
                 ' The final lock state is bReadOnly. The earlier True lasts only while the texts
                 ' are assigned.
-                Locked(Index) = bReadOnly
+                LockItemFields(Index, bReadOnly)
             End With
         End If
 ExitProc:
@@ -1186,6 +1186,14 @@ ErrProc:
         lErrNum = -620
         Resume ExitProc
     End Function
+
+    Private Sub LockItemFields(ByVal Index As Integer, ByVal Value As Boolean)
+        Dim lField As Integer
+        For lField = Index * FieldsPerItem To Index * FieldsPerItem + FieldsPerItem - 1
+            mbLocked(lField) = Value
+        Next lField
+        ShowControls()
+    End Sub
 
     ''' <summary>
     ''' Runs on every size change of the table. It stretches the label text to match the available
