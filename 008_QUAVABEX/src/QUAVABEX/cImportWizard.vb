@@ -11,10 +11,12 @@ Public Class ImportStartForm
         'This call is required by the Windows Form Designer.
         InitializeComponent()
         'Add any initialization after the InitializeComponent() call
+        msBaseTitle = Me.Text
     End Sub
 
     Private mbOKPressed As Boolean
     Private mbBackPressed As Boolean
+    Private msBaseTitle As String
     Property ErrorDescription() As String
 
     Public ReadOnly Property Canceled() As Boolean
@@ -88,8 +90,9 @@ Public Class ImportStartForm
 
             ' Only the title depends on the file existing. The message below always shows the path
             ' as given.
+            Me.Text = msBaseTitle
             If IO.File.Exists(sFileName) = True Then
-                Me.Text = Me.Text & " - " & IO.Path.GetFileName(sFileName)
+                Me.Text = msBaseTitle & " - " & IO.Path.GetFileName(sFileName)
             End If
 
             Dim sMsg As String
