@@ -139,10 +139,10 @@ Public Class frmAccDocFormatNew
 
 PROC_EXIT:
         On Error Resume Next
-        If Err.Number <> 0 Then _
+        If lErrorNumber <> 0 Then _
              msErrorDescription = "Unable to setup for Edit Document Format. " & msErrorDescription
 
-        SetupForm = Err.Number
+        SetupForm = lErrorNumber
         Exit Function
 
 PROC_ERR:
