@@ -790,7 +790,7 @@ vbErrorHandler:
                 Else
                     'no changes, restore the previous values
                     If mReturnAddress.IsDescInSelection(msReturnAddressDesc, nSelIndex) Then
-                        mbUseReturnAddress = True
+                        mbUseReturnAddress = Me.chkUseReturnAddress.Checked
                         msReturnAddressDesc = mReturnAddress(nSelIndex)
                         mySetupRetAddr()
                     Else
