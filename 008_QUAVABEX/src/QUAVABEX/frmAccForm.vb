@@ -348,9 +348,9 @@ L1:
 				End If
 			Next i
 
-			' The saved pattern is rendered with today's date and then matched by text. Patterns
-			' that render alike today resolve to the first one: on 10/16/21, "M/d/yy" and
-			' "MM/dd/yy" both give "10/16/21".
+			' The saved pattern is rendered with today's date and then matched by text. A saved
+			' pattern found in msDates is then selected by its own index, because patterns can
+			' render alike today: on 10/16/21, "M/d/yy" and "MM/dd/yy" both give "10/16/21".
 			sDate = .DateFormat
 			If sDate.Length > 0 Then
 				Dim dtToday As Date = Now
@@ -358,6 +358,8 @@ L1:
 			End If
 			cboDate.Text = sDate
 			mySetComboBoxIndex(cboDate)
+			Dim lDate As Integer = Array.IndexOf(msDates, .DateFormat)
+			If lDate >= 0 And lDate < mlDateCount Then cboDate.SelectedIndex = lDate
 
 			cboSalesmanName.Text = .SalesmanName
 			mySetComboBoxIndex(cboSalesmanName)
