@@ -516,7 +516,7 @@ ErrorHandler:
         lErrNumber = Err.Number
         sErrDescription = Err.Description
         msErrorDescription = sErrDescription & " (" & Hex(lErrNumber) & ")"
-        iReply = -7102
+        iReply = -7103
         Resume CleanUp
     End Function
     Private Function myLoadClosingNames() As Integer
