@@ -54,7 +54,9 @@ Public Class frmAccMenuRecipientApi
         End If
 
         Dim lCnt As Integer = mContact.Addresses.Count
-        If lCnt = 1 Then
+        If lCnt = 0 Then
+            lblDirections.Text = "The selected contact has no mailing address."
+        ElseIf lCnt = 1 Then
             lblDirections.Text = "The selected contact has only one mailing address. Please verify the address below."
         Else
             lblDirections.Text = "The selected contact has more than one mailing address. Please select the mailing address you would like to use below."
