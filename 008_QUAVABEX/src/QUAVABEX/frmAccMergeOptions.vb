@@ -110,8 +110,8 @@ Public Class frmAccMergeOptions
                 ' range size above the total gives an end equal to the total.
                 If lRangeStart <= 0 Or lRangeStart > lTotalContactCount Then lRangeStart = 1
                 If lRangeEnd < lRangeStart Or lRangeEnd > lTotalContactCount Then
-                    If .RangeSize <= lTotalContactCount Then
-                        lRangeEnd = .RangeSize
+                    If .RangeSize <= lTotalContactCount - lRangeStart + 1 Then
+                        lRangeEnd = lRangeStart + .RangeSize - 1
                     Else
                         lRangeEnd = lTotalContactCount
                     End If
