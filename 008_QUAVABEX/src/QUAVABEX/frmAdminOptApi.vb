@@ -211,7 +211,7 @@ Public Class frmAdminOptApi
 
     End Function
 
-    Private Function myLoadUserList(ByVal sError As String, Optional ByVal sDefaultUserID As String = "") As Integer
+    Private Function myLoadUserList(ByRef sError As String, Optional ByVal sDefaultUserID As String = "") As Integer
         Dim lerror As Integer
         Dim y As Integer
         Dim defaultidx As Integer
