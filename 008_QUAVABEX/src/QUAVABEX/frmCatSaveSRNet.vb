@@ -279,10 +279,8 @@ Public Class frmCatSaveSRNet
         ' Get the selected Cat
         Dim sSelCid As String = Me.SelectedID()
         Dim oSelCat As CatCache.CacheItem = Me.ValidSelection(sSelCid)
-        If (oSelCat Is Nothing) Then
-            sMsg = "Please select a category."
-            modMsgBox.ShowMsgBoxSmall(Me, sMsg, Me.Text, False, True)
-        Else
+        ' ValidSelection shows its own message when nothing valid is selected.
+        If (oSelCat Is Nothing) = False Then
             ' bResult starts False, so every later step is skipped unless a category is selected.
             bResult = True
         End If
