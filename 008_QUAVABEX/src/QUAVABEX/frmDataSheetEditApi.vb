@@ -32,6 +32,7 @@ Partial Public Class frmDataSheetEditApi
             If (mSheetDatas?.DataSheets?.Count > 0) Then
                 Dim isOK As Boolean = True
                 For Each item As DorvaZa.DataSheet.DataSheetItem In mSheetDatas.DataSheets
+                    Err.Clear()
                     ' A valid RecordID means the entry already exists on the service: a blank
                     ' value deletes it, anything else updates it. Without one, only non-blank
                     ' values are added, and blank new entries are skipped.
@@ -48,6 +49,7 @@ Partial Public Class frmDataSheetEditApi
                     End If
                     ' Stops at the first failed request. Requests already sent are not undone, so
                     ' a save can be partly applied.
+                    If (Err.Number <> 0) Then isOK = False
                     If (isOK = False) Then Exit For
                 Next
                 bSave = isOK
