@@ -210,9 +210,8 @@ Public Class frmEMCampaignGroupConsoleApi
 
     ''' <summary>
     ''' iDefaultCount must not exceed the length of sDefaultIDs, or the loop throws out of this
-    ''' method to the caller, since there is no Try here. The IDs are joined with ";", so {"A","B"}
-    ''' with count 2 gives "A;B", and that whole string goes to myLoadList as the key to select. No
-    ''' checked keys are passed from here, so every box starts unchecked.
+    ''' method to the caller, since there is no Try here. The first ID becomes the key to select,
+    ''' and after a successful setup the list is reloaded with every given ID checked.
     ''' </summary>
     Public Function SetupForMultiSelect(iMultiSelectMax As Integer, iDefaultCount As Integer, sDefaultIDs() As String) As Integer
         Call mySetupInit()
@@ -227,13 +226,13 @@ Public Class frmEMCampaignGroupConsoleApi
         mbShow_OkCancel = True
         miMultiSelectMax = iMultiSelectMax
         Dim sDefaultID As String = ""
+        Dim lstCheckedIDs As New List(Of String)
         If Not sDefaultID Is Nothing Then
             For i As Integer = 0 To iDefaultCount - 1
                 If sDefaultID.Length = 0 Then
                     sDefaultID = sDefaultIDs(i)
-                Else
-                    sDefaultID &= ";" & sDefaultIDs(i)
                 End If
+                lstCheckedIDs.Add(sDefaultIDs(i))
             Next i
         End If
         ' The message wording depends on whether a positive limit was given.
@@ -242,7 +241,9 @@ Public Class frmEMCampaignGroupConsoleApi
         Else
             SelectMessage = "Please select one or more Campaign Groups."
         End If
-        Return mySetupForm(sDefaultID)
+        Dim iReply As Integer = mySetupForm(sDefaultID)
+        If iReply = 0 AndAlso lstCheckedIDs.Count > 0 Then iReply = myLoadList(sDefaultID, lstCheckedIDs.ToArray())
+        Return iReply
     End Function
 
     ''' <summary>
