@@ -159,10 +159,14 @@ Public Class frmEMCampaignGroupEditApi
                         iReturn = -102
                         ErrorDescription = "Permission denied"
                     Else
-                        ' Saved takes the server's IsSaved, so it can be False even when this
-                        ' returns 0.
+                        ' Saved takes the server's IsSaved; when it is False, this returns a
+                        ' non-zero value.
                         Saved = oRslt.IsSaved
                         SavedCampaignGroupID = oRslt.CampaignGroupID
+                        If Saved = False Then
+                            iReturn = -103
+                            ErrorDescription = "The campaign group was not saved."
+                        End If
                     End If
                 End If
             End If
