@@ -190,9 +190,9 @@ namespace AccCommExport
             }
             finally
             {
-                if (num != 0 && !text.StartsWith("ERROR:"))
+                if (num != 0)
                 {
-                    result = "ERROR:" + text;
+                    result = text.StartsWith("ERROR:") ? text : "ERROR:" + text;
                 }
             }
             return result;
