@@ -727,7 +727,7 @@ Public Class frmCSEditor
             If String.IsNullOrWhiteSpace(sFileName) Then
                 sErrorDescription = "No file name is given."
                 iReturnValue = -103
-            ElseIf Not IO.Directory.Exists(IO.Path.GetDirectoryName(sFileName)) Then
+            ElseIf Not IO.Directory.Exists(IO.Path.GetDirectoryName(IO.Path.GetFullPath(sFileName))) Then
                 sErrorDescription = "The path for the selected file does not exist."
                 iReturnValue = -104
             End If
