@@ -46,14 +46,17 @@ Namespace QUAVABEX
             Return If(String.IsNullOrWhiteSpace(obj.Type), obj.Address.Trim(), obj.Type.Trim() & ": " & obj.Address.Trim())
         End Function
         ''' <summary>
-        ''' ByRef so a null list comes back empty. Null entries stay null in the list.
+        ''' ByRef so a null list comes back empty. Null entries are replaced by cleared items.
         ''' </summary>
         Public Shared Sub CleanList(ByRef lst As List(Of WebItem))
             If lst Is Nothing Then
                 lst = New List(Of WebItem)
             ElseIf lst.Count > 0 Then
-                For Each obj In lst
+                For i As Integer = 0 To lst.Count - 1
+                    Dim obj As WebItem = lst(i)
+                    If obj Is Nothing Then ClearItem(obj)
                     CleanItem(obj)
+                    lst(i) = obj
                 Next
             End If
         End Sub
