@@ -219,7 +219,7 @@ Public Class ReminderSnooze
         ' Equality compares only obj.ToString with ItemString and ignores the snooze units; New
         ' ReminderSnooze("Lunch", 5).Equals("Lunch") is True, as is a comparison with another
         ' ReminderSnooze having ItemString "Lunch" and 30 minutes.
-        Return obj.ToString = Me.m_ItemString
+        Return obj IsNot Nothing AndAlso obj.ToString = Me.m_ItemString
     End Function
 
 End Class
