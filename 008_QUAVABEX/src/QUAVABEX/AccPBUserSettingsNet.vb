@@ -1511,107 +1511,107 @@ Public Class AccPBUserSettingsNet
             If Retval = 0 AndAlso miAutoSearch <> miAutoSearch_old Then
                 ' The enum goes out as its Integer value, and 0 is written as empty text.
                 Retval = SaveSettingLongPos(ITEMKEY_AutoSearch, miAutoSearch)
-                miAutoSearch_old = miAutoSearch
+                If Retval = 0 Then miAutoSearch_old = miAutoSearch
             End If
 
             If Retval = 0 AndAlso miSearchInFolder <> miSearchInFolder_old Then
                 Retval = SaveSettingLongPos(ITEMKEY_SearchInFolder, miSearchInFolder)
-                miSearchInFolder_old = miSearchInFolder
+                If Retval = 0 Then miSearchInFolder_old = miSearchInFolder
             End If
 
             If Retval = 0 AndAlso miStartCalendar <> miStartCalendar_old Then
                 Retval = SaveSettingLongPos(ITEMKEY_StartCalendar, miStartCalendar)
-                miStartCalendar_old = miStartCalendar
+                If Retval = 0 Then miStartCalendar_old = miStartCalendar
             End If
 
             If Retval = 0 AndAlso miStartIxreria <> miStartIxreria_old Then
                 Retval = SaveSettingLongPos(ITEMKEY_StartIXRERIA, miStartIxreria)
-                miStartIxreria_old = miStartIxreria
+                If Retval = 0 Then miStartIxreria_old = miStartIxreria
             End If
 
             If Retval = 0 AndAlso miUpdates <> miUpdates_old Then
                 Retval = SaveSettingLongPos(ITEMKEY_Updates, miUpdates)
-                miUpdates_old = miUpdates
+                If Retval = 0 Then miUpdates_old = miUpdates
             End If
 
             If Retval = 0 AndAlso mbNoAllContacts <> mbNoAllContacts_old Then
                 Retval = SaveSettingBoolean(ITEMKEY_NoAllContacts, mbNoAllContacts)
-                mbNoAllContacts_old = mbNoAllContacts
+                If Retval = 0 Then mbNoAllContacts_old = mbNoAllContacts
             End If
 
             If Retval = 0 AndAlso mbNoDropPrompt <> mbNoDropPrompt_old Then
                 Retval = SaveSettingBoolean(ITEMKEY_NoDropPrompt, mbNoDropPrompt)
-                mbNoDropPrompt_old = mbNoDropPrompt
+                If Retval = 0 Then mbNoDropPrompt_old = mbNoDropPrompt
             End If
 
             If Retval = 0 AndAlso mbStartUpSearch <> mbStartUpSearch_old Then
                 Retval = SaveSettingBoolean(ITEMKEY_StartUpSearch, mbStartUpSearch)
-                mbStartUpSearch_old = mbStartUpSearch
+                If Retval = 0 Then mbStartUpSearch_old = mbStartUpSearch
             End If
 
             If Retval = 0 AndAlso miStartUpFolderType <> miStartUpFolderType_old Then
                 Retval = SaveSettingLongPos(ITEMKEY_StartUpFolderType, miStartUpFolderType)
-                miStartUpFolderType_old = miStartUpFolderType
+                If Retval = 0 Then miStartUpFolderType_old = miStartUpFolderType
             End If
 
             If Retval = 0 AndAlso msStartUpFolderID <> msStartUpFolderID_old Then
                 Retval = SaveSettingString(ITEMKEY_StartUpFolderID, msStartUpFolderID)
-                msStartUpFolderID_old = msStartUpFolderID
+                If Retval = 0 Then msStartUpFolderID_old = msStartUpFolderID
             End If
 
             If Retval = 0 AndAlso msStartUpLastFolderID <> msStartUpLastFolderID_old Then
                 Retval = SaveSettingString(ITEMKEY_StartUpLastFolderID, msStartUpLastFolderID)
-                msStartUpLastFolderID_old = msStartUpLastFolderID
+                If Retval = 0 Then msStartUpLastFolderID_old = msStartUpLastFolderID
             End If
 
             If Retval = 0 AndAlso mbFastSearch <> mbFastSearch_old Then
                 Retval = SaveSettingBoolean(ITEMKEY_FastSearch, mbFastSearch)
-                mbFastSearch_old = mbFastSearch
+                If Retval = 0 Then mbFastSearch_old = mbFastSearch
             End If
 
             If Retval = 0 AndAlso mbNoAutoFormat <> mbNoAutoFormat_old Then
                 Retval = SaveSettingBoolean(ITEMKEY_NoAutoFormat, mbNoAutoFormat)
-                mbNoAutoFormat_old = mbNoAutoFormat
+                If Retval = 0 Then mbNoAutoFormat_old = mbNoAutoFormat
             End If
 
             If Retval = 0 AndAlso mbAdvSearch <> mbAdvSearch_old Then
                 Retval = SaveSettingBoolean(ITEMKEY_AdvSearch, mbAdvSearch)
-                mbAdvSearch_old = mbAdvSearch
+                If Retval = 0 Then mbAdvSearch_old = mbAdvSearch
             End If
 
             If Retval = 0 AndAlso mbAdvOrSearch <> mbAdvOrSearch_old Then
                 Retval = SaveSettingBoolean(ITEMKEY_AdvOrSearch, mbAdvOrSearch)
-                mbAdvOrSearch_old = mbAdvOrSearch
+                If Retval = 0 Then mbAdvOrSearch_old = mbAdvOrSearch
             End If
 
             If Retval = 0 AndAlso mbAdvMultiCats <> mbAdvMultiCats_old Then
                 Retval = SaveSettingBoolean(ITEMKEY_AdvMultiCats, mbAdvMultiCats)
-                mbAdvMultiCats_old = mbAdvMultiCats
+                If Retval = 0 Then mbAdvMultiCats_old = mbAdvMultiCats
             End If
 
             If Retval = 0 AndAlso miAdvOnAllCats <> miAdvOnAllCats_old Then
                 Retval = SaveSettingLongPos(ITEMKEY_AdvOnAllCats, miAdvOnAllCats)
-                miAdvOnAllCats_old = miAdvOnAllCats
+                If Retval = 0 Then miAdvOnAllCats_old = miAdvOnAllCats
             End If
 
             If Retval = 0 AndAlso mbDashboardContactDetailsOn <> mbDashboardContactDetailsOn_old Then
                 Retval = SaveSettingBoolean(ITEMKEY_DashboardContactDetailsOn, mbDashboardContactDetailsOn)
-                mbDashboardContactDetailsOn_old = mbDashboardContactDetailsOn
+                If Retval = 0 Then mbDashboardContactDetailsOn_old = mbDashboardContactDetailsOn
             End If
 
             If Retval = 0 AndAlso mbDashboardContactLinksOn <> mbDashboardContactLinksOn_old Then
                 Retval = SaveSettingBoolean(ITEMKEY_DashboardContactLinksOn, mbDashboardContactLinksOn)
-                mbDashboardContactLinksOn_old = mbDashboardContactLinksOn
+                If Retval = 0 Then mbDashboardContactLinksOn_old = mbDashboardContactLinksOn
             End If
 
             If Retval = 0 AndAlso msDashboardPanel2 <> msDashboardPanel2_old Then
                 Retval = SaveSettingString(ITEMKEY_DashboardPanel2, msDashboardPanel2)
-                msDashboardPanel2_old = msDashboardPanel2
+                If Retval = 0 Then msDashboardPanel2_old = msDashboardPanel2
             End If
 
             If Retval = 0 AndAlso msDashboardPanel1 <> msDashboardPanel1_old Then
                 Retval = SaveSettingString(ITEMKEY_DashboardPanel1, msDashboardPanel1)
-                msDashboardPanel1_old = msDashboardPanel1
+                If Retval = 0 Then msDashboardPanel1_old = msDashboardPanel1
             End If
 
             ' Phrases are rewritten as a whole whenever the text changed, not chunk by chunk.
@@ -1647,117 +1647,117 @@ Public Class AccPBUserSettingsNet
                 End If
 
                 ' The next phrase save deletes stale chunks only up to this count.
-                msPhrases_old = msPhrases
+                If Retval = 0 Then msPhrases_old = msPhrases
                 miPhraseSize_old = lSize
             End If
 
             If Retval = 0 AndAlso msSearch2Field <> msSearch2Field_old Then
                 Retval = SaveSettingString(ITEMKEY_Search2Field, msSearch2Field)
-                msSearch2Field_old = msSearch2Field
+                If Retval = 0 Then msSearch2Field_old = msSearch2Field
             End If
 
             If Retval = 0 AndAlso msFolderGroup <> msFolderGroup_old Then
                 Retval = SaveSettingString(ITEMKEY_FolderGroup, msFolderGroup)
-                msFolderGroup_old = msFolderGroup
+                If Retval = 0 Then msFolderGroup_old = msFolderGroup
             End If
 
             If Retval = 0 AndAlso msMailtoItemID <> msMailtoItemID_old Then
                 Retval = SaveSettingString(ITEMKEY_MailtoItemID, msMailtoItemID)
-                msMailtoItemID_old = msMailtoItemID
+                If Retval = 0 Then msMailtoItemID_old = msMailtoItemID
             End If
 
             If Retval = 0 AndAlso mbSortByCompany <> mbSortByCompany_old Then
                 Retval = SaveSettingBoolean(ITEMKEY_SortByCompany, mbSortByCompany)
-                mbSortByCompany_old = mbSortByCompany
+                If Retval = 0 Then mbSortByCompany_old = mbSortByCompany
             End If
 
             If Retval = 0 AndAlso mbEditOnDblClick <> mbEditOnDblClick_old Then
                 Retval = SaveSettingBoolean(ITEMKEY_EditOnDblClick, mbEditOnDblClick)
-                mbEditOnDblClick_old = mbEditOnDblClick
+                If Retval = 0 Then mbEditOnDblClick_old = mbEditOnDblClick
             End If
 
             If Retval = 0 AndAlso mbUseTitle <> mbUseTitle_old Then
                 Retval = SaveSettingBoolean(ITEMKEY_UseTitle, mbUseTitle)
-                mbUseTitle_old = mbUseTitle
+                If Retval = 0 Then mbUseTitle_old = mbUseTitle
             End If
 
             If Retval = 0 AndAlso mbDateFormatIsDMY <> mbDateFormatIsDMY_old Then
                 Retval = SaveSettingBoolean(ITEMKEY_DateFormatIsDMY, mbDateFormatIsDMY)
-                mbDateFormatIsDMY_old = mbDateFormatIsDMY
+                If Retval = 0 Then mbDateFormatIsDMY_old = mbDateFormatIsDMY
             End If
 
             If Retval = 0 AndAlso mbPromptOnCloseForm <> mbPromptOnCloseForm_old Then
                 Retval = SaveSettingBoolean(ITEMKEY_PromptOnCloseForm, mbPromptOnCloseForm)
-                mbPromptOnCloseForm_old = mbPromptOnCloseForm
+                If Retval = 0 Then mbPromptOnCloseForm_old = mbPromptOnCloseForm
             End If
 
             If Retval = 0 AndAlso mbPromptOnFileExit <> mbPromptOnFileExit_old Then
                 Retval = SaveSettingBoolean(ITEMKEY_PromptOnFileExit, mbPromptOnFileExit)
-                mbPromptOnFileExit_old = mbPromptOnFileExit
+                If Retval = 0 Then mbPromptOnFileExit_old = mbPromptOnFileExit
             End If
 
             If Retval = 0 AndAlso msCSZFormat <> msCSZFormat_old Then
                 Retval = SaveSettingString(ITEMKEY_CSZFormat, msCSZFormat)
-                msCSZFormat_old = msCSZFormat
+                If Retval = 0 Then msCSZFormat_old = msCSZFormat
             End If
 
             If Retval = 0 AndAlso msLocalCountry <> msLocalCountry_old Then
                 Retval = SaveSettingString(ITEMKEY_LocalCountry, msLocalCountry)
-                msLocalCountry_old = msLocalCountry
+                If Retval = 0 Then msLocalCountry_old = msLocalCountry
             End If
 
             If Retval = 0 AndAlso msMapUserStreet <> msMapUserStreet_old Then
                 Retval = SaveSettingString(ITEMKEY_MapUserStreet, msMapUserStreet)
-                msMapUserStreet_old = msMapUserStreet
+                If Retval = 0 Then msMapUserStreet_old = msMapUserStreet
             End If
 
             If Retval = 0 AndAlso msMapUserCity <> msMapUserCity_old Then
                 Retval = SaveSettingString(ITEMKEY_MapUserCity, msMapUserCity)
-                msMapUserCity_old = msMapUserCity
+                If Retval = 0 Then msMapUserCity_old = msMapUserCity
             End If
 
             If Retval = 0 AndAlso msMapUserState <> msMapUserState_old Then
                 Retval = SaveSettingString(ITEMKEY_MapUserState, msMapUserState)
-                msMapUserState_old = msMapUserState
+                If Retval = 0 Then msMapUserState_old = msMapUserState
             End If
 
             If Retval = 0 AndAlso msMapUserZip <> msMapUserZip_old Then
                 Retval = SaveSettingString(ITEMKEY_MapUserZip, msMapUserZip)
-                msMapUserZip_old = msMapUserZip
+                If Retval = 0 Then msMapUserZip_old = msMapUserZip
             End If
 
             If Retval = 0 AndAlso msMapUserCountry <> msMapUserCountry_old Then
                 Retval = SaveSettingString(ITEMKEY_MapUserCountry, msMapUserCountry)
-                msMapUserCountry_old = msMapUserCountry
+                If Retval = 0 Then msMapUserCountry_old = msMapUserCountry
             End If
 
             If Retval = 0 AndAlso msPasteNameFormat <> msPasteNameFormat_old Then
                 Retval = SaveSettingString(ITEMKEY_PasteNameFormat, msPasteNameFormat)
-                msPasteNameFormat_old = msPasteNameFormat
+                If Retval = 0 Then msPasteNameFormat_old = msPasteNameFormat
             End If
 
             If Retval = 0 AndAlso msPasteOptions <> msPasteOptions_old Then
                 Retval = SaveSettingString(ITEMKEY_PasteOptions, msPasteOptions)
-                msPasteOptions_old = msPasteOptions
+                If Retval = 0 Then msPasteOptions_old = msPasteOptions
             End If
 
             If Retval = 0 AndAlso msEmWebsiteID_old <> msEmWebsiteID Then
                 Retval = SaveSettingString(ITEMKEY_EmWebsiteID, msEmWebsiteID)
-                msEmWebsiteID_old = msEmWebsiteID
+                If Retval = 0 Then msEmWebsiteID_old = msEmWebsiteID
             End If
 
             If Retval = 0 AndAlso mbEmSendWizSkipHowTo <> mbEmSendWizSkipHowTo_old Then
                 Retval = SaveSettingBoolean(ITEMKEY_EmSendWizSkipHowTo, mbEmSendWizSkipHowTo)
-                mbEmSendWizSkipHowTo_old = mbEmSendWizSkipHowTo
+                If Retval = 0 Then mbEmSendWizSkipHowTo_old = mbEmSendWizSkipHowTo
             End If
 
-            IsChanged = False
+            If Retval = 0 Then IsChanged = False
 
         Catch ex As Exception
             Retval = -199
             errString = ex.ToString
         Finally
-            ErrorDescription = errString
+            If errString.Length > 0 Then ErrorDescription = errString
         End Try
 
         Return Retval
