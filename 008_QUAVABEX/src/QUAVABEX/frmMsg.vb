@@ -47,6 +47,7 @@ Public Class frmMsg
     Public Sub SetupForm(ByVal sMsg As String, Optional ByVal sTitle As String = Nothing, Optional excludeDateStamp As Boolean = False)
         On Error Resume Next
         YesClicked = False
+        NoClicked = False
         If String.IsNullOrWhiteSpace(sTitle) Then
             Text = My.Application.Info.ProductName
         Else
