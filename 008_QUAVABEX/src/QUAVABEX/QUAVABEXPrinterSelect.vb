@@ -61,6 +61,7 @@ Public Class QUAVABEXPrinterSelect
     Public Function GetPrinterWithDialog(ByRef uOwnerForm As System.Windows.Forms.Form, ByVal sKey As String) As Integer
         Dim iReturn As Integer
         Dim bWasWaiting As Boolean
+        Dim dlg As System.Windows.Forms.PrintDialog = Nothing
         On Error GoTo ErrorHandler
         mbDialogCanceled = False
         Me.ErrorDescription = ""
@@ -81,7 +82,7 @@ Public Class QUAVABEXPrinterSelect
         ' If loading the saved printer failed, the dialog is skipped and that error code is
         ' returned.
         If iReturn = 0 Then
-            Dim dlg As New System.Windows.Forms.PrintDialog
+            dlg = New System.Windows.Forms.PrintDialog
             With dlg
                 .PrinterSettings = mPrinterSettings
                 .AllowCurrentPage = False
@@ -103,6 +104,7 @@ L0:
         If bWasWaiting = True Then
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
         End If
+        If dlg IsNot Nothing Then dlg.Dispose()
         Return iReturn
 ErrorHandler:
         Me.ErrorDescription = "Unable to get the printer dialog settings: " & Err.Description
