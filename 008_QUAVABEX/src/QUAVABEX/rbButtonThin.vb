@@ -113,8 +113,9 @@ Public Class rbButtonThin
         End If
     End Sub
     ''' <summary>
-    ''' Measures the caption with its first "&amp;" removed, then adds 4 for the 2-pixel margin used
-    ''' on each side when drawing. Returns 0 for an empty caption.
+    ''' Measures each "&lt;cr&gt;" line of the caption with its first "&amp;" removed, takes the
+    ''' widest, then adds 4 for the 2-pixel margin used on each side when drawing. Returns 0 for an
+    ''' empty caption.
     ''' </summary>
     Public Function MinWidth() As Int32
         On Error Resume Next
@@ -122,15 +123,19 @@ Public Class rbButtonThin
         Dim lHeightControl As Int32
         Dim iLoc As Int32
         Dim s As String
+        Dim lWidthLine As Int32
 
         If msCaption.Length > 0 Then
-            iLoc = msCaption.IndexOf("&"c)
-            If iLoc >= 0 Then
-                s = msCaption.Substring(0, iLoc) & msCaption.Substring(iLoc + 1)
-                StringSize(s, lWidthControl, lHeightControl)
-            Else
-                StringSize(msCaption, lWidthControl, lHeightControl)
-            End If
+            For Each sLine As String In Split(msCaption, "<cr>")
+                iLoc = sLine.IndexOf("&"c)
+                If iLoc >= 0 Then
+                    s = sLine.Substring(0, iLoc) & sLine.Substring(iLoc + 1)
+                Else
+                    s = sLine
+                End If
+                StringSize(s, lWidthLine, lHeightControl)
+                If lWidthLine > lWidthControl Then lWidthControl = lWidthLine
+            Next
             lWidthControl = lWidthControl + 4
         End If
         Return lWidthControl
