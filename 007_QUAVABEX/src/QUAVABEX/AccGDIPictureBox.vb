@@ -404,9 +404,9 @@ Public Class AccGDIPictureBox
                 objGraphics.TextRenderingHint = TextRenderingHint.ClearTypeGridFit
 
                 Using objformat As New StringFormat(StringFormat.GenericTypographic)
-                    Using defPen As New Pen(objPictureBox.ForeColor)
-                        ' The pen's Brush paints the text as a solid fill in the pen's colour.
-                        objGraphics.DrawString(s, objPictureBox.Font, defPen.Brush, iLeft, iTop, objformat)
+                    Using defPen As New SolidBrush(objPictureBox.ForeColor)
+                        ' The brush paints the text as a solid fill in the ForeColor.
+                        objGraphics.DrawString(s, objPictureBox.Font, defPen, iLeft, iTop, objformat)
                     End Using
                 End Using
 
@@ -439,8 +439,8 @@ Public Class AccGDIPictureBox
                 objGraphics.TextRenderingHint = TextRenderingHint.ClearTypeGridFit
 
                 Using objformat As New StringFormat(StringFormat.GenericTypographic)
-                    Using colorPen As New Pen(iColor)
-                        objGraphics.DrawString(s, objPictureBox.Font, colorPen.Brush, iLeft, iTop, objformat)
+                    Using colorPen As New SolidBrush(iColor)
+                        objGraphics.DrawString(s, objPictureBox.Font, colorPen, iLeft, iTop, objformat)
                     End Using
                 End Using
             End Using
@@ -460,7 +460,7 @@ Public Class AccGDIPictureBox
 
                 Using objformat As New StringFormat(StringFormat.GenericTypographic)
 
-                    Using defPen As New Pen(objPictureBox.ForeColor)
+                    Using defPen As New SolidBrush(objPictureBox.ForeColor)
                         ' 清理
                         Dim NewFont As Font
 
@@ -481,7 +481,7 @@ Public Class AccGDIPictureBox
                             End If
                         End If
 
-                        objGraphics.DrawString(s, NewFont, defPen.Brush, iLeft, iTop, objformat)
+                        objGraphics.DrawString(s, NewFont, defPen, iLeft, iTop, objformat)
                         ' The font built here is released after drawing. The control's Font stays
                         ' untouched.
                         NewFont.Dispose()
@@ -516,7 +516,7 @@ Public Class AccGDIPictureBox
 
                 Using objformat As New StringFormat(StringFormat.GenericTypographic)
 
-                    Using colorPen As New Pen(iColor)
+                    Using colorPen As New SolidBrush(iColor)
                         ' 清理
                         Dim NewFont As Font
 
@@ -536,7 +536,7 @@ Public Class AccGDIPictureBox
                             End If
                         End If
 
-                        objGraphics.DrawString(s, NewFont, colorPen.Brush, iLeft, iTop, objformat)
+                        objGraphics.DrawString(s, NewFont, colorPen, iLeft, iTop, objformat)
                         NewFont.Dispose()
                     End Using
                 End Using
@@ -868,8 +868,8 @@ Public Class AccGDIPictureBox
                 objGraphics.TextRenderingHint = TextRenderingHint.ClearTypeGridFit
 
                 Using objformat As New StringFormat(StringFormat.GenericTypographic)
-                    Using objPen As New Pen(objPanel.ForeColor)
-                        objGraphics.DrawString(s, objPanel.Font, objPen.Brush, iLeft, iTop, objformat)
+                    Using objPen As New SolidBrush(objPanel.ForeColor)
+                        objGraphics.DrawString(s, objPanel.Font, objPen, iLeft, iTop, objformat)
                     End Using
                 End Using
             End Using
@@ -894,8 +894,8 @@ Public Class AccGDIPictureBox
                 objGraphics.TextRenderingHint = TextRenderingHint.ClearTypeGridFit
 
                 Using objformat As New StringFormat(StringFormat.GenericTypographic)
-                    Using objPen As New Pen(iColor)
-                        objGraphics.DrawString(s, objPanel.Font, objPen.Brush, iLeft, iTop, objformat)
+                    Using objPen As New SolidBrush(iColor)
+                        objGraphics.DrawString(s, objPanel.Font, objPen, iLeft, iTop, objformat)
                     End Using
                 End Using
             End Using
@@ -911,7 +911,7 @@ Public Class AccGDIPictureBox
 
                 Using objformat As New StringFormat(StringFormat.GenericTypographic)
 
-                    Using objPen As New Pen(objPanel.ForeColor)
+                    Using objPen As New SolidBrush(objPanel.ForeColor)
                         ' 清理
                         Dim NewFont As Font
 
@@ -933,7 +933,7 @@ Public Class AccGDIPictureBox
                             End If
                         End If
 
-                        objGraphics.DrawString(s, NewFont, objPen.Brush, iLeft, iTop, objformat)
+                        objGraphics.DrawString(s, NewFont, objPen, iLeft, iTop, objformat)
                         NewFont.Dispose()
                     End Using
                 End Using
@@ -960,7 +960,7 @@ Public Class AccGDIPictureBox
 
                 Using objformat As New StringFormat(StringFormat.GenericTypographic)
 
-                    Using clrPen As New Pen(iColor)
+                    Using clrPen As New SolidBrush(iColor)
                         ' 清理
                         Dim NewFont As Font
 
@@ -982,7 +982,7 @@ Public Class AccGDIPictureBox
                             End If
                         End If
 
-                        objGraphics.DrawString(s, NewFont, clrPen.Brush, iLeft, iTop, objformat)
+                        objGraphics.DrawString(s, NewFont, clrPen, iLeft, iTop, objformat)
                         NewFont.Dispose()
                     End Using
                 End Using
