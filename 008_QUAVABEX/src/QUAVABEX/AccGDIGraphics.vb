@@ -240,9 +240,9 @@ Public Class AccGDIGraphics
         If String.IsNullOrEmpty(s) Then Exit Sub
 
         Dim o As New System.Drawing.StringFormat(System.Drawing.StringFormat.GenericTypographic)
-        ' The pen is created only to take a brush of the right color from it.
-        Dim p As New System.Drawing.Pen(objPictureBox.ForeColor)
-        g.DrawString(s, objPictureBox.Font, p.Brush, iLeft, iTop, o)
+        ' The brush paints the text in the picture box's ForeColor.
+        Dim p As New System.Drawing.SolidBrush(objPictureBox.ForeColor)
+        g.DrawString(s, objPictureBox.Font, p, iLeft, iTop, o)
         p.Dispose()
         p = Nothing
         o.Dispose()
@@ -268,8 +268,8 @@ Public Class AccGDIGraphics
         If String.IsNullOrEmpty(s) Then Exit Sub
 
         Dim o As New System.Drawing.StringFormat(System.Drawing.StringFormat.GenericTypographic)
-        Dim p As New System.Drawing.Pen(iColor)
-        g.DrawString(s, objPictureBox.Font, p.Brush, iLeft, iTop, o)
+        Dim p As New System.Drawing.SolidBrush(iColor)
+        g.DrawString(s, objPictureBox.Font, p, iLeft, iTop, o)
         p.Dispose()
         p = Nothing
         o.Dispose()
@@ -286,7 +286,7 @@ Public Class AccGDIGraphics
         If String.IsNullOrEmpty(s) Then Exit Sub
 
         Dim o As New System.Drawing.StringFormat(System.Drawing.StringFormat.GenericTypographic)
-        Dim p As New System.Drawing.Pen(objPictureBox.ForeColor)
+        Dim p As New System.Drawing.SolidBrush(objPictureBox.ForeColor)
 
         Dim f As System.Drawing.Font
         If iPointSize > 0 Then
@@ -302,7 +302,7 @@ Public Class AccGDIGraphics
                 f = New System.Drawing.Font(objPictureBox.Font, System.Drawing.FontStyle.Regular)
             End If
         End If
-        g.DrawString(s, f, p.Brush, iLeft, iTop, o)
+        g.DrawString(s, f, p, iLeft, iTop, o)
         f.Dispose()
         f = Nothing
         p.Dispose()
@@ -330,7 +330,7 @@ Public Class AccGDIGraphics
         If String.IsNullOrEmpty(s) Then Exit Sub
 
         Dim o As New System.Drawing.StringFormat(System.Drawing.StringFormat.GenericTypographic)
-        Dim p As New System.Drawing.Pen(iColor)
+        Dim p As New System.Drawing.SolidBrush(iColor)
 
         Dim f As System.Drawing.Font
         If iPointSize > 0 Then
@@ -346,7 +346,7 @@ Public Class AccGDIGraphics
                 f = New System.Drawing.Font(pFont, System.Drawing.FontStyle.Regular)
             End If
         End If
-        g.DrawString(s, f, p.Brush, iLeft, iTop, o)
+        g.DrawString(s, f, p, iLeft, iTop, o)
         f.Dispose()
         f = Nothing
         p.Dispose()
