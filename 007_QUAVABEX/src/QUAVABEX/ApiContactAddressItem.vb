@@ -66,10 +66,10 @@ Public NotInheritable Class ApiContactAddressItem
             lst = New List(Of DorvaZa.Contact.AddressItem)
         Else
             If lst.Count > 0 Then
-                For Each obj As DorvaZa.Contact.AddressItem In lst
-                    ' A Nothing entry stays Nothing in the list, because CleanItem's replacement
-                    ' only reaches the loop variable.
+                For i As Integer = 0 To lst.Count - 1
+                    Dim obj As DorvaZa.Contact.AddressItem = lst(i)
                     CleanItem(obj)
+                    lst(i) = obj
                 Next
             End If
         End If
