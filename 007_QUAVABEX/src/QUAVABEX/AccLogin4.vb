@@ -32,6 +32,7 @@ Module AccLogin4
         Dim sLoginMessage As String = ""
         Dim sLoginError As String = ""
         Dim sLoginErrorLink As String = ""
+        Dim frmLogin As frmLogin4 = Nothing
 
         Try
 
@@ -90,7 +91,7 @@ Module AccLogin4
                 End If
             End If
 
-            Dim frmLogin As New frmLogin4
+            frmLogin = New frmLogin4
 
             Dim bTryAgain As Boolean = True
             Dim iAttempts As Integer = 0
@@ -309,6 +310,14 @@ Module AccLogin4
         Catch ex As Exception
 
             lReturn = -734 '-734 = Login connection successful but LoginWeb failed
+            If frmLogin Is Nothing = False Then
+                Try
+                    frmLogin.ForceClose = True
+                    frmLogin.Close()
+                Catch
+                End Try
+                frmLogin = Nothing
+            End If
 
         Finally
             System.Windows.Forms.Cursor.Current = Cursors.Default
