@@ -98,7 +98,7 @@ Public Class AccLoginRecovery
 
             'SetKeyRootToCurrentUser crmRegistryRootCurrentUser
             objReg.SetKeyRootToCurrentUser()
-            objReg.SetKeyValue(cKeyName, myValueName, Now.ToString("yyyyMMdd"))
+            objReg.SetKeyValue(cKeyName, myValueName, Now.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture))
 
         Catch ex As Exception
         End Try
