@@ -14,7 +14,7 @@ Public NotInheritable Class ApiECampaignGroupList
         Return GetCampaignGroupListAsList(1, sError)
     End Function
     Public Shared Function GetCampaignGroupListAllAsList(Optional ByRef sError As String = Nothing) As System.Collections.Generic.List(Of DorvaZa.ECampaignGroup.ListItem)
-        Return GetCampaignGroupListAsList(1, sError)
+        Return GetCampaignGroupListAsList(-1, sError)
     End Function
     Public Shared Function GetCampaignGroupListAccessView(Optional ByRef sError As String = Nothing) As DorvaZa.ECampaignGroup.GetListResult
         Return GetCampaignGroupList(0, sError)
@@ -23,7 +23,7 @@ Public NotInheritable Class ApiECampaignGroupList
         Return GetCampaignGroupList(1, sError)
     End Function
     Public Shared Function GetCampaignGroupListAll(Optional ByRef sError As String = Nothing) As DorvaZa.ECampaignGroup.GetListResult
-        Return GetCampaignGroupList(1, sError)
+        Return GetCampaignGroupList(-1, sError)
     End Function
     Private Shared Function GetCampaignGroupListAsList(ByVal iUserAccess As Integer, _
                                       ByRef sError As String) _

@@ -14,7 +14,7 @@ Public NotInheritable Class ApiECampaignList
         Return GetCampaignListAsList(1, sError)
     End Function
     Public Shared Function GetCampaignListAllAsList(Optional ByRef sError As String = Nothing) As System.Collections.Generic.List(Of DorvaZa.ECampaign.ListItem)
-        Return GetCampaignListAsList(1, sError)
+        Return GetCampaignListAsList(-1, sError)
     End Function
     Public Shared Function GetCampaignListAccessView(Optional ByRef sError As String = Nothing) As DorvaZa.ECampaign.GetListResult
         Return GetCampaignList(0, sError)
@@ -23,7 +23,7 @@ Public NotInheritable Class ApiECampaignList
         Return GetCampaignList(1, sError)
     End Function
     Public Shared Function GetCampaignListAll(Optional ByRef sError As String = Nothing) As DorvaZa.ECampaign.GetListResult
-        Return GetCampaignList(1, sError)
+        Return GetCampaignList(-1, sError)
     End Function
     Private Shared Function GetCampaignListAsList(ByVal iUserAccess As Integer, _
                                       ByRef sError As String) _
