@@ -78,7 +78,7 @@ Public Class AccNetworkLogin
                 _AccountName = ""
             End If
             If _AccountName.StartsWith("quavabex:", StringComparison.OrdinalIgnoreCase) Then
-                Return _AccountName.Substring(4)
+                Return _AccountName.Substring("quavabex:".Length)
             End If
             Return _AccountName
         End Get

@@ -109,7 +109,7 @@ Public Class AccNetworkLogin
             If AccountName Is Nothing Then AccountName = ""
 
             If AccountName.StartsWith("quavabex:", StringComparison.OrdinalIgnoreCase) Then
-                Return AccountName.Substring(4)
+                Return AccountName.Substring("quavabex:".Length)
             Else
                 Return AccountName
             End If
