@@ -700,10 +700,9 @@ ErrorHandler:
 NextStep:
 
             ' The saved format is rendered with today's date and then matched back to a combo item
-            ' by its text. Formats that render alike on a given day select the first match. For
-            ' example, "M/d/yy" and "MM/dd/yy" look the same when month and day both have two
-            ' digits. In that case the stored DateFormat becomes the earlier entry when the form
-            ' is saved.
+            ' by its text. A saved format found in msDates is then selected by its own index,
+            ' because formats can render alike on a given day: "M/d/yy" and "MM/dd/yy" look the
+            ' same when month and day both have two digits.
             sFormat = .DateFormat
             If sFormat.Length > 0 Then
                 Today = Date.Now
@@ -726,6 +725,8 @@ NextStep:
             cboSalutation.Text = sFormat
 
             mySetComboBoxIndex(cboDate)
+            Dim lDate As Integer = Array.IndexOf(msDates, .DateFormat)
+            If lDate >= 0 And lDate < mlDateCount Then cboDate.SelectedIndex = lDate
             mySetComboBoxIndex(cboContactName)
             mySetComboBoxIndex(cboSalutation)
 
