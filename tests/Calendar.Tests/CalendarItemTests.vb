@@ -124,6 +124,34 @@ Public Class CalendarItemTests
     End Sub
 
     <Fact>
+    Public Sub RepeatSeries_EndByCountCanBeChangedAgain()
+        Dim dMonday As Date = Date.Today.AddDays(60)
+        While dMonday.DayOfWeek <> DayOfWeek.Monday
+            dMonday = dMonday.AddDays(1)
+        End While
+        Dim sApptID As String = fx.NewAppt(dMonday.AddHours(10), "Review")
+        Dim pattern As New FormModels.CalRepeatPattern With {.StartDate = dMonday, .Interval = 1, .OnMonday = True, .OccurCount = 4}
+        pattern.SetFrequency_Weekly()
+        pattern.StopDate = pattern.StopDateMax()
+        Dim sRepeatID As String = AddRepeat(sApptID, pattern)
+
+        ' Change the End of the Repeats: 6 occurrences, then the same dialog once more.
+        OnMainForm(Sub(frm) Assert.Equal(0, FrmAccCalMainModApptNet.RepeatApptEditStopDateNet(frm, sRepeatID, False)),
+                   Sub(f)
+                       Ctl(Of NumericUpDown)(f, "spinOccurCount").Value = 6
+                       Click(f, "cmdOK")
+                   End Sub)
+        Assert.Equal(6, ApiServer.Cal.Repeats.Get(sRepeatID).Pattern.OccurCount)
+        Dim bShown As Boolean = False
+        OnMainForm(Sub(frm) Assert.Equal(0, FrmAccCalMainModApptNet.RepeatApptEditStopDateNet(frm, sRepeatID, False)),
+                   Sub(f)
+                       bShown = True
+                       Click(f, "cmdCancel")
+                   End Sub)
+        Assert.True(bShown)
+    End Sub
+
+    <Fact>
     Public Sub ReminderSnooze_MinutesFromNowOrSameTimeDaysLater()
         Dim sApptID As String = fx.NewAppt(Date.Today.AddDays(2).AddHours(9), "Call back")
         Dim sReminderID As String = Guid.NewGuid().ToString("B")

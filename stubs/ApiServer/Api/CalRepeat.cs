@@ -60,7 +60,7 @@ namespace ApiServer.Api
             if (rep == null) return new EditStopDateResult { RepeatID = r.RepeatID, NotFound = true };
             var p = rep.Pattern;
             p.OccurCount = r.NoStopDate ? 0 : r.NewOccurCount;
-            p.StopDate = r.NoStopDate || r.NewOccurCount > 0 ? default : r.NewStopDate;
+            p.StopDate = r.NoStopDate ? default : r.NewStopDate;
             Spread(rep);
             return new EditStopDateResult { RepeatID = rep.RepeatID, IsSaved = true, StartDate = p.StartDate, NewStopDate = r.NoStopDate ? default : Cal.Dates(p, out _).LastOrDefault() };
         }
