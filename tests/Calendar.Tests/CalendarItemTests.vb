@@ -124,6 +124,34 @@ Public Class CalendarItemTests
     End Sub
 
     <Fact>
+    Public Sub RepeatSeries_EndByCountCanBeChangedAgain()
+        Dim dMonday As Date = Date.Today.AddDays(60)
+        While dMonday.DayOfWeek <> DayOfWeek.Monday
+            dMonday = dMonday.AddDays(1)
+        End While
+        Dim sApptID As String = fx.NewAppt(dMonday.AddHours(10), "Review")
+        Dim pattern As New FormModels.CalRepeatPattern With {.StartDate = dMonday, .Interval = 1, .OnMonday = True, .OccurCount = 4}
+        pattern.SetFrequency_Weekly()
+        pattern.StopDate = pattern.StopDateMax()
+        Dim sRepeatID As String = AddRepeat(sApptID, pattern)
+
+        ' Change the End of the Repeats: 6 occurrences, then the same dialog once more.
+        OnMainForm(Sub(frm) Assert.Equal(0, FrmAccCalMainModApptNet.RepeatApptEditStopDateNet(frm, sRepeatID, False)),
+                   Sub(f)
+                       Ctl(Of NumericUpDown)(f, "spinOccurCount").Value = 6
+                       Click(f, "cmdOK")
+                   End Sub)
+        Assert.Equal(6, ApiServer.Cal.Repeats.Get(sRepeatID).Pattern.OccurCount)
+        Dim bShown As Boolean = False
+        OnMainForm(Sub(frm) Assert.Equal(0, FrmAccCalMainModApptNet.RepeatApptEditStopDateNet(frm, sRepeatID, False)),
+                   Sub(f)
+                       bShown = True
+                       Click(f, "cmdCancel")
+                   End Sub)
+        Assert.True(bShown)
+    End Sub
+
+    <Fact>
     Public Sub ReminderSnooze_MinutesFromNowOrSameTimeDaysLater()
         Dim sApptID As String = fx.NewAppt(Date.Today.AddDays(2).AddHours(9), "Call back")
         Dim sReminderID As String = Guid.NewGuid().ToString("B")
@@ -141,6 +169,27 @@ Public Class CalendarItemTests
         Dim dBefore As Date = alarm()
         Assert.Equal(-554, Snooze(sReminderID, True, 0, 0))
         Assert.Equal(dBefore, alarm())
+    End Sub
+
+    <Fact>
+    Public Sub ReminderWindow_ShowsAnItemTomorrowAsTomorrow()
+        ' The alarm of tomorrow's 9 o'clock appointment rang today: the window tells when it is due.
+        Dim sApptID As String = fx.NewAppt(Date.Today.AddDays(1).AddHours(9), "Dentist")
+        Dim sReminderID As String = Guid.NewGuid().ToString("B")
+        ApiServer.Cal.Appts(sApptID).ReminderList.Add(New DorvaZa.CalEdit.CalReminderItem With {
+            .ReminderID = sReminderID, .OwnerUid = ApiCredentials.gApiUid, .AlarmDate = Date.Today})
+        OnMainForm(
+            Sub(frm)
+                Dim reminders As New frmReminders2(ApiCredentials.gApiUid, AccReminderServer.ReminderSoundMode_Enum.None, "")
+                Try
+                    Assert.Equal(0, CInt(CallPrivate(reminders, "myShowUserRemindersApi", True)))
+                    Dim grid = Member(Of QUAVABEX.CYVEVEXControls.cyvevexListView)(reminders, "gridList")
+                    Dim iRow As Integer = Enumerable.Range(0, grid.RowCount).Single(Function(i) grid.ItemKey(i) = sReminderID)
+                    Assert.Contains("Tomorrow", Enumerable.Range(0, grid.ColumnCount).Select(Function(c) grid.ItemText(iRow, c)))
+                Finally
+                    reminders.CloseForm()
+                End Try
+            End Sub)
     End Sub
 
     ' ---- helpers ----

@@ -95,6 +95,20 @@ Public Class ContactJobTests
     End Sub
 
     <Fact>
+    Public Sub J08_TextPastedWithALineBreakStaysOnOneLineAndKeepsTheCaret()
+        ' "Suite 4", a line break and "Floor 2" pasted after "Rear " in a new-contact field.
+        Using tb As New FieldTextBox With {.Text = "Rear "}
+            Dim iChanges As Integer
+            AddHandler tb.Change, Sub(s, e) iChanges += 1
+            tb.SelectionStart = 5
+            tb.SelectedText = "Suite 4" & vbCrLf & "Floor 2"
+            Assert.Equal("Rear Suite 4Floor 2", tb.Text)
+            Assert.Equal(tb.Text.Length, tb.SelectionStart)
+            Assert.Equal(1, iChanges)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub J09_NewContactFromTheSelectedOneKeepsTheCopiedParts()
         Selected(NewContact("Cole", "Copysource", "Copy Works", sCity:="Austin", sState:="TX", sZip:="73301"))
         Using copy As New DialogAnswer(Of NewCopyContactForm)(
@@ -257,6 +271,32 @@ Public Class ContactJobTests
             DbMainModContact.EditContactMailingListsNet(mMain)
         End Using
         Assert.Contains(sEid, Pb.Of(api.ResultObject.FolderID))
+    End Sub
+
+    <Fact>
+    Public Sub J17_MailingListOptionsAskedForOpenAfterTheListsChange()
+        Dim rq = Req(Of DorvaZa.Folder.MyFolderCreateRequest)()
+        rq.UserID = ApiCredentials.gApiUid : rq.Name = "Bulletin"
+        Dim api As New OaApiClient.Folder.MyFolderCreate(ApiHttpClient.gApiHttpClient)
+        Assert.Equal(0, api.DoAction(rq))
+        Dim sFolder As String = AccFolderUniqueID.MyFolderUniqueID(ApiCredentials.gApiUid, api.ResultObject.FolderID)
+        Dim ml = Req(Of DorvaZa.ItemList.MailingListsSaveRequest)()
+        ml.UniqueFolderIDs = New List(Of String) From {sFolder}
+        Assert.Equal(0, New OaApiClient.ItemList.MailingListsSave(ApiHttpClient.gApiHttpClient).DoAction(ml))
+        Assert.Equal(0, mMain.LoadFolderCacheNet())
+        Selected(NewContact("Mia", "Mailoptions"))
+        ' The contact's mailing lists, a list ticked and "show the mailing list options" asked for.
+        Dim iOptions As Integer
+        Using options As New DialogAnswer(Of frmMailingListOptionsNet)(Sub(f) iOptions += 1),
+              lists As New DialogAnswer(Of frmMailingListEditNet)(
+                  Sub(f)
+                      Ctl(Of CYVEVEXControls.cyvevexTreeViewKeyFolders)(f, "rtvMy").SetCheckboxValue(sFolder, True)
+                      Ctl(Of CheckBox)(f, "chkShowOptions").Checked = True
+                      Click(f, "cmdSave")
+                  End Sub)
+            DbMainModContact.EditContactMailingListsNet(mMain)
+        End Using
+        Assert.Equal(1, iOptions)
     End Sub
 
     <Fact>

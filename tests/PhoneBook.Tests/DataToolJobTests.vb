@@ -129,6 +129,20 @@ Public Class DataToolJobTests
         End Using
     End Sub
 
+    ''' <summary>J32: printing a contact's review text with two copies writes the text on each
+    ''' copy's page.</summary>
+    <Fact>
+    Public Sub PrintTextRepeatsTheTextOnEachCopy()
+        Dim sFile As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".txt")
+        Try
+            Assert.Equal(0, AccPrintText.PrintText("Rita Review", 0, sFile, 2))
+            Dim sText As String = IO.File.ReadAllText(sFile)
+            Assert.Equal(2, sText.Split({"Rita Review"}, StringSplitOptions.None).Length - 1)
+        Finally
+            IO.File.Delete(sFile)
+        End Try
+    End Sub
+
     ''' <summary>J44: TOOLS > ZIP Lookup by city and state shows the ZIP code with its county.</summary>
     <Fact>
     Public Sub ZipLookupShowsTheZipOfTheCity()
@@ -228,6 +242,73 @@ Public Class DataToolJobTests
             DbMainModFieldsNet.FieldsCustomEditNet(frm)
             Assert.Contains(sName, frm.mContactEditFields.CustomFields.Select(Function(c) c.FieldName))
         End Using
+    End Sub
+
+    ''' <summary>J52: File > Fields > Custom, Edit, a new field name with an ampersand is saved as typed.</summary>
+    <Fact>
+    Public Sub CustomFieldRenamedWithAnAmpersandKeepsTheName()
+        Dim sField As String = NewCustomField("Field " & Guid.NewGuid().ToString("N"))
+        Dim sName As String = "R&D " & Guid.NewGuid().ToString("N")
+        Using frm = MainForm(),
+              fields As New DialogAnswer(Of CustomFieldsForm)(
+                  Sub(f)
+                      Ctl(Of CYVEVEXControls.cyvevexListView)(f, "rbGrid1").SelectRow(sField)
+                      Click(f, "cmdEdit")
+                      Click(f, "cmdDone")
+                  End Sub),
+              edit As New DialogAnswer(Of EditCustomFieldForm)(
+                  Sub(f)
+                      Click(f, "cmdEditName")
+                      Click(f, "cmdSave")
+                  End Sub),
+              name As New DialogAnswer(Of frmInputBox)(
+                  Sub(f)
+                      Ctl(Of TextBox)(f, "txtInput").Text = sName
+                      Click(f, "cmdOK")
+                  End Sub),
+              messages = AnswerMessages()
+            DbMainModFieldsNet.FieldsCustomEditNet(frm)
+        End Using
+        Assert.Equal(sName, ApiServer.Api.Fields.Custom.Get(sField).FieldName)
+    End Sub
+
+    ''' <summary>J52: File > Fields > Standard, Edit, a dropdown item deleted and another one added
+    ''' again in its place saves the changed list.</summary>
+    <Fact>
+    Public Sub StandardFieldDropdownWithAnItemRepeatedIsSaved()
+        Dim sField As String = DorvaZa.Constants.QuavabexConst.StandardFieldID.Web_Type
+        Dim oField = ApiServer.Api.Fields.Standard(sField)
+        Dim oldList = oField.Dropdowns
+        Try
+            Using frm = MainForm(),
+                  fields As New DialogAnswer(Of StandardFieldsForm)(
+                      Sub(f)
+                          Ctl(Of CYVEVEXControls.cyvevexListView)(f, "rbGrid1").SelectRow(sField)
+                          Click(f, "cmdEdit")
+                          Click(f, "cmdDone")
+                      End Sub),
+                  edit As New DialogAnswer(Of EditStandardFieldForm)(
+                      Sub(f)
+                          Ctl(Of TabControl)(f, "TabControl1").SelectedTab = Ctl(Of TabPage)(f, "TabPageDropdown")
+                          Dim lst = Ctl(Of ListBox)(f, "lstDropdown")
+                          lst.SelectedIndex = lst.Items.Cast(Of Object)().ToList().FindIndex(Function(x) x.ToString().StartsWith("Other"))
+                          Click(f, "cmdDDDelete")
+                          Click(f, "cmdDDAdd")
+                          Click(f, "cmdSave")
+                      End Sub),
+                  item As New DialogAnswer(Of AddFieldDropdownForm)(
+                      Sub(f)
+                          Ctl(Of TextBox)(f, "txtValue").Text = "Business"
+                          Ctl(Of TextBox)(f, "txtDescription").Text = "Business"
+                          Click(f, "cmdSave")
+                      End Sub),
+                  messages = AnswerMessages()
+                DbMainModFieldsNet.FieldsStandardEditNet(frm)
+            End Using
+            Assert.Equal({"Business", "Business", "Personal"}, ApiServer.Api.Fields.Standard(sField).Dropdowns.Select(Function(d) d.ListValue).OrderBy(Function(s) s).ToArray())
+        Finally
+            oField.Dropdowns = oldList
+        End Try
     End Sub
 
     ''' <summary>J53: File > Administrator > Acc Menu Custom Fields saves the field mapped to a custom

@@ -52,6 +52,16 @@ Public Class ImportExportPrintTests
         Assert.Equal(-802, New Import.FileParser With {.FileName = sFile}.LoadFile())
     End Sub
 
+    ''' <summary>J30: an area-number phone column with a "+1-" country prefix gives the area code and
+    ''' the number, without a leading dash.</summary>
+    <Fact>
+    Public Sub ImportParserSplitsAPlusOneAreaNumberPhone()
+        Dim p As New Import.ContactParser()
+        Assert.Equal(0, p.ParseContact({"Phone_PhoneAreaNumber:0"}, {"+1-415-555-0100"}, {"Phone"}))
+        Assert.Equal("415", p.Contact.Phones(0).AreaCode)
+        Assert.Equal("555-0100", p.Contact.Phones(0).Number)
+    End Sub
+
     ''' <summary>J31: the address-list export writes the header and one line per contact in the
     ''' chosen format, and refuses to overwrite a file.</summary>
     <Fact>
@@ -92,6 +102,23 @@ Public Class ImportExportPrintTests
         Assert.Equal("<NAME>", back.Frame_Contact.Lines)
         Assert.Contains("Tests", list.GetLoadedCategories())
         Assert.Equal(0, fmt.DeleteByPrintID())
+    End Sub
+
+    ''' <summary>J32: a label format's settings written where the decimal separator is a comma
+    ''' read back with their fractions.</summary>
+    <Fact>
+    Public Sub LabelFormatSettingsKeepFractionsUnderACommaCulture()
+        Dim ci As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            Dim fmt As New PrintDefLabelFormat With {.LabelWidth = 2.63F, .PageWidth = 8.5F, .SideMargin = 0.19F}
+            fmt.Frame_Contact.FrameWidth = 2.5F
+            Dim back As New PrintDefLabelFormat
+            Assert.Equal(0, back.ConvertFromSettings(fmt.ConvertToSettings()))
+            Assert.Equal({2.63F, 8.5F, 0.19F, 2.5F}, {back.LabelWidth, back.PageWidth, back.SideMargin, back.Frame_Contact.FrameWidth})
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = ci
+        End Try
     End Sub
 
     ''' <summary>J34: the Word merge data file has a header row naming as many fields as each
