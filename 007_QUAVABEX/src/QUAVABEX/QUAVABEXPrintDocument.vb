@@ -1915,8 +1915,8 @@ PrintNextPage_ERROR:
       On Error Resume Next
       If Not String.IsNullOrEmpty(s) Then
          Using uFormat As StringFormat = New StringFormat(StringFormat.GenericTypographic)
-            Using uPen As Pen = New Pen(Color.Black)
-               g.DrawString(s, f, uPen.Brush, x, y, uFormat)
+            Using uPen As New SolidBrush(Color.Black)
+               g.DrawString(s, f, uPen, x, y, uFormat)
             End Using
          End Using
       End If
@@ -1945,8 +1945,8 @@ PrintNextPage_ERROR:
          If iArraySize > 0 Then
             Using uFormat As StringFormat = New StringFormat(StringFormat.GenericTypographic)
                uFormat.SetTabStops(0, sngArray)
-               Using uPen As Pen = New Pen(Color.Black)
-                  g.DrawString(s, f, uPen.Brush, x, y, uFormat)
+               Using uPen As New SolidBrush(Color.Black)
+                  g.DrawString(s, f, uPen, x, y, uFormat)
                End Using
             End Using
          Else
