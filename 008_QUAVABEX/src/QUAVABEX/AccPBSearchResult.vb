@@ -883,7 +883,7 @@ Public Class AccPBSearchResult
       ' Only this list is checked, and it is not updated until step 2. An ID that appears twice in
       ' uSearchResult and is missing here is therefore added twice.
       For Each contactAdd As ResultContact In uSearchResult.rstContacts
-         Dim contactThatIsInResult As ResultContact = FindContactByID(rstContacts, contactAdd.id)
+         Dim contactThatIsInResult As ResultContact = rstContacts.Find(Function(p) p.id.Equals(contactAdd.id))
          If contactThatIsInResult Is Nothing Then
             'found a contact that is not in the result so add this one
             contactsForAdding.Add(contactAdd)
@@ -921,10 +921,6 @@ labError:
       ErrorDescription = "MergeAll failed. " & Err.Description
       MergeAll = -321
       Resume Labbyexit
-   End Function
-
-   Private Shared Function FindContactByID(ByVal contacts As List(Of ResultContact), ByVal sEntryID As String) As ResultContact
-      Return contacts.Find(Function(p) p.id.Equals(sEntryID))
    End Function
 
    Private Function CopyOfContacts() As List(Of ResultContact)
