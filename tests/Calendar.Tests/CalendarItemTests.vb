@@ -105,14 +105,9 @@ Public Class CalendarItemTests
 
     <Fact>
     Public Sub RepeatSeries_UndoKeepsTheFirstAndDeleteRemovesAll()
-        Dim dMonday As Date = Date.Today.AddDays(40)
-        While dMonday.DayOfWeek <> DayOfWeek.Monday
-            dMonday = dMonday.AddDays(1)
-        End While
+        Dim pattern As FormModels.CalRepeatPattern = FourMondays(40)
+        Dim dMonday As Date = pattern.StartDate
         Dim sApptID As String = fx.NewAppt(dMonday.AddHours(8), "Standup")
-        Dim pattern As New FormModels.CalRepeatPattern With {.StartDate = dMonday, .Interval = 1, .OnMonday = True, .OccurCount = 4}
-        pattern.SetFrequency_Weekly()
-        pattern.StopDate = pattern.StopDateMax()
 
         Dim sRepeatID As String = AddRepeat(sApptID, pattern)
         OnMainForm(Sub(frm) Assert.Equal(0, FrmAccCalMainModApptNet.RepeatApptUndoNet(frm, sRepeatID, False, False)))
@@ -125,14 +120,9 @@ Public Class CalendarItemTests
 
     <Fact>
     Public Sub RepeatSeries_EndByCountCanBeChangedAgain()
-        Dim dMonday As Date = Date.Today.AddDays(60)
-        While dMonday.DayOfWeek <> DayOfWeek.Monday
-            dMonday = dMonday.AddDays(1)
-        End While
+        Dim pattern As FormModels.CalRepeatPattern = FourMondays(60)
+        Dim dMonday As Date = pattern.StartDate
         Dim sApptID As String = fx.NewAppt(dMonday.AddHours(10), "Review")
-        Dim pattern As New FormModels.CalRepeatPattern With {.StartDate = dMonday, .Interval = 1, .OnMonday = True, .OccurCount = 4}
-        pattern.SetFrequency_Weekly()
-        pattern.StopDate = pattern.StopDateMax()
         Dim sRepeatID As String = AddRepeat(sApptID, pattern)
 
         ' Change the End of the Repeats: 6 occurrences, then the same dialog once more.
@@ -198,6 +188,18 @@ Public Class CalendarItemTests
         Dim cat As New DorvaZa.CalCat.CalCatEditItem With {.OwnerUid = ApiCredentials.gApiUid, .CatName = sName}
         cat.CalCatID = ApiServer.Cal.Cats.Add(cat)
         Return cat.CalCatID
+    End Function
+
+    ''' <summary>A weekly repeat on Mondays, four times, from the first Monday iDaysAhead or later.</summary>
+    Private Shared Function FourMondays(ByVal iDaysAhead As Integer) As FormModels.CalRepeatPattern
+        Dim dMonday As Date = Date.Today.AddDays(iDaysAhead)
+        While dMonday.DayOfWeek <> DayOfWeek.Monday
+            dMonday = dMonday.AddDays(1)
+        End While
+        Dim pattern As New FormModels.CalRepeatPattern With {.StartDate = dMonday, .Interval = 1, .OnMonday = True, .OccurCount = 4}
+        pattern.SetFrequency_Weekly()
+        pattern.StopDate = pattern.StopDateMax()
+        Return pattern
     End Function
 
     Private Shared Function AddRepeat(ByVal sApptID As String, ByVal pattern As DorvaZa.CalRepeat.RepeatPattern) As String
