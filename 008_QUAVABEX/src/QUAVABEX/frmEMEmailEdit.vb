@@ -59,6 +59,10 @@ Partial Public Class frmEMEmailEdit
             Exit Sub
         End If
 
+    End Sub
+
+    Private Sub wbEdit_DocumentCompleted(sender As Object, e As WebBrowserDocumentCompletedEventArgs) Handles wbEdit.DocumentCompleted
+
         ' Any page without the expected title text is replaced by the local error page.
         If wbEdit.DocumentTitle.Contains("Office Accelerator") = False Then
             WriteErrorMessage()
