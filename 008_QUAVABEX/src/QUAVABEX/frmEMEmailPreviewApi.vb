@@ -376,7 +376,8 @@ Public Class frmEMEmailPreviewApi
                             bIsSent = True
 
                             If mOptionsSingleEmail.PromptSingleEmailSent = True Then
-                                With New frmEMMessageBox
+                                Using oFrm As New frmEMMessageBox
+                                With oFrm
                                     iReturn = .SetupForm_EmailSent_OK(ws.SentToAddress)
                                     If iReturn <> 0 Then
                                         sError = .ErrorDescription
@@ -388,6 +389,7 @@ Public Class frmEMEmailPreviewApi
                                         End If
                                     End If
                                 End With
+                                End Using
                             End If
 
                         Else
@@ -482,7 +484,9 @@ Public Class frmEMEmailPreviewApi
             End If
 
             ' Not forced: picking the contact that is already loaded does not reload the preview.
-            myLoadBrowser(sEntryID, False)
+            If myLoadBrowser(sEntryID, False) <> 0 Then
+                oaMsgBox(Me, msErrorDescription, "")
+            End If
 
         Catch ex As Exception
 
