@@ -437,14 +437,18 @@ Public Class frmEMMainConsole
     Private Sub lblEmailDoc_MouseEnter(sender As Object, e As EventArgs) Handles lblEmailDoc.MouseEnter, lblWebsites.MouseEnter, lblVerifiedEmails.MouseEnter, lblStatistics.MouseEnter, lblSendEmails.MouseEnter, lblCampaigns.MouseEnter
         Dim oLbl As Label = TryCast(sender, Label)
         If oLbl IsNot Nothing Then
-            oLbl.Font = New Font(oLbl.Font, FontStyle.Bold Or FontStyle.Underline)
+            Dim oOldFont As Font = oLbl.Font
+            oLbl.Font = New Font(oOldFont, FontStyle.Bold Or FontStyle.Underline)
+            oOldFont.Dispose()
         End If
     End Sub
 
     Private Sub lblEmailDoc_MouseLeave(sender As Object, e As EventArgs) Handles lblEmailDoc.MouseLeave, lblWebsites.MouseLeave, lblVerifiedEmails.MouseLeave, lblStatistics.MouseLeave, lblSendEmails.MouseLeave, lblCampaigns.MouseLeave
         Dim oLbl As Label = TryCast(sender, Label)
         If oLbl IsNot Nothing Then
-            oLbl.Font = New Font(oLbl.Font, FontStyle.Bold)
+            Dim oOldFont As Font = oLbl.Font
+            oLbl.Font = New Font(oOldFont, FontStyle.Bold)
+            oOldFont.Dispose()
         End If
     End Sub
 
