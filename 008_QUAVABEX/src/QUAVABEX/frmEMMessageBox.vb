@@ -114,9 +114,11 @@ Public Class frmEMMessageBox
         Try
             'init
             msErrorDescription = ""
-            ' Clears the Yes and DontAsk answers from any earlier use. The other result flags are
-            ' cleared by the click handlers.
+            ' Clears every answer from any earlier use.
             mbIsYes = False
+            mbIsNo = False
+            mbIsOK = False
+            mbIsCancel = False
             mbDontAsk = False
 
             Me.Icon = My.Resources.ico101
@@ -158,6 +160,9 @@ Public Class frmEMMessageBox
             'init
             msErrorDescription = ""
             mbIsYes = False
+            mbIsNo = False
+            mbIsOK = False
+            mbIsCancel = False
             mbDontAsk = False
 
             Me.Icon = My.Resources.ico101
