@@ -72,6 +72,16 @@ Public Class EmailMarketingTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub J38_OutboxConsoleKeepsRefreshWhereAbortAndResumeAreOff()
+        ' The logged-in admin isn't the user type that may abort or resume a group.
+        Using outbox As New frmEMOutboxConsoleApi
+            Assert.Equal(0, outbox.SetupForm())
+            Dim items = Member(Of ToolStrip)(outbox, "ToolStripEdit").Items
+            Assert.Equal({True, False, False}, {"tsbRefresh", "tsbResume", "tsbAbort"}.Select(Function(s) items.Contains(Member(Of ToolStripItem)(outbox, s))))
+        End Using
+    End Sub
+
     ''' <summary>
     ''' Deletes the item through the console's Delete, confirmed, then brings it back through Undelete,
     ''' picked in the console of deleted items; checks the console's rows after each.

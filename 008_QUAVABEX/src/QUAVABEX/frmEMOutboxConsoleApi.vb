@@ -42,7 +42,7 @@ Public Class frmEMOutboxConsoleApi
                 If Me.ToolStripEdit.Items.Contains(sepAbort) Then ToolStripEdit.Items.Remove(sepAbort)
                 If Me.ToolStripEdit.Items.Contains(tsbAbort) Then ToolStripEdit.Items.Remove(tsbAbort)
                 If Me.ToolStripEdit.Items.Contains(sepResume) Then ToolStripEdit.Items.Remove(sepResume)
-                If Me.ToolStripEdit.Items.Contains(tsbRefresh) Then ToolStripEdit.Items.Remove(tsbRefresh)
+                If Me.ToolStripEdit.Items.Contains(tsbResume) Then ToolStripEdit.Items.Remove(tsbResume)
             End If
 
             ' The list is built only if the data loaded.
@@ -251,7 +251,7 @@ Public Class frmEMOutboxConsoleApi
                 iReturn = myLoadItems()
                 If iReturn = 0 Then iReturn = myLoadList(sSelectOutboxGroupID)
                 If iReturn = 0 Then
-                    Dim selItem As ConsoleItem = mOutboxGroupList.Find(Function(p) p.OutboxGroupID = lvwItems.SelectedKey())
+                    Dim selItem As ConsoleItem = mOutboxGroupList.Find(Function(p) p.OutboxGroupID = sSelectOutboxGroupID)
                     If selItem Is Nothing Then
                         iReturn = -124
                         msErrorDescription = "The Outbox Group no longer exists."
@@ -334,7 +334,7 @@ Public Class frmEMOutboxConsoleApi
                 iReturn = myLoadItems()
                 If iReturn = 0 Then iReturn = myLoadList(sSelectOutboxGroupID)
                 If iReturn = 0 Then
-                    Dim selItem As ConsoleItem = mOutboxGroupList.Find(Function(p) p.OutboxGroupID = lvwItems.SelectedKey())
+                    Dim selItem As ConsoleItem = mOutboxGroupList.Find(Function(p) p.OutboxGroupID = sSelectOutboxGroupID)
                     If selItem Is Nothing Then
                         iReturn = -124
                         msErrorDescription = "The Outbox Group does not exist." & Environment.NewLine & Environment.NewLine &
