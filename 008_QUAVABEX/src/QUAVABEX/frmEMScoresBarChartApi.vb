@@ -211,6 +211,8 @@ Public Class frmEMScoresBarChartApi
 						Else
 							iRtn = -144
 							Me.ErrorDescription = "Invalid CampaignID: " & sCampaignIDs(i)
+							miCampaignCount = 0
+							msCampaignIDs = Nothing
 							Exit For
 						End If
 					Next i
@@ -485,7 +487,7 @@ Public Class frmEMScoresBarChartApi
 								oSeries.Points.AddXY(mcDisplay_OpenedEmail, 0)
 								oSeries.Points.AddXY(mcDisplay_PositiveResponse, 0)
 								oSeries.Points.AddXY(mcDisplay_SentEmailDelivered, 0)
-								oSeries.Points.AddXY(mcDisplay_SentEmailsTotal, iTotal)
+								oSeries.Points.AddXY(mcDisplay_SentEmailsTotal, 0)
 							End If
 						End If
 					End With
