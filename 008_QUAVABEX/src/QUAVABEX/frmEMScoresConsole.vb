@@ -142,16 +142,16 @@ Public Class frmEMScoresConsole
                         ' Months may hold fewer than three entries. A missing month shows "0" with
                         ' a blank header.
                         If (oScore.Months.Count > i) Then
-                            sMOpen(i) = oScore.Months(i).TotalOpenEmail.ToString
-                            sMResponse(i) = oScore.Months(i).TotalPositiveResponse.ToString
-                            sMRefer(i) = oScore.Months(i).TotalReferral.ToString
+                            sMOpen(i + 1) = oScore.Months(i).TotalOpenEmail.ToString
+                            sMResponse(i + 1) = oScore.Months(i).TotalPositiveResponse.ToString
+                            sMRefer(i + 1) = oScore.Months(i).TotalReferral.ToString
                             ' "MMM" gives the short month name in the current culture.
-                            sMMonth(i) = oScore.Months(i).MonthDate.ToString("MMM")
+                            sMMonth(i + 1) = oScore.Months(i).MonthDate.ToString("MMM")
                         Else
-                            sMOpen(i) = "0"
-                            sMResponse(i) = "0"
-                            sMRefer(i) = "0"
-                            sMMonth(i) = ""
+                            sMOpen(i + 1) = "0"
+                            sMResponse(i + 1) = "0"
+                            sMRefer(i + 1) = "0"
+                            sMMonth(i + 1) = ""
                         End If
                     Next
 
@@ -159,15 +159,15 @@ Public Class frmEMScoresConsole
                     For i = 1 To 2
                         ' The values were stored as text above and CInt reads them back. Every
                         ' compared slot must hold a number, which the "0" fallback ensures for
-                        ' missing months. A slot turns red when the entry before it in Months is
-                        ' smaller.
-                        If (CInt(sMOpen(i - 1)) < CInt(sMOpen(i))) Then
+                        ' missing months. A month turns red when it is smaller than the month after
+                        ' it in Months, the month before it in time.
+                        If (CInt(sMOpen(i)) < CInt(sMOpen(i + 1))) Then
                             iMColorOpen(i) = bRed
                         End If
-                        If (CInt(sMResponse(i - 1)) < CInt(sMResponse(i))) Then
+                        If (CInt(sMResponse(i)) < CInt(sMResponse(i + 1))) Then
                             iMColorResponse(i) = bRed
                         End If
-                        If (CInt(sMRefer(i - 1)) < CInt(sMRefer(i))) Then
+                        If (CInt(sMRefer(i)) < CInt(sMRefer(i + 1))) Then
                             iMColorRefer(i) = bRed
                         End If
                     Next
@@ -350,13 +350,17 @@ Public Class frmEMScoresConsole
         If (ls IsNot Nothing) Then
             ' The new font is built from the current one. Enter adds Underline and Leave drops it,
             ' while both keep Bold, which matches the designer style of these headings.
-            ls.Font = New Font(ls.Font, FontStyle.Underline Or FontStyle.Bold)
+            Dim oOld As Font = ls.Font
+            ls.Font = New Font(oOld, FontStyle.Underline Or FontStyle.Bold)
+            If (ls.Parent Is Nothing OrElse oOld IsNot ls.Parent.Font) Then oOld.Dispose()
         End If
     End Sub
     Private Sub lblSnapshot_MouseLeave(sender As Object, e As EventArgs) Handles lblSnapshot.MouseLeave, lblPositiveResponse.MouseLeave, lblOpenEmail.MouseLeave, lblReferral.MouseLeave
         Dim ls As Label = TryCast(sender, Label)
         If (ls IsNot Nothing) Then
-            ls.Font = New Font(ls.Font, FontStyle.Bold)
+            Dim oOld As Font = ls.Font
+            ls.Font = New Font(oOld, FontStyle.Bold)
+            If (ls.Parent Is Nothing OrElse oOld IsNot ls.Parent.Font) Then oOld.Dispose()
         End If
     End Sub
 
