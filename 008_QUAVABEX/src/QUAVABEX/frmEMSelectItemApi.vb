@@ -686,7 +686,7 @@ ErrorHandler:
             If iResult = 0 Then
                 ' Setup fails only when there are no contacts and no current entry. If either
                 ' exists, at least one radio button below stays enabled.
-                If uSearchResult.ContactCount = 0 And String.IsNullOrEmpty(msCurrentEntryID) Then
+                If (uSearchResult Is Nothing OrElse uSearchResult.ContactCount = 0) And String.IsNullOrEmpty(msCurrentEntryID) Then
                     iResult = -182
                     msErrorDescription = "The current search result is empty."
                 End If
@@ -768,8 +768,10 @@ ErrorHandler:
             '------------------------------------------------
             Select Case mFormMode
                 Case FormMode_Enum.Folders
-                    msSelectID = Me.tvwFolders.SelectedNode.Name
-                    msSelectName = QUAVABEX.Api.ModelsEx.FolderCacheNameEx.FormatFullName(Me.mFolderCacheNet, msSelectID)
+                    If Me.tvwFolders.SelectedNode IsNot Nothing Then
+                        msSelectID = Me.tvwFolders.SelectedNode.Name
+                        msSelectName = QUAVABEX.Api.ModelsEx.FolderCacheNameEx.FormatFullName(Me.mFolderCacheNet, msSelectID)
+                    End If
 
                 Case FormMode_Enum.Cats
 
