@@ -755,7 +755,9 @@ Public Class frmEMSendEmailWizardApi
             ' case, so an afternoon time reads like 2:07pm. The month abbreviation follows the
             ' current culture.
             Dim dtNow As DateTime = DateTime.Now
-            msCampaignName_Quick = mDoc.Name & " sent " & dtNow.ToString("dd-MMM-yyyy") & " " & dtNow.ToString("h:mmtt").ToLower
+            If iRet = 0 Then
+                msCampaignName_Quick = mDoc.Name & " sent " & dtNow.ToString("dd-MMM-yyyy") & " " & dtNow.ToString("h:mmtt").ToLower
+            End If
 
         Catch ex As Exception
             iRet = -912
@@ -1078,6 +1080,7 @@ Public Class frmEMSendEmailWizardApi
                     mbSelectIsRemove(i - 1) = mbSelectIsRemove(i)
                 Next
                 miSelectCount -= 1
+                mContacts = Nothing
 
                 myLoadSelectList()
             End If
