@@ -541,8 +541,9 @@ Public Class frmEMVerifiedEmailConsoleApi
 
             End If
             If iReply = 0 And bSaved = True Then
-                ' This checks the item fetched before the edit, not the reloaded one.
-                If oItem.IsVerified = False Then
+                ' The item is looked up in the reloaded list, so the prompt and send use the saved data.
+                oItem = ApiEVerifiedEmailConsole.FindByVerifiedEmailID(mVerifiedEmailList, sSavedVerifiedEmailID)
+                If Not oItem Is Nothing AndAlso oItem.IsVerified = False Then
                     If oaMsgBoxYesNo(Me, mcVerifyQuestion, "Email Marketing", False, False) Then
                         iReply = mySendEmail2(oItem)
                     End If
