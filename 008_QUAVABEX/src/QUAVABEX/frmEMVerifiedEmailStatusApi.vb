@@ -78,12 +78,10 @@ Public Class frmEMVerifiedEmailStatusApi
 			'look for changes
 
 			If mVerifiedEmail.EmailName <> txtName.Text.Trim Then
-				mVerifiedEmail.EmailName = txtName.Text.Trim
 				bChangesFound = True
 			End If
 
 			If mVerifiedEmail.IsVerified <> radYes.Checked Then
-				mVerifiedEmail.IsVerified = radYes.Checked
 				bStatusChanged = True
 			End If
 
@@ -111,6 +109,10 @@ Public Class frmEMVerifiedEmailStatusApi
 						msErrorDescription = "Permission denied"
 					Else
 						mbSaved = oResult.IsSaved
+						If mbSaved Then
+							mVerifiedEmail.EmailName = txtName.Text.Trim
+							mVerifiedEmail.IsVerified = radYes.Checked
+						End If
 					End If
 				End If
 			End If
