@@ -230,7 +230,7 @@ ErrorHandler:
     Private Function ColumnValues(ByVal obj As ContactLogItem, ByRef sColumns() As String) As Integer
         On Error GoTo ErrorHandler
 
-        ReDim sColumns(mcColumnCount)
+        ReDim sColumns(mcColumnCount - 1)
         sColumns(0) = obj.CreateUtcDate.ToLocalTime.ToString(mcDateFormat)
         sColumns(1) = obj.CreateUserName
         Dim sDescription = obj.Description.Replace(vbTab, " ")
