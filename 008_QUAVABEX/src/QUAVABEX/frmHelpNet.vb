@@ -101,7 +101,8 @@ Public Class frmHelpNet
             End If
 
             sHtml = "<html>" & System.Environment.NewLine & myCss() & System.Environment.NewLine & "<body>" & System.Environment.NewLine & sHtml & myHelpLink() & "</body></html>" & System.Environment.NewLine
-            iReturn = myWriteWebBrowser(sHtml)
+            Dim iWrite As Integer = myWriteWebBrowser(sHtml)
+            If iReturn = 0 Then iReturn = iWrite
 
         Catch ex As System.Exception
             iReturn = -211
