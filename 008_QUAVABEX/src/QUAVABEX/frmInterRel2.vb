@@ -11,7 +11,7 @@ Public Class frmInterRel2
         'This code crashes on a laptop with a German keyboard.  I assume it's the .StartsWith hack
         'So, maybe this code will fix it...
         On Error Resume Next
-        Dim nKeyAscii As Integer = Asc(eventArgs.KeyChar)
+        Dim nKeyAscii As Integer = AscW(eventArgs.KeyChar)
         If nKeyAscii = System.Windows.Forms.Keys.Back Then
             'BACKSPACE pressed - allow
         ElseIf True Then
