@@ -108,6 +108,7 @@ Public Class frmLogNet
             ' The 255-character limit applies only to new entries. Deletes display existing text
             ' of any length.
             txtItem.MaxLength = 255
+            txtItem.Text = ""
         Else
             txtItem.MaxLength = 0   'Zero is a special value that indicates no limit, unlimited
             txtItem.Text = msItemText
