@@ -130,8 +130,10 @@ Public Class frmOptionsAddInApi
         Dim xIsDirty As Boolean
         Dim xIsChecked As Boolean
         Dim xErrorDescription As String = ""
+        Dim xOld As Boolean() = Nothing
 
         Try
+            xOld = New Boolean() {Me.mAddinSettings.AccMenuMSWord, Me.mAddinSettings.AccMenuWordPerfect, Me.mAddinSettings.OutlookSync, Me.mAddinSettings.ContactRefSearch, Me.mAddinSettings.BackgroundIntel, Me.mAddinSettings.ReferralField, Me.mAddinSettings.SpellCheck}
             ' Only listed items are compared and written back. Add-ins left out by SetupForm keep
             ' their current values. The loop variable is typed AccListBoxItem, so any other item
             ' type in the list throws and ends up as -122.
@@ -197,6 +199,17 @@ Public Class frmOptionsAddInApi
         Finally
             ' Any error text is shown to the user here, whether it came from the service or an
             ' exception. A nonzero return keeps the dialog open so the user can retry or cancel.
+            If (xReturnCode <> 0) AndAlso (xOld IsNot Nothing) Then
+                With Me.mAddinSettings
+                    .AccMenuMSWord = xOld(0)
+                    .AccMenuWordPerfect = xOld(1)
+                    .OutlookSync = xOld(2)
+                    .ContactRefSearch = xOld(3)
+                    .BackgroundIntel = xOld(4)
+                    .ReferralField = xOld(5)
+                    .SpellCheck = xOld(6)
+                End With
+            End If
             If (xErrorDescription.Length > 0) Then MAIN1.oaMsgBox(Me, xErrorDescription, "")
         End Try
 
