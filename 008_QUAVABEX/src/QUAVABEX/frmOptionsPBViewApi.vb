@@ -24,6 +24,7 @@ Public Class frmOptionsPBViewApi
     Private mDashboard As ToolStrip
     Private msErrorDescription As String
     Private mbIsSaved As Boolean
+    Private mbIsFolderLayoutShifted As Boolean
 
 #Region " Public Properties "
 
@@ -166,8 +167,11 @@ Public Class frmOptionsPBViewApi
                 chkShowFolderMarketing.Visible = False
                 chkShowFolderSentEmails.Visible = False
                 chkShowFolderByGroups.Visible = False
-                chkShowFolderImport.Top += siHeight
-                chkShowFolderAllPB.Top += siHeight
+                If Not Me.mbIsFolderLayoutShifted Then
+                    chkShowFolderImport.Top += siHeight
+                    chkShowFolderAllPB.Top += siHeight
+                    Me.mbIsFolderLayoutShifted = True
+                End If
             End If
 
             If gFeatureStatus.IsDisableEmailMarketingUser Then
@@ -207,7 +211,7 @@ Public Class frmOptionsPBViewApi
                         tsl = vRaw
                         If Me.msAddinRequired.Contains(tsl.Name) Then 'skip
                         Else
-                            Me.lvwDashboard.Items.Add(tsl.Name, tsl.Text & " (label)", siImageNumber.ToString).Checked = Not uSettings.IsHideDashboardButton(tsl.Name)
+                            Me.lvwMarketing.Items.Add(tsl.Name, tsl.Text & " (label)", siImageNumber.ToString).Checked = Not uSettings.IsHideMarketingButton(tsl.Name)
                         End If
                     End If
                 Next
@@ -239,7 +243,7 @@ Public Class frmOptionsPBViewApi
                     tslCrm = vRawCrm
                     If Me.msAddinRequired.Contains(tslCrm.Name) Then 'skip
                     Else
-                        Me.lvwDashboard.Items.Add(tslCrm.Name, tslCrm.Text & " (label)", siImageNumber.ToString).Checked = Not uSettings.IsHideDashboardButton(tslCrm.Name)
+                        Me.lvwCrm.Items.Add(tslCrm.Name, tslCrm.Text & " (label)", siImageNumber.ToString).Checked = Not uSettings.IsHideCrmButton(tslCrm.Name)
                     End If
                 End If
             Next
@@ -436,10 +440,12 @@ Public Class frmOptionsPBViewApi
                 bIsChanged = (bIsChanged OrElse Me.mSettings.HideFoldersTabs <> uSettings.HideFoldersTabs)
                 Me.mSettings.HideFoldersTabs = uSettings.HideFoldersTabs
 
-                bIsChanged = (bIsChanged OrElse Me.mSettings.HideMarketingToolBar <> uSettings.HideMarketingToolBar)
-                Me.mSettings.HideMarketingToolBar = uSettings.HideMarketingToolBar
-                bIsChanged = (bIsChanged OrElse Me.mSettings.HideMarketingButtons <> uSettings.HideMarketingButtons)
-                Me.mSettings.HideMarketingButtons = uSettings.HideMarketingButtons
+                If gFeatureStatus.IsDisableEmailMarketingUser = False Then
+                    bIsChanged = (bIsChanged OrElse Me.mSettings.HideMarketingToolBar <> uSettings.HideMarketingToolBar)
+                    Me.mSettings.HideMarketingToolBar = uSettings.HideMarketingToolBar
+                    bIsChanged = (bIsChanged OrElse Me.mSettings.HideMarketingButtons <> uSettings.HideMarketingButtons)
+                    Me.mSettings.HideMarketingButtons = uSettings.HideMarketingButtons
+                End If
 
                 bIsChanged = (bIsChanged OrElse Me.mSettings.HideCrmToolBar <> uSettings.HideCrmToolBar)
                 Me.mSettings.HideCrmToolBar = uSettings.HideCrmToolBar
