@@ -199,6 +199,7 @@ Public Class frmPrintLabelDef20Net
             cboFont1.Items.Add(oFamily.Name)
             cboFont2.Items.Add(oFamily.Name)
         Next
+        typInstalledFonts.Dispose()
 
 
         ' The font combo boxes must be filled before this call, because the font is selected by
@@ -703,9 +704,9 @@ Public Class frmPrintLabelDef20Net
                 oFldList.Items.Add(sThis)
             Loop
 
-            ' This runs after SetupForm's visibility settings, so the item count decides the final
-            ' visibility of the list and its button.
-            If (oFldList.Items.Count > 0) Then
+            ' This runs after SetupForm's visibility settings, so the item count and read-only state
+            ' decide the final visibility of the list and its button.
+            If (oFldList.Items.Count > 0) AndAlso bEnabled Then
                 oBtnInsertFld.Visible = True
                 oFldList.Visible = True
             Else
