@@ -805,9 +805,9 @@ ErrorHandler:
         On Error Resume Next
         With mPrintSettings
 
-            ' This is cleared on every call and set again only from the entry layout step, when a
-            ' return address applies.
-            .UseReturnAddress = False
+            ' This is cleared on every call except from the print options step, and set again only
+            ' from the entry layout step, when a return address applies.
+            If mWizState.CurrentState <> LWS_PRNOPT Then .UseReturnAddress = False
 
             Select Case mWizState.CurrentState
                 Case LWS_FORMAT
