@@ -53,6 +53,7 @@ Public Class frmPrintText20Net
         For Each f As Drawing.FontFamily In fontFamlies
             cboFont.Items.Add(f.Name)
         Next
+        fontsCollection.Dispose()
 
         mPrintPBSettings = uPrintPBSettings
         With mPrintPBSettings
