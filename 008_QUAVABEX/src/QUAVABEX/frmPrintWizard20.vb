@@ -300,6 +300,7 @@ L1:
         Me.Text = "Print Phone Book Wizard - " & msPrintTitle
         ' Reset to PWS_NONE so the following Next always opens the format page, even if the form
         ' is set up again.
+        MyShowPrintPBWizardCtls(False)
         mWizState.CurrentState = PWS_NONE
         MyPrintPBWizState(1)
 
@@ -713,6 +714,9 @@ L1:
             If .CurrentState = PWS_FINISH Then
                 cmdFinish.Enabled = False
                 cmdCancel.Enabled = False
+            Else
+                cmdFinish.Enabled = True
+                cmdCancel.Enabled = True
             End If
         End With
 
