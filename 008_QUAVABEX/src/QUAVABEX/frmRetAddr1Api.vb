@@ -190,7 +190,7 @@ Public Class frmRetAddr1Api
 
 			If Not oaMsgBoxYesNo(Me, "Delete the selected return address?", "", False, False) Then Exit Sub
 			' The entry is removed from mReturnAddress before the save. On a failed save the
-			' method exits without reloading the list box.
+			' list box is still reloaded from the remaining entries.
 			mReturnAddress.SelectionDelete(iSelIndex)
 
 			Dim uReq As New SaveListRequest
@@ -206,12 +206,14 @@ Public Class frmRetAddr1Api
 			If uCallApi.DoAction(uReq) <> 0 Then
 				sMsg = "Unable to save the list." & Environment.NewLine & Environment.NewLine & _
 					uCallApi.HttpError.Message
+				myLoadValues(0)
 				Exit Sub
 			End If
 			' After a delete, the first sorted row is selected.
 			If myLoadValues(0) <> 0 Then sMsg = msErrorDescription
 		Catch ex As System.Exception
 			sMsg = ex.ToString
+			myLoadValues(0)
 		Finally
 			If Not String.IsNullOrWhiteSpace(sMsg) Then oaMsgBox(Me, sMsg, "")
 		End Try
