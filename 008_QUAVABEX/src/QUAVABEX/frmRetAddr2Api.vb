@@ -155,6 +155,7 @@ Public Class frmRetAddr2Api
 	'This is the standard save button
 
 		Dim sDesc As String = ""
+		Dim lstOld As List(Of String) = Nothing
 
 		Try
 
@@ -170,6 +171,7 @@ Public Class frmRetAddr2Api
 				sDesc = "The Description has already been used. The Description must be unique."
 			Else
 
+				lstOld = New List(Of String)(mReturnAddress.Selection)
 				If (miEditIndex >= 0) Then
 					mReturnAddress.SelectionUpdate(miEditIndex, msDescription, msReturnAddress)
 				Else
@@ -203,6 +205,7 @@ Public Class frmRetAddr2Api
 			' When there is a message, the form stays open with the entries intact so the user can
 			' correct them. It closes only after a save that succeeded.
 			If Not (String.IsNullOrWhiteSpace(sDesc)) Then
+				If (lstOld IsNot Nothing) Then mReturnAddress.Selection = lstOld
 				MAIN1.oaMsgBox(Me, sDesc, "")	        'nothing was saved or committed
 			Else
 				Me.Close()
