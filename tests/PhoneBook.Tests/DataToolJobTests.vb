@@ -40,6 +40,26 @@ Public Class DataToolJobTests
         Assert.Equal("{00000000-0000-0000-0000-000000000100}", ApiContactItem.GetContactNameOnly(sEid, "", False).OwnerUid)
     End Sub
 
+    ''' <summary>J24: File > Contact Owner > Search Result with the same owner on both sides is refused;
+    ''' the dialog closed after that changes no owner.</summary>
+    <Fact>
+    Public Sub ContactOwnerForResultRefusedThenClosedChangesNoOwner()
+        Dim sEid As String = NewContact("Olga", "Sameowner")
+        Dim sOwner As String = ApiContactItem.GetContactNameOnly(sEid, "", False).OwnerUid
+        Dim texts As New List(Of String)
+        Using frm = MainForm(sEid), messages = AnswerMessages(texts),
+              owner As New DialogAnswer(Of frmSetOwnerForSRNew)(
+                  Sub(f)
+                      Ctl(Of RadioButton)(f, "optFrom1").Checked = True
+                      Ctl(Of RadioButton)(f, "optTo1").Checked = True
+                      Click(f, "cmdOK")
+                  End Sub)
+            DbMainModOwnerForSR.SetContactOwnerForCurrentSR(frm)
+        End Using
+        Assert.StartsWith("You must select different values", texts(0))
+        Assert.Equal(sOwner, ApiContactItem.GetContactNameOnly(sEid, "", False).OwnerUid)
+    End Sub
+
     ''' <summary>J25: RESULTS > Group Change > Email Domain, for the current search result, changes
     ''' the domain of the contacts in it and of no other.</summary>
     <Fact>

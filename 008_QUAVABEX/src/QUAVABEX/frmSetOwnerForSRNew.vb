@@ -83,7 +83,7 @@ Public Class frmSetOwnerForSRNew
 
                 Dim lbi As AccListBoxItem = DirectCast(lstTo.SelectedItem, AccListBoxItem)
                 NewOwnerUid = lbi.ItemKey
-                bContinue = AccGuidHelper.IsValidGuidAndNotNullGuid(NewOwnerUid, "B")
+                bContinue = bContinue AndAlso AccGuidHelper.IsValidGuidAndNotNullGuid(NewOwnerUid, "B")
 
             Else
                 bContinue = False
@@ -96,6 +96,7 @@ Public Class frmSetOwnerForSRNew
         If bContinue Then
             ' Identical choices are rejected and the form stays open for another try.
             If NewOwnerUid = OldOwnerUid Then
+                bContinue = False
                 ' The & mnemonic markers are stripped from the group captions before they are
                 ' shown.
                 oaMsgBox(Me, "You must select different values for " & "'" & Me.fraFrom.Text.Replace("&", "") & "'" & Environment.NewLine & "and '" & Me.fraTo.Text.Replace("&", "") & "'.", "")
