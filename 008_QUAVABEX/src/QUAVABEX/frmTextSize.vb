@@ -84,5 +84,13 @@ Public Class frmTextSize
 
         Me.Close()
     End Sub
+
+    Private Sub frmTextSize_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        If mTimer IsNot Nothing Then
+            mTimer.Enabled = False
+            mTimer.Dispose()
+            mTimer = Nothing
+        End If
+    End Sub
 End Class
 End Namespace
