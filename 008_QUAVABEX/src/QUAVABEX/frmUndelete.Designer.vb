@@ -127,27 +127,27 @@ Partial Class frmUndelete
         '_ListView1_ColumnHeader_2
         '
         Me._ListView1_ColumnHeader_2.Text = "Contact Name"
-        Me._ListView1_ColumnHeader_2.Width = 2540
+        Me._ListView1_ColumnHeader_2.Width = 130
         '
         '_ListView1_ColumnHeader_3
         '
         Me._ListView1_ColumnHeader_3.Text = "Company"
-        Me._ListView1_ColumnHeader_3.Width = 2540
+        Me._ListView1_ColumnHeader_3.Width = 130
         '
         '_ListView1_ColumnHeader_4
         '
         Me._ListView1_ColumnHeader_4.Text = "Owner"
-        Me._ListView1_ColumnHeader_4.Width = 2540
+        Me._ListView1_ColumnHeader_4.Width = 130
         '
         '_ListView1_ColumnHeader_5
         '
         Me._ListView1_ColumnHeader_5.Text = "Deleted by"
-        Me._ListView1_ColumnHeader_5.Width = 2540
+        Me._ListView1_ColumnHeader_5.Width = 130
         '
         '_ListView1_ColumnHeader_6
         '
         Me._ListView1_ColumnHeader_6.Text = "Deleted Date"
-        Me._ListView1_ColumnHeader_6.Width = 2540
+        Me._ListView1_ColumnHeader_6.Width = 130
         '
         'cmdCancel
         '
