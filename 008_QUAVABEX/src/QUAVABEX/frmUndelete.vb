@@ -198,7 +198,7 @@ Public Class frmUndelete
         End With
         ' The list is empty when nothing is selected, or when All Users is chosen but no entry
         ' holds a valid GUID.
-        If sUserIDs.Count = 0 Then sError = "You must select a user."
+        If sUserIDs.Count = 0 Then sError = "You must select a user." : GoTo Exit1
 
         Dim Request = New DorvaZa.PBSearch.DeletedContactRequest With {
             .aid = ApiCredentials.gApiAid,
