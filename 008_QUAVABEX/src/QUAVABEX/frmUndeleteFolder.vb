@@ -14,6 +14,8 @@ Public Class frmUndeleteFolder
     Me.Icon = My.Resources.ico101
     Me.Restored = False
     mFolders = Nothing
+    Me.ListBox1.Items.Clear()
+    cmdRestore.Enabled = False
 
   End Sub
 
