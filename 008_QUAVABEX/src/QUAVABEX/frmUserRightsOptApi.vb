@@ -143,7 +143,7 @@ Public Class frmUserRightsOptApi
         cboOwner.Items.Clear()
         With cboOwner
             For Each au As AccNetCacheUser In gUserCache
-                If bIncludeDisabled OrElse Not au.IsDisabled Then
+                If bIncludeDisabled OrElse Not au.IsDisabled OrElse au.UserID = sUserID Then
                     If au.IsDisabled Then
                         .Items.Add(New AccListBoxItem(au.GetFirstLast(False) & " (inactive)", au.UserID))
                     Else
@@ -292,9 +292,8 @@ Public Class frmUserRightsOptApi
                 sUserID = ai.ItemKey
             End If
 
-            ' The list is rebuilt keeping the current choice. If that user is now hidden as
-            ' inactive, the selection moves to the first name. If the user is still listed,
-            ' chkDefaultOwner is turned on.
+            ' The list is rebuilt keeping the current choice, which stays listed even if
+            ' inactive. If the user is listed, chkDefaultOwner is turned on.
             LoadOwnerUserNames(sUserID)
         End If
     End Sub
