@@ -104,6 +104,17 @@ Public Class ImportExportPrintTests
         Assert.Equal(0, fmt.DeleteByPrintID())
     End Sub
 
+    ''' <summary>J32: a search result's label takes the postal code field from the contact's
+    ''' address, and with the name left out no surname field stays on it.</summary>
+    <Fact>
+    Public Sub LabelFieldsTakeThePostalCodeAndLeaveOutTheSurname()
+        Dim c = ApiContactItem.GetContact(NewContact("Lena", "Labelsurname", sZip:="02108"), True, False, False, False, False)
+        For Each sName As String In {"<SURNAME>", "<SURNAME, FIRST>"}
+            Dim sLines As String = modLabel.LabelStripFields(sName & Environment.NewLine & "<PCODE>", False, True, True, True, True, True)
+            Assert.Equal("02108", modLabel.ReplaceFieldsWithDataApi(sLines, c, False, 1, ""))
+        Next
+    End Sub
+
     ''' <summary>J32: a label format's settings written where the decimal separator is a comma
     ''' read back with their fractions.</summary>
     <Fact>

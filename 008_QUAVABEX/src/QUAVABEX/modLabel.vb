@@ -131,7 +131,7 @@ Module modLabel
                                         ReplaceFieldsWithDataApi = uAddress.City
                                     Case MCFLD_STATE
                                         ReplaceFieldsWithDataApi = uAddress.State
-                                    Case MCFLD_ZIP
+                                    Case MCFLD_ZIP, MCFLD_POSTAL
                                         ReplaceFieldsWithDataApi = uAddress.Zip
                                     Case MCFLD_CSZ
                                         ReplaceFieldsWithDataApi = ApiContactAddressItem.FormatCSZ(uAddress, sCSZ)
@@ -298,6 +298,7 @@ Module modLabel
             sNew = StripFieldCode(sNew, MCFLD_MIDDLE)
             sNew = StripFieldCode(sNew, MCFLD_MIDINIT)
             sNew = StripFieldCode(sNew, MCFLD_LAST)
+            sNew = StripFieldCode(sNew, MCFLD_SURNAME)
             sNew = StripFieldCode(sNew, MCFLD_POST)
             sNew = StripFieldCode(sNew, MCFLD_NICK)
             sNew = StripFieldCode(sNew, MCFLD_FULLNAME)
@@ -305,6 +306,10 @@ Module modLabel
             sNew = StripFieldCode(sNew, MCFLD_TFL)
             sNew = StripFieldCode(sNew, MCFLD_LF)
             sNew = StripFieldCode(sNew, MCFLD_TFMIL)
+            sNew = StripFieldCode(sNew, MCFLD_FL_UK)
+            sNew = StripFieldCode(sNew, MCFLD_TFL_UK)
+            sNew = StripFieldCode(sNew, MCFLD_LF_UK)
+            sNew = StripFieldCode(sNew, MCFLD_TFMIL_UK)
         End If
         If bUsePosition = False Then
             sNew = StripFieldCode(sNew, MCFLD_POSITION)
