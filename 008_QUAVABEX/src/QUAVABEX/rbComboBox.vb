@@ -208,6 +208,7 @@ Public Class rbComboBox
         If (Me.Font.Bold <> bBold) Then bDoIt = True
 
         If bDoIt Then
+            If iPointSize <= 4 Then iPointSize = Me.Font.Size
             If bBold Then
                 Me.Font = New System.Drawing.Font(Me.Font.FontFamily, iPointSize, FontStyle.Bold, GraphicsUnit.Point, 0)
             Else
