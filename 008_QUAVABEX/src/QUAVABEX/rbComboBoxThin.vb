@@ -268,6 +268,7 @@ Public Class rbComboBoxThin
     End Sub
     Private WithEvents mListBox As ListBox
     Private msListBoxTag As String
+    Private mbListClosedByArrow As Boolean ' set when pressing the arrow took the focus from the open list
     ' handes selected index change of list box
     Private Sub mListBox_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mListBox.SelectedIndexChanged
         On Error Resume Next
@@ -299,6 +300,7 @@ Public Class rbComboBoxThin
     Private Sub mListBox_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mListBox.Leave
         If (Not mListBox Is Nothing) Then
             If (CStr(mListBox.Tag) = msListBoxTag) Then
+                mbListClosedByArrow = (Control.MouseButtons = System.Windows.Forms.MouseButtons.Left) AndAlso rbArrow.ClientRectangle.Contains(rbArrow.PointToClient(Control.MousePosition))
                 mListBox.Visible = False
             End If
             ' After losing focus the list box is detached, and its events are ignored until
@@ -316,7 +318,11 @@ Public Class rbComboBoxThin
         On Error Resume Next
 
         If (Not (mDropListBox Is Nothing)) Then
-            If (mDropListBox.Visible) Then
+            If (mbListClosedByArrow) Then
+                ' The press on the arrow already closed the list; this click must not reopen it.
+                mbListClosedByArrow = False
+                Text1.Focus()
+            ElseIf (mDropListBox.Visible) Then
                 ' Focus goes back to the text before hiding, so it does not land wherever the form
                 ' sends it when a focused control is hidden.
                 Text1.Focus()
