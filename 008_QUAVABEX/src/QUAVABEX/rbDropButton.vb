@@ -43,6 +43,7 @@ Public Class rbDropButton
             SetFont = True
         End If
         If (SetFont) Then
+            If (iPointSize <= 4) Then iPointSize = Me.Font.Size
             If bBold = True Then
                 Me.Font = New Font(Me.Font.FontFamily, iPointSize, FontStyle.Bold, GraphicsUnit.Point, 0)
             Else
@@ -278,7 +279,7 @@ Public Class rbDropButton
         lArrowLeftX = 3
         lArrowFillLeft = 5
         lArrowTopY = lArrowHeight - 4 - lArrowLeftX - lArrowLeftX
-        If (lArrowHeight Mod 1) = 1 Then
+        If (lArrowHeight Mod 2) = 1 Then
             lArrowHeight = lArrowHeight + 1
         End If
         lArrowBtmY = Me.ClientRectangle.Height - 4 - lArrowFillLeft - lArrowFillLeft
