@@ -567,7 +567,8 @@ Public Class rbShadedTabs
                 StringSize(sText, TextWidth, TextHeight)
                 lTextStart = CInt(mlTabStart(i) + (mlTabWidth(i) - TextWidth) / 2)
             ElseIf mlTextAlign = 1 Then 'Right align
-                lTextStart = mlTabStart(i) + mlTabWidth(i) - 3 - mlTextIndent
+                StringSize(sText, TextWidth, TextHeight)
+                lTextStart = mlTabStart(i) + mlTabWidth(i) - 3 - mlTextIndent - TextWidth
             Else 'Left align
                 lTextStart = mlTabStart(i) + 2 + mlTextIndent
             End If
@@ -595,7 +596,7 @@ Public Class rbShadedTabs
         lColor(lColorNum) = lShadeBottom
 
         'convert variables of shade color to RGB values for top
-        c1(0) = lShadeTop
+        c1(0) = lShadeTop And &HFFFFFF
         ' The integer is split into its low byte, its second byte, and whatever remains above
         ' them, using repeated Mod 256 and \ 256.
         c1(2) = (c1(0)) Mod 256
@@ -606,7 +607,7 @@ Public Class rbShadedTabs
         If c1(0) >= 256 Then c1(0) = 255
 
         'convert variables of shade color to RGB values for bottom
-        c2(0) = lShadeBottom
+        c2(0) = lShadeBottom And &HFFFFFF
         c2(2) = (c2(0)) Mod 256
         c2(0) = (c2(0) - c2(2)) \ 256
         c2(1) = c2(0) Mod 256
@@ -624,7 +625,7 @@ Public Class rbShadedTabs
             Next j
 
             'rebuild the color
-            lColor(i) = ((TempColor(0) * 256) + TempColor(1)) * 256 + TempColor(2)
+            lColor(i) = (((TempColor(0) * 256) + TempColor(1)) * 256 + TempColor(2)) Or &HFF000000
         Next i
     End Sub
 
