@@ -34,6 +34,7 @@ Namespace QUAVABEX
       Try
         mbExportStarted = False
         mbDoExport = False
+        mbStopped = False
         miExportedCount = 0
         msFileName = Nothing
         mExportSettings = Nothing
@@ -94,6 +95,8 @@ Namespace QUAVABEX
           myRetVal = myStopOpen()
           If myRetVal = 0 Then
             mbExportStarted = True
+          Else
+            mySrc = Me.ErrorDescription
           End If
         End If
 
