@@ -269,7 +269,13 @@ Public Class rbButtonThin
                     sLine = sLead & sMnem & sTrail  'strip off the &
                     sLead = sLead & sMnem           'incl mnemonic char
                     StringSize(sLine, lWidthControl, lHeightControl)
-                    lX = (Me.ClientRectangle.Width - lWidthControl) \ 2
+                    If mlAlignment = enumrbButtonThin_Alignment.LeftTop Then
+                        lX = 2
+                    ElseIf mlAlignment = enumrbButtonThin_Alignment.RightBottom Then
+                        lX = Me.ClientRectangle.Width - lWidthControl - 2
+                    Else
+                        lX = (Me.ClientRectangle.Width - lWidthControl) \ 2
+                    End If
                     PrintString(sLine, lX, lY)
                     ' The shortcut character starts at the width of the text up to and including
                     ' it, minus its own width. The underline runs along the bottom pixel row of
