@@ -347,8 +347,13 @@ Partial Public Class rbButtonThin
                     sText1 = sText1 & sUline
                     StringSize(sCaption, w, H2)
 
-                    ' A line holding an access key is always centred, whatever Alignment holds.
-                    X1 = (Me.ClientRectangle.Width - w) \ 2
+                    If mlAlignment = 1 Then
+                        X1 = 2
+                    ElseIf mlAlignment = 2 Then
+                        X1 = Me.ClientRectangle.Width - w - 2
+                    Else
+                        X1 = (Me.ClientRectangle.Width - w) \ 2
+                    End If
 
                     PrintString(sCaption, X1, Y1)
 
