@@ -242,7 +242,7 @@ Err_:
 		On Error GoTo Err_
 
 
-		ReDim sColumns(mcColumnCount)
+		ReDim sColumns(mcColumnCount - 1)
 
       ' Stored in UTC, shown in local time, and formatted so that column 0 compares correctly in
       ' LoadList.
