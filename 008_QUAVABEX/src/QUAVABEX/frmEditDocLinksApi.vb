@@ -419,7 +419,7 @@ ErrorHandler:
 
         Dim sDesc As String
 
-        ReDim sColumns(mcColumnCount)
+        ReDim sColumns(mcColumnCount - 1)
 
         ' Dates arrive in UTC and are shown in local time.
         sColumns(0) = obj.CreateUtcDate.ToLocalTime.ToString(mcDateFormat)
