@@ -129,6 +129,44 @@ Public Class EmailMarketingTests
         Assert.Equal({sAnn, sBob}.OrderBy(Function(x) x), CampaignSearch(sCampaignID, "SS2").OrderBy(Function(x) x))
     End Sub
 
+    <Fact>
+    Public Sub J39_WizardSendsOnlyToTheGroupsLeft()
+        ' Send Marketing Emails: the selected contact (Ann) and My PB (Bob) picked, Calculate
+        ' Contacts on the summary, back to remove My PB again: Send goes to Ann only.
+        Dim sAnn As String = NewContact("Ann", "Bulkmail", sEmail:="ann.wizard@example.com")
+        NewContact("Bob", "Bulkmail", sEmail:="bob.wizard@example.com", bMyPB:=True)
+        Dim sMyPB As String = AccFolderUniqueID.MyPBRootUniqueID(ApiCredentials.gApiUid)
+        Dim picks As New Dictionary(Of Type, String) From {{GetType(frmEMEmailMergeDocConsoleApi), WelcomeDocID}, {GetType(frmEMVerifiedEmailConsoleApi), msVerifiedEmailID}, {GetType(frmEMWebsiteConsoleApi), msWebsiteID}}
+        Using main = MainForm(sAnn), wiz As New frmEMSendEmailWizardApi, messages = AnswerMessages(),
+              campaign As New DialogAnswer(Of Form)(
+                  Sub(f)
+                      Assert.True(Member(Of CYVEVEXControls.cyvevexListView)(f, "lvwItems").SelectRow(picks(f.GetType())))
+                      Member(Of ToolStripButton)(f, "tsbOK").PerformClick()
+                  End Sub, Function(f) picks.ContainsKey(f.GetType())),
+              contacts As New DialogAnswer(Of frmEMSelectItemApi)(
+                  Sub(f)
+                      If f.Text.Contains("Search Result") Then Ctl(Of RadioButton)(f, "radSRContact").Checked = True Else Ctl(Of TreeView)(f, "tvwFolders").SelectedNode = Ctl(Of TreeView)(f, "tvwFolders").Nodes.Find(sMyPB, True).First()
+                      Click(f, "btnOK")
+                  End Sub)
+            Assert.Equal(0, wiz.SetupForm(main.mFolderCacheNet, main.CategoryCacheNet, main.SRDisplay.CurrentSearchResult, sAnn))
+            wiz.Show()
+            Click(wiz, "btnNext")
+            Click(wiz, "btnNext")
+            CallPrivate(wiz, "tsmSearchResult_Click", Nothing, EventArgs.Empty)
+            CallPrivate(wiz, "tsmSelectFolder_Click", Nothing, EventArgs.Empty)
+            Click(wiz, "btnNext")
+            Click(wiz, "btnCalcContacts")
+            Click(wiz, "btnBack")
+            Assert.True(Member(Of CYVEVEXControls.cyvevexListView)(wiz, "lvwSelect").SelectRow("1"))
+            CallPrivate(wiz, "tsbRemove_Click", Nothing, EventArgs.Empty)
+            Click(wiz, "btnNext")
+            Click(wiz, "btnNext")
+            Member(Of CheckBox)(wiz, "chkTerms").Checked = True
+            Click(wiz, "btnSend")
+            Assert.Equal({sAnn}, CampaignSearch(Member(Of String)(wiz, "msCampaignID"), "SS2"))
+        End Using
+    End Sub
+
     Private Shared Function CampaignSearch(sCampaignID As String, sActivity As String) As String()
         Dim sr As New AccPBSearchResult With {.SearchOn = AccPBSearchResult.SearchOn_Enum.Campaign, .SearchOnCampaignID = sCampaignID, .SearchOnCampaignActivity = sActivity}
         Assert.Equal(0, sr.SearchByLastNameLikeApi("Bulkmail"))
