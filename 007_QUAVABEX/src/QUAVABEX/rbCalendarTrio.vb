@@ -232,6 +232,7 @@ Partial Friend Class rbCalendarTrio
         If Me.Font.Bold <> bBold Then bDoUpdate = True
 
         If bDoUpdate = True Then
+            If iPointSize <= 4 Then iPointSize = Me.Font.Size
             If bBold = True Then
                 Me.Font = New System.Drawing.Font(Me.Font.FontFamily, iPointSize, FontStyle.Bold, GraphicsUnit.Point, CType(0, Byte))
             Else
