@@ -494,7 +494,7 @@ err:
     Private Sub mTreeView_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles mTreeView.KeyPress
         '---INTECEPT ALL KEYPOESSES, ACT ON SPACE BAR ONLY---
         On Error Resume Next
-        Dim KeyAscii As Integer = Asc(eventArgs.KeyChar)
+        Dim KeyAscii As Integer = AscW(eventArgs.KeyChar)
         If KeyAscii = 32 Then       '---handle the space bar---
             KeyAscii = 0            '---set the keyascii to zero to kill the beep on native treeview---
             Dim bValue As Boolean
