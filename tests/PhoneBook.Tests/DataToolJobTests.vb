@@ -60,6 +60,30 @@ Public Class DataToolJobTests
         Assert.Equal(sOwner, ApiContactItem.GetContactNameOnly(sEid, "", False).OwnerUid)
     End Sub
 
+    ''' <summary>J24: Search Result from 'No Owner' to another user leaves a contact with an owner;
+    ''' from 'Me' it changes.</summary>
+    <Fact>
+    Public Sub ContactOwnerForResultChangesOnlyTheOwnerRemoved()
+        Dim sEid As String = NewContact("Omar", "Owned")
+        Dim sOwner As String = ApiContactItem.GetContactNameOnly(sEid, "", False).OwnerUid
+        Dim sOther As String = ""
+        For Each sFrom As String In {"optFrom1", "optFrom0"}
+            Using frm = MainForm(sEid), messages = AnswerMessages(New List(Of String)),
+                  owner As New DialogAnswer(Of frmSetOwnerForSRNew)(
+                      Sub(f)
+                          Ctl(Of RadioButton)(f, sFrom).Checked = True
+                          Dim lst = Ctl(Of ListBox)(f, "lstTo")
+                          lst.SelectedItem = lst.Items.Cast(Of AccListBoxItem)().First(Function(x) x.ItemKey <> sOwner)
+                          sOther = DirectCast(lst.SelectedItem, AccListBoxItem).ItemKey
+                          Ctl(Of RadioButton)(f, "optTo2").Checked = True
+                          Click(f, "cmdOK")
+                      End Sub)
+                DbMainModOwnerForSR.SetContactOwnerForCurrentSR(frm)
+            End Using
+            Assert.Equal(If(sFrom = "optFrom1", sOwner, sOther), ApiContactItem.GetContactNameOnly(sEid, "", False).OwnerUid)
+        Next
+    End Sub
+
     ''' <summary>J25: RESULTS > Group Change > Email Domain, for the current search result, changes
     ''' the domain of the contacts in it and of no other.</summary>
     <Fact>

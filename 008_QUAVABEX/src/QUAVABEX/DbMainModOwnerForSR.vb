@@ -84,9 +84,9 @@ GoExit:
             ' on.
             Dim _Contact = GetContactApi(sEntryID, sMsg)
             If _Contact IsNot Nothing Then
-              ' A contact that already has the new owner (compared ignoring case) is not written
-              ' and not counted.
-              If Not _Contact.OwnerUid.Equals(sNewOwnerUid, StringComparison.OrdinalIgnoreCase) Then
+              ' A contact that already has the new owner, or (unless Any User was chosen) another
+              ' owner than the one to remove, compared ignoring case, is not written and not counted.
+              If Not _Contact.OwnerUid.Equals(sNewOwnerUid, StringComparison.OrdinalIgnoreCase) AndAlso (sOldOwnerUid = "" OrElse _Contact.OwnerUid.Equals(sOldOwnerUid, StringComparison.OrdinalIgnoreCase)) Then
                 If SetContactOwnerApi(sEntryID, sNewOwnerUid, sMsg) = True Then
                   nChanged += 1
                 Else
