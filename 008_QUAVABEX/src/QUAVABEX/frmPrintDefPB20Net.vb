@@ -107,6 +107,7 @@ Public Class frmPrintDefPB20Net
             cboFont0.Items.Add(oFamily.Name)
             cboFont1.Items.Add(oFamily.Name)
         Next
+        typInstalledFonts.Dispose()
 
         MyPrintDefToForm()
         mbLoading = False
