@@ -384,7 +384,8 @@ Public Class DataToolJobTests
         Assert.Equal("PNA_Last", api.ResultObject.Selection(1))
     End Sub
 
-    ''' <summary>J54: CRM Options > Return Address, New, saves the return address to the user's list.</summary>
+    ''' <summary>J54: CRM Options > Return Address, New, saves the return address to the user's list,
+    ''' which then lists it by its description.</summary>
     <Fact>
     Public Sub NewReturnAddressIsSaved()
         Dim sDesc As String = "Office " & Guid.NewGuid().ToString("N")
@@ -392,6 +393,7 @@ Public Class DataToolJobTests
               list As New DialogAnswer(Of frmRetAddr1Api)(
                   Sub(f)
                       Click(f, "btnNew")
+                      Assert.Contains(sDesc, Ctl(Of ListBox)(f, "ListBox1").Items.Cast(Of Object).Select(Function(x) x.ToString()))
                       Click(f, "btnClose")
                   End Sub),
               address As New DialogAnswer(Of frmRetAddr2Api)(

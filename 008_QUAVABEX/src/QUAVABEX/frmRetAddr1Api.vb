@@ -111,7 +111,7 @@ Public Class frmRetAddr1Api
 				For i = 0 To mReturnAddress.Selection.Count - 1
 					' ItemData keeps the entry's position in Selection. The list box is sorted, so
 					' its row order can differ from Selection order.
-					.Add(New AccListBoxItem(mReturnAddress.Selection(i), i, i.ToString))
+					.Add(New AccListBoxItem(mReturnAddress(i), i, i.ToString))
 				Next
 			End With
 			If ListBox1.Items.Count > 0 Then
@@ -145,7 +145,7 @@ Public Class frmRetAddr1Api
 				If iIndex >= 0 And iIndex < mReturnAddress.Selection.Count Then
 					' Shows the description in brackets above the address, e.g. "[Home]" then the
 					' address lines.
-					sReturnAddress = "[" & mReturnAddress.Selection(iIndex) & "]" & Environment.NewLine & mReturnAddress.SelectionAddress(iIndex)
+					sReturnAddress = "[" & mReturnAddress(iIndex) & "]" & Environment.NewLine & mReturnAddress.SelectionAddress(iIndex)
 				End If
 			End If
 			txtReturnAddress.Text = sReturnAddress
@@ -237,7 +237,7 @@ Public Class frmRetAddr1Api
 				Dim iIndex As Integer = DirectCast(ListBox1.SelectedItem, AccListBoxItem).ItemData
 				If iIndex >= 0 And iIndex < mReturnAddress.Selection.Count Then
 					miSelectedIndex = iIndex
-					msSelectedDescription = mReturnAddress.Selection(iIndex)
+					msSelectedDescription = mReturnAddress(iIndex)
 					msSelectedReturnAddress = mReturnAddress.SelectionAddress(iIndex)
 					mbIsOK = True
 				End If
