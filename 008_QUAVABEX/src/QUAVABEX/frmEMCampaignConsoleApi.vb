@@ -1132,7 +1132,7 @@ Public Class frmEMCampaignConsoleApi
                     With frm
                         ' The help form gets the topic and three parallel title and text arrays. A
                         ' setup failure is shown here and is not returned as an error.
-                        Dim iRet As Integer = .SetupForm(sHelpTopic, sHelpText, sHelpTitle)
+                        Dim iRet As Integer = .SetupForm(sHelpTopic, sHelpTitle, sHelpText)
                         If iRet <> 0 Then
                             MAIN1.oaMsgBox(Me, .ErrorDescription, "")
                         Else
