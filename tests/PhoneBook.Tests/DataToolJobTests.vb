@@ -40,6 +40,50 @@ Public Class DataToolJobTests
         Assert.Equal("{00000000-0000-0000-0000-000000000100}", ApiContactItem.GetContactNameOnly(sEid, "", False).OwnerUid)
     End Sub
 
+    ''' <summary>J24: File > Contact Owner > Search Result with the same owner on both sides is refused;
+    ''' the dialog closed after that changes no owner.</summary>
+    <Fact>
+    Public Sub ContactOwnerForResultRefusedThenClosedChangesNoOwner()
+        Dim sEid As String = NewContact("Olga", "Sameowner")
+        Dim sOwner As String = ApiContactItem.GetContactNameOnly(sEid, "", False).OwnerUid
+        Dim texts As New List(Of String)
+        Using frm = MainForm(sEid), messages = AnswerMessages(texts),
+              owner As New DialogAnswer(Of frmSetOwnerForSRNew)(
+                  Sub(f)
+                      Ctl(Of RadioButton)(f, "optFrom1").Checked = True
+                      Ctl(Of RadioButton)(f, "optTo1").Checked = True
+                      Click(f, "cmdOK")
+                  End Sub)
+            DbMainModOwnerForSR.SetContactOwnerForCurrentSR(frm)
+        End Using
+        Assert.StartsWith("You must select different values", texts(0))
+        Assert.Equal(sOwner, ApiContactItem.GetContactNameOnly(sEid, "", False).OwnerUid)
+    End Sub
+
+    ''' <summary>J24: Search Result from 'No Owner' to another user leaves a contact with an owner;
+    ''' from 'Me' it changes.</summary>
+    <Fact>
+    Public Sub ContactOwnerForResultChangesOnlyTheOwnerRemoved()
+        Dim sEid As String = NewContact("Omar", "Owned")
+        Dim sOwner As String = ApiContactItem.GetContactNameOnly(sEid, "", False).OwnerUid
+        Dim sOther As String = ""
+        For Each sFrom As String In {"optFrom1", "optFrom0"}
+            Using frm = MainForm(sEid), messages = AnswerMessages(New List(Of String)),
+                  owner As New DialogAnswer(Of frmSetOwnerForSRNew)(
+                      Sub(f)
+                          Ctl(Of RadioButton)(f, sFrom).Checked = True
+                          Dim lst = Ctl(Of ListBox)(f, "lstTo")
+                          lst.SelectedItem = lst.Items.Cast(Of AccListBoxItem)().First(Function(x) x.ItemKey <> sOwner)
+                          sOther = DirectCast(lst.SelectedItem, AccListBoxItem).ItemKey
+                          Ctl(Of RadioButton)(f, "optTo2").Checked = True
+                          Click(f, "cmdOK")
+                      End Sub)
+                DbMainModOwnerForSR.SetContactOwnerForCurrentSR(frm)
+            End Using
+            Assert.Equal(If(sFrom = "optFrom1", sOwner, sOther), ApiContactItem.GetContactNameOnly(sEid, "", False).OwnerUid)
+        Next
+    End Sub
+
     ''' <summary>J25: RESULTS > Group Change > Email Domain, for the current search result, changes
     ''' the domain of the contacts in it and of no other.</summary>
     <Fact>
@@ -340,7 +384,8 @@ Public Class DataToolJobTests
         Assert.Equal("PNA_Last", api.ResultObject.Selection(1))
     End Sub
 
-    ''' <summary>J54: CRM Options > Return Address, New, saves the return address to the user's list.</summary>
+    ''' <summary>J54: CRM Options > Return Address, New, saves the return address to the user's list,
+    ''' which then lists it by its description.</summary>
     <Fact>
     Public Sub NewReturnAddressIsSaved()
         Dim sDesc As String = "Office " & Guid.NewGuid().ToString("N")
@@ -348,6 +393,7 @@ Public Class DataToolJobTests
               list As New DialogAnswer(Of frmRetAddr1Api)(
                   Sub(f)
                       Click(f, "btnNew")
+                      Assert.Contains(sDesc, Ctl(Of ListBox)(f, "ListBox1").Items.Cast(Of Object).Select(Function(x) x.ToString()))
                       Click(f, "btnClose")
                   End Sub),
               address As New DialogAnswer(Of frmRetAddr2Api)(

@@ -111,7 +111,7 @@ Public Class frmRetAddr1Api
 				For i = 0 To mReturnAddress.Selection.Count - 1
 					' ItemData keeps the entry's position in Selection. The list box is sorted, so
 					' its row order can differ from Selection order.
-					.Add(New AccListBoxItem(mReturnAddress.Selection(i), i, i.ToString))
+					.Add(New AccListBoxItem(mReturnAddress(i), i, i.ToString))
 				Next
 			End With
 			If ListBox1.Items.Count > 0 Then
@@ -145,7 +145,7 @@ Public Class frmRetAddr1Api
 				If iIndex >= 0 And iIndex < mReturnAddress.Selection.Count Then
 					' Shows the description in brackets above the address, e.g. "[Home]" then the
 					' address lines.
-					sReturnAddress = "[" & mReturnAddress.Selection(iIndex) & "]" & Environment.NewLine & mReturnAddress.SelectionAddress(iIndex)
+					sReturnAddress = "[" & mReturnAddress(iIndex) & "]" & Environment.NewLine & mReturnAddress.SelectionAddress(iIndex)
 				End If
 			End If
 			txtReturnAddress.Text = sReturnAddress
@@ -190,7 +190,7 @@ Public Class frmRetAddr1Api
 
 			If Not oaMsgBoxYesNo(Me, "Delete the selected return address?", "", False, False) Then Exit Sub
 			' The entry is removed from mReturnAddress before the save. On a failed save the
-			' method exits without reloading the list box.
+			' list box is still reloaded from the remaining entries.
 			mReturnAddress.SelectionDelete(iSelIndex)
 
 			Dim uReq As New SaveListRequest
@@ -206,12 +206,14 @@ Public Class frmRetAddr1Api
 			If uCallApi.DoAction(uReq) <> 0 Then
 				sMsg = "Unable to save the list." & Environment.NewLine & Environment.NewLine & _
 					uCallApi.HttpError.Message
+				myLoadValues(0)
 				Exit Sub
 			End If
 			' After a delete, the first sorted row is selected.
 			If myLoadValues(0) <> 0 Then sMsg = msErrorDescription
 		Catch ex As System.Exception
 			sMsg = ex.ToString
+			myLoadValues(0)
 		Finally
 			If Not String.IsNullOrWhiteSpace(sMsg) Then oaMsgBox(Me, sMsg, "")
 		End Try
@@ -235,7 +237,7 @@ Public Class frmRetAddr1Api
 				Dim iIndex As Integer = DirectCast(ListBox1.SelectedItem, AccListBoxItem).ItemData
 				If iIndex >= 0 And iIndex < mReturnAddress.Selection.Count Then
 					miSelectedIndex = iIndex
-					msSelectedDescription = mReturnAddress.Selection(iIndex)
+					msSelectedDescription = mReturnAddress(iIndex)
 					msSelectedReturnAddress = mReturnAddress.SelectionAddress(iIndex)
 					mbIsOK = True
 				End If
