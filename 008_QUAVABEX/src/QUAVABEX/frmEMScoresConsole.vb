@@ -352,7 +352,7 @@ Public Class frmEMScoresConsole
             ' while both keep Bold, which matches the designer style of these headings.
             Dim oOld As Font = ls.Font
             ls.Font = New Font(oOld, FontStyle.Underline Or FontStyle.Bold)
-            If (ls.Parent Is Nothing OrElse oOld IsNot ls.Parent.Font) Then oOld.Dispose()
+            oOld.Dispose()
         End If
     End Sub
     Private Sub lblSnapshot_MouseLeave(sender As Object, e As EventArgs) Handles lblSnapshot.MouseLeave, lblPositiveResponse.MouseLeave, lblOpenEmail.MouseLeave, lblReferral.MouseLeave
@@ -360,7 +360,7 @@ Public Class frmEMScoresConsole
         If (ls IsNot Nothing) Then
             Dim oOld As Font = ls.Font
             ls.Font = New Font(oOld, FontStyle.Bold)
-            If (ls.Parent Is Nothing OrElse oOld IsNot ls.Parent.Font) Then oOld.Dispose()
+            oOld.Dispose()
         End If
     End Sub
 

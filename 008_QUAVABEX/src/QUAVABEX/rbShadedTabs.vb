@@ -625,7 +625,7 @@ Public Class rbShadedTabs
             Next j
 
             'rebuild the color
-            lColor(i) = (((TempColor(0) * 256) + TempColor(1)) * 256 + TempColor(2)) Or &HFF000000
+            lColor(i) = ((TempColor(0) * 256) + TempColor(1)) * 256 + TempColor(2)
         Next i
     End Sub
 
