@@ -28,7 +28,7 @@ Public Class ContactJobTests
     End Function
 
     <Fact>
-    Public Sub J02_ExitSavesTheChangedSettingsAndEndsTheSession()
+    Public Sub ExitSavesTheChangedSettingsAndEndsTheSession()
         ' File > Exit (GracefulExit) saves the settings, logs out, then ends the process; the test
         ' runs its save and log-out steps. The next start reads the saved setting back.
         Dim sSid As String = ApiCredentials.gApiSid
@@ -46,7 +46,7 @@ Public Class ContactJobTests
     End Sub
 
     <Fact>
-    Public Sub J03_AccountWatchShowsTheNoLongerActiveStrip()
+    Public Sub AccountWatchShowsTheNoLongerActiveStrip()
         ' The stand-in's account is unpaid. The watch's first check runs on its timer 8 s after the
         ' start; the test runs the timer's handler.
         mMain.StartValidateSession()
@@ -60,7 +60,7 @@ Public Class ContactJobTests
     End Sub
 
     <Fact>
-    Public Sub J07_ReviewShowsTheContactsDetails()
+    Public Sub ReviewShowsTheContactsDetails()
         Dim sEid As String = NewContact("Rae", "Reviewer", "Review Works", sCity:="Boston", sState:="MA", sZip:="02108")
         Dim sShown As String = Nothing
         Using review As New DialogAnswer(Of frmContactReviewNet)(
@@ -76,7 +76,7 @@ Public Class ContactJobTests
     End Sub
 
     <Fact>
-    Public Sub J08_NewContactIsLookedForThenMadeFromTheNamesGiven()
+    Public Sub NewContactIsLookedForThenMadeFromTheNamesGiven()
         ' No contact has the name, so the search leads straight to the new-contact form.
         Using search As New DialogAnswer(Of NewContactSearchForm)(
             Sub(f)
@@ -95,7 +95,7 @@ Public Class ContactJobTests
     End Sub
 
     <Fact>
-    Public Sub J08_TextPastedWithALineBreakStaysOnOneLineAndKeepsTheCaret()
+    Public Sub TextPastedWithALineBreakStaysOnOneLineAndKeepsTheCaret()
         ' "Suite 4", a line break and "Floor 2" pasted after "Rear " in a new-contact field.
         Using tb As New FieldTextBox With {.Text = "Rear "}
             Dim iChanges As Integer
@@ -109,7 +109,7 @@ Public Class ContactJobTests
     End Sub
 
     <Fact>
-    Public Sub J09_NewContactFromTheSelectedOneKeepsTheCopiedParts()
+    Public Sub NewContactFromTheSelectedOneKeepsTheCopiedParts()
         Selected(NewContact("Cole", "Copysource", "Copy Works", sCity:="Austin", sState:="TX", sZip:="73301"))
         Using copy As New DialogAnswer(Of NewCopyContactForm)(
             Sub(f)
@@ -123,7 +123,7 @@ Public Class ContactJobTests
     End Sub
 
     <Fact>
-    Public Sub J10_EditSavesTheChangedNotes()
+    Public Sub EditSavesTheChangedNotes()
         Dim sEid As String = NewContact("Ed", "Editable")
         Using edit As New DialogAnswer(Of ContactEditForm8)(
             Sub(f)
@@ -136,7 +136,7 @@ Public Class ContactJobTests
     End Sub
 
     <Fact>
-    Public Sub J11_DeleteAsksThenDeletesTheSelectedContact()
+    Public Sub DeleteAsksThenDeletesTheSelectedContact()
         Dim sEid As String = Selected(NewContact("Del", "Deletable"))
         Dim texts As New List(Of String)
         Using messages = AnswerMessages(texts)
@@ -148,7 +148,7 @@ Public Class ContactJobTests
     End Sub
 
     <Fact>
-    Public Sub J12_RestoreFindsAndRestoresTheDeletedContact()
+    Public Sub RestoreFindsAndRestoresTheDeletedContact()
         Dim sEid As String = NewContact("Ron", "Restorable")
         Dim del = Req(Of DorvaZa.Contact.DeleteRequest)()
         del.EntryID = sEid
@@ -170,7 +170,7 @@ Public Class ContactJobTests
     End Sub
 
     <Fact>
-    Public Sub J13_NewCategoryIsMadeAndShownInTheCategoryTree()
+    Public Sub NewCategoryIsMadeAndShownInTheCategoryTree()
         Using cats As New DialogAnswer(Of frmCatNet)(
             Sub(f)
                 Click(f, "cmdNew")
@@ -188,7 +188,7 @@ Public Class ContactJobTests
     End Sub
 
     <Fact>
-    Public Sub J14_CategoriesOfTheContactAreSavedFromTheChecks()
+    Public Sub CategoriesOfTheContactAreSavedFromTheChecks()
         Dim rq = Req(Of DorvaZa.Cat.CreateRequest)()
         rq.Name = "Golf Partners" : rq.ParentCatID = "{00000000-0000-0000-0000-000000000000}"
         Dim api As New OaApiClient.Cat.Create(ApiHttpClient.gApiHttpClient)
@@ -206,7 +206,7 @@ Public Class ContactJobTests
     End Sub
 
     <Fact>
-    Public Sub J15_NewFolderAndAListInItAreMadeAndShownInTheFolderTree()
+    Public Sub NewFolderAndAListInItAreMadeAndShownInTheFolderTree()
         ' With all folders shown, FOLDERS > New Folder in the user's own folders, then New List with
         ' that folder selected.
         mMain.cboFolders.SelectedItem = "Show All Folders"
@@ -238,7 +238,7 @@ Public Class ContactJobTests
     End Sub
 
     <Fact>
-    Public Sub J16_ContactIsPutInMyPhoneBookFromItsFolderChecks()
+    Public Sub ContactIsPutInMyPhoneBookFromItsFolderChecks()
         Dim sEid As String = Selected(NewContact("Flo", "Foldered"))
         Dim sMyPB As String = AccFolderUniqueID.MyPBRootUniqueID(ApiCredentials.gApiUid)
         Using pick As New DialogAnswer(Of frmAddToPBNet)(
@@ -252,7 +252,7 @@ Public Class ContactJobTests
     End Sub
 
     <Fact>
-    Public Sub J17_FolderMadeAMailingListTakesTheContact()
+    Public Sub FolderMadeAMailingListTakesTheContact()
         Dim rq = Req(Of DorvaZa.Folder.MyFolderCreateRequest)()
         rq.UserID = ApiCredentials.gApiUid : rq.Name = "Newsletter"
         Dim api As New OaApiClient.Folder.MyFolderCreate(ApiHttpClient.gApiHttpClient)
@@ -274,7 +274,7 @@ Public Class ContactJobTests
     End Sub
 
     <Fact>
-    Public Sub J17_MailingListOptionsAskedForOpenAfterTheListsChange()
+    Public Sub MailingListOptionsAskedForOpenAfterTheListsChange()
         Dim rq = Req(Of DorvaZa.Folder.MyFolderCreateRequest)()
         rq.UserID = ApiCredentials.gApiUid : rq.Name = "Bulletin"
         Dim api As New OaApiClient.Folder.MyFolderCreate(ApiHttpClient.gApiHttpClient)
@@ -300,7 +300,7 @@ Public Class ContactJobTests
     End Sub
 
     <Fact>
-    Public Sub J18_ActivityLogEntryIsAdded()
+    Public Sub ActivityLogEntryIsAdded()
         Dim sEid As String = NewContact("Lou", "Logged")
         Using logs As New DialogAnswer(Of frmEditActivityLogsApi)(
             Sub(f)
@@ -318,7 +318,7 @@ Public Class ContactJobTests
     End Sub
 
     <Fact>
-    Public Sub J19_DocumentLinkKeepsTheFolderAndTheFileApart()
+    Public Sub DocumentLinkKeepsTheFolderAndTheFileApart()
         Dim sEid As String = NewContact("Dot", "Documented")
         Dim sFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "Proposal " & Guid.NewGuid().ToString("N") & ".txt")
         IO.File.WriteAllText(sFile, "proposal")
@@ -344,7 +344,7 @@ Public Class ContactJobTests
     End Sub
 
     <Fact>
-    Public Sub J21_NotationIsDeletedAfterItsConfirmation()
+    Public Sub NotationIsDeletedAfterItsConfirmation()
         Dim sEid As String = NewContact("Nat", "Noted")
         Dim rq = Req(Of DorvaZa.ContactNotation.AddRequest)()
         rq.EntryID = sEid : rq.Description = "Sits on the school board"
@@ -362,7 +362,7 @@ Public Class ContactJobTests
     End Sub
 
     <Fact>
-    Public Sub J22_ReferralLinkFromTheDashboardLinksThePickedContact()
+    Public Sub ReferralLinkFromTheDashboardLinksThePickedContact()
         Dim sThis As String = NewContact("Rex", "Referrer")
         Dim sPicked As String = NewContact("Ria", "Referee")
         Using find As New DialogAnswer(Of frmFindContactNet)(

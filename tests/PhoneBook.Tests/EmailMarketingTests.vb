@@ -44,7 +44,7 @@ Public Class EmailMarketingTests
     End Function
 
     <Fact>
-    Public Sub J37_SingleEmailIsSentToTheContact()
+    Public Sub SingleEmailIsSentToTheContact()
         Dim sEid As String = NewContact("Ann", "Single", sEmail:="ann.single@example.com")
         Dim ws As New ApiSendSingleEmail
         Assert.Equal(0, ws.SendEmail(sEid, msVerifiedEmailID, msWebsiteID, WelcomeDocID))
@@ -56,7 +56,7 @@ Public Class EmailMarketingTests
     End Sub
 
     <Fact>
-    Public Sub J38_J40_ConsolesDeleteAndUndelete()
+    Public Sub ConsolesDeleteAndUndelete()
         ' MARKETING > Console > Campaigns, and its Verified Emails console.
         Dim rqQuick = Req(Of DorvaZa.ESendCampaign.CreateQuickRequest)()
         rqQuick.Name = "Console test" : rqQuick.WebsiteID = msWebsiteID : rqQuick.VerifiedEmailID = msVerifiedEmailID : rqQuick.EmailMergeDocID = WelcomeDocID
@@ -73,7 +73,7 @@ Public Class EmailMarketingTests
     End Sub
 
     <Fact>
-    Public Sub J38_OutboxConsoleKeepsRefreshWhereAbortAndResumeAreOff()
+    Public Sub OutboxConsoleKeepsRefreshWhereAbortAndResumeAreOff()
         ' The logged-in admin isn't the user type that may abort or resume a group.
         Using outbox As New frmEMOutboxConsoleApi
             Assert.Equal(0, outbox.SetupForm())
@@ -107,7 +107,7 @@ Public Class EmailMarketingTests
     End Sub
 
     <Fact>
-    Public Sub J39_J42_BulkSendQueuesAndDelivers()
+    Public Sub BulkSendQueuesAndDelivers()
         Dim sAnn As String = NewContact("Ann", "Bulkmail", sEmail:="ann.bulk@example.com")
         Dim sBob As String = NewContact("Bob", "Bulkmail", sEmail:="bob.bulk@example.com")
 
@@ -130,7 +130,7 @@ Public Class EmailMarketingTests
     End Sub
 
     <Fact>
-    Public Sub J39_WizardSendsOnlyToTheGroupsLeft()
+    Public Sub WizardSendsOnlyToTheGroupsLeft()
         ' Send Marketing Emails: the selected contact (Ann) and My PB (Bob) picked, Calculate
         ' Contacts on the summary, back to remove My PB again: Send goes to Ann only.
         Dim sAnn As String = NewContact("Ann", "Bulkmail", sEmail:="ann.wizard@example.com")
@@ -174,7 +174,7 @@ Public Class EmailMarketingTests
     End Function
 
     <Fact>
-    Public Sub J41_ContactFoldersAreTheMarketingTabsFolders()
+    Public Sub ContactFoldersAreTheMarketingTabsFolders()
         Dim sEid As String = NewContact("Dee", "Folders", sEmail:="dee@example.com")
         Using frm As New frmEMEditContactWebsiteLinksApi
             frm.Websites = ApiEWebsiteList.GetWebsiteListAccessEditFolderContactsAsList()
@@ -194,7 +194,7 @@ Public Class EmailMarketingTests
     End Sub
 
     <Fact>
-    Public Sub J43_MarketingOptionsAreSaved()
+    Public Sub MarketingOptionsAreSaved()
         Dim iDays As Integer
         Using frm As New frmEMOptionsApi
             Assert.Equal(0, frm.SetupForm())
