@@ -69,7 +69,7 @@ Public Class CoreJobTests
 
     <Fact>
     Public Sub ContactEditorLaysOutWithoutEnd()
-        ' The editor's data panel is docked Fill; its Resize must not fight the dock (J10 hung).
+        ' The editor's data panel is docked Fill; its Resize must not fight the dock (editing a contact hung when it did).
         Using frm As New Form With {.Size = New Drawing.Size(700, 400)}
             Dim con As New apiContactDataThin With {.Dock = DockStyle.Fill}
             Dim n As Integer = 0

@@ -10,7 +10,7 @@ Public Class DataToolJobTests
     Public Sub New(fixture As StandInFixture)
     End Sub
 
-    ''' <summary>J23: My Data Sheet saves the value typed into a field of the contact's sheet.</summary>
+    ''' <summary>My Data Sheet saves the value typed into a field of the contact's sheet.</summary>
     <Fact>
     Public Sub DataSheetSavesTheTypedValue()
         Dim sEid As String = NewContact("Dana", "Datasheet")
@@ -30,7 +30,7 @@ Public Class DataToolJobTests
         Assert.Equal({sField, "Blue"}, {item.FieldID, item.DataValue})
     End Sub
 
-    ''' <summary>J24: File > Contact Owner > To Unowned, confirmed, leaves the contact without owner.</summary>
+    ''' <summary>File > Contact Owner > To Unowned, confirmed, leaves the contact without owner.</summary>
     <Fact>
     Public Sub ContactOwnerToUnownedClearsTheOwner()
         Dim sEid As String = NewContact("Otto", "Owner")
@@ -40,7 +40,7 @@ Public Class DataToolJobTests
         Assert.Equal("{00000000-0000-0000-0000-000000000100}", ApiContactItem.GetContactNameOnly(sEid, "", False).OwnerUid)
     End Sub
 
-    ''' <summary>J24: File > Contact Owner > Search Result with the same owner on both sides is refused;
+    ''' <summary>File > Contact Owner > Search Result with the same owner on both sides is refused;
     ''' the dialog closed after that changes no owner.</summary>
     <Fact>
     Public Sub ContactOwnerForResultRefusedThenClosedChangesNoOwner()
@@ -60,7 +60,7 @@ Public Class DataToolJobTests
         Assert.Equal(sOwner, ApiContactItem.GetContactNameOnly(sEid, "", False).OwnerUid)
     End Sub
 
-    ''' <summary>J24: Search Result from 'No Owner' to another user leaves a contact with an owner;
+    ''' <summary>Search Result from 'No Owner' to another user leaves a contact with an owner;
     ''' from 'Me' it changes.</summary>
     <Fact>
     Public Sub ContactOwnerForResultChangesOnlyTheOwnerRemoved()
@@ -84,7 +84,7 @@ Public Class DataToolJobTests
         Next
     End Sub
 
-    ''' <summary>J25: RESULTS > Group Change > Email Domain, for the current search result, changes
+    ''' <summary>RESULTS > Group Change > Email Domain, for the current search result, changes
     ''' the domain of the contacts in it and of no other.</summary>
     <Fact>
     Public Sub GroupChangeEmailDomainChangesTheContactsOfTheResult()
@@ -105,7 +105,7 @@ Public Class DataToolJobTests
         Assert.Equal("gus@" & sOld, ApiContactItem.GetContactEmails(sOut).Emails.Single().Address)
     End Sub
 
-    ''' <summary>J26: RESULTS > Group Change > Clear/Set Custom Field sets the chosen field of every
+    ''' <summary>RESULTS > Group Change > Clear/Set Custom Field sets the chosen field of every
     ''' contact in the search result.</summary>
     <Fact>
     Public Sub GroupSetCustomFieldSetsItOnEveryContact()
@@ -129,7 +129,7 @@ Public Class DataToolJobTests
         Next
     End Sub
 
-    ''' <summary>J27: RESULTS > Group Delete, confirmed twice, deletes every contact of the search
+    ''' <summary>RESULTS > Group Delete, confirmed twice, deletes every contact of the search
     ''' result and empties it.</summary>
     <Fact>
     Public Sub GroupDeleteDeletesEveryContactOfTheResult()
@@ -141,7 +141,7 @@ Public Class DataToolJobTests
         Assert.All(sEids, Sub(sEid) Assert.True(ApiContactItem.GetContactNameOnly(sEid, "", False).AlreadyDeleted))
     End Sub
 
-    ''' <summary>J29: TOOLS > Merge 2 Contacts keeps the chosen contact with the other's e-mail, deletes
+    ''' <summary>TOOLS > Merge 2 Contacts keeps the chosen contact with the other's e-mail, deletes
     ''' the other and takes it out of the search result.</summary>
     <Fact>
     Public Sub MergeTwoContactsKeepsTheChosenOne()
@@ -158,7 +158,7 @@ Public Class DataToolJobTests
         Assert.Equal("bea@merge.example", ApiContactItem.GetContactEmails(sKeep).Emails.Single().Address)
     End Sub
 
-    ''' <summary>J32: File > Print Wizard > Search Result writes the contacts of the result into the
+    ''' <summary>File > Print Wizard > Search Result writes the contacts of the result into the
     ''' print file that goes to the printer.</summary>
     <Fact>
     Public Sub PrintSearchResultWritesItsContacts()
@@ -173,7 +173,7 @@ Public Class DataToolJobTests
         End Using
     End Sub
 
-    ''' <summary>J32: printing a contact's review text with two copies writes the text on each
+    ''' <summary>Printing a contact's review text with two copies writes the text on each
     ''' copy's page.</summary>
     <Fact>
     Public Sub PrintTextRepeatsTheTextOnEachCopy()
@@ -187,7 +187,7 @@ Public Class DataToolJobTests
         End Try
     End Sub
 
-    ''' <summary>J44: TOOLS > ZIP Lookup by city and state shows the ZIP code with its county.</summary>
+    ''' <summary>TOOLS > ZIP Lookup by city and state shows the ZIP code with its county.</summary>
     <Fact>
     Public Sub ZipLookupShowsTheZipOfTheCity()
         Dim sShown As String = Nothing
@@ -205,7 +205,7 @@ Public Class DataToolJobTests
         Assert.Equal("Hoboken, NJ 07030 - Hudson County  [Preferred] Standard", sShown)
     End Sub
 
-    ''' <summary>J46: TOOLS > Add Missing Zip fills in the ZIP code of a search result contact's address.</summary>
+    ''' <summary>TOOLS > Add Missing Zip fills in the ZIP code of a search result contact's address.</summary>
     <Fact>
     Public Sub AddMissingZipFillsTheAddress()
         Dim sEid As String = NewContact("Zoe", "Zipmissing", sCity:="Hoboken", sState:="NJ", sZip:="")
@@ -217,7 +217,7 @@ Public Class DataToolJobTests
         Assert.Equal("07030", ApiContactItem.GetContactAddresses(sEid).Addresses.Single().Zip)
     End Sub
 
-    ''' <summary>J47: CONTACT > Map-Street hands the map link of the contact's address to the desktop.</summary>
+    ''' <summary>CONTACT > Map-Street hands the map link of the contact's address to the desktop.</summary>
     <Fact>
     Public Sub MapStreetOpensTheMapOfTheAddress()
         Dim sEid As String = NewContact("Max", "Mapstreet", sCity:="Boston", sState:="MA", sZip:="02108")
@@ -228,7 +228,7 @@ Public Class DataToolJobTests
         Assert.Equal({"https://www.openstreetmap.org/search?query=1%20Test%20St%2C%20Boston%2C%20MA%2C%2002108"}, opened)
     End Sub
 
-    ''' <summary>J49: CONTACT > New Calendar Item, Task, saves a task linked to the contact.</summary>
+    ''' <summary>CONTACT > New Calendar Item, Task, saves a task linked to the contact.</summary>
     <Fact>
     Public Sub NewCalendarTaskIsLinkedToTheContact()
         Dim sEid As String = NewContact("Tia", "Calendartask")
@@ -246,7 +246,7 @@ Public Class DataToolJobTests
         Assert.Equal({sEid}, task.ContactList.Select(Function(c) c.EntryID).ToArray())
     End Sub
 
-    ''' <summary>J51: File > Administrator > Search by User, created by the user, in all contacts,
+    ''' <summary>File > Administrator > Search by User, created by the user, in all contacts,
     ''' puts the contacts the user made in the search result.</summary>
     <Fact>
     Public Sub AdminSearchByCreatorFindsTheUsersContacts()
@@ -265,7 +265,7 @@ Public Class DataToolJobTests
         End Using
     End Sub
 
-    ''' <summary>J52: File > Fields > Custom, Create New, adds the field to the fields the main window
+    ''' <summary>File > Fields > Custom, Create New, adds the field to the fields the main window
     ''' edits and searches.</summary>
     <Fact>
     Public Sub NewCustomFieldReachesTheMainWindow()
@@ -288,7 +288,7 @@ Public Class DataToolJobTests
         End Using
     End Sub
 
-    ''' <summary>J52: File > Fields > Custom, Edit, a new field name with an ampersand is saved as typed.</summary>
+    ''' <summary>File > Fields > Custom, Edit, a new field name with an ampersand is saved as typed.</summary>
     <Fact>
     Public Sub CustomFieldRenamedWithAnAmpersandKeepsTheName()
         Dim sField As String = NewCustomField("Field " & Guid.NewGuid().ToString("N"))
@@ -316,7 +316,7 @@ Public Class DataToolJobTests
         Assert.Equal(sName, ApiServer.Api.Fields.Custom.Get(sField).FieldName)
     End Sub
 
-    ''' <summary>J52: File > Fields > Standard, Edit, a dropdown item deleted and another one added
+    ''' <summary>File > Fields > Standard, Edit, a dropdown item deleted and another one added
     ''' again in its place saves the changed list.</summary>
     <Fact>
     Public Sub StandardFieldDropdownWithAnItemRepeatedIsSaved()
@@ -355,7 +355,7 @@ Public Class DataToolJobTests
         End Try
     End Sub
 
-    ''' <summary>J53: File > Administrator > Acc Menu Custom Fields saves the field mapped to a custom
+    ''' <summary>File > Administrator > Acc Menu Custom Fields saves the field mapped to a custom
     ''' merge field for the whole account.</summary>
     <Fact>
     Public Sub MergeFieldMappingIsSaved()
@@ -384,7 +384,7 @@ Public Class DataToolJobTests
         Assert.Equal("PNA_Last", api.ResultObject.Selection(1))
     End Sub
 
-    ''' <summary>J54: CRM Options > Return Address, New, saves the return address to the user's list,
+    ''' <summary>CRM Options > Return Address, New, saves the return address to the user's list,
     ''' which then lists it by its description.</summary>
     <Fact>
     Public Sub NewReturnAddressIsSaved()
@@ -411,7 +411,7 @@ Public Class DataToolJobTests
         Assert.Contains(sDesc & vbTab & "1 Main St" & Environment.NewLine & "Boston, MA 02108", api.ResultObject.Selection)
     End Sub
 
-    ''' <summary>J55: TOOLS > History-Searches runs the chosen earlier search again.</summary>
+    ''' <summary>TOOLS > History-Searches runs the chosen earlier search again.</summary>
     <Fact>
     Public Sub HistorySearchRunsTheSearchAgain()
         Dim sEid As String = NewContact("Hal", "Historysearch")
@@ -427,7 +427,7 @@ Public Class DataToolJobTests
         End Using
     End Sub
 
-    ''' <summary>J57: HELP > Online Guide hands the support site to the desktop.</summary>
+    ''' <summary>HELP > Online Guide hands the support site to the desktop.</summary>
     <Fact>
     Public Sub OnlineGuideOpensTheSupportSite()
         Assert.Equal({"https://support.vendor.example"}, OpenedByDesktop(Sub() DbMainModHelp.HelpOASupport()))

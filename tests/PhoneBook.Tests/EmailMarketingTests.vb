@@ -2,7 +2,7 @@ Imports QUAVABEX
 Imports QUAVABEX.ApiEmailService
 
 ''' <summary>
-''' The e-mail marketing jobs (J37-J43) through the phone book's own ApiEmailService, console
+''' The e-mail marketing jobs through the phone book's own ApiEmailService, console
 ''' helpers and forms against the stand-in, whose store keeps what would be sent.
 ''' </summary>
 <Collection("StandIn")>

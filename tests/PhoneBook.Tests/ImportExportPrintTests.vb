@@ -15,7 +15,7 @@ Public Class ImportExportPrintTests
         Return Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & sExt)
     End Function
 
-    ''' <summary>J30: the import wizard's parser reads a CSV file with a header, a quoted comma and a
+    ''' <summary>The import wizard's parser reads a CSV file with a header, a quoted comma and a
     ''' quoted line break, and finds the file type by itself.</summary>
     <Fact>
     Public Sub ImportParserReadsQuotedCsvRecords()
@@ -34,7 +34,7 @@ Public Class ImportExportPrintTests
         End Try
     End Sub
 
-    ''' <summary>J30/J31: a file in the export's own Accelerator text format (fields ^B, records ^C,
+    ''' <summary>A file in the export's own Accelerator text format (fields ^B, records ^C,
     ''' end ^D) is recognised and read back by the import parser; a missing file is refused.</summary>
     <Fact>
     Public Sub ImportParserReadsTheAcceleratorTextFormat()
@@ -52,7 +52,7 @@ Public Class ImportExportPrintTests
         Assert.Equal(-802, New Import.FileParser With {.FileName = sFile}.LoadFile())
     End Sub
 
-    ''' <summary>J30: an area-number phone column with a "+1-" country prefix gives the area code and
+    ''' <summary>An area-number phone column with a "+1-" country prefix gives the area code and
     ''' the number, without a leading dash.</summary>
     <Fact>
     Public Sub ImportParserSplitsAPlusOneAreaNumberPhone()
@@ -62,7 +62,7 @@ Public Class ImportExportPrintTests
         Assert.Equal("555-0100", p.Contact.Phones(0).Number)
     End Sub
 
-    ''' <summary>J31: the address-list export writes the header and one line per contact in the
+    ''' <summary>The address-list export writes the header and one line per contact in the
     ''' chosen format, and refuses to overwrite a file.</summary>
     <Fact>
     Public Sub ExportWritesHeaderAndContactLines()
@@ -84,7 +84,7 @@ Public Class ImportExportPrintTests
         End Try
     End Sub
 
-    ''' <summary>J32/J33: a label format saved through PrintDef comes back in the format list with
+    ''' <summary>A label format saved through PrintDef comes back in the format list with
     ''' its sheet layout and frames.</summary>
     <Fact>
     Public Sub LabelFormatKeepsItsSheetAndFrames()
@@ -104,7 +104,7 @@ Public Class ImportExportPrintTests
         Assert.Equal(0, fmt.DeleteByPrintID())
     End Sub
 
-    ''' <summary>J32: a search result's label takes the postal code field from the contact's
+    ''' <summary>A search result's label takes the postal code field from the contact's
     ''' address, and with the name left out no surname field stays on it.</summary>
     <Fact>
     Public Sub LabelFieldsTakeThePostalCodeAndLeaveOutTheSurname()
@@ -115,7 +115,7 @@ Public Class ImportExportPrintTests
         Next
     End Sub
 
-    ''' <summary>J32: a label format's settings written where the decimal separator is a comma
+    ''' <summary>A label format's settings written where the decimal separator is a comma
     ''' read back with their fractions.</summary>
     <Fact>
     Public Sub LabelFormatSettingsKeepFractionsUnderACommaCulture()
@@ -132,7 +132,7 @@ Public Class ImportExportPrintTests
         End Try
     End Sub
 
-    ''' <summary>J34: the Word merge data file has a header row naming as many fields as each
+    ''' <summary>The Word merge data file has a header row naming as many fields as each
     ''' contact record holds, then one record per contact.</summary>
     <Fact>
     Public Sub MergeDataFileHeaderLinesUpWithItsRecords()
@@ -157,7 +157,7 @@ Public Class ImportExportPrintTests
         End Try
     End Sub
 
-    ''' <summary>J34: the WordPerfect merge data file is written byte for byte: the WP file signature,
+    ''' <summary>The WordPerfect merge data file is written byte for byte: the WP file signature,
     ''' then the field names and the contact, ended with the one-byte WP codes.</summary>
     <Fact>
     Public Sub WordPerfectMergeDataFileKeepsItsBytes()
@@ -177,7 +177,7 @@ Public Class ImportExportPrintTests
         End Try
     End Sub
 
-    ''' <summary>J36: the desktop mail item the settings fall back to is found in the served
+    ''' <summary>The desktop mail item the settings fall back to is found in the served
     ''' catalogue, and puts an address into To or CC of a mailto: link.</summary>
     <Fact>
     Public Sub DefaultMailClientMakesMailtoLinks()
@@ -188,7 +188,7 @@ Public Class ImportExportPrintTests
         Assert.Equal("mailto:?cc=a@b.test", item.MailtoCommand("", "a@b.test"))
     End Sub
 
-    ''' <summary>J35: the clipboard text of a contact holds its name in the chosen name format.</summary>
+    ''' <summary>The clipboard text of a contact holds its name in the chosen name format.</summary>
     <Fact>
     Public Sub CopyToClipboardTextUsesTheNameFormat()
         Dim sEid As String = NewContact("Cody", "Copy", "Copyco")

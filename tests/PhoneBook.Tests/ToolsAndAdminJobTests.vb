@@ -69,7 +69,7 @@ Public Class ToolsAndAdminJobTests
 
     <Fact>
     Public Sub UserRightSettingsSavesThePresetPickedForTheUser()
-        ' J50: FILE > Administrator > User Right Settings: pick bob, Modify, the Power preset, Save, Done.
+        ' FILE > Administrator > User Right Settings: pick bob, Modify, the Power preset, Save, Done.
         Dim bob = ApiServer.Db.Acc.Users.Single(Function(u) u.UserName = "bob")
         Try
             Using frm = MainForm(),
