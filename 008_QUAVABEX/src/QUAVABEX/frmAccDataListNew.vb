@@ -62,7 +62,7 @@ Public Class frmAccDataListNew
             ' The text goes in at the start of any selection. Selected text is kept and follows
             ' the inserted field.
             lPosition = Me.txtDataList.SelectionStart
-            sNewText = CStr(Me.txtDataList.Text)
+            sNewText = Me.txtDataList.Text
             If lPosition > 0 Then
                 sFirstHalf = sNewText.Substring(0, lPosition)
                 sLastHalf = sNewText.Substring(lPosition)

@@ -484,7 +484,7 @@ Public Class frmExportAddressListApi2
                 .aid = ApiCredentials.gApiAid,
                 .sid = ApiCredentials.gApiSid,
                 .tzid = TimeZoneInfo.Local.Id,
-                .Settings = DirectCast(mExportSettings, DorvaZa.Options.ContactExportSettings)
+                .Settings = mExportSettings
             }
             Dim oClient = New OaApiClient.Options.ContactExportSave(ApiHttpClient.gApiHttpClient)
             If oClient.DoAction(uRequest) = 0 Then

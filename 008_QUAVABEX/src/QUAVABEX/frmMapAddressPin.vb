@@ -164,7 +164,7 @@ PROC_ERR:
 
 			ElseIf optMap1.Checked Then
 				' Either city or state alone is enough here.
-				If CInt(.City.Length) + CInt(.State.Length) = 0 Then
+				If .City.Length + .State.Length = 0 Then
 					sMsg = "You must enter the city/state."
 				Else
 					bAddressGood = True
@@ -172,7 +172,7 @@ PROC_ERR:
 
 			Else
 				' Full address needs a street plus at least one of zip, city or state.
-				If .Street.Length = 0 OrElse CInt(.Zip.Length) + CInt(.City.Length) + CInt(.State.Length) = 0 Then
+				If .Street.Length = 0 OrElse .Zip.Length + .City.Length + .State.Length = 0 Then
 					sMsg = "You must enter the street and city/state or zip/postal code."
 				Else
 					bAddressGood = True
