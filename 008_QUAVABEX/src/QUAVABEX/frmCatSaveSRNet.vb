@@ -352,11 +352,9 @@ Public Class frmCatSaveSRNet
 
     Private Function FindCat(ByVal sCatName As String, ByVal sParentCatID As String) As DorvaZa.CatCache.CacheItem
 
-        Dim nCatItem As DorvaZa.CatCache.CacheItem
         ' List.Find returns Nothing when no item matches. The name comparison is ordinal and
         ' case-insensitive.
-        nCatItem = mMainform.CategoryCacheNet.CatList.Find(Function(p) (p.Name.Equals(sCatName, StringComparison.OrdinalIgnoreCase) = True And p.ParentCatID = sParentCatID))
-        Return nCatItem
+        Return mMainform.CategoryCacheNet.CatList.Find(Function(p) (p.Name.Equals(sCatName, StringComparison.OrdinalIgnoreCase) = True And p.ParentCatID = sParentCatID))
 
     End Function
 

@@ -605,8 +605,7 @@ Public Class frmEMCampaignConsoleApi
 
                 ' Clear runs before SetColumns, so every rebuild starts from an empty list.
                 .Clear()
-                Dim iRet As Integer = .SetColumns(mcColumnCount, sHead, iWid, True)
-                Return iRet
+                Return .SetColumns(mcColumnCount, sHead, iWid, True)
 
             End With
 

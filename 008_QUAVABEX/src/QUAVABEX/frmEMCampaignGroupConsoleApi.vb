@@ -917,8 +917,7 @@ Public Class frmEMCampaignGroupConsoleApi
     ''' </summary>
     Private Function myRefresh() As Integer
         Try
-            Dim iReply As Integer = mySetupFormPart2(lvwItems.SelectedKey)
-            Return iReply
+            Return mySetupFormPart2(lvwItems.SelectedKey)
         Catch ex As Exception
             msErrorDescription = "Error in myRefresh: " & ex.ToString
             Return -632
