@@ -363,7 +363,7 @@ Public Class FieldTextBox : Inherits TextBox
                     Dim FieldText As String = Me.Text
                     Dim sKey As String = CStr(Convert.ToChar(KeyAscii))
 
-                    Dim bTrue As Boolean
+                    Dim bCapitalize As Boolean
 
                     'all field text formats: add capitalization if disabled
                     Select Case Me.FieldTextFormat
@@ -380,17 +380,17 @@ Public Class FieldTextBox : Inherits TextBox
                             'Proper Case: Capitalize first letter after non-alpha char
                             If Not DisableAutoText Then
                                 If mPosition = 0 Then
-                                    bTrue = True
+                                    bCapitalize = True
                                 Else
                                     ' Mid is 1-based, so this is the character just before the
                                     ' caret. For example, "o'" with the caret at 2 gives "'", so
                                     ' the next letter is capitalized, as in O'Neil.
                                     If " -()[].',".Contains(Mid(FieldText, mPosition, 1)) Then
-                                        bTrue = True
+                                        bCapitalize = True
                                     End If
                                 End If
 
-                                If bTrue Then
+                                If bCapitalize Then
                                     KeyAscii = Asc(sKey.ToUpper)
                                 Else
                                     KeyAscii = Asc(sKey.ToLower)

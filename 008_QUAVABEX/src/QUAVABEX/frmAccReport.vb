@@ -522,10 +522,10 @@ ErrSection:
 
         On Error Resume Next
 
-        Dim mval As String = "Report Addressee"
+        Dim sTitle As String = "Report Addressee"
 
         Using frm As New frmAccDataListNew
-            If frm.SetupForm(mval, Me.mContactNames.Selection, Me.myInsertFieldList) = 0 Then
+            If frm.SetupForm(sTitle, Me.mContactNames.Selection, Me.myInsertFieldList) = 0 Then
                 frm.ShowDialog(Me)
                 If frm.IsSave = True Then
                     ' The edited list is kept for this session even if the save below fails. A

@@ -282,11 +282,11 @@ Public Class frmEMOutboxConsoleApi
             End If
 
             If iReturn = 0 And bConfirmed Then
-                Dim cclS As ApiSendToOutbox = New ApiSendToOutbox
+                Dim oSendToOutbox As ApiSendToOutbox = New ApiSendToOutbox
                 ' Acts on the ID captured at the first confirmation, not on whatever row is
                 ' selected now.
-                iReturn = cclS.AbortOutboxGroup(sSelectOutboxGroupID)
-                If iReturn <> 0 Then msErrorDescription = cclS.ErrorDescription
+                iReturn = oSendToOutbox.AbortOutboxGroup(sSelectOutboxGroupID)
+                If iReturn <> 0 Then msErrorDescription = oSendToOutbox.ErrorDescription
             End If
 
             If iReturn = 0 And bConfirmed Then
@@ -366,9 +366,9 @@ Public Class frmEMOutboxConsoleApi
             End If
 
             If iReturn = 0 And bConfirmed Then
-                Dim cclS As ApiSendToOutbox = New ApiSendToOutbox
-                iReturn = cclS.ResumeSendEmails(sSelectOutboxGroupID)
-                If iReturn <> 0 Then msErrorDescription = cclS.ErrorDescription
+                Dim oSendToOutbox As ApiSendToOutbox = New ApiSendToOutbox
+                iReturn = oSendToOutbox.ResumeSendEmails(sSelectOutboxGroupID)
+                If iReturn <> 0 Then msErrorDescription = oSendToOutbox.ErrorDescription
             End If
 
             If iReturn = 0 And bConfirmed Then

@@ -178,20 +178,20 @@ Public Class frmRetAddr2Api
 					mReturnAddress.SelectionAdd2(msDescription, msReturnAddress, -1)
 				End If
 
-				Dim smCB As New SaveListRequest()
-				smCB.aid = ApiCredentials.gApiAid
-				smCB.sid = ApiCredentials.gApiSid
-				smCB.tzid = TimeZoneInfo.Local.Id
-				smCB.Key = New ListKey With {.UserID = ApiCredentials.gApiUid, .ListType = ListKey.ListType_Enum.ReturnAddress}
+				Dim uReq As New SaveListRequest()
+				uReq.aid = ApiCredentials.gApiAid
+				uReq.sid = ApiCredentials.gApiSid
+				uReq.tzid = TimeZoneInfo.Local.Id
+				uReq.Key = New ListKey With {.UserID = ApiCredentials.gApiUid, .ListType = ListKey.ListType_Enum.ReturnAddress}
 				' The whole list is sent, not just the changed row, so the save replaces the
 				' user's stored return address list.
-				smCB.Selection = mReturnAddress.Selection
-				Dim smCA = New OaApiClient.ListItems.SaveList(ApiHttpClient.gApiHttpClient)
-				Dim smCR = smCA.DoAction(smCB)
+				uReq.Selection = mReturnAddress.Selection
+				Dim uCallApi = New OaApiClient.ListItems.SaveList(ApiHttpClient.gApiHttpClient)
+				Dim iResult = uCallApi.DoAction(uReq)
 				' Any non-zero result means failure. Saved stays False and the HTTP error text is
 				' shown.
-				If (smCR <> 0) Then
-					sDesc = "Unable to save the list." & Environment.NewLine & Environment.NewLine & smCA.HttpError.Message
+				If (iResult <> 0) Then
+					sDesc = "Unable to save the list." & Environment.NewLine & Environment.NewLine & uCallApi.HttpError.Message
 				Else
 					mbSaved = True
 				End If

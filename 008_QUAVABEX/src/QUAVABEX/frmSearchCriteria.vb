@@ -55,7 +55,7 @@ Public Class frmSearchCriteria
 
         Dim sFields() As String
         Dim i As Integer
-        Dim lasName As AccListBoxItem
+        Dim oFieldItem As AccListBoxItem
         Dim sName As String
 
         'First, save the current selections
@@ -95,14 +95,14 @@ Public Class frmSearchCriteria
             If sName.Length > 0 Then
                 ' The same item object is shared by all seven combos. Its index is the position in
                 ' sFields, not in the combo.
-                lasName = New AccListBoxItem(sName, i, sFields(i))
-                cboFields0.Items.Add(lasName)
-                cboFields1.Items.Add(lasName)
-                cboFields2.Items.Add(lasName)
-                cboFields3.Items.Add(lasName)
-                cboFields4.Items.Add(lasName)
-                cboFields5.Items.Add(lasName)
-                cboFields6.Items.Add(lasName)
+                oFieldItem = New AccListBoxItem(sName, i, sFields(i))
+                cboFields0.Items.Add(oFieldItem)
+                cboFields1.Items.Add(oFieldItem)
+                cboFields2.Items.Add(oFieldItem)
+                cboFields3.Items.Add(oFieldItem)
+                cboFields4.Items.Add(oFieldItem)
+                cboFields5.Items.Add(oFieldItem)
+                cboFields6.Items.Add(oFieldItem)
             End If
         Next
 

@@ -177,8 +177,8 @@ Public Class frmUndelete
         Dim sUserIDs As New List(Of String)
         With Me.cboUser
             If .SelectedItem IsNot Nothing Then
-                Dim AccitemKey = CType(.SelectedItem, AccListBoxItem)
-                Dim sKey = AccitemKey.ItemKey
+                Dim oUserItem = CType(.SelectedItem, AccListBoxItem)
+                Dim sKey = oUserItem.ItemKey
                 ' The All Users entry has an empty key, which fails this check. Choosing it sends
                 ' every valid GUID in the list instead.
                 If AccGuidHelper.IsValidGuidAndNotNullGuid(sKey, "B") Then
@@ -189,8 +189,8 @@ Public Class frmUndelete
                     'null in first position
                     'all users in last position
                     For i = 0 To .Items.Count - 1
-                        AccitemKey = CType(.Items.Item(i), AccListBoxItem)
-                        sKey = AccitemKey.ItemKey
+                        oUserItem = CType(.Items.Item(i), AccListBoxItem)
+                        sKey = oUserItem.ItemKey
                         If AccGuidHelper.IsValidGuidAndNotNullGuid(sKey, "B") Then sUserIDs.Add(sKey)
                     Next i
                 End If
