@@ -294,18 +294,18 @@ Partial Public Class DbmainFrm
         mbHanderAdded = True
     End Sub
 
-    Private fo As Boolean
+    Private mbInFormClosing As Boolean
 
     ''' <summary>
-    ''' Runs at most once at a time: fo is set on entry and cleared at the end. A cancelled close
+    ''' Runs at most once at a time: mbInFormClosing is set on entry and cleared at the end. A cancelled close
     ''' therefore leaves the form ready to be closed again, and a nested FormClosing during
     ''' GracefulExit returns at once.
     ''' </summary>
     Private Sub DbmainFrm_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' this happens twice
         On Error Resume Next
-        If fo Then Return
-        fo = True
+        If mbInFormClosing Then Return
+        mbInFormClosing = True
         Dim bClose As Boolean = True
         If mbHanderAdded Then
             ' SystemEvents is static and holds a reference to this handler. Detaching it here
@@ -351,7 +351,7 @@ Partial Public Class DbmainFrm
             ' Keeps the form open. No settings are written on this path.
             e.Cancel = True
         End If
-        fo = False
+        mbInFormClosing = False
     End Sub
 
     Private Sub SystemEvents_DisplaySettingsChanged(ByVal sender As Object, ByVal e As EventArgs)

@@ -629,20 +629,20 @@ Partial Public Class DbmainFrm
         Catch
         End Try
     End Sub
-    Private fq As Boolean
+    Private mbInButtonPadMove As Boolean
     Private Sub ButtonPadPic_MouseMove(sender As Object, e As MouseEventArgs) Handles lblButtonPadCaption.MouseMove, ButtonPadPic.MouseMove
 
 
         Try
             If (e.Button = Windows.Forms.MouseButtons.Left) Then
 
-                ' DoEvents below can dispatch another MouseMove before this one finishes. fq drops
+                ' DoEvents below can dispatch another MouseMove before this one finishes. mbInButtonPadMove drops
                 ' those nested moves instead of recursing.
-                If (fq) Then
+                If (mbInButtonPadMove) Then
                     Exit Sub
                 End If
 
-                fq = True
+                mbInButtonPadMove = True
 
                 Dim iX As Integer = e.X
                 Dim iY As Integer = e.Y
@@ -656,7 +656,7 @@ Partial Public Class DbmainFrm
                     Next
                 End If
 
-                fq = False
+                mbInButtonPadMove = False
             End If
         Catch
         End Try
@@ -670,7 +670,7 @@ Partial Public Class DbmainFrm
                 Dim iY As Integer = e.Y
 
                 ' The final move is applied on release, so a position whose MouseMove was dropped
-                ' by the fq guard is still reached.
+                ' by the mbInButtonPadMove guard is still reached.
                 If (Not ((iX = mSave_X) And (iY = mSave_Y))) Then
                     myButtonPadMove(iX, iY)
                 End If

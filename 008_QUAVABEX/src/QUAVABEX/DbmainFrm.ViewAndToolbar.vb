@@ -104,7 +104,7 @@ Partial Public Class DbmainFrm
         End Try
     End Sub
 
-    Private fp As Boolean
+    Private mbInTabSearch As Boolean
     Private Sub TabPic0_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TabPic0.MouseUp
         On Error Resume Next
         Dim lTabX As Integer
@@ -137,10 +137,10 @@ Partial Public Class DbmainFrm
                                     .Refresh()
                                 End If
 
-                                ' fp guards against a second search starting while one is running.
+                                ' mbInTabSearch guards against a second search starting while one is running.
                                 ' The wait pumps messages for up to 500 ms, so other UI events can
                                 ' run inside this handler.
-                                If fp OrElse myIAmConnectedWithWait(500) Then
+                                If mbInTabSearch OrElse myIAmConnectedWithWait(500) Then
                                     SetStatusBar("No search was done.  Try again. (3)")
                                     Exit Sub
                                 Else
@@ -149,11 +149,11 @@ Partial Public Class DbmainFrm
                                 Cursor.Current = Cursors.WaitCursor
 
                                 ' On Error Resume Next is in force, so if the search throws,
-                                ' execution still reaches the lines that clear fp and restore the
+                                ' execution still reaches the lines that clear mbInTabSearch and restore the
                                 ' cursor.
-                                fp = True
+                                mbInTabSearch = True
                                 SearchAtoZTab(Me, (e.Button = MouseButtons.Left))
-                                fp = False
+                                mbInTabSearch = False
                                 Cursor.Current = Cursors.Default
                                 Exit Sub
                             Else
