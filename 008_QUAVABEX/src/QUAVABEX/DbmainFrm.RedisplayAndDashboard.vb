@@ -112,7 +112,7 @@ Partial Public Class DbmainFrm
 
         ' The all-phonebook tab needs the view-all right and a multi-user login, as well as not
         ' being hidden in the view settings.
-        If CType(gPBUserRights, PBRights).Folders_ViewAllMyPhoneBook = True AndAlso gCurrentUser.IsSingleUser = False Then
+        If gPBUserRights.Folders_ViewAllMyPhoneBook = True AndAlso gCurrentUser.IsSingleUser = False Then
             If mPBViewSettings.IsHideFoldersTabs(mPBViewSettings.FoldersTab_AllPB) = False Then Me.TabControlFolders.TabPages.Add(Me.TabPageSearchAllPB)
         End If
 
