@@ -431,21 +431,21 @@ Partial Public Class DbmainFrm
     Private Sub mnuContact_Edit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuContact_Edit.Click
         ' The new, copy and edit actions are not run inside the menu click. The timer fires from
         ' the message loop after this handler returns, so the menu has closed first. The interval
-        ' is 10 ms, the value of miSizeAdjust_Toolbar.
+        ' is 10 ms.
         miPopMenuAction = 3
-        timerPopMenu.Interval = miSizeAdjust_Toolbar
+        timerPopMenu.Interval = 10
         timerPopMenu.Enabled = True
     End Sub
 
     Private Sub mnuContact_New_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuContact_New.Click
         miPopMenuAction = 2
-        timerPopMenu.Interval = miSizeAdjust_Toolbar
+        timerPopMenu.Interval = 10
         timerPopMenu.Enabled = True
     End Sub
 
     Private Sub mnuContact_NewUse_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuContact_NewUse.Click
         miPopMenuAction = 1
-        timerPopMenu.Interval = miSizeAdjust_Toolbar
+        timerPopMenu.Interval = 10
         timerPopMenu.Enabled = True
     End Sub
 

@@ -650,8 +650,8 @@ Partial Public Class DbmainFrm
                 If (Not ((iX = mSave_X) And (iY = mSave_Y))) Then
                     myButtonPadMove(iX, iY)
 
-                    ' Yields miSizeAdjust_Toolbar times so the pad repaints during the drag.
-                    For i As Integer = 1 To miSizeAdjust_Toolbar
+                    ' Yields 10 times so the pad repaints during the drag.
+                    For i As Integer = 1 To 10
                         Application.DoEvents()
                     Next
                 End If
@@ -688,7 +688,7 @@ Partial Public Class DbmainFrm
         On Error Resume Next
 
         timerButtonPad.Tag = sCommand
-        timerButtonPad.Interval = miSizeAdjust_Toolbar
+        timerButtonPad.Interval = 10
         timerButtonPad.Enabled = True
 
         Return ""

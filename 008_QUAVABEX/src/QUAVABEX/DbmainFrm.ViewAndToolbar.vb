@@ -473,7 +473,7 @@ Partial Public Class DbmainFrm
     Private Sub timerStartup_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles timerStartup.Tick
         On Error Resume Next
         timerStartup.Enabled = False
-        ' This polls until the form is visible, re-arming itself at miSizeAdjust_Toolbar
+        ' This polls until the form is visible, re-arming itself at 10
         ' milliseconds, and only then applies MinOnStartup.
         If Me.Visible Then
             'done
@@ -481,7 +481,7 @@ Partial Public Class DbmainFrm
                 Me.WindowState = FormWindowState.Minimized
             End If
         Else
-            timerStartup.Interval = miSizeAdjust_Toolbar
+            timerStartup.Interval = 10
             timerStartup.Enabled = True
         End If
     End Sub
@@ -722,7 +722,7 @@ Partial Public Class DbmainFrm
                 mTextSizeForm = New frmTextSize
                 ' TopLevel must be False before a Form can be added to Controls as a child.
                 mTextSizeForm.TopLevel = False
-                mTextSizeForm.SetupForm(miSRTextSize, miSizeAdjust_Toolbar)
+                mTextSizeForm.SetupForm(miSRTextSize, 10)
                 ' The picker is centred in the main window using integer division.
                 mTextSizeForm.Top = (Me.Height - mTextSizeForm.Height) \ 2
                 mTextSizeForm.Left = (Me.Width - mTextSizeForm.Width) \ 2
