@@ -104,7 +104,7 @@ Partial Public Class DbmainFrm
         End Try
     End Sub
 
-    Private fp As Boolean
+    Private mbInTabSearch As Boolean
     Private Sub TabPic0_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TabPic0.MouseUp
         On Error Resume Next
         Dim lTabX As Integer
@@ -137,10 +137,10 @@ Partial Public Class DbmainFrm
                                     .Refresh()
                                 End If
 
-                                ' fp guards against a second search starting while one is running.
+                                ' mbInTabSearch guards against a second search starting while one is running.
                                 ' The wait pumps messages for up to 500 ms, so other UI events can
                                 ' run inside this handler.
-                                If fp OrElse myIAmConnectedWithWait(500) Then
+                                If mbInTabSearch OrElse myIAmConnectedWithWait(500) Then
                                     SetStatusBar("No search was done.  Try again. (3)")
                                     Exit Sub
                                 Else
@@ -149,11 +149,11 @@ Partial Public Class DbmainFrm
                                 Cursor.Current = Cursors.WaitCursor
 
                                 ' On Error Resume Next is in force, so if the search throws,
-                                ' execution still reaches the lines that clear fp and restore the
+                                ' execution still reaches the lines that clear mbInTabSearch and restore the
                                 ' cursor.
-                                fp = True
+                                mbInTabSearch = True
                                 SearchAtoZTab(Me, (e.Button = MouseButtons.Left))
-                                fp = False
+                                mbInTabSearch = False
                                 Cursor.Current = Cursors.Default
                                 Exit Sub
                             Else
@@ -473,7 +473,7 @@ Partial Public Class DbmainFrm
     Private Sub timerStartup_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles timerStartup.Tick
         On Error Resume Next
         timerStartup.Enabled = False
-        ' This polls until the form is visible, re-arming itself at miSizeAdjust_Toolbar
+        ' This polls until the form is visible, re-arming itself at 10
         ' milliseconds, and only then applies MinOnStartup.
         If Me.Visible Then
             'done
@@ -481,7 +481,7 @@ Partial Public Class DbmainFrm
                 Me.WindowState = FormWindowState.Minimized
             End If
         Else
-            timerStartup.Interval = miSizeAdjust_Toolbar
+            timerStartup.Interval = 10
             timerStartup.Enabled = True
         End If
     End Sub
@@ -722,7 +722,7 @@ Partial Public Class DbmainFrm
                 mTextSizeForm = New frmTextSize
                 ' TopLevel must be False before a Form can be added to Controls as a child.
                 mTextSizeForm.TopLevel = False
-                mTextSizeForm.SetupForm(miSRTextSize, miSizeAdjust_Toolbar)
+                mTextSizeForm.SetupForm(miSRTextSize, 10)
                 ' The picker is centred in the main window using integer division.
                 mTextSizeForm.Top = (Me.Height - mTextSizeForm.Height) \ 2
                 mTextSizeForm.Left = (Me.Width - mTextSizeForm.Width) \ 2
