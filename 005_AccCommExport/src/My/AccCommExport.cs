@@ -638,8 +638,8 @@ namespace AccCommExport
             {
                 if (FindApp.IsIconic(hWnd))
                 {
-                    IntPtr intPtr = new IntPtr(61728);
-                    FindApp.SendMessage(hWnd, 274, intPtr, IntPtr.Zero);
+                    IntPtr intPtr = new IntPtr(SC_RESTORE);
+                    FindApp.SendMessage(hWnd, WM_SYSCOMMAND, intPtr, IntPtr.Zero);
                 }
             }
             catch (Exception ex)
