@@ -47,14 +47,13 @@ namespace AccCommExport
             try
             {
                 ShellApp shellApp = new ShellApp();
-                ShellApp shellApp2 = shellApp;
-                shellApp2.FileName = FileName;
-                shellApp2.Params = Params;
-                shellApp2.WorkingDirectory = WorkingDirectory;
-                shellApp2.Minimized = Minimized;
-                shellApp2.WaitForInputIdle = WaitForInputIdle;
-                num = shellApp2.ShellExecuteOpen();
-                shellApp2 = null;
+                shellApp.FileName = FileName;
+                shellApp.Params = Params;
+                shellApp.WorkingDirectory = WorkingDirectory;
+                shellApp.Minimized = Minimized;
+                shellApp.WaitForInputIdle = WaitForInputIdle;
+                num = shellApp.ShellExecuteOpen();
+                shellApp = null;
             }
             catch (Exception ex)
             {
@@ -76,15 +75,14 @@ namespace AccCommExport
             try
             {
                 FindApp findApp = new FindApp();
-                FindApp findApp2 = findApp;
-                findApp2.AppExeFile = AppExeFile;
-                findApp2.AppActivation = AppActivation;
-                num = findApp2.FindAppByExe();
+                findApp.AppExeFile = AppExeFile;
+                findApp.AppActivation = AppActivation;
+                num = findApp.FindAppByExe();
                 // FindApp returns 0 whether or not a match exists, so AppIsFound is what separates
                 // 0 (found) from 1 (not found).
                 if (num == 0)
                 {
-                    if (!findApp2.AppIsFound)
+                    if (!findApp.AppIsFound)
                     {
                         num = 1;
                     }
@@ -93,12 +91,11 @@ namespace AccCommExport
                 {
                     num = 0 - num;
                 }
-                findApp2 = null;
+                findApp = null;
             }
             catch (Exception ex3)
             {
                 ProjectData.SetProjectError(ex3);
-                Exception ex = ex3;
                 num = -441;
                 ProjectData.ClearProjectError();
             }
@@ -115,13 +112,12 @@ namespace AccCommExport
             try
             {
                 FindApp findApp = new FindApp();
-                FindApp findApp2 = findApp;
-                findApp2.AppTitle = AppTitle;
-                findApp2.AppActivation = AppActivation;
-                num = findApp2.FindAppByTitle();
+                findApp.AppTitle = AppTitle;
+                findApp.AppActivation = AppActivation;
+                num = findApp.FindAppByTitle();
                 if (num == 0)
                 {
-                    if (!findApp2.AppIsFound)
+                    if (!findApp.AppIsFound)
                     {
                         num = 1;
                     }
@@ -130,12 +126,11 @@ namespace AccCommExport
                 {
                     num = 0 - num;
                 }
-                findApp2 = null;
+                findApp = null;
             }
             catch (Exception ex3)
             {
                 ProjectData.SetProjectError(ex3);
-                Exception ex = ex3;
                 num = -442;
                 ProjectData.ClearProjectError();
             }
@@ -154,37 +149,35 @@ namespace AccCommExport
             try
             {
                 OAConnector oaconnector = new OAConnector();
-                OAConnector oaconnector2 = oaconnector;
-                oaconnector2.ConnectTo = ConnectTo;
-                oaconnector2.Sender = Sender;
+                oaconnector.ConnectTo = ConnectTo;
+                oaconnector.Sender = Sender;
                 // All three values must be set before ExecuteCommand. It validates them in this
                 // order and reports the first one that is missing.
-                oaconnector2.RequestType = RequestType;
-                num = oaconnector2.ExecuteCommand(Command);
+                oaconnector.RequestType = RequestType;
+                num = oaconnector.ExecuteCommand(Command);
                 // A zero code with ConnectionFailed set is still treated as a failure, and is
                 // reported with the fixed text "Connection Failed".
                 if (num == 0)
                 {
-                    if (oaconnector2.ConnectionFailed)
+                    if (oaconnector.ConnectionFailed)
                     {
                         num = 1;
                         text = "Connection Failed";
                     }
                     else
                     {
-                        result = oaconnector2.Result;
+                        result = oaconnector.Result;
                     }
                 }
                 else
                 {
-                    text = oaconnector2.ErrorDescription;
+                    text = oaconnector.ErrorDescription;
                 }
-                oaconnector2 = null;
+                oaconnector = null;
             }
             catch (Exception ex3)
             {
                 ProjectData.SetProjectError(ex3);
-                Exception ex = ex3;
                 num = -442;
                 ProjectData.ClearProjectError();
             }
@@ -514,10 +507,9 @@ namespace AccCommExport
                     catch (Exception ex)
                     {
                         ProjectData.SetProjectError(ex);
-                        Exception ex2 = ex;
                         if (this.mbDoDebug)
                         {
-                            Interaction.MsgBox("FindAppByExe ignored error: " + ex2.ToString(), MsgBoxStyle.OkOnly, null);
+                            Interaction.MsgBox("FindAppByExe ignored error: " + ex.ToString(), MsgBoxStyle.OkOnly, null);
                         }
                         ProjectData.ClearProjectError();
                     }
@@ -526,8 +518,7 @@ namespace AccCommExport
             catch (Exception ex3)
             {
                 ProjectData.SetProjectError(ex3);
-                Exception ex4 = ex3;
-                this.msErrorDescription = "FindAppByExe error: " + ex4.ToString();
+                this.msErrorDescription = "FindAppByExe error: " + ex3.ToString();
                 result = -441;
                 if (this.mbDoDebug)
                 {
@@ -592,10 +583,9 @@ namespace AccCommExport
                     catch (Exception ex)
                     {
                         ProjectData.SetProjectError(ex);
-                        Exception ex2 = ex;
                         if (this.mbDoDebug)
                         {
-                            Interaction.MsgBox("FindAppByTitle ignored error: " + ex2.ToString(), MsgBoxStyle.OkOnly, null);
+                            Interaction.MsgBox("FindAppByTitle ignored error: " + ex.ToString(), MsgBoxStyle.OkOnly, null);
                         }
                         ProjectData.ClearProjectError();
                     }
@@ -610,8 +600,7 @@ namespace AccCommExport
             catch (Exception ex3)
             {
                 ProjectData.SetProjectError(ex3);
-                Exception ex4 = ex3;
-                this.msErrorDescription = "FindAppByTitle error: " + ex4.ToString();
+                this.msErrorDescription = "FindAppByTitle error: " + ex3.ToString();
                 result = -442;
                 if (this.mbDoDebug)
                 {
@@ -638,8 +627,7 @@ namespace AccCommExport
             {
                 if (FindApp.IsIconic(hWnd))
                 {
-                    IntPtr intPtr = new IntPtr(SC_RESTORE);
-                    FindApp.SendMessage(hWnd, WM_SYSCOMMAND, intPtr, IntPtr.Zero);
+                    FindApp.SendMessage(hWnd, WM_SYSCOMMAND, new IntPtr(SC_RESTORE), IntPtr.Zero);
                 }
             }
             catch (Exception ex)
@@ -721,9 +709,8 @@ namespace AccCommExport
                     result = true;
                     return result;
                 }
-                IntPtr hWnd2 = hWnd;
                 uint processID;
-                FindApp.GetWindowThreadProcessId(hWnd2, out processID);
+                FindApp.GetWindowThreadProcessId(hWnd, out processID);
                 if (processID!=this.currentProcessID)
                 {
                     result = true;
@@ -732,10 +719,8 @@ namespace AccCommExport
                 // GetWindowText counts the terminating null in its buffer size, so maxCount is the
                 // title length plus 1. For example, a title of length 5 passes 6.
                 StringBuilder stringBuilder = new StringBuilder(windowTextLength);
-                IntPtr hWnd3 = hWnd;
-                StringBuilder lpString = stringBuilder;
                 int maxCount = checked(windowTextLength+1);
-                FindApp.GetWindowText(hWnd3, lpString, maxCount);
+                FindApp.GetWindowText(hWnd, stringBuilder, maxCount);
                 this.dictWindows.Add(hWnd, stringBuilder.ToString());
             }
             result = true;
@@ -812,7 +797,6 @@ namespace AccCommExport
                 catch (Exception ex)
                 {
                     ProjectData.SetProjectError(ex);
-                    Exception ex2 = ex;
                     ProjectData.ClearProjectError();
                 }
             }
@@ -922,7 +906,6 @@ namespace AccCommExport
                     catch (Exception ex)
                     {
                         ProjectData.SetProjectError(ex);
-                        Exception ex2 = ex;
                         this.mbConnectionFailed = true;
                         num = -101;
                         this.msErrorDescription = string.Concat(new string[]
@@ -930,7 +913,7 @@ namespace AccCommExport
                             "Unable to connect to the server ",
                             this.msConnectTo,
                             ". ",
-                            ex2.ToString()
+                            ex.ToString()
                         });
                         ProjectData.ClearProjectError();
                     }
@@ -969,14 +952,13 @@ namespace AccCommExport
                     catch (Exception ex3)
                     {
                         ProjectData.SetProjectError(ex3);
-                        Exception ex4 = ex3;
                         num = -102;
                         this.msErrorDescription = string.Concat(new string[]
                         {
                             "Unable to read from the server ",
                             this.msConnectTo,
                             ". ",
-                            ex4.ToString()
+                            ex3.ToString()
                         });
                         ProjectData.ClearProjectError();
                     }
@@ -993,7 +975,6 @@ namespace AccCommExport
                     catch (Exception ex5)
                     {
                         ProjectData.SetProjectError(ex5);
-                        Exception ex6 = ex5;
                         ProjectData.ClearProjectError();
                     }
                 }
@@ -1004,8 +985,7 @@ namespace AccCommExport
             catch (Exception ex7)
             {
                 ProjectData.SetProjectError(ex7);
-                Exception ex8 = ex7;
-                this.msErrorDescription = "AccPipeClient: Unable to execute command. " + ex8.ToString();
+                this.msErrorDescription = "AccPipeClient: Unable to execute command. " + ex7.ToString();
                 num = -501;
                 ProjectData.ClearProjectError();
                 return num;
