@@ -43,7 +43,7 @@ namespace AccCommExport
         /// </summary>
         public static int ShellExecuteOpen(string FileName, string Params, string WorkingDirectory, bool Minimized, int WaitForInputIdle)
         {
-            int num = 0;
+            int retCode = 0;
             try
             {
                 ShellApp shellApp = new ShellApp();
@@ -52,16 +52,16 @@ namespace AccCommExport
                 shellApp.WorkingDirectory = WorkingDirectory;
                 shellApp.Minimized = Minimized;
                 shellApp.WaitForInputIdle = WaitForInputIdle;
-                num = shellApp.ShellExecuteOpen();
+                retCode = shellApp.ShellExecuteOpen();
                 shellApp = null;
             }
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                num = -101;
+                retCode = -101;
                 ProjectData.ClearProjectError();
             }
-            return num;
+            return retCode;
         }
 
         /// <summary>
@@ -71,35 +71,35 @@ namespace AccCommExport
         /// </summary>
         public static int FindAppByExe(string AppExeFile, bool AppActivation)
         {
-            int num = 0;
+            int retCode = 0;
             try
             {
                 FindApp findApp = new FindApp();
                 findApp.AppExeFile = AppExeFile;
                 findApp.AppActivation = AppActivation;
-                num = findApp.FindAppByExe();
+                retCode = findApp.FindAppByExe();
                 // FindApp returns 0 whether or not a match exists, so AppIsFound is what separates
                 // 0 (found) from 1 (not found).
-                if (num == 0)
+                if (retCode == 0)
                 {
                     if (!findApp.AppIsFound)
                     {
-                        num = 1;
+                        retCode = 1;
                     }
                 }
-                else if (num > 0)
+                else if (retCode > 0)
                 {
-                    num = 0 - num;
+                    retCode = 0 - retCode;
                 }
                 findApp = null;
             }
             catch (Exception ex3)
             {
                 ProjectData.SetProjectError(ex3);
-                num = -441;
+                retCode = -441;
                 ProjectData.ClearProjectError();
             }
-            return num;
+            return retCode;
         }
 
         /// <summary>
@@ -108,33 +108,33 @@ namespace AccCommExport
         /// </summary>
         public static int FindAppByTitle(string AppTitle, bool AppActivation)
         {
-            int num = 0;
+            int retCode = 0;
             try
             {
                 FindApp findApp = new FindApp();
                 findApp.AppTitle = AppTitle;
                 findApp.AppActivation = AppActivation;
-                num = findApp.FindAppByTitle();
-                if (num == 0)
+                retCode = findApp.FindAppByTitle();
+                if (retCode == 0)
                 {
                     if (!findApp.AppIsFound)
                     {
-                        num = 1;
+                        retCode = 1;
                     }
                 }
-                else if (num > 0)
+                else if (retCode > 0)
                 {
-                    num = 0 - num;
+                    retCode = 0 - retCode;
                 }
                 findApp = null;
             }
             catch (Exception ex3)
             {
                 ProjectData.SetProjectError(ex3);
-                num = -442;
+                retCode = -442;
                 ProjectData.ClearProjectError();
             }
-            return num;
+            return retCode;
         }
 
         /// <summary>
@@ -143,9 +143,9 @@ namespace AccCommExport
         /// </summary>
         public static string ExecuteCommand(string ConnectTo, string Sender, string Command, string RequestType)
         {
-            int num = 0;
+            int retCode = 0;
             string result = "";
-            string text = "";
+            string errDesc = "";
             try
             {
                 OAConnector oaconnector = new OAConnector();
@@ -154,15 +154,15 @@ namespace AccCommExport
                 // All three values must be set before ExecuteCommand. It validates them in this
                 // order and reports the first one that is missing.
                 oaconnector.RequestType = RequestType;
-                num = oaconnector.ExecuteCommand(Command);
+                retCode = oaconnector.ExecuteCommand(Command);
                 // A zero code with ConnectionFailed set is still treated as a failure, and is
                 // reported with the fixed text "Connection Failed".
-                if (num == 0)
+                if (retCode == 0)
                 {
                     if (oaconnector.ConnectionFailed)
                     {
-                        num = 1;
-                        text = "Connection Failed";
+                        retCode = 1;
+                        errDesc = "Connection Failed";
                     }
                     else
                     {
@@ -171,21 +171,21 @@ namespace AccCommExport
                 }
                 else
                 {
-                    text = oaconnector.ErrorDescription;
+                    errDesc = oaconnector.ErrorDescription;
                 }
                 oaconnector = null;
             }
             catch (Exception ex3)
             {
                 ProjectData.SetProjectError(ex3);
-                num = -442;
+                retCode = -442;
                 ProjectData.ClearProjectError();
             }
             finally
             {
-                if (num != 0)
+                if (retCode != 0)
                 {
-                    result = text.StartsWith("ERROR:") ? text : "ERROR:" + text;
+                    result = errDesc.StartsWith("ERROR:") ? errDesc : "ERROR:" + errDesc;
                 }
             }
             return result;
@@ -865,10 +865,10 @@ namespace AccCommExport
         /// </summary>
         public int ExecuteCommand(string sCommand)
         {
-            bool flag = false;
-            int num = 0;
+            bool pipeCreated = false;
+            int retCode = 0;
             NamedPipeClientStream namedPipeClientStream = null;
-            flag = false;
+            pipeCreated = false;
             StreamString streamString = null;
             this.msErrorDescription = "";
             this.mbConnectionFailed = false;
@@ -876,30 +876,30 @@ namespace AccCommExport
             {
                 if (this.msConnectTo.Length==0)
                 {
-                    num = -201;
+                    retCode = -201;
                     this.msErrorDescription = "ConnectTo value is missing.";
                 }
                 else if (this.msSender.Length == 0)
                 {
-                    num = -202;
+                    retCode = -202;
                     this.msErrorDescription = "Sender value is missing.";
                 }
                 else if (this.msRequestType.Length == 0)
                 {
-                    num = -203;
+                    retCode = -203;
                     this.msErrorDescription = "RequestType value is missing.";
                 }
                 else if (this.msPipeName.Length == 0)
                 {
-                    num = -204;
+                    retCode = -204;
                     this.msErrorDescription = "ConnectTo value is invalid: " + this.msConnectTo;
                 }
-                if (num==0)
+                if (retCode==0)
                 {
                     try
                     {
                         namedPipeClientStream = new NamedPipeClientStream(".", this.msPipeName, PipeDirection.InOut, PipeOptions.None);
-                        flag = true;
+                        pipeCreated = true;
                         // Waits at most 1000 ms for the server pipe to become available.
                         namedPipeClientStream.Connect(1000);
                     }
@@ -907,7 +907,7 @@ namespace AccCommExport
                     {
                         ProjectData.SetProjectError(ex);
                         this.mbConnectionFailed = true;
-                        num = -101;
+                        retCode = -101;
                         this.msErrorDescription = string.Concat(new string[]
                         {
                             "Unable to connect to the server ",
@@ -918,7 +918,7 @@ namespace AccCommExport
                         ProjectData.ClearProjectError();
                     }
                 }
-                if (num == 0)
+                if (retCode == 0)
                 {
                     try
                     {
@@ -945,14 +945,14 @@ namespace AccCommExport
                         }
                         else
                         {
-                            num = -103;
+                            retCode = -103;
                             this.msErrorDescription = "Unable to verify the server " + this.msConnectTo + ".";
                         }
                     }
                     catch (Exception ex3)
                     {
                         ProjectData.SetProjectError(ex3);
-                        num = -102;
+                        retCode = -102;
                         this.msErrorDescription = string.Concat(new string[]
                         {
                             "Unable to read from the server ",
@@ -963,11 +963,11 @@ namespace AccCommExport
                         ProjectData.ClearProjectError();
                     }
                 }
-                if (num==0)
+                if (retCode==0)
                 {
                     try
                     {
-                        if (flag)
+                        if (pipeCreated)
                         {
                             namedPipeClientStream.Close();
                         }
@@ -980,15 +980,15 @@ namespace AccCommExport
                 }
                 streamString = null;
                 namedPipeClientStream = null;
-                return num;
+                return retCode;
             }
             catch (Exception ex7)
             {
                 ProjectData.SetProjectError(ex7);
                 this.msErrorDescription = "AccPipeClient: Unable to execute command. " + ex7.ToString();
-                num = -501;
+                retCode = -501;
                 ProjectData.ClearProjectError();
-                return num;
+                return retCode;
             }
         }
     }
@@ -1011,16 +1011,16 @@ namespace AccCommExport
 
         public string ReadString()
         {
-            int num = 0;
+            int len = 0;
             checked
             {
                 // ReadByte returns -1 at end of stream, which affects the computed length. Under
                 // checked, a negative length makes CreateInstance throw.
-                num=this.ioStream.ReadByte() * 256;
-                num+=this.ioStream.ReadByte();
-                Array array = Array.CreateInstance(typeof(byte), num);
+                len=this.ioStream.ReadByte() * 256;
+                len+=this.ioStream.ReadByte();
+                Array array = Array.CreateInstance(typeof(byte), len);
                 // A pipe read may return fewer bytes than asked: read until the stated length has come.
-                for (int got = 0, n; got < num && (n = this.ioStream.Read((byte[])array, got, num - got)) > 0; got += n) { }
+                for (int got = 0, n; got < len && (n = this.ioStream.Read((byte[])array, got, len - got)) > 0; got += n) { }
                 return this.streamEncoding.GetString((byte[])array);
             }
         }
@@ -1030,14 +1030,14 @@ namespace AccCommExport
             checked
             {
                 byte[] bytes = this.streamEncoding.GetBytes(outString);
-                int num = bytes.Length;
+                int len = bytes.Length;
 				// The length prefix holds at most 65535.
-				if (num>65535)
+				if (len>65535)
 				{
-					num=65535;
+					len=65535;
 				}
-				this.ioStream.WriteByte((byte)(num/256));
-                this.ioStream.WriteByte((byte)(num&255));
+				this.ioStream.WriteByte((byte)(len/256));
+                this.ioStream.WriteByte((byte)(len&255));
                 this.ioStream.Write(bytes, 0, bytes.Length);
                 this.ioStream.Flush();
                 return bytes.Length+2;
