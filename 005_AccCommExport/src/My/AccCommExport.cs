@@ -695,26 +695,22 @@ namespace AccCommExport
         /// </summary>
         private bool enumWindowsInternal(IntPtr hWnd, int lParam)
         {
-            bool result;
             if (hWnd!=hShellWindow)
             {
                 if (!FindApp.IsWindowVisible(hWnd))
                 {
-                    result = true;
-                    return result;
+                    return true;
                 }
                 int windowTextLength = FindApp.GetWindowTextLength(hWnd);
                 if (windowTextLength==0)
                 {
-                    result = true;
-                    return result;
+                    return true;
                 }
                 uint processID;
                 FindApp.GetWindowThreadProcessId(hWnd, out processID);
                 if (processID!=this.currentProcessID)
                 {
-                    result = true;
-                    return result;
+                    return true;
                 }
                 // GetWindowText counts the terminating null in its buffer size, so maxCount is the
                 // title length plus 1. For example, a title of length 5 passes 6.
@@ -723,8 +719,7 @@ namespace AccCommExport
                 FindApp.GetWindowText(hWnd, stringBuilder, maxCount);
                 this.dictWindows.Add(hWnd, stringBuilder.ToString());
             }
-            result = true;
-            return result;
+            return true;
         }
 
         private delegate bool EnumWindowsProc(IntPtr hWnd, int lParam);
