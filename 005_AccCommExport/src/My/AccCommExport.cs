@@ -863,7 +863,6 @@ namespace AccCommExport
             bool pipeCreated = false;
             int retCode = 0;
             NamedPipeClientStream namedPipeClientStream = null;
-            pipeCreated = false;
             StreamString streamString = null;
             this.msErrorDescription = "";
             this.mbConnectionFailed = false;
