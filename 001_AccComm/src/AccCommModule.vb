@@ -8,9 +8,9 @@ Public Module AccCommModule
     Public Sub ActivateMe()
         ' Lets the window title attempt still run when activation by process Id fails.
         On Error Resume Next
-        Dim clsA As Process = Process.GetCurrentProcess
-        AppActivate(clsA.Id)
-        AppActivate(clsA.MainWindowTitle)
+        Dim oCurrentProcess As Process = Process.GetCurrentProcess
+        AppActivate(oCurrentProcess.Id)
+        AppActivate(oCurrentProcess.MainWindowTitle)
     End Sub
 
     Public Sub SleepMe(ByVal iTimeInMilli As Integer) ' This makes app to be in SLEEP MODE
