@@ -15,8 +15,8 @@ Public Class frmDpiTest
             Me.WindowState = FormWindowState.Maximized
             Application.DoEvents()
 
-            Dim iNormal As Integer = Me.Width
-            bSuccess = iMaximized.Equals(iNormal)
+            Dim iReMaximized As Integer = Me.Width
+            bSuccess = iMaximized.Equals(iReMaximized)
 
         Catch
         End Try
