@@ -8,7 +8,7 @@ Public Class frmDpiTest
         Dim bSuccess As Boolean = True
         Try
             Dim iMaximized As Integer = Me.Width
-            Me.myTest()
+            Me.myLoadWpfControl()
 
             Me.WindowState = FormWindowState.Normal
             Application.DoEvents()
@@ -23,7 +23,7 @@ Public Class frmDpiTest
 
         Return bSuccess
     End Function
-    Private Sub myTest()
+    Private Sub myLoadWpfControl()
         Dim oCtl As System.Windows.Controls.Control
         oCtl = New System.Windows.Controls.Control
     End Sub
