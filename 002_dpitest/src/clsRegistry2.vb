@@ -75,14 +75,12 @@ Err_IsKeyValueSet:
     Public Function GetKeyValue(ByVal KeyName As String, ByVal ValueName As String, ByRef ValueData As String, Optional ByVal sDefault As String = "") As Boolean
         On Error GoTo Err_GetKeyValue
         GetKeyValue = False
-        Dim sData As String = ""
         ValueData = ""
 
         If IsValidKeyName(KeyName) Then
             If IsKeyValueSet(KeyName, ValueName) Then
                 ' ToString turns non-string data into text, e.g. a DWORD 1 becomes "1".
-                sData = My.Computer.Registry.GetValue(msKeyRoot & mcKeySeparator & KeyName, ValueName, sDefault).ToString()
-                ValueData = sData
+                ValueData = My.Computer.Registry.GetValue(msKeyRoot & mcKeySeparator & KeyName, ValueName, sDefault).ToString()
             Else
                 ValueData = sDefault
             End If
@@ -101,7 +99,6 @@ Err_GetKeyValue:
 
     Public Function GetKeyValueInt(ByVal KeyName As String, ByVal ValueName As String, ByRef ValueData As Integer, Optional ByVal iDefault As Integer = 0) As Boolean
         On Error GoTo Err_GetKeyValueInt
-        Dim iData As Integer = 0
         GetKeyValueInt = False
         ValueData = 0
 
@@ -109,8 +106,7 @@ Err_GetKeyValue:
             ' A missing value yields iDefault. Val takes the leading number, e.g. "12abc" gives 12
             ' and "abc" gives 0. CInt raises beyond the Integer range, which is caught and leaves
             ' ValueData 0.
-            iData = CInt(Val(My.Computer.Registry.GetValue(msKeyRoot & mcKeySeparator & KeyName, ValueName, iDefault)))
-            ValueData = iData
+            ValueData = CInt(Val(My.Computer.Registry.GetValue(msKeyRoot & mcKeySeparator & KeyName, ValueName, iDefault)))
             GetKeyValueInt = True
         Else
             msErrorDescription = "KeyName is not valid: " & KeyName
