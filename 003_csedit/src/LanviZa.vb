@@ -28,15 +28,15 @@ Public Class LanviZa
     End Function
 
     Public Shared Function IsBase64String(ByVal value As String) As Boolean
-        Dim bError As Boolean = False
+        Dim bIsBase64 As Boolean = False
 
         Try
             Convert.FromBase64String(value)
-            bError = True
+            bIsBase64 = True
         Catch
         End Try
 
-        Return bError
+        Return bIsBase64
     End Function
 
     ' Create a 3DES key and IV then decrypt 
