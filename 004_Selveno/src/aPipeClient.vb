@@ -443,9 +443,9 @@ Public MustInherit Class AccPipeClient
             Dim len As Integer
             ' ReadByte returns -1 at end of stream, which makes len negative and yields an empty
             ' string.
-            len = CInt(Fix(ioStream.ReadByte() * 256))
+            len = ioStream.ReadByte() * 256
             If len >= 0 Then
-                len += CInt(Fix(ioStream.ReadByte()))
+                len += ioStream.ReadByte()
                 If len > 0 Then
                     Dim inBuffer(len - 1) As Byte
                     ' A pipe read may return fewer bytes than asked: read until the stated length has come.
@@ -467,9 +467,9 @@ Public MustInherit Class AccPipeClient
 
         Public Function WriteString(ByVal outString As String) As Integer
             Dim outBuffer() As Byte = streamEncoding.GetBytes(outString)
-            Dim len As Integer = CInt(outBuffer.Length)
+            Dim len As Integer = outBuffer.Length
             If len > UInt16.MaxValue Then
-                len = CInt(UInt16.MaxValue)
+                len = UInt16.MaxValue
             End If
             ioStream.WriteByte(CType(len \ 256, Byte))
             ioStream.WriteByte(CType(len And 255, Byte))
