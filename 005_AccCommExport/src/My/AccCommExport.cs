@@ -1012,10 +1012,10 @@ namespace AccCommExport
                 // checked, a negative length makes CreateInstance throw.
                 len=this.ioStream.ReadByte() * 256;
                 len+=this.ioStream.ReadByte();
-                Array array = Array.CreateInstance(typeof(byte), len);
+                byte[] array = (byte[])Array.CreateInstance(typeof(byte), len);
                 // A pipe read may return fewer bytes than asked: read until the stated length has come.
-                for (int got = 0, n; got < len && (n = this.ioStream.Read((byte[])array, got, len - got)) > 0; got += n) { }
-                return this.streamEncoding.GetString((byte[])array);
+                for (int got = 0, n; got < len && (n = this.ioStream.Read(array, got, len - got)) > 0; got += n) { }
+                return this.streamEncoding.GetString(array);
             }
         }
 
