@@ -926,7 +926,7 @@ namespace AccCommExport
                             // inside the command is sent unchanged.
                             streamString.WriteString(string.Concat(new string[]
                             {
-                                Conversions.ToString('\0'),
+                                "\0",
                                 mainModule.ModuleName,
                                 ":",
                                 this.msSender,
