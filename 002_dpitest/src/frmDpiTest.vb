@@ -8,22 +8,22 @@ Public Class frmDpiTest
         Dim bSuccess As Boolean = True
         Try
             Dim iMaximized As Integer = Me.Width
-            Me.myTest()
+            Me.myLoadWpfControl()
 
             Me.WindowState = FormWindowState.Normal
             Application.DoEvents()
             Me.WindowState = FormWindowState.Maximized
             Application.DoEvents()
 
-            Dim iNormal As Integer = Me.Width
-            bSuccess = iMaximized.Equals(iNormal)
+            Dim iReMaximized As Integer = Me.Width
+            bSuccess = iMaximized.Equals(iReMaximized)
 
         Catch
         End Try
 
         Return bSuccess
     End Function
-    Private Sub myTest()
+    Private Sub myLoadWpfControl()
         Dim oCtl As System.Windows.Controls.Control
         oCtl = New System.Windows.Controls.Control
     End Sub

@@ -43,26 +43,25 @@ namespace AccCommExport
         /// </summary>
         public static int ShellExecuteOpen(string FileName, string Params, string WorkingDirectory, bool Minimized, int WaitForInputIdle)
         {
-            int num = 0;
+            int retCode = 0;
             try
             {
                 ShellApp shellApp = new ShellApp();
-                ShellApp shellApp2 = shellApp;
-                shellApp2.FileName = FileName;
-                shellApp2.Params = Params;
-                shellApp2.WorkingDirectory = WorkingDirectory;
-                shellApp2.Minimized = Minimized;
-                shellApp2.WaitForInputIdle = WaitForInputIdle;
-                num = shellApp2.ShellExecuteOpen();
-                shellApp2 = null;
+                shellApp.FileName = FileName;
+                shellApp.Params = Params;
+                shellApp.WorkingDirectory = WorkingDirectory;
+                shellApp.Minimized = Minimized;
+                shellApp.WaitForInputIdle = WaitForInputIdle;
+                retCode = shellApp.ShellExecuteOpen();
+                shellApp = null;
             }
             catch (Exception ex)
             {
                 ProjectData.SetProjectError(ex);
-                num = -101;
+                retCode = -101;
                 ProjectData.ClearProjectError();
             }
-            return num;
+            return retCode;
         }
 
         /// <summary>
@@ -72,37 +71,35 @@ namespace AccCommExport
         /// </summary>
         public static int FindAppByExe(string AppExeFile, bool AppActivation)
         {
-            int num = 0;
+            int retCode = 0;
             try
             {
                 FindApp findApp = new FindApp();
-                FindApp findApp2 = findApp;
-                findApp2.AppExeFile = AppExeFile;
-                findApp2.AppActivation = AppActivation;
-                num = findApp2.FindAppByExe();
+                findApp.AppExeFile = AppExeFile;
+                findApp.AppActivation = AppActivation;
+                retCode = findApp.FindAppByExe();
                 // FindApp returns 0 whether or not a match exists, so AppIsFound is what separates
                 // 0 (found) from 1 (not found).
-                if (num == 0)
+                if (retCode == 0)
                 {
-                    if (!findApp2.AppIsFound)
+                    if (!findApp.AppIsFound)
                     {
-                        num = 1;
+                        retCode = 1;
                     }
                 }
-                else if (num > 0)
+                else if (retCode > 0)
                 {
-                    num = 0 - num;
+                    retCode = 0 - retCode;
                 }
-                findApp2 = null;
+                findApp = null;
             }
             catch (Exception ex3)
             {
                 ProjectData.SetProjectError(ex3);
-                Exception ex = ex3;
-                num = -441;
+                retCode = -441;
                 ProjectData.ClearProjectError();
             }
-            return num;
+            return retCode;
         }
 
         /// <summary>
@@ -111,35 +108,33 @@ namespace AccCommExport
         /// </summary>
         public static int FindAppByTitle(string AppTitle, bool AppActivation)
         {
-            int num = 0;
+            int retCode = 0;
             try
             {
                 FindApp findApp = new FindApp();
-                FindApp findApp2 = findApp;
-                findApp2.AppTitle = AppTitle;
-                findApp2.AppActivation = AppActivation;
-                num = findApp2.FindAppByTitle();
-                if (num == 0)
+                findApp.AppTitle = AppTitle;
+                findApp.AppActivation = AppActivation;
+                retCode = findApp.FindAppByTitle();
+                if (retCode == 0)
                 {
-                    if (!findApp2.AppIsFound)
+                    if (!findApp.AppIsFound)
                     {
-                        num = 1;
+                        retCode = 1;
                     }
                 }
-                else if (num > 0)
+                else if (retCode > 0)
                 {
-                    num = 0 - num;
+                    retCode = 0 - retCode;
                 }
-                findApp2 = null;
+                findApp = null;
             }
             catch (Exception ex3)
             {
                 ProjectData.SetProjectError(ex3);
-                Exception ex = ex3;
-                num = -442;
+                retCode = -442;
                 ProjectData.ClearProjectError();
             }
-            return num;
+            return retCode;
         }
 
         /// <summary>
@@ -148,51 +143,49 @@ namespace AccCommExport
         /// </summary>
         public static string ExecuteCommand(string ConnectTo, string Sender, string Command, string RequestType)
         {
-            int num = 0;
+            int retCode = 0;
             string result = "";
-            string text = "";
+            string errDesc = "";
             try
             {
                 OAConnector oaconnector = new OAConnector();
-                OAConnector oaconnector2 = oaconnector;
-                oaconnector2.ConnectTo = ConnectTo;
-                oaconnector2.Sender = Sender;
+                oaconnector.ConnectTo = ConnectTo;
+                oaconnector.Sender = Sender;
                 // All three values must be set before ExecuteCommand. It validates them in this
                 // order and reports the first one that is missing.
-                oaconnector2.RequestType = RequestType;
-                num = oaconnector2.ExecuteCommand(Command);
+                oaconnector.RequestType = RequestType;
+                retCode = oaconnector.ExecuteCommand(Command);
                 // A zero code with ConnectionFailed set is still treated as a failure, and is
                 // reported with the fixed text "Connection Failed".
-                if (num == 0)
+                if (retCode == 0)
                 {
-                    if (oaconnector2.ConnectionFailed)
+                    if (oaconnector.ConnectionFailed)
                     {
-                        num = 1;
-                        text = "Connection Failed";
+                        retCode = 1;
+                        errDesc = "Connection Failed";
                     }
                     else
                     {
-                        result = oaconnector2.Result;
+                        result = oaconnector.Result;
                     }
                 }
                 else
                 {
-                    text = oaconnector2.ErrorDescription;
+                    errDesc = oaconnector.ErrorDescription;
                 }
-                oaconnector2 = null;
+                oaconnector = null;
             }
             catch (Exception ex3)
             {
                 ProjectData.SetProjectError(ex3);
-                Exception ex = ex3;
-                num = -442;
+                retCode = -442;
                 ProjectData.ClearProjectError();
             }
             finally
             {
-                if (num != 0)
+                if (retCode != 0)
                 {
-                    result = text.StartsWith("ERROR:") ? text : "ERROR:" + text;
+                    result = errDesc.StartsWith("ERROR:") ? errDesc : "ERROR:" + errDesc;
                 }
             }
             return result;
@@ -514,10 +507,9 @@ namespace AccCommExport
                     catch (Exception ex)
                     {
                         ProjectData.SetProjectError(ex);
-                        Exception ex2 = ex;
                         if (this.mbDoDebug)
                         {
-                            Interaction.MsgBox("FindAppByExe ignored error: " + ex2.ToString(), MsgBoxStyle.OkOnly, null);
+                            Interaction.MsgBox("FindAppByExe ignored error: " + ex.ToString(), MsgBoxStyle.OkOnly, null);
                         }
                         ProjectData.ClearProjectError();
                     }
@@ -526,8 +518,7 @@ namespace AccCommExport
             catch (Exception ex3)
             {
                 ProjectData.SetProjectError(ex3);
-                Exception ex4 = ex3;
-                this.msErrorDescription = "FindAppByExe error: " + ex4.ToString();
+                this.msErrorDescription = "FindAppByExe error: " + ex3.ToString();
                 result = -441;
                 if (this.mbDoDebug)
                 {
@@ -592,10 +583,9 @@ namespace AccCommExport
                     catch (Exception ex)
                     {
                         ProjectData.SetProjectError(ex);
-                        Exception ex2 = ex;
                         if (this.mbDoDebug)
                         {
-                            Interaction.MsgBox("FindAppByTitle ignored error: " + ex2.ToString(), MsgBoxStyle.OkOnly, null);
+                            Interaction.MsgBox("FindAppByTitle ignored error: " + ex.ToString(), MsgBoxStyle.OkOnly, null);
                         }
                         ProjectData.ClearProjectError();
                     }
@@ -610,8 +600,7 @@ namespace AccCommExport
             catch (Exception ex3)
             {
                 ProjectData.SetProjectError(ex3);
-                Exception ex4 = ex3;
-                this.msErrorDescription = "FindAppByTitle error: " + ex4.ToString();
+                this.msErrorDescription = "FindAppByTitle error: " + ex3.ToString();
                 result = -442;
                 if (this.mbDoDebug)
                 {
@@ -638,8 +627,7 @@ namespace AccCommExport
             {
                 if (FindApp.IsIconic(hWnd))
                 {
-                    IntPtr intPtr = new IntPtr(61728);
-                    FindApp.SendMessage(hWnd, 274, intPtr, IntPtr.Zero);
+                    FindApp.SendMessage(hWnd, WM_SYSCOMMAND, new IntPtr(SC_RESTORE), IntPtr.Zero);
                 }
             }
             catch (Exception ex)
@@ -707,39 +695,31 @@ namespace AccCommExport
         /// </summary>
         private bool enumWindowsInternal(IntPtr hWnd, int lParam)
         {
-            bool result;
             if (hWnd!=hShellWindow)
             {
                 if (!FindApp.IsWindowVisible(hWnd))
                 {
-                    result = true;
-                    return result;
+                    return true;
                 }
                 int windowTextLength = FindApp.GetWindowTextLength(hWnd);
                 if (windowTextLength==0)
                 {
-                    result = true;
-                    return result;
+                    return true;
                 }
-                IntPtr hWnd2 = hWnd;
                 uint processID;
-                FindApp.GetWindowThreadProcessId(hWnd2, out processID);
+                FindApp.GetWindowThreadProcessId(hWnd, out processID);
                 if (processID!=this.currentProcessID)
                 {
-                    result = true;
-                    return result;
+                    return true;
                 }
                 // GetWindowText counts the terminating null in its buffer size, so maxCount is the
                 // title length plus 1. For example, a title of length 5 passes 6.
                 StringBuilder stringBuilder = new StringBuilder(windowTextLength);
-                IntPtr hWnd3 = hWnd;
-                StringBuilder lpString = stringBuilder;
                 int maxCount = checked(windowTextLength+1);
-                FindApp.GetWindowText(hWnd3, lpString, maxCount);
+                FindApp.GetWindowText(hWnd, stringBuilder, maxCount);
                 this.dictWindows.Add(hWnd, stringBuilder.ToString());
             }
-            result = true;
-            return result;
+            return true;
         }
 
         private delegate bool EnumWindowsProc(IntPtr hWnd, int lParam);
@@ -812,7 +792,6 @@ namespace AccCommExport
                 catch (Exception ex)
                 {
                     ProjectData.SetProjectError(ex);
-                    Exception ex2 = ex;
                     ProjectData.ClearProjectError();
                 }
             }
@@ -881,10 +860,9 @@ namespace AccCommExport
         /// </summary>
         public int ExecuteCommand(string sCommand)
         {
-            bool flag = false;
-            int num = 0;
+            bool pipeCreated = false;
+            int retCode = 0;
             NamedPipeClientStream namedPipeClientStream = null;
-            flag = false;
             StreamString streamString = null;
             this.msErrorDescription = "";
             this.mbConnectionFailed = false;
@@ -892,50 +870,49 @@ namespace AccCommExport
             {
                 if (this.msConnectTo.Length==0)
                 {
-                    num = -201;
+                    retCode = -201;
                     this.msErrorDescription = "ConnectTo value is missing.";
                 }
                 else if (this.msSender.Length == 0)
                 {
-                    num = -202;
+                    retCode = -202;
                     this.msErrorDescription = "Sender value is missing.";
                 }
                 else if (this.msRequestType.Length == 0)
                 {
-                    num = -203;
+                    retCode = -203;
                     this.msErrorDescription = "RequestType value is missing.";
                 }
                 else if (this.msPipeName.Length == 0)
                 {
-                    num = -204;
+                    retCode = -204;
                     this.msErrorDescription = "ConnectTo value is invalid: " + this.msConnectTo;
                 }
-                if (num==0)
+                if (retCode==0)
                 {
                     try
                     {
                         namedPipeClientStream = new NamedPipeClientStream(".", this.msPipeName, PipeDirection.InOut, PipeOptions.None);
-                        flag = true;
+                        pipeCreated = true;
                         // Waits at most 1000 ms for the server pipe to become available.
                         namedPipeClientStream.Connect(1000);
                     }
                     catch (Exception ex)
                     {
                         ProjectData.SetProjectError(ex);
-                        Exception ex2 = ex;
                         this.mbConnectionFailed = true;
-                        num = -101;
+                        retCode = -101;
                         this.msErrorDescription = string.Concat(new string[]
                         {
                             "Unable to connect to the server ",
                             this.msConnectTo,
                             ". ",
-                            ex2.ToString()
+                            ex.ToString()
                         });
                         ProjectData.ClearProjectError();
                     }
                 }
-                if (num == 0)
+                if (retCode == 0)
                 {
                     try
                     {
@@ -949,7 +926,7 @@ namespace AccCommExport
                             // inside the command is sent unchanged.
                             streamString.WriteString(string.Concat(new string[]
                             {
-                                Conversions.ToString('\0'),
+                                "\0",
                                 mainModule.ModuleName,
                                 ":",
                                 this.msSender,
@@ -962,30 +939,29 @@ namespace AccCommExport
                         }
                         else
                         {
-                            num = -103;
+                            retCode = -103;
                             this.msErrorDescription = "Unable to verify the server " + this.msConnectTo + ".";
                         }
                     }
                     catch (Exception ex3)
                     {
                         ProjectData.SetProjectError(ex3);
-                        Exception ex4 = ex3;
-                        num = -102;
+                        retCode = -102;
                         this.msErrorDescription = string.Concat(new string[]
                         {
                             "Unable to read from the server ",
                             this.msConnectTo,
                             ". ",
-                            ex4.ToString()
+                            ex3.ToString()
                         });
                         ProjectData.ClearProjectError();
                     }
                 }
-                if (num==0)
+                if (retCode==0)
                 {
                     try
                     {
-                        if (flag)
+                        if (pipeCreated)
                         {
                             namedPipeClientStream.Close();
                         }
@@ -993,22 +969,20 @@ namespace AccCommExport
                     catch (Exception ex5)
                     {
                         ProjectData.SetProjectError(ex5);
-                        Exception ex6 = ex5;
                         ProjectData.ClearProjectError();
                     }
                 }
                 streamString = null;
                 namedPipeClientStream = null;
-                return num;
+                return retCode;
             }
             catch (Exception ex7)
             {
                 ProjectData.SetProjectError(ex7);
-                Exception ex8 = ex7;
-                this.msErrorDescription = "AccPipeClient: Unable to execute command. " + ex8.ToString();
-                num = -501;
+                this.msErrorDescription = "AccPipeClient: Unable to execute command. " + ex7.ToString();
+                retCode = -501;
                 ProjectData.ClearProjectError();
-                return num;
+                return retCode;
             }
         }
     }
@@ -1031,17 +1005,17 @@ namespace AccCommExport
 
         public string ReadString()
         {
-            int num = 0;
+            int len = 0;
             checked
             {
                 // ReadByte returns -1 at end of stream, which affects the computed length. Under
                 // checked, a negative length makes CreateInstance throw.
-                num=this.ioStream.ReadByte() * 256;
-                num+=this.ioStream.ReadByte();
-                Array array = Array.CreateInstance(typeof(byte), num);
+                len=this.ioStream.ReadByte() * 256;
+                len+=this.ioStream.ReadByte();
+                byte[] array = (byte[])Array.CreateInstance(typeof(byte), len);
                 // A pipe read may return fewer bytes than asked: read until the stated length has come.
-                for (int got = 0, n; got < num && (n = this.ioStream.Read((byte[])array, got, num - got)) > 0; got += n) { }
-                return this.streamEncoding.GetString((byte[])array);
+                for (int got = 0, n; got < len && (n = this.ioStream.Read(array, got, len - got)) > 0; got += n) { }
+                return this.streamEncoding.GetString(array);
             }
         }
 
@@ -1050,14 +1024,14 @@ namespace AccCommExport
             checked
             {
                 byte[] bytes = this.streamEncoding.GetBytes(outString);
-                int num = bytes.Length;
+                int len = bytes.Length;
 				// The length prefix holds at most 65535.
-				if (num>65535)
+				if (len>65535)
 				{
-					num=65535;
+					len=65535;
 				}
-				this.ioStream.WriteByte((byte)(num/256));
-                this.ioStream.WriteByte((byte)(num&255));
+				this.ioStream.WriteByte((byte)(len/256));
+                this.ioStream.WriteByte((byte)(len&255));
                 this.ioStream.Write(bytes, 0, bytes.Length);
                 this.ioStream.Flush();
                 return bytes.Length+2;
