@@ -95,7 +95,7 @@ Partial Public Class frmAccCalMain
 
 		' Mode 0 is set before SetFocusDate so that clicking the date already in focus still
 		' reloads.
-		mShowMode = 0
+		mShowMode = mcShow_Day
 		SetFocusDate(dDate)
 
 	End Sub
@@ -103,7 +103,7 @@ Partial Public Class frmAccCalMain
 		On Error Resume Next
 		Dim dDate As Date = e.dDate
 
-		mShowMode = 0
+		mShowMode = mcShow_Day
 		SetFocusDate(dDate)
 
 	End Sub
@@ -140,7 +140,7 @@ Partial Public Class frmAccCalMain
 		If mbFormIsSetup Then
 
 			' The reload is forced only when already in mode 0.
-			Dim b As Boolean = (mShowMode = 0)
+			Dim b As Boolean = (mShowMode = mcShow_Day)
 			Call LoadData(Now().Date, b, False, False, False, False, False, False, False, False, False, False, False)
 		End If
 	End Sub
@@ -252,7 +252,7 @@ ErrorHandler:
 
 		' Mode 0 must be set before SetFocusDate, because its same-date test only reloads in mode
 		' 0 or 4.
-		mShowMode = 0
+		mShowMode = mcShow_Day
 		SetFocusDate(tDate)
 
 ErrorHandler:
@@ -267,7 +267,7 @@ ErrorHandler:
 		' An explicit reload happens only when forced, or when the date is unchanged in mode 0 or
 		' 4. A different date is left to the FocusDateChanged handler, which calls LoadData itself
 		' once the form is set up.
-		If bForceReloadData OrElse (dOldDate = dDate AndAlso (mShowMode = 0 OrElse mShowMode = 4)) Then
+		If bForceReloadData OrElse (dOldDate = dDate AndAlso (mShowMode = mcShow_Day OrElse mShowMode = mcShow_Column)) Then
 			Call LoadData(dDate, bForceReloadData, False, False, False, True, False, False, False, False, False, False, False)
 			calTrio.FocusDate = dDate
 		Else
@@ -372,7 +372,7 @@ ErrorHandler:
 		If String.IsNullOrWhiteSpace(sName) Then sName = "<all>"
 		sUser = ""
 		' The user name is added only in mode 4.
-		If (mShowMode = 4) Then
+		If (mShowMode = mcShow_Column) Then
 			sUser = DefaultUserName(-1)
 			If sUser.Length > 0 Then sUser = (" (for " & sUser & ")")
 		End If
@@ -577,9 +577,9 @@ ErrorHandler:
 				Case "alldaynew" : dNewDate = ParseWebDate(sWebParam) : FrmAccCalMainModApptNet.NewApptNet(Me, dNewDate, True, lShowIndex, "", Nothing)
 				' In a single-line If, every statement after Then is conditional. myShowColumns
 				' runs only in mode 4, and only when the setting actually changes.
-				Case "columnapptall" : If (mShowMode = 4) AndAlso Not gCalUserSettings.IsShowColumnMRUApptStatus_All(lShowIndex) Then gCalUserSettings.SetShowColumnMRUApptStatus_All(lShowIndex) : myShowColumns(lShowIndex)
-				Case "columnapptused" : If (mShowMode = 4) AndAlso Not gCalUserSettings.IsShowColumnMRUApptStatus_Used(lShowIndex) Then gCalUserSettings.SetShowColumnMRUApptStatus_Used(lShowIndex) : myShowColumns(lShowIndex)
-				Case "columnapptnone" : If (mShowMode = 4) AndAlso Not gCalUserSettings.IsShowColumnMRUApptStatus_None(lShowIndex) Then gCalUserSettings.SetShowColumnMRUApptStatus_None(lShowIndex) : myShowColumns(lShowIndex)
+				Case "columnapptall" : If (mShowMode = mcShow_Column) AndAlso Not gCalUserSettings.IsShowColumnMRUApptStatus_All(lShowIndex) Then gCalUserSettings.SetShowColumnMRUApptStatus_All(lShowIndex) : myShowColumns(lShowIndex)
+				Case "columnapptused" : If (mShowMode = mcShow_Column) AndAlso Not gCalUserSettings.IsShowColumnMRUApptStatus_Used(lShowIndex) Then gCalUserSettings.SetShowColumnMRUApptStatus_Used(lShowIndex) : myShowColumns(lShowIndex)
+				Case "columnapptnone" : If (mShowMode = mcShow_Column) AndAlso Not gCalUserSettings.IsShowColumnMRUApptStatus_None(lShowIndex) Then gCalUserSettings.SetShowColumnMRUApptStatus_None(lShowIndex) : myShowColumns(lShowIndex)
 			End Select
 		End If
 ErrorHandler:

@@ -496,8 +496,8 @@ ExitProc:
         On Error Resume Next
         ' Only reloads when the view actually changes. It must be day mode with appointments shown
         ' and tasks hidden, and if any of these differ the flags are set and the view is forced.
-        If mShowMode <> 0 OrElse mbHideDayTasks = False OrElse mbHideDayAppts = True Then
-            mShowMode = 0
+        If mShowMode <> mcShow_Day OrElse mbHideDayTasks = False OrElse mbHideDayAppts = True Then
+            mShowMode = mcShow_Day
             mbHideDayAppts = False
             mbHideDayTasks = True
             GotoDayView(True)
@@ -507,8 +507,8 @@ ExitProc:
         'Show day-with-tasks view only
         On Error Resume Next
         ' Mirror of the appointments-only case: day mode with tasks shown and appointments hidden.
-        If mShowMode <> 0 OrElse mbHideDayAppts = False OrElse mbHideDayTasks = True Then
-            mShowMode = 0
+        If mShowMode <> mcShow_Day OrElse mbHideDayAppts = False OrElse mbHideDayTasks = True Then
+            mShowMode = mcShow_Day
             mbHideDayAppts = True
             mbHideDayTasks = False
             GotoDayView(True)
@@ -534,8 +534,8 @@ ExitProc:
         On Error Resume Next
 
         'Switch to Day view
-        If bForceView OrElse mShowMode <> 0 Then
-            mShowMode = 0
+        If bForceView OrElse mShowMode <> mcShow_Day Then
+            mShowMode = mcShow_Day
 
             'Reload the data
             mlShowUidCount = 1
@@ -553,8 +553,8 @@ ExitProc:
         'Switch to Month view
         On Error Resume Next
 
-        If mShowMode <> 2 Then
-            mShowMode = 2
+        If mShowMode <> mcShow_Month Then
+            mShowMode = mcShow_Month
 
             'Reload the data
             LoadData(calTrio.FocusDate, True, False, True, False, True, True, True, True, False, False, False, False)
@@ -610,7 +610,7 @@ ExitProc:
 
         ' Forces day mode before moving focus. Unlike GotoDayView, no reload or redisplay is
         ' called from here.
-        mShowMode = 0
+        mShowMode = mcShow_Day
 
         SetFocusDate(Now.Date, False)
     End Sub
@@ -619,7 +619,7 @@ ExitProc:
         On Error GoTo DisplayError
         Dim dDate As Date
 
-        mShowMode = 0
+        mShowMode = mcShow_Day
 
         dDate = Now.Date.AddDays(1)
         ' Clamp the target date into 1900–2099 before moving focus. Any error jumps to
@@ -642,8 +642,8 @@ DisplayError:
         'Switch to Week view
         On Error Resume Next
 
-        If mShowMode <> 1 Then
-            mShowMode = 1
+        If mShowMode <> mcShow_Week Then
+            mShowMode = mcShow_Week
 
             'Reload the data
             LoadData(calTrio.FocusDate, True, False, True, False, True, True, True, True, False, False, False, False)
@@ -657,7 +657,7 @@ DisplayError:
         'Split the window at 50% - timed over all-day 
         On Error Resume Next
         ' The split command does nothing outside day view.
-        If mShowMode = 0 Then
+        If mShowMode = mcShow_Day Then
             ' Data is only reloaded when something was hidden. If both were already shown, only
             ' the panels are reopened.
             If mbHideDayAppts Or mbHideDayTasks Then
@@ -684,8 +684,8 @@ DisplayError:
         'Switch to year view
         On Error Resume Next
 
-        If mShowMode <> 3 Then
-            mShowMode = 3
+        If mShowMode <> mcShow_Year Then
+            mShowMode = mcShow_Year
 
             'Reload the data
             LoadData(calTrio.FocusDate, True, False, True, False, True, True, True, True, False, False, False, False)
@@ -725,7 +725,7 @@ ErrorHandler:
         On Error GoTo ErrorHandler
 
         ' Outside year mode nothing is drawn and the function returns 0. Any error returns -423.
-        If mShowMode = 3 Then
+        If mShowMode = mcShow_Year Then
             rbCalYear1.StartOnMonday = gCalUserSettings.StartOnMonday
             ShowYear = rbCalYear1.ShowYear
         End If
@@ -767,7 +767,7 @@ ErrorHandler:
         On Error GoTo ErrorHandler
 
         ' Outside month mode nothing is drawn and the function returns 0. Any error returns -424.
-        If mShowMode = 2 Then
+        If mShowMode = mcShow_Month Then
             rbCalMonth1.StartOnMonday = gCalUserSettings.StartOnMonday
             ShowMonth = rbCalMonth1.ShowMonth
         End If

@@ -545,7 +545,7 @@ Partial Public Class frmAccCalMain
         If Ret = 0 Then
             If bIsAppts = True OrElse bIsTasks = True Then
 
-                If mShowMode = 0 OrElse mShowMode = 4 OrElse mShowMode = 1 Then
+                If mShowMode = mcShow_Day OrElse mShowMode = mcShow_Column OrElse mShowMode = mcShow_Week Then
                     LoadData(calTrio.FocusDate, True, False, False, False, False, False, False, False, False, False, False, False)
                 End If
 
@@ -616,7 +616,7 @@ L1:
                 If DoReload Then
 
                     ' Only show modes 0, 4 and 1 reload here. Other modes keep their current data.
-                    If mShowMode = 0 OrElse mShowMode = 4 OrElse mShowMode = 1 Then
+                    If mShowMode = mcShow_Day OrElse mShowMode = mcShow_Column OrElse mShowMode = mcShow_Week Then
                         LoadData(calTrio.FocusDate, True, False, False, False, False, False, False, False, False, False, False, False)
                     End If
 
@@ -678,7 +678,7 @@ L1:
 
                 If DoReload Then
 
-                    If mShowMode = 0 OrElse mShowMode = 4 OrElse mShowMode = 1 Then
+                    If mShowMode = mcShow_Day OrElse mShowMode = mcShow_Column OrElse mShowMode = mcShow_Week Then
                         LoadData(calTrio.FocusDate, True, False, False, False, False, False, False, False, False, False, False, False)
                     End If
 
@@ -1184,9 +1184,9 @@ L1:
 
             ' Modes 1, 2 and 3 do nothing here and only re-arm the timer.
             Select Case mShowMode
-                Case 1
-                Case 2
-                Case 3
+                Case mcShow_Week
+                Case mcShow_Month
+                Case mcShow_Year
 
                 Case Else
                     ' Check the date of the first day in view.

@@ -42,7 +42,7 @@ Partial Public Class frmAccCalMain
         mdLastLoadData_Date = dLoadDateTime
         mBackgroundQUAVABEXPrintDoc = Nothing
 
-        mShowMode = 0
+        mShowMode = mcShow_Day
         With calTrio
             ' Navigation in the mini calendars is limited to 1900 through 2099.
             .MinYear = 1900
@@ -86,7 +86,7 @@ Partial Public Class frmAccCalMain
         Next lIndex
         mViewWeek = New DorvaZa.CalView.DaysResult
 
-        mShowMode = 0
+        mShowMode = mcShow_Day
         mbHideDayAppts = False
         mbHideDayTasks = False
 
@@ -95,35 +95,35 @@ Partial Public Class frmAccCalMain
             ' The first matching flag wins. Value and MRU variants map alike: 0 day, 1 week, 2
             ' month, 3 year. Mode 4 (columns) is never chosen here.
             If .IsDefaultViewValue_Day Then
-                mShowMode = 0
+                mShowMode = mcShow_Day
             ElseIf .IsDefaultViewValue_Week Then
-                mShowMode = 1
+                mShowMode = mcShow_Week
             ElseIf .IsDefaultViewValue_Month Then
-                mShowMode = 2
+                mShowMode = mcShow_Month
             ElseIf .IsDefaultViewValue_Year Then
-                mShowMode = 3
+                mShowMode = mcShow_Year
             ' Task-only is the day view with appointments hidden, and appointment-only hides
             ' tasks.
             ElseIf .IsDefaultViewValue_DayTaskOnly Then
-                mShowMode = 0
+                mShowMode = mcShow_Day
                 mbHideDayAppts = True
             ElseIf .IsDefaultViewValue_DayApptOnly Then
-                mShowMode = 0
+                mShowMode = mcShow_Day
                 mbHideDayTasks = True
             ElseIf .IsDefaultViewMRU_Week Then
-                mShowMode = 1
+                mShowMode = mcShow_Week
             ElseIf .IsDefaultViewMRU_Month Then
-                mShowMode = 2
+                mShowMode = mcShow_Month
             ElseIf .IsDefaultViewMRU_Year Then
-                mShowMode = 3
+                mShowMode = mcShow_Year
             ElseIf .IsDefaultViewMRU_DayTaskOnly Then
-                mShowMode = 0
+                mShowMode = mcShow_Day
                 mbHideDayAppts = True
             ElseIf .IsDefaultViewMRU_DayApptOnly Then
-                mShowMode = 0
+                mShowMode = mcShow_Day
                 mbHideDayTasks = True
             Else
-                mShowMode = 0
+                mShowMode = mcShow_Day
             End If
 
         End With
@@ -169,7 +169,7 @@ Partial Public Class frmAccCalMain
             ' only one user and themself
             cboUsers.Visible = False
             cmdMultiCals.Visible = False
-            If mShowMode = 4 Then mShowMode = 0
+            If mShowMode = mcShow_Column Then mShowMode = mcShow_Day
             mlShowUidCount = 1
             mlDefaultShowIndex = 0
             msShowUids(0) = gApiUid
@@ -487,13 +487,13 @@ L1:
         calTrio.StartOnMonday = AccCalGlobalsNet.gCalUserSettings.StartOnMonday
 
         Select Case mShowMode
-            Case 1
+            Case mcShow_Week
                 lRetVal = ShowWeek()
-            Case 2
+            Case mcShow_Month
                 lRetVal = ShowMonth()
-            Case 3
+            Case mcShow_Year
                 lRetVal = ShowYear()
-            Case 4
+            Case mcShow_Column
                 ' -1 is passed for the column argument in column mode.
                 lRetVal = myShowColumns(-1)
             Case Else
@@ -803,7 +803,7 @@ L1:
                 sView = ""
 
                 Select Case mShowMode
-                    Case 1
+                    Case mcShow_Week
                         ' bShowData is set True whenever a load is attempted, so
                         ' bShowDataIfModified does not stop the data from showing after a reload.
                         bShowData = True
@@ -813,19 +813,19 @@ L1:
                         If lRetVal <> 0 Then
                             sError = "Unable to load the week's actions." & Environment.NewLine & Environment.NewLine & sView
                         End If
-                    Case 2
+                    Case mcShow_Month
                         bShowData = True
                         lRetVal = LoadMonth(dDate, msShowUids(0), sView)
                         If lRetVal <> 0 Then
                             sError = "Unable to load the month." & Environment.NewLine & Environment.NewLine & sView
                         End If
-                    Case 3
+                    Case mcShow_Year
                         bShowData = True
                         lRetVal = LoadYear(dDate, sView)
                         If lRetVal <> 0 Then
                             sError = "Unable to load the year." & Environment.NewLine & Environment.NewLine & sView
                         End If
-                    Case 4
+                    Case mcShow_Column
                         ' multiple calendars
                         bShowData = True
                         ' Column mode loads every column and stops at the first failure, naming
@@ -898,22 +898,22 @@ L1:
                     OrElse bForceShowData Then
 
                 Select Case mShowMode
-                    Case 1
+                    Case mcShow_Week
                         lRetVal = ShowWeek()
                         If lRetVal <> 0 Then
                             sError = "Unable to show the week's actions."
                         End If
-                    Case 2
+                    Case mcShow_Month
                         lRetVal = ShowMonth()
                         If lRetVal <> 0 Then
                             sError = "Unable to show the month."
                         End If
-                    Case 3
+                    Case mcShow_Year
                         lRetVal = ShowYear()
                         If lRetVal <> 0 Then
                             sError = "Unable to show the year."
                         End If
-                    Case 4
+                    Case mcShow_Column
                         lRetVal = myShowColumns(-1)
                         If lRetVal <> 0 Then
                             sError = "Unable to show the multiple calendar actions."

@@ -7,11 +7,11 @@ Partial Public Class frmAccCalMain
         On Error Resume Next
         dDate = dDate.Date
         Select Case mShowMode
-            Case 0, 4
+            Case mcShow_Day, mcShow_Column
                 If dDate = mViewDay(0).ViewDate.Date Then IsDateInView = True
-            Case 2
+            Case mcShow_Month
                 If rbCalMonth1.SelectedYear = dDate.Year AndAlso rbCalMonth1.SelectedMonth = dDate.Month Then IsDateInView = True
-            Case 3
+            Case mcShow_Year
                 If rbCalYear1.SelectedYear = dDate.Year Then IsDateInView = True
             Case Else
                 Dim d0 As Date = mViewWeek.ViewDate
@@ -34,11 +34,11 @@ Partial Public Class frmAccCalMain
         If Not AccCalGlobalsNet.gCalUserSettings Is Nothing Then
             With AccCalGlobalsNet.gCalUserSettings
                 Select Case mShowMode
-                    Case 1
+                    Case mcShow_Week
                         .SetDefaultViewMRU_Week()
-                    Case 2
+                    Case mcShow_Month
                         .SetDefaultViewMRU_Month()
-                    Case 3
+                    Case mcShow_Year
                         .SetDefaultViewMRU_Year()
                     Case Else
                         If mbHideDayTasks = True Then
@@ -122,7 +122,7 @@ ProcError:
 
     Public Function DefaultShowIndex() As Integer
         On Error Resume Next
-        If mShowMode = 4 Then
+        If mShowMode = mcShow_Column Then
             DefaultShowIndex = mlDefaultShowIndex
         Else
             DefaultShowIndex = 0
@@ -136,7 +136,7 @@ ProcError:
 
     Public Function ShowUidCount() As Integer
         On Error Resume Next
-        If mShowMode = 4 Then
+        If mShowMode = mcShow_Column Then
             ShowUidCount = mlShowUidCount
         Else
             ShowUidCount = 1

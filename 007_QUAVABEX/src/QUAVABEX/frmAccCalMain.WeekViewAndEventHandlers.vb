@@ -300,7 +300,7 @@ LocalError:
         Dim i As Integer
         bRc = False
         Select Case mShowMode
-            Case 1
+            Case mcShow_Week
                 bRc = True
                 ' In week mode, a reload is needed unless the date is one of the seven loaded
                 ' days. A week that has not been loaded always needs a reload.
@@ -313,12 +313,12 @@ LocalError:
                         End If
                     Next i
                 End If
-            Case 2
+            Case mcShow_Month
                 If rbCalMonth1.SelectedYear <> dDate.Year OrElse _
                     rbCalMonth1.SelectedMonth <> dDate.Month Then
                     bRc = True
                 End If
-            Case 3
+            Case mcShow_Year
                 If rbCalYear1.SelectedYear <> dDate.Year Then
                     bRc = True
                 End If
@@ -660,7 +660,7 @@ LocalError:
         ' With one user or none, no choice dialog is shown. If column view is already open, the
         ' form just returns to day view.
         If cboUsers.Items.Count <= 1 Then
-            If mShowMode = 4 Then
+            If mShowMode = mcShow_Column Then
                 bNeedsRefresh = True
             End If
         Else
@@ -699,7 +699,7 @@ LocalError:
                                 Next i
                                 bGoToColumnView = True
                             End If
-                        ElseIf .GotoDayView And (mShowMode = 4) Then
+                        ElseIf .GotoDayView And (mShowMode = mcShow_Column) Then
                             bNeedsRefresh = True
                         End If
                     End If
@@ -707,8 +707,8 @@ LocalError:
             End Using
             If bGoToColumnView Then
 
-                If mShowMode <> 4 Then
-                    mShowMode = 4
+                If mShowMode <> mcShow_Column Then
+                    mShowMode = mcShow_Column
                     bNeedsRefresh = True
                 End If
                 ' A refresh is needed when the mode changes, any chosen uid differs, or the column
@@ -882,7 +882,7 @@ LocalError:
             picCover.SetBounds(tblMain.ColumnStyles(0).Width, tblMain.Top, ClientSize.Width - tblMain.ColumnStyles(0).Width, tblMain.Height)
 
             Select Case mShowMode
-                Case 0
+                Case mcShow_Day
                     ' tblMain columns 1 to 5 are day, column view, week, month and year. The cover
                     ' is shown only when the target column was hidden, meaning the view is being
                     ' switched, and it is hidden again before Refresh.
@@ -911,7 +911,7 @@ LocalError:
                     Me.tblMain.ColumnStyles(3).Width = 0
                     Me.tblMain.ColumnStyles(4).Width = 0
                     Me.tblMain.ColumnStyles(5).Width = 0
-                Case 2
+                Case mcShow_Month
                     If bForceCover OrElse (Me.tblMain.ColumnStyles(4).Width = 0) Then
                         picCover.Visible = True
                     End If
@@ -921,7 +921,7 @@ LocalError:
                     Me.tblMain.ColumnStyles(3).Width = 0
                     Me.tblMain.ColumnStyles(4).Width = 100
                     Me.tblMain.ColumnStyles(5).Width = 0
-                Case 3
+                Case mcShow_Year
                     If bForceCover OrElse Me.tblMain.ColumnStyles(5).Width = 0 Then
                         picCover.Visible = True
                     End If
@@ -931,7 +931,7 @@ LocalError:
                     Me.tblMain.ColumnStyles(4).Width = 0
                     Me.tblMain.ColumnStyles(5).Width = 100
 
-                Case 4
+                Case mcShow_Column
                     bDoShowDefault = True
                     If bForceCover OrElse Me.tblMain.ColumnStyles(2).Width = 0 Then
                         picCover.Visible = True
