@@ -54,7 +54,7 @@ Public Module FrmAccCalMainModApptNet
             ' A start date before year 1900, including an unset Date, skips everything and returns
             ' 0 with no message.
             If dStartDate.Year >= 1900 Then
-                'Hide Web Categories radio button (ENIssue28).
+                'Hide Web Categories radio button.
                 mainform.rbWebCat.Visible = False
 
                 'Ensure it is the main cal threads so that date-change in subsequent Edit Appt from Save&Reassign will work OK.
@@ -140,7 +140,7 @@ Public Module FrmAccCalMainModApptNet
         Try
             'Re timezone they are entering in local time.
 
-            'Hide Web Categories radio button (ENIssue28).
+            'Hide Web Categories radio button.
             mainform.rbWebCat.Visible = False
 
             'Ensure it is the main cal threads so that date-change in subsequent Edit Appt from Save&Reassign will work OK.
@@ -713,7 +713,7 @@ Public Module FrmAccCalMainModApptNet
         Dim bSaveBusy As Boolean = mMainCal2.bCalBusyOn()   'Set frmCalendar.mbIsBusy = True.
 
         Try
-            'Hide Web Categories radio button (ENIssue28).
+            'Hide Web Categories radio button.
             mainform.rbWebCat.Visible = False
 
             'Ensure it is the main cal threads so that date-change in subsequent Edit Appt from Save&Reassign will work OK.

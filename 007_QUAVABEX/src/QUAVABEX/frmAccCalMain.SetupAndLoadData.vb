@@ -67,7 +67,6 @@ Partial Public Class frmAccCalMain
 
     ' Handle: VB.Form.SetupFormFull
     Public Function SetupFormFull() As Integer
-        ' 23024 (August 26, 2015)
         On Error GoTo L1
 
         Dim lRetVal As Integer = Nothing
@@ -255,7 +254,6 @@ L1:
     ' Handle: VB.Form.InitializeCal
     Public Function InitializeCal() As Integer
 
-        ' 23207 (April 7, 2016)
         ' added code to sets certain user settings to disable features
 
         On Error GoTo L1
@@ -332,7 +330,6 @@ L1:
         End If
 
         If lRetVal = 0 Then
-            ' 23207
             With AccLogin4.gFeatureStatus
                 If .IsReminderDisabled Then
                     mnuShowReminders.Visible = False
@@ -379,8 +376,6 @@ L0:
         ' close the form after display message
         MessageHide()
 
-        ' 18867 (July 13, 2012)
-
         InitializeCal = lRetVal
 
         Exit Function
@@ -422,7 +417,6 @@ L1:
         Optional bShowDataIfModified As Boolean = False, Optional bShowColorKeysIfModified As Boolean = False,
         Optional bShowMiniCalsIfModified As Boolean = False, Optional bShowCalCatsIfModified As Boolean = False) As Integer
 
-        ' 23366 (September 1, 2016)
         ' added bShowDataIfModified
         ' added bShowColorKeysIfModified
         ' added bShowMiniCalsIfModified
@@ -472,7 +466,6 @@ L1:
     ' Handle: VB.Form.RefreshView
     Private Function RefreshView() As Integer
 
-        ' 23567 (April 18, 2017)
         ' added code to handle mode 4 (two or more columns)
 
         On Error Resume Next
@@ -701,7 +694,6 @@ L1:
         If lRetVal = 0 Then
             If bReloadMiniCals Then
 
-                ' 23364
                 For lIndex = 0 To lDisplayCount
 
                     ' check if first date has changed
