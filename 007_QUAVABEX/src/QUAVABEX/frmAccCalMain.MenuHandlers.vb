@@ -275,7 +275,7 @@ Partial Public Class frmAccCalMain
         'Show the Preferences form
         On Error Resume Next
 
-        Dim pbtf As AccCalUserSettingsNet
+        Dim uEditedSettings As AccCalUserSettingsNet
         Dim iChangeCount As Integer
         Dim bBusy As Boolean
         ' Arrays sized (20) hold 21 entries, and at most six fields are compared below, so
@@ -288,9 +288,9 @@ Partial Public Class frmAccCalMain
         bBusy = mMainCal2.bCalBusyOn
 
         'Replicate the information
-        pbtf = New AccCalUserSettingsNet()
-        gCalUserSettings.Copy(pbtf)
-        pbtf.IsChanged = False
+        uEditedSettings = New AccCalUserSettingsNet()
+        gCalUserSettings.Copy(uEditedSettings)
+        uEditedSettings.IsChanged = False
 
         'Open the model form and set it up
         frmPref = New frmPrefDisplay3()
@@ -309,53 +309,53 @@ Partial Public Class frmAccCalMain
             'Exit if the user pressed cancel
             GoTo ExitProc
         Else
-            Call frmPref.SaveForm(pbtf)
+            Call frmPref.SaveForm(uEditedSettings)
         End If
 
         ' If the dialog was saved with nothing altered, no reminder, reload or phone-book message
         ' is sent.
-        If pbtf.IsChanged = False Then
+        If uEditedSettings.IsChanged = False Then
             GoTo ExitProc
         End If
 
         ' Reminder settings are applied from the edited copy before the global settings are
         ' overwritten.
-        Call mySetReminderSettings(pbtf)
+        Call mySetReminderSettings(uEditedSettings)
 
         'Prepare to save any that might have changed
         iChangeCount = 0
         ' These comparisons must run before SaveForm(gCalUserSettings) below. After that call the
-        ' global settings match pbtf and no change would be found, so the phone book would never
+        ' global settings match uEditedSettings and no change would be found, so the phone book would never
         ' be told.
         With gCalUserSettings
-            If .ApptDuration <> pbtf.ApptDuration Then
+            If .ApptDuration <> uEditedSettings.ApptDuration Then
                 sFldName(iChangeCount) = "ApptDuration"
-                sFldValue(iChangeCount) = pbtf.ApptDuration.ToString
+                sFldValue(iChangeCount) = uEditedSettings.ApptDuration.ToString
                 iChangeCount = iChangeCount + 1
             End If
-            If .ShowDaysFromJan1 <> pbtf.ShowDaysFromJan1 Then
+            If .ShowDaysFromJan1 <> uEditedSettings.ShowDaysFromJan1 Then
                 sFldName(iChangeCount) = "ShowDaysFromJan1"
-                sFldValue(iChangeCount) = If(pbtf.ShowDaysFromJan1, "1", "0")
+                sFldValue(iChangeCount) = If(uEditedSettings.ShowDaysFromJan1, "1", "0")
                 iChangeCount = iChangeCount + 1
             End If
-            If .ShowDaysFromToday <> pbtf.ShowDaysFromToday Then
+            If .ShowDaysFromToday <> uEditedSettings.ShowDaysFromToday Then
                 sFldName(iChangeCount) = "ShowDaysFromToday"
-                sFldValue(iChangeCount) = If(pbtf.ShowDaysFromToday, "1", "0")
+                sFldValue(iChangeCount) = If(uEditedSettings.ShowDaysFromToday, "1", "0")
                 iChangeCount = iChangeCount + 1
             End If
-            If .ShowMediumPriority <> pbtf.ShowMediumPriority Then
+            If .ShowMediumPriority <> uEditedSettings.ShowMediumPriority Then
                 sFldName(iChangeCount) = "ShowMediumPriority"
-                sFldValue(iChangeCount) = If(pbtf.ShowMediumPriority, "1", "0")
+                sFldValue(iChangeCount) = If(uEditedSettings.ShowMediumPriority, "1", "0")
                 iChangeCount = iChangeCount + 1
             End If
-            If .ShowSubPriority <> pbtf.ShowSubPriority Then
+            If .ShowSubPriority <> uEditedSettings.ShowSubPriority Then
                 sFldName(iChangeCount) = "ShowSubPriority"
-                sFldValue(iChangeCount) = If(pbtf.ShowSubPriority, "1", "0")
+                sFldValue(iChangeCount) = If(uEditedSettings.ShowSubPriority, "1", "0")
                 iChangeCount = iChangeCount + 1
             End If
-            If .StartOnMonday <> pbtf.StartOnMonday Then
+            If .StartOnMonday <> uEditedSettings.StartOnMonday Then
                 sFldName(iChangeCount) = "StartOnMonday"
-                sFldValue(iChangeCount) = If(pbtf.StartOnMonday, "1", "0")
+                sFldValue(iChangeCount) = If(uEditedSettings.StartOnMonday, "1", "0")
                 iChangeCount = iChangeCount + 1
             End If
         End With
