@@ -651,7 +651,7 @@ HandleErr:
         sStartUp = sStartUp + MyTextDefWiz(uPrintDef, 1, 0, 0) + sEsc + "TE "  'zero tab
         sStartUp = sStartUp + MyTextDefWiz(uPrintDef, 2, 1, 0) + sEsc + "TE "  'day number
         sStartUp = sStartUp + MyTextDefWiz(uPrintDef, 3, 1, 0) + sEsc + "TB " + sEsc + "TE "  'overflow indicator
-        sStartUp = sStartUp + MyTextDefWiz(uPrintDef, 4, 1, CInt(10)) + sEsc + "TE "  'appointments
+        sStartUp = sStartUp + MyTextDefWiz(uPrintDef, 4, 1, 10) + sEsc + "TE "  'appointments
         sStartUp = sStartUp + MyTextDefWiz(uPrintDef, 5, 2, 0) + sEsc + "TE "  'month title
 
         lF = 0
@@ -1023,7 +1023,7 @@ Optional ByVal bUseDate As Boolean = False, Optional ByVal bUsePage As Boolean =
         RetVal = RetVal + MyTextDefWiz(uPrintDef, 1, 0, 0) + sEsc + "TE "  'zero tab
         RetVal = RetVal + MyTextDefWiz(uPrintDef, 2, 1, 0) + sEsc + "TE "  'day number
         RetVal = RetVal + MyTextDefWiz(uPrintDef, 3, 1, 0) + sEsc + "TB " + sEsc + "TE "  'overflow indicator
-        RetVal = RetVal + MyTextDefWiz(uPrintDef, 4, 1, CInt(10)) + sEsc + "TE "  'appointments
+        RetVal = RetVal + MyTextDefWiz(uPrintDef, 4, 1, 10) + sEsc + "TE "  'appointments
         RetVal = RetVal + MyTextDefWiz(uPrintDef, 5, 2, 0) + sEsc + "TE "  'month title
         RetVal = RetVal + sEsc + "BT "
 

@@ -483,7 +483,7 @@ Partial Public Class rbWebBrowser
             End If
 
         Catch ex As System.Exception
-            iRetVal = CInt(-720) 'IDS_ERROR_FAILCONTEXT
+            iRetVal = -720 'IDS_ERROR_FAILCONTEXT
         End Try
 
         ShowContextMenu = iRetVal
@@ -544,7 +544,7 @@ Partial Public Class rbWebBrowser
 
 
         Catch ex As System.Exception
-            iRetVal = CInt(-721) 'IDS_ERROR_FAILCONTEXT
+            iRetVal = -721 'IDS_ERROR_FAILCONTEXT
         End Try
 
         myCreateContextMenu = iRetVal
@@ -970,7 +970,7 @@ L0:
         Exit Function
 
 L1:
-        iRetVal = CInt(-33) 'IDS_ERROR_INVALID_PARAM
+        iRetVal = -33 'IDS_ERROR_INVALID_PARAM
         Resume L0
 
     End Function
