@@ -106,8 +106,7 @@ Public Class QUAVABEXPrintDocument
 
    Public Function PrintDocument(Optional ByVal uOwnerForm As System.Windows.Forms.Form = Nothing) As Integer
       'Prints a file, in OA print language, to the given printer, or to Print Preview.
-      Dim lngRet As Integer = Me.myPrintFile(msFileToPrint, mbIsPrintToPrinter, mbIsPrintPreview, uOwnerForm)
-      Return lngRet
+      Return Me.myPrintFile(msFileToPrint, mbIsPrintToPrinter, mbIsPrintPreview, uOwnerForm)
    End Function
 
    '*** Page Settings for a Print Item ***

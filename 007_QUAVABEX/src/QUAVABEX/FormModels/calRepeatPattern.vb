@@ -162,8 +162,7 @@ Public Class CalRepeatPattern
     ''' setting.
     ''' </summary>
     Public Function StopDateMax() As Date
-        Dim dtMax As Date = New Date(2099, 12, 31)
-        Return dtMax
+        Return New Date(2099, 12, 31)
     End Function
 End Class
 
