@@ -798,31 +798,31 @@ ErrorHandler:
     End Sub
     Private Sub mPopApptStatusNone_Click(sender As Object, e As System.EventArgs) Handles mPopApptStatusNone.Click
         'Set the Appointment status to none
-        SetApptStatusNet(Me, msPopupApptID, 0)
+        SetApptStatusNet(Me, msPopupApptID, CalStatus.NoStatus)
     End Sub
     Private Sub mPopApptStatusDone_Click(sender As Object, e As System.EventArgs) Handles mPopApptStatusDone.Click
         'Set the Appointment status to completed
-        SetApptStatusNet(Me, msPopupApptID, 1)
+        SetApptStatusNet(Me, msPopupApptID, CalStatus.Done)
     End Sub
     Private Sub mPopApptStatusRescheduled_Click(sender As Object, e As System.EventArgs) Handles mPopApptStatusRescheduled.Click
         'Set the Appointment status to rescheduled
-        SetApptStatusNet(Me, msPopupApptID, 2)
+        SetApptStatusNet(Me, msPopupApptID, CalStatus.Rescheduled)
     End Sub
     Private Sub mPopApptStatusCanceled_Click(sender As Object, e As System.EventArgs) Handles mPopApptStatusCanceled.Click
         'Set the Appointment status to canceled
-        SetApptStatusNet(Me, msPopupApptID, 3)
+        SetApptStatusNet(Me, msPopupApptID, CalStatus.Cancelled)
     End Sub
     Private Sub mPopApptStatusConfirmed_Click(sender As Object, e As System.EventArgs) Handles mPopApptStatusConfirmed.Click
         'Set the Appointment status to confirmed
-        SetApptStatusNet(Me, msPopupApptID, 4)
+        SetApptStatusNet(Me, msPopupApptID, CalStatus.Confirmed)
     End Sub
     Private Sub mPopApptStatusUnconfirmed_Click(sender As Object, e As System.EventArgs) Handles mPopApptStatusUnconfirmed.Click
         'Set the Appointment status to unconfirmed
-        SetApptStatusNet(Me, msPopupApptID, 5)
+        SetApptStatusNet(Me, msPopupApptID, CalStatus.Unconfirmed)
     End Sub
     Private Sub mPopApptStatusNoShow_Click(sender As Object, e As System.EventArgs) Handles mPopApptStatusNoShow.Click
         'Set the Appointment status to no-show
-        SetApptStatusNet(Me, msPopupApptID, 6)
+        SetApptStatusNet(Me, msPopupApptID, CalStatus.NoShow)
     End Sub
 
     Private Sub mPopTaskAssign_Click(sender As Object, e As System.EventArgs) Handles mPopTaskAssign.Click
