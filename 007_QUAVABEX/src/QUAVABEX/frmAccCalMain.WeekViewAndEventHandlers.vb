@@ -515,7 +515,7 @@ LocalError:
 
             Dim lMinDiff As Long
 
-            lMinDiff = 20
+            lMinDiff = mcLastLoadData_TimeOut
 
             ' Data reloads once 20 minutes have passed since the last load, or since the user last
             ' picked a date in the month, year or week calendar.
