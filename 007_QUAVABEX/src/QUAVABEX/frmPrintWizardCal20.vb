@@ -241,7 +241,7 @@ L1:
         ' Starting from PWS_NONE lets the first Next call pass the back/next check and land on
         ' PWS_FORMAT.
         mWizState.CurrentState = PWS_NONE
-        MyPrintCalWizState(1)
+        MyPrintCalWizState(WIZM_NEXT)
 L0:
         On Error Resume Next
         Exit Function
@@ -252,7 +252,7 @@ L1:
     End Function
     Private Sub cmdBack_Click(ByVal Sender As Object, ByVal e As System.EventArgs) Handles cmdBack.Click
         On Error Resume Next
-        Call MyPrintCalWizState(0)
+        Call MyPrintCalWizState(WIZM_BACK)
         mySetFocus()
     End Sub
     Private Sub cmdCancel_Click(ByVal Sender As Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
@@ -540,7 +540,7 @@ L1:
             Call MySetSelectedFormat()
             Call MyGetDateRange()
         End If
-        Call MyPrintCalWizState(2)
+        Call MyPrintCalWizState(WIZM_FINISH)
         ' Success is reported only through IsOK. The form is hidden, not closed, so the caller can
         ' still read IsOK, DocPrinterSettings and the settings object.
         _IsOK = True
@@ -573,7 +573,7 @@ L1:
         On Error Resume Next
         Dim bGood As Boolean = True
         If bGood = True Then
-            Call MyPrintCalWizState(1)
+            Call MyPrintCalWizState(WIZM_NEXT)
             mySetFocus()
         End If
     End Sub
@@ -677,12 +677,12 @@ L1:
         With mWizState
             'prevent infinite loop
             If .CurrentState <> PWS_NONE Then
-                If WizMove = 0 Then
+                If WizMove = WIZM_BACK Then
                     'Test for the back button
-                    If .BackState = 0 Then Exit Sub
-                ElseIf WizMove = 1 Then
+                    If .BackState = PWS_NONE Then Exit Sub
+                ElseIf WizMove = WIZM_NEXT Then
                     'Test for the next button
-                    If .NextState = 0 Then Exit Sub
+                    If .NextState = PWS_NONE Then Exit Sub
                 End If
             End If
 
@@ -691,7 +691,7 @@ L1:
             'make the current form disappear using the new MyShowPrintCalWizardCtls
             MyShowPrintCalWizardCtls(False)
             'increment the state
-            If WizMove = 1 Then
+            If WizMove = WIZM_NEXT Then
                 Select Case .CurrentState
                     Case PWS_NONE
                         .BackState = PWS_NONE
@@ -714,7 +714,7 @@ L1:
                         .CurrentState = PWS_PRINTER
                         .NextState = PWS_NONE
                 End Select
-            ElseIf WizMove = 0 Then
+            ElseIf WizMove = WIZM_BACK Then
                 Select Case .CurrentState
                     Case PWS_DATERANGE
                         .BackState = PWS_NONE
@@ -740,12 +740,12 @@ L1:
                 .NextState = PWS_NONE
             End If
             'enable or disable the back and next button
-            If .BackState = 0 Then
+            If .BackState = PWS_NONE Then
                 Me.cmdBack.Enabled = False
             Else
                 Me.cmdBack.Enabled = True
             End If
-            If .NextState = 0 Then
+            If .NextState = PWS_NONE Then
                 Me.cmdNext.Enabled = False
             Else
                 Me.cmdNext.Enabled = True
@@ -756,7 +756,7 @@ L1:
             End If
             ' BackState 1 is PWS_FORMAT, so this runs only when Next leaves the format page. It
             ' re-reads mSelectedPrintDef from the combo.
-            If WizMove = 1 And .BackState = 1 Then Call MySetSelectedFormat()   '10-11-2009
+            If WizMove = WIZM_NEXT And .BackState = PWS_FORMAT Then Call MySetSelectedFormat()   '10-11-2009
             'Pass the set of variables to the controls on the form
             MyPrintCalSettingsToForm()
             'Next call sets up the labels, controls and buttons that will be visable on the form
