@@ -93,7 +93,7 @@ ProcError:
             calTrio.Visible = True
             If bMinOnStartup Then WindowState = FormWindowState.Minimized
         Else
-            timerStartup.Interval = Me.miSizeAdjust_Toolbar
+            timerStartup.Interval = 10
             timerStartup.Enabled = True
         End If
     End Sub
