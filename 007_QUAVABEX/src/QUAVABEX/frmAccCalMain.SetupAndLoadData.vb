@@ -42,7 +42,7 @@ Partial Public Class frmAccCalMain
         mdLastLoadData_Date = dLoadDateTime
         mBackgroundQUAVABEXPrintDoc = Nothing
 
-        mShowMode = 0
+        mShowMode = mcShow_Day
         With calTrio
             ' Navigation in the mini calendars is limited to 1900 through 2099.
             .MinYear = 1900
@@ -67,7 +67,6 @@ Partial Public Class frmAccCalMain
 
     ' Handle: VB.Form.SetupFormFull
     Public Function SetupFormFull() As Integer
-        ' 23024 (August 26, 2015)
         On Error GoTo L1
 
         Dim lRetVal As Integer = Nothing
@@ -86,7 +85,7 @@ Partial Public Class frmAccCalMain
         Next lIndex
         mViewWeek = New DorvaZa.CalView.DaysResult
 
-        mShowMode = 0
+        mShowMode = mcShow_Day
         mbHideDayAppts = False
         mbHideDayTasks = False
 
@@ -95,35 +94,35 @@ Partial Public Class frmAccCalMain
             ' The first matching flag wins. Value and MRU variants map alike: 0 day, 1 week, 2
             ' month, 3 year. Mode 4 (columns) is never chosen here.
             If .IsDefaultViewValue_Day Then
-                mShowMode = 0
+                mShowMode = mcShow_Day
             ElseIf .IsDefaultViewValue_Week Then
-                mShowMode = 1
+                mShowMode = mcShow_Week
             ElseIf .IsDefaultViewValue_Month Then
-                mShowMode = 2
+                mShowMode = mcShow_Month
             ElseIf .IsDefaultViewValue_Year Then
-                mShowMode = 3
+                mShowMode = mcShow_Year
             ' Task-only is the day view with appointments hidden, and appointment-only hides
             ' tasks.
             ElseIf .IsDefaultViewValue_DayTaskOnly Then
-                mShowMode = 0
+                mShowMode = mcShow_Day
                 mbHideDayAppts = True
             ElseIf .IsDefaultViewValue_DayApptOnly Then
-                mShowMode = 0
+                mShowMode = mcShow_Day
                 mbHideDayTasks = True
             ElseIf .IsDefaultViewMRU_Week Then
-                mShowMode = 1
+                mShowMode = mcShow_Week
             ElseIf .IsDefaultViewMRU_Month Then
-                mShowMode = 2
+                mShowMode = mcShow_Month
             ElseIf .IsDefaultViewMRU_Year Then
-                mShowMode = 3
+                mShowMode = mcShow_Year
             ElseIf .IsDefaultViewMRU_DayTaskOnly Then
-                mShowMode = 0
+                mShowMode = mcShow_Day
                 mbHideDayAppts = True
             ElseIf .IsDefaultViewMRU_DayApptOnly Then
-                mShowMode = 0
+                mShowMode = mcShow_Day
                 mbHideDayTasks = True
             Else
-                mShowMode = 0
+                mShowMode = mcShow_Day
             End If
 
         End With
@@ -169,7 +168,7 @@ Partial Public Class frmAccCalMain
             ' only one user and themself
             cboUsers.Visible = False
             cmdMultiCals.Visible = False
-            If mShowMode = 4 Then mShowMode = 0
+            If mShowMode = mcShow_Column Then mShowMode = mcShow_Day
             mlShowUidCount = 1
             mlDefaultShowIndex = 0
             msShowUids(0) = gApiUid
@@ -255,7 +254,6 @@ L1:
     ' Handle: VB.Form.InitializeCal
     Public Function InitializeCal() As Integer
 
-        ' 23207 (April 7, 2016)
         ' added code to sets certain user settings to disable features
 
         On Error GoTo L1
@@ -332,7 +330,6 @@ L1:
         End If
 
         If lRetVal = 0 Then
-            ' 23207
             With AccLogin4.gFeatureStatus
                 If .IsReminderDisabled Then
                     mnuShowReminders.Visible = False
@@ -379,8 +376,6 @@ L0:
         ' close the form after display message
         MessageHide()
 
-        ' 18867 (July 13, 2012)
-
         InitializeCal = lRetVal
 
         Exit Function
@@ -422,7 +417,6 @@ L1:
         Optional bShowDataIfModified As Boolean = False, Optional bShowColorKeysIfModified As Boolean = False,
         Optional bShowMiniCalsIfModified As Boolean = False, Optional bShowCalCatsIfModified As Boolean = False) As Integer
 
-        ' 23366 (September 1, 2016)
         ' added bShowDataIfModified
         ' added bShowColorKeysIfModified
         ' added bShowMiniCalsIfModified
@@ -472,7 +466,6 @@ L1:
     ' Handle: VB.Form.RefreshView
     Private Function RefreshView() As Integer
 
-        ' 23567 (April 18, 2017)
         ' added code to handle mode 4 (two or more columns)
 
         On Error Resume Next
@@ -487,13 +480,13 @@ L1:
         calTrio.StartOnMonday = AccCalGlobalsNet.gCalUserSettings.StartOnMonday
 
         Select Case mShowMode
-            Case 1
+            Case mcShow_Week
                 lRetVal = ShowWeek()
-            Case 2
+            Case mcShow_Month
                 lRetVal = ShowMonth()
-            Case 3
+            Case mcShow_Year
                 lRetVal = ShowYear()
-            Case 4
+            Case mcShow_Column
                 ' -1 is passed for the column argument in column mode.
                 lRetVal = myShowColumns(-1)
             Case Else
@@ -701,7 +694,6 @@ L1:
         If lRetVal = 0 Then
             If bReloadMiniCals Then
 
-                ' 23364
                 For lIndex = 0 To lDisplayCount
 
                     ' check if first date has changed
@@ -803,7 +795,7 @@ L1:
                 sView = ""
 
                 Select Case mShowMode
-                    Case 1
+                    Case mcShow_Week
                         ' bShowData is set True whenever a load is attempted, so
                         ' bShowDataIfModified does not stop the data from showing after a reload.
                         bShowData = True
@@ -813,19 +805,19 @@ L1:
                         If lRetVal <> 0 Then
                             sError = "Unable to load the week's actions." & Environment.NewLine & Environment.NewLine & sView
                         End If
-                    Case 2
+                    Case mcShow_Month
                         bShowData = True
                         lRetVal = LoadMonth(dDate, msShowUids(0), sView)
                         If lRetVal <> 0 Then
                             sError = "Unable to load the month." & Environment.NewLine & Environment.NewLine & sView
                         End If
-                    Case 3
+                    Case mcShow_Year
                         bShowData = True
                         lRetVal = LoadYear(dDate, sView)
                         If lRetVal <> 0 Then
                             sError = "Unable to load the year." & Environment.NewLine & Environment.NewLine & sView
                         End If
-                    Case 4
+                    Case mcShow_Column
                         ' multiple calendars
                         bShowData = True
                         ' Column mode loads every column and stops at the first failure, naming
@@ -898,22 +890,22 @@ L1:
                     OrElse bForceShowData Then
 
                 Select Case mShowMode
-                    Case 1
+                    Case mcShow_Week
                         lRetVal = ShowWeek()
                         If lRetVal <> 0 Then
                             sError = "Unable to show the week's actions."
                         End If
-                    Case 2
+                    Case mcShow_Month
                         lRetVal = ShowMonth()
                         If lRetVal <> 0 Then
                             sError = "Unable to show the month."
                         End If
-                    Case 3
+                    Case mcShow_Year
                         lRetVal = ShowYear()
                         If lRetVal <> 0 Then
                             sError = "Unable to show the year."
                         End If
-                    Case 4
+                    Case mcShow_Column
                         lRetVal = myShowColumns(-1)
                         If lRetVal <> 0 Then
                             sError = "Unable to show the multiple calendar actions."

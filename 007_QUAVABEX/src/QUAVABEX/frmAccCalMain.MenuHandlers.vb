@@ -275,7 +275,7 @@ Partial Public Class frmAccCalMain
         'Show the Preferences form
         On Error Resume Next
 
-        Dim pbtf As AccCalUserSettingsNet
+        Dim uEditedSettings As AccCalUserSettingsNet
         Dim iChangeCount As Integer
         Dim bBusy As Boolean
         ' Arrays sized (20) hold 21 entries, and at most six fields are compared below, so
@@ -288,9 +288,9 @@ Partial Public Class frmAccCalMain
         bBusy = mMainCal2.bCalBusyOn
 
         'Replicate the information
-        pbtf = New AccCalUserSettingsNet()
-        gCalUserSettings.Copy(pbtf)
-        pbtf.IsChanged = False
+        uEditedSettings = New AccCalUserSettingsNet()
+        gCalUserSettings.Copy(uEditedSettings)
+        uEditedSettings.IsChanged = False
 
         'Open the model form and set it up
         frmPref = New frmPrefDisplay3()
@@ -309,53 +309,53 @@ Partial Public Class frmAccCalMain
             'Exit if the user pressed cancel
             GoTo ExitProc
         Else
-            Call frmPref.SaveForm(pbtf)
+            Call frmPref.SaveForm(uEditedSettings)
         End If
 
         ' If the dialog was saved with nothing altered, no reminder, reload or phone-book message
         ' is sent.
-        If pbtf.IsChanged = False Then
+        If uEditedSettings.IsChanged = False Then
             GoTo ExitProc
         End If
 
         ' Reminder settings are applied from the edited copy before the global settings are
         ' overwritten.
-        Call mySetReminderSettings(pbtf)
+        Call mySetReminderSettings(uEditedSettings)
 
         'Prepare to save any that might have changed
         iChangeCount = 0
         ' These comparisons must run before SaveForm(gCalUserSettings) below. After that call the
-        ' global settings match pbtf and no change would be found, so the phone book would never
+        ' global settings match uEditedSettings and no change would be found, so the phone book would never
         ' be told.
         With gCalUserSettings
-            If .ApptDuration <> pbtf.ApptDuration Then
+            If .ApptDuration <> uEditedSettings.ApptDuration Then
                 sFldName(iChangeCount) = "ApptDuration"
-                sFldValue(iChangeCount) = pbtf.ApptDuration.ToString
+                sFldValue(iChangeCount) = uEditedSettings.ApptDuration.ToString
                 iChangeCount = iChangeCount + 1
             End If
-            If .ShowDaysFromJan1 <> pbtf.ShowDaysFromJan1 Then
+            If .ShowDaysFromJan1 <> uEditedSettings.ShowDaysFromJan1 Then
                 sFldName(iChangeCount) = "ShowDaysFromJan1"
-                sFldValue(iChangeCount) = If(pbtf.ShowDaysFromJan1, "1", "0")
+                sFldValue(iChangeCount) = If(uEditedSettings.ShowDaysFromJan1, "1", "0")
                 iChangeCount = iChangeCount + 1
             End If
-            If .ShowDaysFromToday <> pbtf.ShowDaysFromToday Then
+            If .ShowDaysFromToday <> uEditedSettings.ShowDaysFromToday Then
                 sFldName(iChangeCount) = "ShowDaysFromToday"
-                sFldValue(iChangeCount) = If(pbtf.ShowDaysFromToday, "1", "0")
+                sFldValue(iChangeCount) = If(uEditedSettings.ShowDaysFromToday, "1", "0")
                 iChangeCount = iChangeCount + 1
             End If
-            If .ShowMediumPriority <> pbtf.ShowMediumPriority Then
+            If .ShowMediumPriority <> uEditedSettings.ShowMediumPriority Then
                 sFldName(iChangeCount) = "ShowMediumPriority"
-                sFldValue(iChangeCount) = If(pbtf.ShowMediumPriority, "1", "0")
+                sFldValue(iChangeCount) = If(uEditedSettings.ShowMediumPriority, "1", "0")
                 iChangeCount = iChangeCount + 1
             End If
-            If .ShowSubPriority <> pbtf.ShowSubPriority Then
+            If .ShowSubPriority <> uEditedSettings.ShowSubPriority Then
                 sFldName(iChangeCount) = "ShowSubPriority"
-                sFldValue(iChangeCount) = If(pbtf.ShowSubPriority, "1", "0")
+                sFldValue(iChangeCount) = If(uEditedSettings.ShowSubPriority, "1", "0")
                 iChangeCount = iChangeCount + 1
             End If
-            If .StartOnMonday <> pbtf.StartOnMonday Then
+            If .StartOnMonday <> uEditedSettings.StartOnMonday Then
                 sFldName(iChangeCount) = "StartOnMonday"
-                sFldValue(iChangeCount) = If(pbtf.StartOnMonday, "1", "0")
+                sFldValue(iChangeCount) = If(uEditedSettings.StartOnMonday, "1", "0")
                 iChangeCount = iChangeCount + 1
             End If
         End With
@@ -496,8 +496,8 @@ ExitProc:
         On Error Resume Next
         ' Only reloads when the view actually changes. It must be day mode with appointments shown
         ' and tasks hidden, and if any of these differ the flags are set and the view is forced.
-        If mShowMode <> 0 OrElse mbHideDayTasks = False OrElse mbHideDayAppts = True Then
-            mShowMode = 0
+        If mShowMode <> mcShow_Day OrElse mbHideDayTasks = False OrElse mbHideDayAppts = True Then
+            mShowMode = mcShow_Day
             mbHideDayAppts = False
             mbHideDayTasks = True
             GotoDayView(True)
@@ -507,8 +507,8 @@ ExitProc:
         'Show day-with-tasks view only
         On Error Resume Next
         ' Mirror of the appointments-only case: day mode with tasks shown and appointments hidden.
-        If mShowMode <> 0 OrElse mbHideDayAppts = False OrElse mbHideDayTasks = True Then
-            mShowMode = 0
+        If mShowMode <> mcShow_Day OrElse mbHideDayAppts = False OrElse mbHideDayTasks = True Then
+            mShowMode = mcShow_Day
             mbHideDayAppts = True
             mbHideDayTasks = False
             GotoDayView(True)
@@ -534,8 +534,8 @@ ExitProc:
         On Error Resume Next
 
         'Switch to Day view
-        If bForceView OrElse mShowMode <> 0 Then
-            mShowMode = 0
+        If bForceView OrElse mShowMode <> mcShow_Day Then
+            mShowMode = mcShow_Day
 
             'Reload the data
             mlShowUidCount = 1
@@ -553,8 +553,8 @@ ExitProc:
         'Switch to Month view
         On Error Resume Next
 
-        If mShowMode <> 2 Then
-            mShowMode = 2
+        If mShowMode <> mcShow_Month Then
+            mShowMode = mcShow_Month
 
             'Reload the data
             LoadData(calTrio.FocusDate, True, False, True, False, True, True, True, True, False, False, False, False)
@@ -610,7 +610,7 @@ ExitProc:
 
         ' Forces day mode before moving focus. Unlike GotoDayView, no reload or redisplay is
         ' called from here.
-        mShowMode = 0
+        mShowMode = mcShow_Day
 
         SetFocusDate(Now.Date, False)
     End Sub
@@ -619,7 +619,7 @@ ExitProc:
         On Error GoTo DisplayError
         Dim dDate As Date
 
-        mShowMode = 0
+        mShowMode = mcShow_Day
 
         dDate = Now.Date.AddDays(1)
         ' Clamp the target date into 1900–2099 before moving focus. Any error jumps to
@@ -642,8 +642,8 @@ DisplayError:
         'Switch to Week view
         On Error Resume Next
 
-        If mShowMode <> 1 Then
-            mShowMode = 1
+        If mShowMode <> mcShow_Week Then
+            mShowMode = mcShow_Week
 
             'Reload the data
             LoadData(calTrio.FocusDate, True, False, True, False, True, True, True, True, False, False, False, False)
@@ -657,7 +657,7 @@ DisplayError:
         'Split the window at 50% - timed over all-day 
         On Error Resume Next
         ' The split command does nothing outside day view.
-        If mShowMode = 0 Then
+        If mShowMode = mcShow_Day Then
             ' Data is only reloaded when something was hidden. If both were already shown, only
             ' the panels are reopened.
             If mbHideDayAppts Or mbHideDayTasks Then
@@ -684,8 +684,8 @@ DisplayError:
         'Switch to year view
         On Error Resume Next
 
-        If mShowMode <> 3 Then
-            mShowMode = 3
+        If mShowMode <> mcShow_Year Then
+            mShowMode = mcShow_Year
 
             'Reload the data
             LoadData(calTrio.FocusDate, True, False, True, False, True, True, True, True, False, False, False, False)
@@ -725,7 +725,7 @@ ErrorHandler:
         On Error GoTo ErrorHandler
 
         ' Outside year mode nothing is drawn and the function returns 0. Any error returns -423.
-        If mShowMode = 3 Then
+        If mShowMode = mcShow_Year Then
             rbCalYear1.StartOnMonday = gCalUserSettings.StartOnMonday
             ShowYear = rbCalYear1.ShowYear
         End If
@@ -767,7 +767,7 @@ ErrorHandler:
         On Error GoTo ErrorHandler
 
         ' Outside month mode nothing is drawn and the function returns 0. Any error returns -424.
-        If mShowMode = 2 Then
+        If mShowMode = mcShow_Month Then
             rbCalMonth1.StartOnMonday = gCalUserSettings.StartOnMonday
             ShowMonth = rbCalMonth1.ShowMonth
         End If
@@ -798,31 +798,31 @@ ErrorHandler:
     End Sub
     Private Sub mPopApptStatusNone_Click(sender As Object, e As System.EventArgs) Handles mPopApptStatusNone.Click
         'Set the Appointment status to none
-        SetApptStatusNet(Me, msPopupApptID, 0)
+        SetApptStatusNet(Me, msPopupApptID, CalStatus.NoStatus)
     End Sub
     Private Sub mPopApptStatusDone_Click(sender As Object, e As System.EventArgs) Handles mPopApptStatusDone.Click
         'Set the Appointment status to completed
-        SetApptStatusNet(Me, msPopupApptID, 1)
+        SetApptStatusNet(Me, msPopupApptID, CalStatus.Done)
     End Sub
     Private Sub mPopApptStatusRescheduled_Click(sender As Object, e As System.EventArgs) Handles mPopApptStatusRescheduled.Click
         'Set the Appointment status to rescheduled
-        SetApptStatusNet(Me, msPopupApptID, 2)
+        SetApptStatusNet(Me, msPopupApptID, CalStatus.Rescheduled)
     End Sub
     Private Sub mPopApptStatusCanceled_Click(sender As Object, e As System.EventArgs) Handles mPopApptStatusCanceled.Click
         'Set the Appointment status to canceled
-        SetApptStatusNet(Me, msPopupApptID, 3)
+        SetApptStatusNet(Me, msPopupApptID, CalStatus.Cancelled)
     End Sub
     Private Sub mPopApptStatusConfirmed_Click(sender As Object, e As System.EventArgs) Handles mPopApptStatusConfirmed.Click
         'Set the Appointment status to confirmed
-        SetApptStatusNet(Me, msPopupApptID, 4)
+        SetApptStatusNet(Me, msPopupApptID, CalStatus.Confirmed)
     End Sub
     Private Sub mPopApptStatusUnconfirmed_Click(sender As Object, e As System.EventArgs) Handles mPopApptStatusUnconfirmed.Click
         'Set the Appointment status to unconfirmed
-        SetApptStatusNet(Me, msPopupApptID, 5)
+        SetApptStatusNet(Me, msPopupApptID, CalStatus.Unconfirmed)
     End Sub
     Private Sub mPopApptStatusNoShow_Click(sender As Object, e As System.EventArgs) Handles mPopApptStatusNoShow.Click
         'Set the Appointment status to no-show
-        SetApptStatusNet(Me, msPopupApptID, 6)
+        SetApptStatusNet(Me, msPopupApptID, CalStatus.NoShow)
     End Sub
 
     Private Sub mPopTaskAssign_Click(sender As Object, e As System.EventArgs) Handles mPopTaskAssign.Click
