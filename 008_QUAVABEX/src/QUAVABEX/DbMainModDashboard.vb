@@ -667,8 +667,8 @@ Module DbMainModDashboard
         Dim sHTML As String
 
         Try
-            Dim localWorST0 = ""
-            Dim result = ApiDashboardHtml.GetWebsiteLinks(sEntryID, localWorST0)
+            Dim sError = ""
+            Dim result = ApiDashboardHtml.GetWebsiteLinks(sEntryID, sError)
 
             If Not (result Is Nothing) Then
                 sHTML = result.Html
@@ -677,7 +677,7 @@ Module DbMainModDashboard
                     sHTML = "Permission denied"
                 End If
             Else
-                sHTML = localWorST0
+                sHTML = sError
             End If
         Catch ex As Exception
             sHTML = ex.ToString()
@@ -690,8 +690,8 @@ Module DbMainModDashboard
         Dim sHTML As String
 
         Try
-            Dim localWorST0 = ""
-            Dim result = ApiDashboardHtml.GetReferralLinks(sEntryID, localWorST0)
+            Dim sError = ""
+            Dim result = ApiDashboardHtml.GetReferralLinks(sEntryID, sError)
 
             If Not (result Is Nothing) Then
                 sHTML = result.Html
@@ -700,7 +700,7 @@ Module DbMainModDashboard
                     sHTML = "Permission denied"
                 End If
             Else
-                sHTML = localWorST0
+                sHTML = sError
             End If
         Catch ex As Exception
             sHTML = ex.ToString()
@@ -716,14 +716,14 @@ Module DbMainModDashboard
         Dim sHTML As String
 
         Try
-            Dim localWorST1 = ""
+            Dim sError = ""
 
             If Not (AccGuidHelper.IsValidGuid(gPBUserSettings.HTMLActionUid, "B")) Then
                 gPBUserSettings.HTMLActionUid = mainform.CurrentUserID
             End If
 
 
-            Dim result = ApiDashboardHtml.GetCalendar(sEntryID, gPBUserSettings.HTMLActionUid, gCalUserSettings.Show24HourClock, localWorST1)
+            Dim result = ApiDashboardHtml.GetCalendar(sEntryID, gPBUserSettings.HTMLActionUid, gCalUserSettings.Show24HourClock, sError)
 
             If Not (result Is Nothing) Then
                 sHTML = result.Html
@@ -732,7 +732,7 @@ Module DbMainModDashboard
                     sHTML = "Permission denied"
                 End If
             Else
-                sHTML = localWorST1
+                sHTML = sError
             End If
         Catch ex As Exception
             sHTML = ex.ToString()
@@ -745,8 +745,8 @@ Module DbMainModDashboard
         Dim sHTML As String
 
         Try
-            Dim localWorST1 = ""
-            Dim result = ApiDashboardHtml.GetSentEmails(sEntryID, True, localWorST1)
+            Dim sError = ""
+            Dim result = ApiDashboardHtml.GetSentEmails(sEntryID, True, sError)
 
             If Not (result Is Nothing) Then
                 sHTML = result.Html
@@ -755,7 +755,7 @@ Module DbMainModDashboard
                     sHTML = "Permission denied"
                 End If
             Else
-                sHTML = localWorST1
+                sHTML = sError
             End If
         Catch ex As Exception
             sHTML = ex.ToString()
@@ -768,8 +768,8 @@ Module DbMainModDashboard
         Dim sHTML As String
 
         Try
-            Dim localWorST1 = ""
-            Dim result = ApiDashboardHtml.GetLogs(sEntryID, True, localWorST1)
+            Dim sError = ""
+            Dim result = ApiDashboardHtml.GetLogs(sEntryID, True, sError)
 
             If (Not (result Is Nothing)) Then
                 sHTML = result.Html
@@ -778,7 +778,7 @@ Module DbMainModDashboard
                     sHTML = "Permission denied"
                 End If
             Else
-                sHTML = localWorST1
+                sHTML = sError
             End If
         Catch ex As Exception
             sHTML = ex.ToString()
@@ -790,8 +790,8 @@ Module DbMainModDashboard
         Dim sHTML As String
 
         Try
-            Dim localWorST1 = ""
-            Dim result = ApiDashboardHtml.GetNotes(sEntryID, localWorST1)
+            Dim sError = ""
+            Dim result = ApiDashboardHtml.GetNotes(sEntryID, sError)
 
             If Not (result Is Nothing) Then
                 sHTML = result.Html
@@ -800,7 +800,7 @@ Module DbMainModDashboard
                     sHTML = "Permission denied"
                 End If
             Else
-                sHTML = localWorST1
+                sHTML = sError
             End If
         Catch ex As Exception
             sHTML = ex.ToString()
@@ -813,8 +813,8 @@ Module DbMainModDashboard
         Dim sHTML As String
 
         Try
-            Dim localWorST1 = ""
-            Dim result = ApiDashboardHtml.GetMyNotes(sEntryID, localWorST1)
+            Dim sError = ""
+            Dim result = ApiDashboardHtml.GetMyNotes(sEntryID, sError)
 
             If Not (result Is Nothing) Then
                 sHTML = result.Html
@@ -823,7 +823,7 @@ Module DbMainModDashboard
                     sHTML = "Permission denied"
                 End If
             Else
-                sHTML = localWorST1
+                sHTML = sError
             End If
         Catch ex As Exception
             sHTML = ex.ToString()
@@ -836,8 +836,8 @@ Module DbMainModDashboard
         Dim sHTML As String
 
         Try
-            Dim localWorST1 = ""
-            Dim result = ApiDashboardHtml.GetDocLinks(sEntryID, True, localWorST1)
+            Dim sError = ""
+            Dim result = ApiDashboardHtml.GetDocLinks(sEntryID, True, sError)
 
             If Not (result Is Nothing) Then
                 sHTML = result.Html
@@ -846,7 +846,7 @@ Module DbMainModDashboard
                     sHTML = "Permission denied"
                 End If
             Else
-                sHTML = localWorST1
+                sHTML = sError
             End If
         Catch ex As Exception
             sHTML = ex.ToString()
@@ -858,8 +858,8 @@ Module DbMainModDashboard
         Dim sHTML As String
 
         Try
-            Dim localWorST1 = ""
-            Dim result = ApiDashboardHtml.GetContactLinks(sEntryID, localWorST1)
+            Dim sError = ""
+            Dim result = ApiDashboardHtml.GetContactLinks(sEntryID, sError)
 
             If Not (result Is Nothing) Then
                 sHTML = result.Html
@@ -868,7 +868,7 @@ Module DbMainModDashboard
                     sHTML = "Permission denied"
                 End If
             Else
-                sHTML = localWorST1
+                sHTML = sError
             End If
         Catch ex As Exception
             sHTML = ex.ToString()
@@ -881,8 +881,8 @@ Module DbMainModDashboard
         Dim sHTML As String
 
         Try
-            Dim localWorST1 = ""
-            Dim result = ApiDashboardHtml.GetNotations(sEntryID, True, localWorST1)
+            Dim sError = ""
+            Dim result = ApiDashboardHtml.GetNotations(sEntryID, True, sError)
 
             If Not (result Is Nothing) Then
                 sHTML = result.Html
@@ -891,7 +891,7 @@ Module DbMainModDashboard
                     sHTML = "Permission denied"
                 End If
             Else
-                sHTML = localWorST1
+                sHTML = sError
             End If
         Catch ex As Exception
             sHTML = ex.ToString()
@@ -903,8 +903,8 @@ Module DbMainModDashboard
         Dim sHTML As String = ""
 
         Try
-            Dim localWorST1 = ""
-            Dim result = ApiDashboardHtml.GetCustoms(sEntryID, sPanelID, localWorST1)
+            Dim sError = ""
+            Dim result = ApiDashboardHtml.GetCustoms(sEntryID, sPanelID, sError)
 
             If Not (result Is Nothing) Then
                 sHTML = result.Html
@@ -913,7 +913,7 @@ Module DbMainModDashboard
                     sHTML = "Permission denied"
                 End If
             Else
-                sHTML = localWorST1
+                sHTML = sError
             End If
         Catch ex As Exception
             sHTML = ex.ToString()
@@ -925,8 +925,8 @@ Module DbMainModDashboard
         Dim sHTML As String
 
         Try
-            Dim localWorST1 = ""
-            Dim result = ApiDashboardHtml.GetCatLinks(sEntryID, localWorST1)
+            Dim sError = ""
+            Dim result = ApiDashboardHtml.GetCatLinks(sEntryID, sError)
 
             If Not (result Is Nothing) Then
                 sHTML = result.Html
@@ -935,7 +935,7 @@ Module DbMainModDashboard
                     sHTML = "Permission denied"
                 End If
             Else
-                sHTML = localWorST1
+                sHTML = sError
             End If
         Catch ex As Exception
             sHTML = ex.ToString()
@@ -948,8 +948,8 @@ Module DbMainModDashboard
         Dim sHTML As String
 
         Try
-            Dim localWorST1 = ""
-            Dim result = ApiDashboardHtml.GetDataSheet(sEntryID, sUserID, localWorST1)
+            Dim sError = ""
+            Dim result = ApiDashboardHtml.GetDataSheet(sEntryID, sUserID, sError)
 
             If Not (result Is Nothing) Then
                 sHTML = result.Html
@@ -958,7 +958,7 @@ Module DbMainModDashboard
                     sHTML = "Permission denied"
                 End If
             Else
-                sHTML = localWorST1
+                sHTML = sError
             End If
         Catch ex As Exception
             sHTML = ex.ToString()
@@ -971,8 +971,8 @@ Module DbMainModDashboard
         Dim sHTML As String
 
         Try
-            Dim localWorST1 = ""
-            Dim result = ApiDashboardHtml.GetFolders(sEntryID, localWorST1)
+            Dim sError = ""
+            Dim result = ApiDashboardHtml.GetFolders(sEntryID, sError)
 
             If Not (result Is Nothing) Then
                 sHTML = result.Html
@@ -981,7 +981,7 @@ Module DbMainModDashboard
                     sHTML = "Permission denied"
                 End If
             Else
-                sHTML = localWorST1
+                sHTML = sError
             End If
         Catch ex As Exception
             sHTML = ex.ToString()
@@ -993,8 +993,8 @@ Module DbMainModDashboard
         Dim sHTML As String
 
         Try
-            Dim localWorST1 = ""
-            Dim result = ApiDashboardHtml.GetMailingLists(sEntryID, localWorST1)
+            Dim sError = ""
+            Dim result = ApiDashboardHtml.GetMailingLists(sEntryID, sError)
 
             If Not (result Is Nothing) Then
                 sHTML = result.Html
@@ -1003,7 +1003,7 @@ Module DbMainModDashboard
                     sHTML = "Permission denied"
                 End If
             Else
-                sHTML = localWorST1
+                sHTML = sError
             End If
         Catch ex As Exception
             sHTML = ex.ToString()
@@ -1021,8 +1021,8 @@ Module DbMainModDashboard
         Dim sTitlebar As String = ""
 
         Try
-            Dim localWorST1 = ""
-            Dim result = ApiDashboardHtml.GetContactInfo(sEntryID, gPBUserSettings.DashboardContactLinksOn, gPBUserSettings.DashboardContactDetailsOn, gPBUserSettings.CSZFormat, Not gFeatureStatus.IsDisableKeyFolders, localWorST1)
+            Dim sError = ""
+            Dim result = ApiDashboardHtml.GetContactInfo(sEntryID, gPBUserSettings.DashboardContactLinksOn, gPBUserSettings.DashboardContactDetailsOn, gPBUserSettings.CSZFormat, Not gFeatureStatus.IsDisableKeyFolders, sError)
 
             If Not (result Is Nothing) Then
                 sHTML = result.Html
@@ -1038,7 +1038,7 @@ Module DbMainModDashboard
                     End If
                 End If
             Else
-                sHTML = localWorST1
+                sHTML = sError
                 sTitlebar = "Error"
             End If
         Catch ex As Exception
