@@ -580,7 +580,7 @@ Module DbMainModSearchCriteria
 
         'multi selection category search
         If gPBUserSettings.AdvSearch AndAlso gPBUserSettings.AdvMultiCats AndAlso mainform.tvCat.CheckBoxes Then
-            'PB4-G477 Add stored data 1 string, used for keeping a record of all the selected categories.
+            'Add stored data 1 string, used for keeping a record of all the selected categories.
             Dim sCategoryList As String = ""
             'restore multiple selected value
             Dim s As String()
@@ -609,7 +609,7 @@ Module DbMainModSearchCriteria
             ' from the reset above.
             If nCount > 0 Then
                 mainform.dropCat.Text = "< " & nCount.ToString & " selected >"
-                'PB4-G477 Update the string data 1 & 2 for the category dropdown
+                'Update the string data 1 & 2 for the category dropdown
                 mainform.dropCat.StringData1 = sCategoryList.Trim
                 mainform.dropCat.StringData2 = nCount.ToString
             End If
@@ -620,7 +620,7 @@ Module DbMainModSearchCriteria
             If myNode Is Nothing Then
             Else
                 '--------------------------------------------------------------------
-                'PB1-72 Set the currently selected node in the categories tree
+                'Set the currently selected node in the categories tree
                 '--------------------------------------------------------------------
                 mainform.tvCat.SelectedNode = myNode
                 mainform.dropCat.Text = myNode.Text
@@ -650,7 +650,7 @@ Module DbMainModSearchCriteria
                         ' in the tree does not stop the search.
                         myNode = myFindNode(uNode.Nodes, id)
                         If myNode IsNot Nothing Then
-                            'PB1-V64XP Found - otherwise continue looking
+                            'Found - otherwise continue looking
                             Exit For
                         End If
                     End If

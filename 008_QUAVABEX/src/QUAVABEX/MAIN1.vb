@@ -285,7 +285,7 @@ handler:
             bMinOnStartup = CommandLineArgBool(args, "/MINIMIZE") OrElse CommandLineArgBool(args, "/MIN")
         End If
 
-        If nrc = 0 Then 'AAM-1137
+        If nrc = 0 Then
             'an accountname of BDSTEST or ZZBBtest is a signal to us to force onto the TEST version, regardless of what the user is 
             'currently set to
             'for these accounts, this version of the program will automatically use connection parameters for the TEST version
