@@ -576,7 +576,7 @@ Module DbMainModSearchCriteria
         mainform.dropCat.StringData1 = ""
         mainform.dropCat.StringData2 = ""
         'Get stored cat value from list
-        sCat = mainform.mMainSearchCriteria.Item((8)).ItemData
+        sCat = mainform.mMainSearchCriteria.Item(accPBMainSearchCriteria_Count).ItemData
 
         'multi selection category search
         If gPBUserSettings.AdvSearch AndAlso gPBUserSettings.AdvMultiCats AndAlso mainform.tvCat.CheckBoxes Then
