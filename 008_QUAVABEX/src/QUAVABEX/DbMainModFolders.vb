@@ -1214,7 +1214,7 @@ ExitFunction:
 			End If
 
 			' Every root type other than 2 goes through the personal list call.
-			If iRootTypeID = 2 Then 'Public root
+			If iRootTypeID = DorvaZa.Constants.Folder.RootType_Enum.PublicRoot Then 'Public root
 
 				Dim request As New DorvaZa.Lists.PublicCreateRequest
 				With request
@@ -1391,7 +1391,7 @@ ExitFunction:
 			Else
 
 				' The root type in the folder ID picks the public or private edit call.
-				If (iRootTypeID = 2) Then 'Public root
+				If (iRootTypeID = DorvaZa.Constants.Folder.RootType_Enum.PublicRoot) Then 'Public root
 					EditPublicFolder(mainform, sFolderID, updated, sError)
 				Else
 					EditMyFolder(mainform, sFolderID, updated, sError)
@@ -1644,7 +1644,7 @@ ExitFunction:
 				sError = "Invalid ListID"
 			Else
 
-				If (iRootTypeID = 2) Then 'Public root
+				If (iRootTypeID = DorvaZa.Constants.Folder.RootType_Enum.PublicRoot) Then 'Public root
 					EditPublicList(mainform, sListID, updated, sError)
 				Else
 					EditMyList(mainform, sListID, updated, sError)
@@ -1938,7 +1938,7 @@ ExitFunction:
 			sError = ""
 
 			' The public request carries no root ID; only the name is sent.
-			If (iRootType = 2) Then
+			If (iRootType = DorvaZa.Constants.Folder.RootType_Enum.PublicRoot) Then
 				'Create New Public SubFolder
 				Dim request As New DorvaZa.Folder.PublicCreateRequest
 				With request

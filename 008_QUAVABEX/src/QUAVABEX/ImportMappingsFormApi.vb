@@ -231,7 +231,7 @@ Public Class ImportMappingsFormApi
                 .aid = gApiAid,
                 .sid = gApiSid,
                 .tzid = TimeZoneInfo.Local.Id,
-                .ImportType = 1 ' contact imports
+                .ImportType = DorvaZa.Constants.ImportFormat.ImportType_Enum.Contact ' contact imports
             }
             Dim oGetListClient As New OaApiClient.ImportFormat.GetList(gApiHttpClient)
 
@@ -661,7 +661,7 @@ Public Class ImportMappingsFormApi
                     .aid = gApiAid,
                     .sid = gApiSid,
                     .tzid = TimeZoneInfo.Local.Id,
-                    .ImportType = 1,
+                    .ImportType = DorvaZa.Constants.ImportFormat.ImportType_Enum.Contact,
                     .FileType = iFileType,
                     .FormatName = sMappingName,
                     .SkipHeader = chkSkipHeader.Checked,
