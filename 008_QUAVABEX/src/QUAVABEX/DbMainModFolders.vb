@@ -1382,11 +1382,11 @@ ExitFunction:
 			'Get the item
 			Dim fc As DorvaZa.FolderCache.Cache = mainform.mFolderCacheNet
 
-			Dim sRooitID As String = ""
+			Dim sRootID As String = ""
 			Dim iRootTypeID As Integer
 			Dim sFolderID As String = ""
 			Dim iFolderTypeID As Integer
-			If Not AccFolderUniqueID.ParseFolderUniqueID(sUniqueID, sRooitID, iRootTypeID, sFolderID, iFolderTypeID) Then
+			If Not AccFolderUniqueID.ParseFolderUniqueID(sUniqueID, sRootID, iRootTypeID, sFolderID, iFolderTypeID) Then
 				sError = "Invalid FolderID"
 			Else
 
@@ -1634,13 +1634,13 @@ ExitFunction:
 		Try
 			fc = mainform.mFolderCacheNet
 
-			Dim sRooitID As String = ""
+			Dim sRootID As String = ""
 			Dim iRootTypeID As Integer
 			Dim sFolderID As String = ""
 			Dim iFolderTypeID As Integer
 			Dim sListID As String = ""
 			' This overload also returns the root type, which picks the public or private call.
-			If Not AccFolderUniqueID.ParseListUniqueID(sUniqueID, sRooitID, iRootTypeID, sFolderID, iFolderTypeID, sListID) Then
+			If Not AccFolderUniqueID.ParseListUniqueID(sUniqueID, sRootID, iRootTypeID, sFolderID, iFolderTypeID, sListID) Then
 				sError = "Invalid ListID"
 			Else
 
