@@ -171,7 +171,7 @@ Module DbMainModGroupChangeApi
         End If
 
         Dim iSuccessCount As Integer
-        Dim Cgevent As Boolean
+        Dim bActiveContactChanged As Boolean
         Dim newentryid As String
 
         If bCancel = False Then
@@ -221,7 +221,7 @@ Module DbMainModGroupChangeApi
                                 ' The dashboard is reloaded only if the contact selected at the
                                 ' start was among those changed. The reload happens once, after
                                 ' the wait form is gone.
-                                If entryid = newentryid Then Cgevent = True
+                                If entryid = newentryid Then bActiveContactChanged = True
                             End If
                         End If
                     End If
@@ -229,7 +229,7 @@ Module DbMainModGroupChangeApi
                 waitform.StopModalSim()
                 waitform.Close()
             End Using
-            If Cgevent Then
+            If bActiveContactChanged Then
                 Dashboard_LoadData(mainform, True, , , "")
             End If
             Cursor.Current = Cursors.Default
@@ -459,7 +459,7 @@ Module DbMainModGroupChangeApi
             ' validated.
             Dim entryid As String = mainform.SRDisplay.ActiveEntryID
             Dim iSuccessCount As Integer
-            Dim Cgevent As Boolean
+            Dim bActiveContactChanged As Boolean
 
             Using form As New frmStopPercent
                 form.Text = "Group Change Email"
@@ -486,7 +486,7 @@ Module DbMainModGroupChangeApi
                             If apicall_result.IsChanged Then
                                 mainform.SRDisplay.ClearEntryColumnDataCacheAll(newentryid)
                                 iSuccessCount += 1
-                                If entryid = newentryid Then Cgevent = True
+                                If entryid = newentryid Then bActiveContactChanged = True
                             End If
                         End If
                     End If
@@ -494,7 +494,7 @@ Module DbMainModGroupChangeApi
                 form.StopModalSim()
                 form.Close()
             End Using
-            If Cgevent Then
+            If bActiveContactChanged Then
                 Dashboard_LoadData(mainform, True, , , "")
             End If
             Cursor.Current = Cursors.Default
@@ -653,7 +653,7 @@ L1:     oaMsgBox(mainform, "Unexpected Error: " & Err.Description)
         End If
 
         Dim iSuccessCount As Integer
-        Dim Cgevent As Boolean
+        Dim bActiveContactChanged As Boolean
         Dim newentryid As String
 
         If bCancel = False Then
@@ -689,7 +689,7 @@ L1:     oaMsgBox(mainform, "Unexpected Error: " & Err.Description)
                             If apicall_result.IsChanged Then
                                 mainform.SRDisplay.ClearEntryColumnDataCacheAll(newentryid)
                                 iSuccessCount += 1
-                                If entryid = newentryid Then Cgevent = True
+                                If entryid = newentryid Then bActiveContactChanged = True
                             End If
                         End If
                     End If
@@ -697,7 +697,7 @@ L1:     oaMsgBox(mainform, "Unexpected Error: " & Err.Description)
                 waitform.StopModalSim()
                 waitform.Close()
             End Using
-            If Cgevent Then
+            If bActiveContactChanged Then
                 Dashboard_LoadData(mainform, True, , , "")
             End If
             Cursor.Current = Cursors.Default
@@ -857,7 +857,7 @@ L1:     oaMsgBox(mainform, "Unexpected Error: " & Err.Description)
             Cursor.Current = Cursors.WaitCursor
             Dim iCount As Integer = cgcontacts.Count
             Dim iSuccessCount As Integer
-            Dim Cgevent As Boolean
+            Dim bActiveContactChanged As Boolean
 
             Using form As New frmStopPercent
                 form.Text = "Group Change Web"
@@ -885,7 +885,7 @@ L1:     oaMsgBox(mainform, "Unexpected Error: " & Err.Description)
                             If apicall_result.IsChanged Then
                                 mainform.SRDisplay.ClearEntryColumnDataCacheAll(newentryid)
                                 iSuccessCount += 1
-                                If entryid = newentryid Then Cgevent = True
+                                If entryid = newentryid Then bActiveContactChanged = True
                             End If
                         End If
                     End If
@@ -894,7 +894,7 @@ L1:     oaMsgBox(mainform, "Unexpected Error: " & Err.Description)
                 form.StopModalSim()
                 form.Close()
             End Using
-            If Cgevent Then
+            If bActiveContactChanged Then
                 Dashboard_LoadData(mainform, True, , , "")
             End If
             Cursor.Current = Cursors.Default
