@@ -190,12 +190,12 @@ Public Class PBSearchCriteria
         On Error Resume Next
         DateConvertMonth = sSearch
         sSearch = sSearch.ToUpper.Trim
-        Dim YYY As DateTime
+        Dim dtMonth As DateTime
         Dim I As Integer
 
         For I = 1 To 12
-            YYY = New DateTime(2005, I, 1)
-            If YYY.ToString("MMMM").ToUpper = sSearch OrElse YYY.ToString("MMM").ToUpper = sSearch Then
+            dtMonth = New DateTime(2005, I, 1)
+            If dtMonth.ToString("MMMM").ToUpper = sSearch OrElse dtMonth.ToString("MMM").ToUpper = sSearch Then
                 DateConvertMonth = I.ToString & "/*/*"
                 Exit For
             End If
