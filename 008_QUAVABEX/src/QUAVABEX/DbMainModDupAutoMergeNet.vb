@@ -13,7 +13,7 @@ Module DbMainModDupAutoMergeNet
 
         ' The previous busy state is kept so gBusyOff can restore it at the end. This also happens
         ' after an exception, because the restore sits outside the Try.
-        Dim bButyOn As Boolean = gbBusyOn()
+        Dim bBusyOn As Boolean = gbBusyOn()
 
         Dim ok As Boolean
         Try
@@ -135,7 +135,7 @@ Module DbMainModDupAutoMergeNet
         If Not String.IsNullOrWhiteSpace(sErrorDescription) Then oaMsgBox(mainform, sErrorDescription, "")
 
         mainform.Enabled = True
-        gBusyOff(bButyOn)
+        gBusyOff(bBusyOn)
         mainform.ActiveControl = mainform.panelSR
 
         Return iReturn

@@ -11,7 +11,7 @@ Module DbMainModFieldsNet
         ' the busy flag and cursor are always restored at the end.
         On Error Resume Next
 
-        Dim bButyOn As Boolean = gbBusyOn()
+        Dim bBusyOn As Boolean = gbBusyOn()
 
         Dim sErrorDescription As String = ""
 
@@ -52,7 +52,7 @@ Module DbMainModFieldsNet
 
         If Not String.IsNullOrWhiteSpace(sErrorDescription) Then oaMsgBox(mainform, sErrorDescription, "")
 
-        gBusyOff(bButyOn)
+        gBusyOff(bBusyOn)
         System.Windows.Forms.Cursor.Current = Cursors.Default
 
     End Sub
@@ -64,7 +64,7 @@ Module DbMainModFieldsNet
     Public Sub FieldsCustomEditNet(ByVal mainform As DbmainFrm)
         On Error Resume Next
 
-        Dim bButyOn As Boolean = gbBusyOn()
+        Dim bBusyOn As Boolean = gbBusyOn()
 
         Dim sErrorDescription As String = ""
 
@@ -104,7 +104,7 @@ Module DbMainModFieldsNet
 
         If Not String.IsNullOrWhiteSpace(sErrorDescription) Then oaMsgBox(mainform, sErrorDescription, "")
 
-        gBusyOff(bButyOn)
+        gBusyOff(bBusyOn)
         System.Windows.Forms.Cursor.Current = Cursors.Default
 
     End Sub
@@ -119,7 +119,7 @@ Module DbMainModFieldsNet
 
         Dim sErrorDescription As String = ""
 
-        Dim bButyOn As Boolean = gbBusyOn()
+        Dim bBusyOn As Boolean = gbBusyOn()
 
         If gPBUserRights.Fields_ManageCustom Then
             Dim iReturn As Integer
@@ -153,7 +153,7 @@ Module DbMainModFieldsNet
 
         If Not String.IsNullOrWhiteSpace(sErrorDescription) Then oaMsgBox(mainform, sErrorDescription, "")
 
-        gBusyOff(bButyOn)
+        gBusyOff(bBusyOn)
         System.Windows.Forms.Cursor.Current = Cursors.Default
 
     End Sub
