@@ -432,7 +432,7 @@ myerror:
         Dim sString As String = ""
         Dim lStringWidth As Integer
         Dim lMaxStringWidth As Integer
-        Dim lStringHigth As Integer
+        Dim lStringHeight As Integer
         Dim lListBoxLeft As Integer
         Dim lListBoxTop As Integer
         Dim lListBoxWidth As Integer
@@ -479,8 +479,8 @@ myerror:
                 Dim ltop As Integer = posLB.Y - posWin.Y
                 Dim lleft As Integer = posLB.X - posWin.X
                 Dim UCWidth As Integer = Me.ClientRectangle.Width
-                Dim UCHight As Integer = Me.ClientRectangle.Height
-                lListBoxTop = ltop + UCHight
+                Dim UCHeight As Integer = Me.ClientRectangle.Height
+                lListBoxTop = ltop + UCHeight
                 lListBoxLeft = lleft
                 For iListIndex = 0 To .Items.Count - 1
                     StringSize(.Items(iListIndex).ToString(), lStringWidth, lTextHeight)
@@ -488,7 +488,7 @@ myerror:
                         lMaxStringWidth = lStringWidth
                     End If
                 Next
-                lStringHigth = .ItemHeight
+                lStringHeight = .ItemHeight
                 If (.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle) Then
                     lBorderSize = SystemInformation.BorderSize.Width * 2
                 ElseIf (.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D) Then
@@ -504,7 +504,7 @@ myerror:
                 End If
                 ' Example: 20 items, item height 17, FixedSingle border 1 * 2 gives 12 * 17 + 2 =
                 ' 206 pixels.
-                lListBoxHeight = iListIndex * lStringHigth + lBorderSize
+                lListBoxHeight = iListIndex * lStringHeight + lBorderSize
                 lListBoxWidth = UCWidth
                 ' The list is never narrower than the control. It widens to fit the longest entry
                 ' plus the borders and a scroll bar.
@@ -515,21 +515,21 @@ myerror:
                     ' lListBoxHeight holds a row count here, not pixels, until it is multiplied
                     ' back below. Example: form height 300, list top 200, border 2, item height 17
                     ' gives (300 - 200 - 2) \ 17 = 5 rows, then 5 * 17 + 2 = 87 pixels.
-                    lListBoxHeight = (lWinHeight - lListBoxTop - lBorderSize) \ lStringHigth
+                    lListBoxHeight = (lWinHeight - lListBoxTop - lBorderSize) \ lStringHeight
                     ' When fewer than 4 rows fit below, the list opens above the control instead,
                     ' at its full height of up to 12 rows.
                     If lListBoxHeight < 4 Then
-                        lListBoxHeight = iListIndex * lStringHigth + lBorderSize
+                        lListBoxHeight = iListIndex * lStringHeight + lBorderSize
                         ' The list is shrunk to whole rows that fit between the form's top and the
                         ' control's top.
                         If (lListBoxHeight > ltop) Then
-                            lListBoxHeight = (ltop - lBorderSize) \ lStringHigth
-                            lListBoxHeight = lListBoxHeight * lStringHigth + lBorderSize
+                            lListBoxHeight = (ltop - lBorderSize) \ lStringHeight
+                            lListBoxHeight = lListBoxHeight * lStringHeight + lBorderSize
                         End If
                         ' The list is placed so its bottom edge meets the control's top edge.
                         lListBoxTop = ltop - lListBoxHeight
                     Else
-                        lListBoxHeight = lListBoxHeight * lStringHigth + lBorderSize
+                        lListBoxHeight = lListBoxHeight * lStringHeight + lBorderSize
                     End If
                 End If
                 .SetBounds(lListBoxLeft, lListBoxTop, lListBoxWidth, lListBoxHeight)
