@@ -585,7 +585,6 @@ Module DbMainModSearchCriteria
             'restore multiple selected value
             Dim s As String()
             s = sCat.Split(" "c)
-            s = sCat.Split(CChar(" "))
             For n As Integer = s.GetLowerBound(0) To s.GetUpperBound(0)
                 sCat = s(n)
                 ' Tokens that are not valid GUIDs, including the empty ones left by repeated
