@@ -465,7 +465,7 @@ HandleError:
 
                         For Index As Integer = 0 To lNewSortFieldsCount - 1
 
-                            sNewSortFieldIDs(Index) = CStr(.SortFieldID(Index))
+                            sNewSortFieldIDs(Index) = .SortFieldID(Index)
 
                             bNewSortIsDescending(Index) = _
                                 CBool(.SortDescending(Index))
