@@ -387,10 +387,10 @@ InnerExit:
                 Dim bAnyFound As Boolean = False
                 ' Entries are removed from the displayed result only when it lists this same
                 ' website and activity.
-                If srSearchResult.IsSearchOnWebsite AndAlso CBool(srSearchResult.SearchOnWebsiteID = sWebsiteID) AndAlso
-                    CBool(srSearchResult.SearchOnWebsiteActivity = sWebsiteActivity) Then
+                If srSearchResult.IsSearchOnWebsite AndAlso srSearchResult.SearchOnWebsiteID = sWebsiteID AndAlso
+                    srSearchResult.SearchOnWebsiteActivity = sWebsiteActivity Then
 
-                    For i As Integer = 0 To CInt(iRecordCount - 1)
+                    For i As Integer = 0 To iRecordCount - 1
                         ' Or is used instead of OrElse so RemoveEntryByEntryID runs for every ID.
                         ' Once bAnyFound is True, OrElse would skip the remaining removals.
                         bAnyFound = bAnyFound Or srSearchResult.RemoveEntryByEntryID(sEntryIDList(i))
@@ -410,7 +410,7 @@ InnerExit:
                     Dim sEntryID As String = mainform.SRDisplay.ActiveEntryID(AccPBSRDisplay.SearchResultIndex_Enum.Current)
 
                     Dim sEntryIDFound As String = ""
-                    For i As Integer = 0 To CInt(iRecordCount - 1)
+                    For i As Integer = 0 To iRecordCount - 1
                         If sEntryID = sEntryIDList(i) Then
                             sEntryIDFound = sEntryID
                             Exit For
@@ -537,7 +537,7 @@ InnerExit:
                     'Update the dashboard, in case the current record was added to the list
                     Dim sEntryID As String = mainform.SRDisplay.ActiveEntryID(AccPBSRDisplay.SearchResultIndex_Enum.Current)
                     Dim sEntryIDFound As String = ""
-                    For i As Integer = 0 To CInt(iRecordCount - 1)
+                    For i As Integer = 0 To iRecordCount - 1
                         If sEntryID = sEntryIDList(i) Then
                             sEntryIDFound = sEntryID
                             Exit For

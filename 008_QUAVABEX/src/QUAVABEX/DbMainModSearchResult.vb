@@ -468,7 +468,7 @@ HandleError:
                             sNewSortFieldIDs(Index) = .SortFieldID(Index)
 
                             bNewSortIsDescending(Index) = _
-                                CBool(.SortDescending(Index))
+                                .SortDescending(Index)
 
                         Next Index
 
