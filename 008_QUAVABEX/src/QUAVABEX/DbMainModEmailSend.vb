@@ -153,23 +153,22 @@ Module DbMainModEmailSend
                             oaMsgBox(mainform, "Unable to send the emails.")
                         End If
                     Else
-                        Dim bError As Boolean = True
+                        Dim bProceed As Boolean = True
                         Dim bUserCancelled = False
                         Dim sEmail = DbMainModContact2.GetEmailAddressNew(mainform, sEntryID, True, True, bUserCancelled)
-                        ' bError True here means "go ahead". A user cancel stops both opening the
-                        ' client and logging.
-                        bError = Not bUserCancelled
+                        ' A user cancel stops both opening the client and logging.
+                        bProceed = Not bUserCancelled
                         ' sLogText won't be saved in contactlog if there are no
                         ' available emails and user "doesn't want" to open a new email w/o email
-                        If bError AndAlso String.IsNullOrWhiteSpace(sEmail) Then
+                        If bProceed AndAlso String.IsNullOrWhiteSpace(sEmail) Then
                             sEmail = ""
                             ' Answering No skips both the mail client and the log.
-                            bError = oaMsgBoxYesNo(mainform,
+                            bProceed = oaMsgBoxYesNo(mainform,
                                                    "The selected contact does not have an email address." &
                                                    Environment.NewLine & "Open a new email anyway?", , False)
                         End If
 
-                        If bError Then
+                        If bProceed Then
 
                             myExecuteMailtoOne(mainform, sEmail, iSendType)
 
