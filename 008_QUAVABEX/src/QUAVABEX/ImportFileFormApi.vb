@@ -40,7 +40,7 @@ Public Class ImportFileFormApi
         Me.Hide()
     End Sub
 
-    Private Sub btnNext_Cick(sender As Object, e As EventArgs) Handles btnNext.Click
+    Private Sub btnNext_Click(sender As Object, e As EventArgs) Handles btnNext.Click
         If myCheckFileName() Then
             mbOKPressed = True
             'stop showing dialog box

@@ -443,7 +443,7 @@ Public Class ImportMappingsFormApi
         Me.Hide()
     End Sub
 
-    Private Sub btnNext_Cick(sender As Object, e As EventArgs) Handles btnNext.Click
+    Private Sub btnNext_Click(sender As Object, e As EventArgs) Handles btnNext.Click
         Try
             Dim sMsg As String = ""
 

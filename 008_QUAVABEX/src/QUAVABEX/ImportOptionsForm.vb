@@ -26,7 +26,7 @@ Public Class ImportOptionsForm
         Me.Hide()
     End Sub
 
-    Private Sub btnNext_Cick(sender As Object, e As EventArgs) Handles btnNext.Click
+    Private Sub btnNext_Click(sender As Object, e As EventArgs) Handles btnNext.Click
         mbBackPressed = False
         mbOKPressed = True
         Me.Hide()

@@ -254,7 +254,7 @@ Public Class ImportPreviewForm
         Me.Hide()
     End Sub
 
-    Private Sub btnNext_Cick(sender As System.Object, e As System.EventArgs) Handles btnNext.Click
+    Private Sub btnNext_Click(sender As System.Object, e As System.EventArgs) Handles btnNext.Click
         mbBackPressed = False
         mbOKPressed = True
         Me.Hide()
