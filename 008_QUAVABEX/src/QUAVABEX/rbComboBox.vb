@@ -369,7 +369,7 @@ Err_Renamed:
         Dim W As Integer
         Dim H As Integer
 
-        Dim Tarrow As Integer
+        Dim Warrow As Integer
         Dim Harrow As Integer
 
         Dim lArrowTOffset As Integer
@@ -395,12 +395,12 @@ Err_Renamed:
 
             mlMinHeight = Combo1.Height
 
-            Tarrow = rbArrow.Width
+            Warrow = rbArrow.Width
             Harrow = Me.ClientRectangle.Height - 4
 
             ' With the border on and a 15-pixel arrow in a 200x24 area, the arrow sits at x=183,
             ' y=2 with height 20, and the text box sits at (3,3) with size 194x19.
-            lPic1TextW = Me.ClientRectangle.Width - Tarrow - 2
+            lPic1TextW = Me.ClientRectangle.Width - Warrow - 2
 
             lArrowTOffset = 2
 
@@ -420,10 +420,10 @@ Err_Renamed:
 
             mlMinHeight = Combo1.Height - 4
 
-            Tarrow = rbArrow.Width
+            Warrow = rbArrow.Width
             Harrow = Me.ClientRectangle.Height
 
-            lPic1TextW = Me.ClientRectangle.Width - Tarrow
+            lPic1TextW = Me.ClientRectangle.Width - Warrow
 
             lArrowTOffset = 0
             lText1W = Me.ClientRectangle.Width - 2
@@ -439,12 +439,12 @@ Err_Renamed:
         Combo1.SetBounds(0, 0, Me.ClientRectangle.Width, 0, BoundsSpecified.X Or BoundsSpecified.Y Or BoundsSpecified.Width)
         Combo1.SendToBack()
 
-        rbArrow.SetBounds(lPic1TextW, lArrowTOffset, Tarrow, Harrow)
+        rbArrow.SetBounds(lPic1TextW, lArrowTOffset, Warrow, Harrow)
         If (Combo1.Items.Count > 0) Then
             Combo1.Visible = True
             rbArrow.Visible = True
             ' The arrow width is taken from the text box only while the arrow is visible.
-            lText1W = lText1W - Tarrow
+            lText1W = lText1W - Warrow
         Else
             Combo1.Visible = False
             rbArrow.Visible = False
