@@ -28,8 +28,8 @@ Public Class MenuStripEx
     Protected Overrides Sub WndProc(ByRef m As Message)
         MyBase.WndProc(m)
 
-        If (Me._clickThrough) AndAlso (m.Msg = WM_MOUSEACTIVATE) AndAlso (m.Result = New IntPtr(2)) Then
-            m.Result = New IntPtr(1)
+        If (Me._clickThrough) AndAlso (m.Msg = WM_MOUSEACTIVATE) AndAlso (m.Result = New IntPtr(MA_ACTIVATEANDEAT)) Then
+            m.Result = New IntPtr(MA_ACTIVATE)
         End If
     End Sub
 End Class
