@@ -203,8 +203,7 @@ Public MustInherit Class PrintDefLabelFormatBase
             _SideMargin.ToString(System.Globalization.CultureInfo.InvariantCulture) & ch &
             _VertPitch.ToString(System.Globalization.CultureInfo.InvariantCulture) & ch &
             _HorizPitch.ToString(System.Globalization.CultureInfo.InvariantCulture)
-        ' Covers the same 3 frames as mcFrameCount.
-        For i As Integer = 0 To 2
+        For i As Integer = 0 To mcFrameCount - 1
             Dim pdf As PrintDefLabelFormatFrame = mFrames(i)
             sSet &=
                 ch & pdf.IsActiveAsString &
@@ -266,7 +265,7 @@ Public MustInherit Class PrintDefLabelFormatBase
             iBase = iBase + 1
             If (UBound(asSplit) >= iBase) Then _HorizPitch = Val(asSplit(iBase))
             iBase = iBase + 1
-            For i As Integer = 0 To 2
+            For i As Integer = 0 To mcFrameCount - 1
                 Dim pdf As PrintDefLabelFormatFrame = mFrames(i)
 
                 If (UBound(asSplit) >= iBase) Then pdf.IsActiveAsString = asSplit(iBase)
