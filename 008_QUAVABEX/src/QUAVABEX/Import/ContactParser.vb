@@ -191,7 +191,7 @@ Public Class ContactParser
             If Not String.IsNullOrWhiteSpace(sCats(0)) Then
 
                 '1. Find the top Cat Item
-                Dim iCatName As String = sCats(0).Trim
+                Dim sCatName As String = sCats(0).Trim
                 Dim ImportCat As DorvaZa.ContactImport.ImportCat = Nothing
 
                 If ImportCats Is Nothing Then
@@ -201,13 +201,13 @@ Public Class ContactParser
                 If ImportCats.Count = 0 Then
                     'We have an empty list so place our cat here
                     ImportCat = New DorvaZa.ContactImport.ImportCat
-                    ImportCat.CatName = iCatName
+                    ImportCat.CatName = sCatName
                     ImportCats.Add(ImportCat)
 
                 Else
                     'Try to find it in the list
                     For Each item In ImportCats
-                        If item.CatName.Equals(iCatName, StringComparison.OrdinalIgnoreCase) Then
+                        If item.CatName.Equals(sCatName, StringComparison.OrdinalIgnoreCase) Then
                             ImportCat = item
                             Exit For
                         End If
@@ -216,7 +216,7 @@ Public Class ContactParser
                     If ImportCat Is Nothing Then
                         'If not found then, we have a new cat to import
                         ImportCat = New DorvaZa.ContactImport.ImportCat
-                        ImportCat.CatName = iCatName
+                        ImportCat.CatName = sCatName
                         ImportCats.Add(ImportCat)
                     End If
                 End If
@@ -466,10 +466,10 @@ Public Class ContactParser
     Private Sub ParsePhoneFull(ByVal sValue As String, ByVal item As DorvaZa.ContactImport.ImportPhone, ByVal sHeader As String)
 
         Dim sType As String = ""
-        Dim iCountry As String = ""
-        Dim iArea As String = ""
-        Dim iNumber As String = ""
-        Dim iExt As String = ""
+        Dim sCountry As String = ""
+        Dim sArea As String = ""
+        Dim sNumber As String = ""
+        Dim sExt As String = ""
 
         'Add the labels; Mobile, Fax, Home etc
         Dim iChars(2) As Integer
@@ -493,7 +493,7 @@ Public Class ContactParser
         End If
 
 
-        Me.myParseMSOPhone(sValue, iCountry, iArea, iNumber, iExt)
+        Me.myParseMSOPhone(sValue, sCountry, sArea, sNumber, sExt)
 
         With item
             If sType.Length > 0 Then
@@ -508,10 +508,10 @@ Public Class ContactParser
             End If
             ' All four parts are replaced, even with "", so this column overrides parts set by
             ' earlier columns for the same phone index.
-            .Country = iCountry
-            .AreaCode = iArea
-            .Number = iNumber
-            .Extension = iExt
+            .Country = sCountry
+            .AreaCode = sArea
+            .Number = sNumber
+            .Extension = sExt
         End With
 
     End Sub
