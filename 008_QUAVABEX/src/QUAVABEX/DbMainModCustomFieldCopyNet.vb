@@ -85,7 +85,7 @@ Module DbMainModCustomFieldCopyNet
                 End If
 
                 Dim EntryId As String = uSearchResult(mX - 1)
-                Dim iResult As String = ""
+                Dim sEntryResult As String = ""
                 Dim copyRequest As New DorvaZa.Contact.CustomCopyRequest()
                 copyRequest.aid = ApiCredentials.gApiAid
                 copyRequest.sid = ApiCredentials.gApiSid
@@ -104,22 +104,22 @@ Module DbMainModCustomFieldCopyNet
                     Dim resRes As DorvaZa.Contact.CustomCopyResult = client.ResultObject
                     If (resRes.PermissionDenied) Then
                         If (resRes.NotFound) Then
-                            iResult = "Contact not found"
+                            sEntryResult = "Contact not found"
                         Else
-                            iResult = "Contact Access Denied"
+                            sEntryResult = "Contact Access Denied"
                         End If
                     ElseIf (resRes.IsSaved) Then
                         mRecordsUpdated += 1
                     End If
                 Else
                     ' error
-                    iResult = $"Unable to copy the custom field.{Environment.NewLine}{Environment.NewLine}{client.HttpError.Message}"
+                    sEntryResult = $"Unable to copy the custom field.{Environment.NewLine}{Environment.NewLine}{client.HttpError.Message}"
                     iReturn = -1001
                 End If
 
                 ' next
-                If (iResult.Length > 0) Then
-                    sResult = sResult & iResult & vbCrLf
+                If (sEntryResult.Length > 0) Then
+                    sResult = sResult & sEntryResult & vbCrLf
                 End If
 
                 ' error?

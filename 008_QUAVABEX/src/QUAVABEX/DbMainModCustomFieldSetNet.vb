@@ -97,7 +97,7 @@ Module DbMainModCustomFieldSetNet
                 End If
 
                 Dim EntryId As String = uSearchResult(mX - 1)
-                Dim iResult As String = ""
+                Dim sEntryResult As String = ""
                 Dim setRequest As New DorvaZa.Contact.CustomSetRequest()
                 setRequest.aid = ApiCredentials.gApiAid
                 setRequest.sid = ApiCredentials.gApiSid
@@ -116,22 +116,22 @@ Module DbMainModCustomFieldSetNet
                     Dim resRes As DorvaZa.Contact.CustomSetResult = client.ResultObject
                     If (resRes.PermissionDenied) Then
                         If (resRes.NotFound) Then
-                            iResult = "Contact not found"
+                            sEntryResult = "Contact not found"
                         Else
-                            iResult = "Contact Access Denied"
+                            sEntryResult = "Contact Access Denied"
                         End If
                     ElseIf (resRes.IsSaved) Then
                         mRecordsUpdated += 1
                     End If
                 Else
                     ' error
-                    iResult = $"Unable to set the custom field.{Environment.NewLine}{Environment.NewLine}{client.HttpError.Message}"
+                    sEntryResult = $"Unable to set the custom field.{Environment.NewLine}{Environment.NewLine}{client.HttpError.Message}"
                     iReturn = -1001
                 End If
 
                 ' next
-                If (iResult.Length > 0) Then
-                    sResult = sResult & iResult & vbCrLf
+                If (sEntryResult.Length > 0) Then
+                    sResult = sResult & sEntryResult & vbCrLf
                 End If
 
                 ' error?
