@@ -1214,7 +1214,7 @@ ExitFunction:
 			End If
 
 			' Every root type other than 2 goes through the personal list call.
-			If iRootTypeID = 2 Then 'Public root
+			If iRootTypeID = DorvaZa.Constants.Folder.RootType_Enum.PublicRoot Then 'Public root
 
 				Dim request As New DorvaZa.Lists.PublicCreateRequest
 				With request
@@ -1382,16 +1382,16 @@ ExitFunction:
 			'Get the item
 			Dim fc As DorvaZa.FolderCache.Cache = mainform.mFolderCacheNet
 
-			Dim sRooitID As String = ""
+			Dim sRootID As String = ""
 			Dim iRootTypeID As Integer
 			Dim sFolderID As String = ""
 			Dim iFolderTypeID As Integer
-			If Not AccFolderUniqueID.ParseFolderUniqueID(sUniqueID, sRooitID, iRootTypeID, sFolderID, iFolderTypeID) Then
+			If Not AccFolderUniqueID.ParseFolderUniqueID(sUniqueID, sRootID, iRootTypeID, sFolderID, iFolderTypeID) Then
 				sError = "Invalid FolderID"
 			Else
 
 				' The root type in the folder ID picks the public or private edit call.
-				If (iRootTypeID = 2) Then 'Public root
+				If (iRootTypeID = DorvaZa.Constants.Folder.RootType_Enum.PublicRoot) Then 'Public root
 					EditPublicFolder(mainform, sFolderID, updated, sError)
 				Else
 					EditMyFolder(mainform, sFolderID, updated, sError)
@@ -1634,17 +1634,17 @@ ExitFunction:
 		Try
 			fc = mainform.mFolderCacheNet
 
-			Dim sRooitID As String = ""
+			Dim sRootID As String = ""
 			Dim iRootTypeID As Integer
 			Dim sFolderID As String = ""
 			Dim iFolderTypeID As Integer
 			Dim sListID As String = ""
 			' This overload also returns the root type, which picks the public or private call.
-			If Not AccFolderUniqueID.ParseListUniqueID(sUniqueID, sRooitID, iRootTypeID, sFolderID, iFolderTypeID, sListID) Then
+			If Not AccFolderUniqueID.ParseListUniqueID(sUniqueID, sRootID, iRootTypeID, sFolderID, iFolderTypeID, sListID) Then
 				sError = "Invalid ListID"
 			Else
 
-				If (iRootTypeID = 2) Then 'Public root
+				If (iRootTypeID = DorvaZa.Constants.Folder.RootType_Enum.PublicRoot) Then 'Public root
 					EditPublicList(mainform, sListID, updated, sError)
 				Else
 					EditMyList(mainform, sListID, updated, sError)
@@ -1938,7 +1938,7 @@ ExitFunction:
 			sError = ""
 
 			' The public request carries no root ID; only the name is sent.
-			If (iRootType = 2) Then
+			If (iRootType = DorvaZa.Constants.Folder.RootType_Enum.PublicRoot) Then
 				'Create New Public SubFolder
 				Dim request As New DorvaZa.Folder.PublicCreateRequest
 				With request
