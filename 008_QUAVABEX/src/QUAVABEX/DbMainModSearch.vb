@@ -338,7 +338,7 @@ Module DbMainModSearch
         sSaveScopeName = ""
 
         'verify connected
-        If mainform.myIAmConnectedWithWait(500) = True Then
+        If mainform.myIsSearchingWithWait(500) = True Then
             mainform.SetStatusBar("No search was done.  Try again. (4)", 4)
             Return False
         Else
@@ -668,7 +668,7 @@ Module DbMainModSearch
         Dim bSaveScope As Boolean
 
         bOK = True
-        If mainform.myIAmConnectedWithWait(500) = True Then
+        If mainform.myIsSearchingWithWait(500) = True Then
             iRetCode = -101         '-100s, the user needs to connect first (User Error)
             bOK = False
             mainform.SetStatusBar("No search was done.  Try again. (2)", 4)
@@ -747,7 +747,7 @@ Module DbMainModSearch
         Dim sSearchDescription As String = ""
         Dim bSaveScope As Boolean
 
-        If mainform.myIAmConnectedWithWait(500) = True Then
+        If mainform.myIsSearchingWithWait(500) = True Then
             mainform.SetStatusBar("No search was done. Try again. (1)", 4)
         Else
             mainform.SetStatusBar("", 4)

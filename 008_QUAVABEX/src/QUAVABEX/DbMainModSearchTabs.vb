@@ -228,9 +228,9 @@ Module DbMainModSearchTabs
         Dim sFolderName As String = ""
         Dim sSearchOnPrefix As String = ""
 
-        ' When myIAmConnectedWithWait(500) returns True, nothing is searched and the previous
+        ' When myIsSearchingWithWait(500) returns True, nothing is searched and the previous
         ' scope stays in SRDisplay.
-        If mainform.myIAmConnectedWithWait(500) Then
+        If mainform.myIsSearchingWithWait(500) Then
             mainform.SetStatusBar("No search was done.  Try again. (5)", 4)
             Exit Sub
         End If
@@ -408,7 +408,7 @@ Module DbMainModSearchTabs
                            Node As System.Windows.Forms.TreeNode)
         On Error Resume Next
 
-        If mainform.myIAmConnectedWithWait(500) Then
+        If mainform.myIsSearchingWithWait(500) Then
             mainform.SetStatusBar("No search was done.  Try again. (5)", 4)
             Exit Sub
         ElseIf mainform.cboCampaigns.SelectedItem Is Nothing Then
@@ -551,7 +551,7 @@ Module DbMainModSearchTabs
         Dim sCampaignGroupActivity As String = ""
         Dim sSearchOnPrefix As String = ""
 
-        If mainform.myIAmConnectedWithWait(500) Then
+        If mainform.myIsSearchingWithWait(500) Then
             mainform.SetStatusBar("No search was done.  Try again. (5)", 4)
             Exit Sub
         ElseIf mainform.cboCampaignGroups.SelectedItem Is Nothing Then
@@ -688,7 +688,7 @@ Module DbMainModSearchTabs
         Dim sWebsiteActivity As String = ""
         Dim sSearchOnPrefix As String = ""
 
-        If mainform.myIAmConnectedWithWait(500) Then
+        If mainform.myIsSearchingWithWait(500) Then
             mainform.SetStatusBar("No search was done.  Try again. (5)", 4)
             Exit Sub
         ElseIf mainform.cboWebsites.SelectedItem Is Nothing Then
@@ -794,7 +794,7 @@ Module DbMainModSearchTabs
         Dim sFolderName As String = ""
         Dim sSearchOnPrefix As String = ""
 
-        If mainform.myIAmConnectedWithWait(500) Then
+        If mainform.myIsSearchingWithWait(500) Then
             mainform.SetStatusBar("No search was done.  Try again. (5)", 4)
             Exit Sub
         End If
@@ -858,7 +858,7 @@ Module DbMainModSearchTabs
         Dim sFolderName As String = ""
         Dim sSearchOnPrefix As String = ""
 
-        If mainform.myIAmConnectedWithWait(500) Then
+        If mainform.myIsSearchingWithWait(500) Then
             mainform.SetStatusBar("No search was done.  Try again. (5)", 4)
             Exit Sub
         End If

@@ -93,7 +93,7 @@ Partial Public Class DbmainFrm
     Private Sub TabPic0_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TabPic0.MouseDown
         Try
             TabPic0.TabDownX = e.X
-            If myIAmConnected() Then
+            If myIsSearching() Then
                 ' A Y of 0 fails MouseUp's "TabDownY > 2" test, which turns the next release into
                 ' a no-op while a search is busy.
                 TabPic0.TabDownY = 0
@@ -140,7 +140,7 @@ Partial Public Class DbmainFrm
                                 ' mbInTabSearch guards against a second search starting while one is running.
                                 ' The wait pumps messages for up to 500 ms, so other UI events can
                                 ' run inside this handler.
-                                If mbInTabSearch OrElse myIAmConnectedWithWait(500) Then
+                                If mbInTabSearch OrElse myIsSearchingWithWait(500) Then
                                     SetStatusBar("No search was done.  Try again. (3)")
                                     Exit Sub
                                 Else
@@ -227,7 +227,7 @@ Partial Public Class DbmainFrm
 
 #End Region
 
-    Public Function myIAmConnected() As Boolean
+    Public Function myIsSearching() As Boolean
         On Error Resume Next
         'having a wait in here was causing performance problems at listitems.add afterall.
         Dim bReturnValue As Boolean = False
@@ -242,13 +242,13 @@ Partial Public Class DbmainFrm
     ''' value of 0 or less checks once without waiting. DoEvents lets queued UI events, including
     ''' clicks, run during the wait.
     ''' </summary>
-    Public Function myIAmConnectedWithWait(Optional ByVal iMilliseconds As Integer = 500) As Boolean
-        Dim bReturn As Boolean = myIAmConnected()
+    Public Function myIsSearchingWithWait(Optional ByVal iMilliseconds As Integer = 500) As Boolean
+        Dim bReturn As Boolean = myIsSearching()
         If bReturn AndAlso iMilliseconds > 0 Then
             Dim dEnd As Date = DateTime.Now.AddMilliseconds(iMilliseconds)
             Do While bReturn AndAlso dEnd > DateTime.Now
                 Application.DoEvents()
-                bReturn = myIAmConnected()
+                bReturn = myIsSearching()
             Loop
         End If
         Return bReturn
