@@ -37,8 +37,8 @@ Public Class AccGDIDrawPrintLabelPreview
         ' drawn diagram.
         On Error Resume Next
         ' Left, top, right and bottom edges of up to four label boxes, indexed alike.
-        Dim cos(3) As Integer, rtn(3) As Integer
-        Dim nrl(3) As Integer, llb(3) As Integer
+        Dim boxLeft(3) As Integer, boxTop(3) As Integer
+        Dim boxRight(3) As Integer, boxBottom(3) As Integer
         Dim desc As String
         Dim desc2 As String
         Dim pcwPictureBoxClientWidth As Integer
@@ -95,43 +95,43 @@ Public Class AccGDIDrawPrintLabelPreview
                 lsFaceTextH1 = pcty2 - pcty1
 
                 'draw a box around the label with text
-                cos(0) = pctx1 + lsFaceTextW1 * 0.07
+                boxLeft(0) = pctx1 + lsFaceTextW1 * 0.07
                 ' Label 0 is top left, 1 top right, 2 bottom left, 3 bottom right. Labels 1 and 3
                 ' reach the right edge of the sheet, and 2 and 3 its bottom edge. In the example
                 ' label 0 spans 117,115 to 285,214, label 1 starts at x 309 and label 2 at about y
                 ' 230.
-                rtn(0) = pcty1 + lsFaceTextH1 * 0.15
-                nrl(0) = cos(0) + lsFaceTextW1 * 0.7
-                llb(0) = rtn(0) + lsFaceTextH1 * 0.6
+                boxTop(0) = pcty1 + lsFaceTextH1 * 0.15
+                boxRight(0) = boxLeft(0) + lsFaceTextW1 * 0.7
+                boxBottom(0) = boxTop(0) + lsFaceTextH1 * 0.6
 
-                cos(1) = nrl(0) + lsFaceTextW1 * 0.1
-                rtn(1) = rtn(0)
-                nrl(1) = pctx2
-                llb(1) = llb(0)
+                boxLeft(1) = boxRight(0) + lsFaceTextW1 * 0.1
+                boxTop(1) = boxTop(0)
+                boxRight(1) = pctx2
+                boxBottom(1) = boxBottom(0)
 
-                cos(2) = cos(0)
-                rtn(2) = llb(0) + lsFaceTextH1 * 0.1
-                nrl(2) = nrl(0)
-                llb(2) = pcty2
+                boxLeft(2) = boxLeft(0)
+                boxTop(2) = boxBottom(0) + lsFaceTextH1 * 0.1
+                boxRight(2) = boxRight(0)
+                boxBottom(2) = pcty2
 
-                cos(3) = cos(1)
-                rtn(3) = rtn(2)
-                nrl(3) = pctx2
-                llb(3) = pcty2
+                boxLeft(3) = boxLeft(1)
+                boxTop(3) = boxTop(2)
+                boxRight(3) = pctx2
+                boxBottom(3) = pcty2
 
                 ' Top and left edges go on every label. The bottom edge goes only on the top row
                 ' and the right edge only on the left column, so labels touching the open sheet
                 ' edges look cut off.
                 For n As Integer = 0 To 3
-                    GDIGraphics.DrawRectFilled(bmpgfx, cos(n), rtn(n), nrl(n), llb(n), Color.White)
-                    GDIGraphics.DrawLine(bmpgfx, cos(n), rtn(n), nrl(n) + 1, rtn(n), lcForeColor)
-                    GDIGraphics.DrawLine(bmpgfx, cos(n), rtn(n), cos(n), llb(n) + 1, lcForeColor)
+                    GDIGraphics.DrawRectFilled(bmpgfx, boxLeft(n), boxTop(n), boxRight(n), boxBottom(n), Color.White)
+                    GDIGraphics.DrawLine(bmpgfx, boxLeft(n), boxTop(n), boxRight(n) + 1, boxTop(n), lcForeColor)
+                    GDIGraphics.DrawLine(bmpgfx, boxLeft(n), boxTop(n), boxLeft(n), boxBottom(n) + 1, lcForeColor)
 
                     If n <= 1 Then
-                        GDIGraphics.DrawLine(bmpgfx, cos(n), llb(n), nrl(n) + 1, llb(n), lcForeColor)
+                        GDIGraphics.DrawLine(bmpgfx, boxLeft(n), boxBottom(n), boxRight(n) + 1, boxBottom(n), lcForeColor)
                     End If
                     If (n Mod 2) = 0 Then
-                        GDIGraphics.DrawLine(bmpgfx, nrl(n), rtn(n), nrl(n), llb(n) + 1, lcForeColor)
+                        GDIGraphics.DrawLine(bmpgfx, boxRight(n), boxTop(n), boxRight(n), boxBottom(n) + 1, lcForeColor)
                     End If
                 Next n
 
@@ -149,7 +149,7 @@ Public Class AccGDIDrawPrintLabelPreview
                 ' short of the sheet.
                 GDIGraphics.DrawLine(bmpgfx, lsFaceTextHalfW1, pcty1, pctx1 - 2, pcty1, lcForeColor)
 
-                GDIGraphics.DrawLine(bmpgfx, lsFaceTextHalfW1, rtn(0), cos(0) - 2, rtn(0), lcForeColor)
+                GDIGraphics.DrawLine(bmpgfx, lsFaceTextHalfW1, boxTop(0), boxLeft(0) - 2, boxTop(0), lcForeColor)
 
                 ' Right-aligned to the sheet's left edge, just above its top.
                 lsFaceTextYPos = pcty1 - lsFaceTextHeightA - 2
@@ -159,7 +159,7 @@ Public Class AccGDIDrawPrintLabelPreview
                 ' Dog-leg pointer: down from the sheet top to the middle of the margin, then right
                 ' to an arrowhead.
                 lsFaceTextXPos = (lsFaceTextHalfW1 + lsFaceTextXPos) \ 2
-                lsFaceTextYPos = (pcty1 + rtn(0)) \ 2
+                lsFaceTextYPos = (pcty1 + boxTop(0)) \ 2
 
                 GDIGraphics.DrawLine(bmpgfx, lsFaceTextXPos, pcty1, lsFaceTextXPos, lsFaceTextYPos, lcForeColor) 'line up
                 GDIGraphics.DrawLine(bmpgfx, lsFaceTextXPos, lsFaceTextYPos, (lsFaceTextHalfW1 + pctx1) \ 2, lsFaceTextYPos, lcForeColor) 'line across
@@ -172,18 +172,18 @@ Public Class AccGDIDrawPrintLabelPreview
                 GDIGraphics.StringSize(bmpgfx, picbox.Font, desc, lsFaceTextWidthA, lsFaceTextHeightA)
                 ' Pitch runs top of one label to top of the next, so this extension line is at the
                 ' second row's top, not the first row's bottom.
-                GDIGraphics.DrawLine(bmpgfx, lsFaceTextHalfW1, rtn(2), cos(0) - 2, rtn(2), lcForeColor)
+                GDIGraphics.DrawLine(bmpgfx, lsFaceTextHalfW1, boxTop(2), boxLeft(0) - 2, boxTop(2), lcForeColor)
 
                 ' Text is centred between the two label tops, with arrows from above and below it
                 ' out to those tops.
-                lsFaceTextYPos = (rtn(0) + rtn(2) - lsFaceTextHeightA) \ 2 - 1
+                lsFaceTextYPos = (boxTop(0) + boxTop(2) - lsFaceTextHeightA) \ 2 - 1
                 lsFaceTextXPos = lsFaceTextHalfW1 + 4
                 GDIGraphics.PrintString(bmpgfx, picbox, desc, pctx1 - lsFaceTextWidthA, lsFaceTextYPos)
-                GDIGraphics.DrawLine(bmpgfx, lsFaceTextXPos, lsFaceTextYPos, lsFaceTextXPos, rtn(0), lcForeColor) '-----
-                MyDrawArrowHead(bmpgfx, picbox, lsFaceTextXPos, rtn(0), ARROW_UP)
+                GDIGraphics.DrawLine(bmpgfx, lsFaceTextXPos, lsFaceTextYPos, lsFaceTextXPos, boxTop(0), lcForeColor) '-----
+                MyDrawArrowHead(bmpgfx, picbox, lsFaceTextXPos, boxTop(0), ARROW_UP)
                 lsFaceTextYPos = lsFaceTextYPos + lsFaceTextHeightA + 2
-                GDIGraphics.DrawLine(bmpgfx, lsFaceTextXPos, lsFaceTextYPos, lsFaceTextXPos, rtn(2), lcForeColor) '---
-                MyDrawArrowHead(bmpgfx, picbox, lsFaceTextXPos, rtn(2), ARROW_DOWN)
+                GDIGraphics.DrawLine(bmpgfx, lsFaceTextXPos, lsFaceTextYPos, lsFaceTextXPos, boxTop(2), lcForeColor) '---
+                MyDrawArrowHead(bmpgfx, picbox, lsFaceTextXPos, boxTop(2), ARROW_DOWN)
 
                 '' side margin note
                 '' LEFT ***************************************************************************************
@@ -194,10 +194,10 @@ Public Class AccGDIDrawPrintLabelPreview
                 ' to the middle of the top strip.
                 GDIGraphics.DrawLine(bmpgfx, pctx1, lsFaceTextHalfH1, pctx1, pcty1 - 2, lcForeColor)
 
-                GDIGraphics.DrawLine(bmpgfx, cos(0), lsFaceTextHalfH1, cos(0), rtn(0) - 2, lcForeColor)
+                GDIGraphics.DrawLine(bmpgfx, boxLeft(0), lsFaceTextHalfH1, boxLeft(0), boxTop(0) - 2, lcForeColor)
 
                 ' One downward arrow halfway between those lines, with the text centred above it.
-                lsFaceTextXPos = (pctx1 + cos(0)) \ 2
+                lsFaceTextXPos = (pctx1 + boxLeft(0)) \ 2
                 lsFaceTextYPos = (lsFaceTextHalfH1 + pcty1) \ 2
 
                 GDIGraphics.DrawLine(bmpgfx, lsFaceTextXPos, lsFaceTextHalfH1 - 3, lsFaceTextXPos, lsFaceTextYPos, lcForeColor)
@@ -210,7 +210,7 @@ Public Class AccGDIDrawPrintLabelPreview
                 GDIGraphics.PrintString(bmpgfx, picbox, desc, lsFaceTextXPos, lsFaceTextYPos)
 
                 '' hor pitch note ' --=== 
-                GDIGraphics.DrawLine(bmpgfx, cos(1), lsFaceTextHalfH1, cos(1), rtn(0) - 2, lcForeColor)
+                GDIGraphics.DrawLine(bmpgfx, boxLeft(1), lsFaceTextHalfH1, boxLeft(1), boxTop(0) - 2, lcForeColor)
 
                 ' The leading and trailing spaces are measured with the text and keep the arrow
                 ' lines clear of the words.
@@ -219,16 +219,16 @@ Public Class AccGDIDrawPrintLabelPreview
                 GDIGraphics.StringSize(bmpgfx, picbox.Font, desc, lsFaceTextWidthA, lsFaceTextHeightA)
                 ' Centred between the first and second label's left edges, since horizontal pitch
                 ' is left edge to left edge; arrows run out from each end of the text.
-                lsFaceTextXPos = cos(0) + (cos(1) - cos(0) - lsFaceTextWidthA) \ 2
+                lsFaceTextXPos = boxLeft(0) + (boxLeft(1) - boxLeft(0) - lsFaceTextWidthA) \ 2
                 lsFaceTextYPos = lsFaceTextHalfH1 + (lsFaceTextHeightA \ 2)
                 GDIGraphics.PrintString(bmpgfx, picbox, desc, lsFaceTextXPos, lsFaceTextHalfH1)
 
-                GDIGraphics.DrawLine(bmpgfx, lsFaceTextXPos, lsFaceTextYPos, cos(0), lsFaceTextYPos, lcForeColor) '--
-                MyDrawArrowHead(bmpgfx, picbox, cos(0), lsFaceTextYPos, ARROW_LEFT)
+                GDIGraphics.DrawLine(bmpgfx, lsFaceTextXPos, lsFaceTextYPos, boxLeft(0), lsFaceTextYPos, lcForeColor) '--
+                MyDrawArrowHead(bmpgfx, picbox, boxLeft(0), lsFaceTextYPos, ARROW_LEFT)
 
                 lsFaceTextXPos = lsFaceTextXPos + lsFaceTextWidthA '----=
-                GDIGraphics.DrawLine(bmpgfx, lsFaceTextXPos, lsFaceTextYPos, cos(1), lsFaceTextYPos, lcForeColor)
-                MyDrawArrowHead(bmpgfx, picbox, cos(1), lsFaceTextYPos, ARROW_RIGHT)
+                GDIGraphics.DrawLine(bmpgfx, lsFaceTextXPos, lsFaceTextYPos, boxLeft(1), lsFaceTextYPos, lcForeColor)
+                MyDrawArrowHead(bmpgfx, picbox, boxLeft(1), lsFaceTextYPos, ARROW_RIGHT)
 
                 ' label width  ' MID LEFT  --=
                 desc = " Label Width "
@@ -236,33 +236,33 @@ Public Class AccGDIDrawPrintLabelPreview
                 GDIGraphics.StringSize(bmpgfx, picbox.Font, desc, lsFaceTextWidthA, lsFaceTextHeightA)
                 ' The width note sits a third of the way across and down the first label and the
                 ' height note at two thirds, so they do not overlap.
-                lsFaceTextXPos = cos(0) + (nrl(0) - cos(0)) \ 3 - lsFaceTextWidthA \ 2
-                lsFaceTextYPos = rtn(0) + (llb(1) - rtn(0)) \ 3 - lsFaceTextHeightA \ 2
+                lsFaceTextXPos = boxLeft(0) + (boxRight(0) - boxLeft(0)) \ 3 - lsFaceTextWidthA \ 2
+                lsFaceTextYPos = boxTop(0) + (boxBottom(1) - boxTop(0)) \ 3 - lsFaceTextHeightA \ 2
                 GDIGraphics.PrintString(bmpgfx, picbox, desc, lsFaceTextXPos, lsFaceTextYPos)
                 ' "/" gives a Double that is rounded half to even on assignment, unlike "\"
                 ' elsewhere; half a 15-pixel text height added to y 115 gives 122.
                 lsFaceTextYPos = lsFaceTextYPos + (lsFaceTextHeightA / 2)
 
-                GDIGraphics.DrawLine(bmpgfx, lsFaceTextXPos, lsFaceTextYPos, cos(0), lsFaceTextYPos, lcForeColor)
-                MyDrawArrowHead(bmpgfx, picbox, cos(0), lsFaceTextYPos, ARROW_LEFT)
+                GDIGraphics.DrawLine(bmpgfx, lsFaceTextXPos, lsFaceTextYPos, boxLeft(0), lsFaceTextYPos, lcForeColor)
+                MyDrawArrowHead(bmpgfx, picbox, boxLeft(0), lsFaceTextYPos, ARROW_LEFT)
 
                 lsFaceTextXPos = lsFaceTextXPos + lsFaceTextWidthA
-                GDIGraphics.DrawLine(bmpgfx, lsFaceTextXPos, lsFaceTextYPos, nrl(0), lsFaceTextYPos, lcForeColor) '--=
-                MyDrawArrowHead(bmpgfx, picbox, nrl(0), lsFaceTextYPos, ARROW_RIGHT)
+                GDIGraphics.DrawLine(bmpgfx, lsFaceTextXPos, lsFaceTextYPos, boxRight(0), lsFaceTextYPos, lcForeColor) '--=
+                MyDrawArrowHead(bmpgfx, picbox, boxRight(0), lsFaceTextYPos, ARROW_RIGHT)
 
                 ' label height
                 desc = "Label Height"
 
                 GDIGraphics.StringSize(bmpgfx, picbox.Font, desc, lsFaceTextWidthA, lsFaceTextHeightA)
-                lsFaceTextXPos = cos(0) + 2 * (nrl(0) - cos(0)) \ 3
-                lsFaceTextYPos = rtn(0) + 2 * (llb(1) - rtn(0)) \ 3 - (lsFaceTextHeightA \ 2) - 1
+                lsFaceTextXPos = boxLeft(0) + 2 * (boxRight(0) - boxLeft(0)) \ 3
+                lsFaceTextYPos = boxTop(0) + 2 * (boxBottom(1) - boxTop(0)) \ 3 - (lsFaceTextHeightA \ 2) - 1
                 GDIGraphics.PrintString(bmpgfx, picbox, desc, lsFaceTextXPos - lsFaceTextWidthA \ 2, lsFaceTextYPos)
-                GDIGraphics.DrawLine(bmpgfx, lsFaceTextXPos, lsFaceTextYPos, lsFaceTextXPos, rtn(0), lcForeColor)
+                GDIGraphics.DrawLine(bmpgfx, lsFaceTextXPos, lsFaceTextYPos, lsFaceTextXPos, boxTop(0), lcForeColor)
 
-                MyDrawArrowHead(bmpgfx, picbox, lsFaceTextXPos, rtn(0), ARROW_UP)
+                MyDrawArrowHead(bmpgfx, picbox, lsFaceTextXPos, boxTop(0), ARROW_UP)
                 lsFaceTextYPos = lsFaceTextYPos + lsFaceTextHeightA + 2
-                GDIGraphics.DrawLine(bmpgfx, lsFaceTextXPos, lsFaceTextYPos, lsFaceTextXPos, llb(0), lcForeColor)
-                MyDrawArrowHead(bmpgfx, picbox, lsFaceTextXPos, llb(0), ARROW_DOWN)
+                GDIGraphics.DrawLine(bmpgfx, lsFaceTextXPos, lsFaceTextYPos, lsFaceTextXPos, boxBottom(0), lcForeColor)
+                MyDrawArrowHead(bmpgfx, picbox, lsFaceTextXPos, boxBottom(0), ARROW_DOWN)
 
 
                 'labels across
@@ -320,8 +320,8 @@ Public Class AccGDIDrawPrintLabelPreview
     Public Sub PaintFrame(ByRef picbox As System.Windows.Forms.PictureBox)
         ' Any failing statement is skipped and drawing carries on.
         On Error Resume Next
-        Dim cos(3) As Integer, rtn(3) As Integer
-        Dim nrl(3) As Integer, llb(3) As Integer
+        Dim boxLeft(3) As Integer, boxTop(3) As Integer
+        Dim boxRight(3) As Integer, boxBottom(3) As Integer
         Dim desc As String
         Dim desc2 As String
         Dim pcwPictureBoxClientWidth As Integer
@@ -373,21 +373,21 @@ Public Class AccGDIDrawPrintLabelPreview
 
                 'draw a box around the label with text
                 'a single box at start
-                cos(0) = pctx1 + lsFaceTextW1 * 0.07
+                boxLeft(0) = pctx1 + lsFaceTextW1 * 0.07
                 ' The frame is inset 7% from the left and 15% from the top, and is 86% wide and
                 ' 70% high. That leaves 7% on the right and 15% below. E.g. a 400 by 300 client
                 ' puts the outer box at 80,90 and the frame at 97,115 to 303,230.
-                rtn(0) = pcty1 + lsFaceTextH1 * 0.15
-                nrl(0) = cos(0) + lsFaceTextW1 * 0.86
-                llb(0) = rtn(0) + lsFaceTextH1 * 0.7
+                boxTop(0) = pcty1 + lsFaceTextH1 * 0.15
+                boxRight(0) = boxLeft(0) + lsFaceTextW1 * 0.86
+                boxBottom(0) = boxTop(0) + lsFaceTextH1 * 0.7
 
                 ' n is fixed at 0 and all four edges are drawn.
                 Dim n As Integer = 0
-                GDIGraphics.DrawRectFilled(bmpgfx, cos(n), rtn(n), nrl(n), llb(n), Color.White)
-                GDIGraphics.DrawLine(bmpgfx, cos(n), rtn(n), nrl(n) + 1, rtn(n), lcForeColor) '-------
-                GDIGraphics.DrawLine(bmpgfx, cos(n), rtn(n), cos(n), llb(n) + 1, lcForeColor) '|
-                GDIGraphics.DrawLine(bmpgfx, cos(n), llb(n), nrl(n) + 1, llb(n), lcForeColor) ' -----
-                GDIGraphics.DrawLine(bmpgfx, nrl(n), rtn(n), nrl(n), llb(n) + 1, lcForeColor) ' |
+                GDIGraphics.DrawRectFilled(bmpgfx, boxLeft(n), boxTop(n), boxRight(n), boxBottom(n), Color.White)
+                GDIGraphics.DrawLine(bmpgfx, boxLeft(n), boxTop(n), boxRight(n) + 1, boxTop(n), lcForeColor) '-------
+                GDIGraphics.DrawLine(bmpgfx, boxLeft(n), boxTop(n), boxLeft(n), boxBottom(n) + 1, lcForeColor) '|
+                GDIGraphics.DrawLine(bmpgfx, boxLeft(n), boxBottom(n), boxRight(n) + 1, boxBottom(n), lcForeColor) ' -----
+                GDIGraphics.DrawLine(bmpgfx, boxRight(n), boxTop(n), boxRight(n), boxBottom(n) + 1, lcForeColor) ' |
 
                 'calculate center positions
                 lsFaceTextHalfW1 = pctx1 * 2 \ 3
@@ -404,19 +404,19 @@ Public Class AccGDIDrawPrintLabelPreview
 
                 GDIGraphics.DrawLine(bmpgfx, lsFaceTextHalfW1, pcty1, pctx1 - 2, pcty1, lcForeColor)
 
-                GDIGraphics.DrawLine(bmpgfx, lsFaceTextHalfW1, rtn(0), cos(0) - 2, rtn(0), lcForeColor)
+                GDIGraphics.DrawLine(bmpgfx, lsFaceTextHalfW1, boxTop(0), boxLeft(0) - 2, boxTop(0), lcForeColor)
 
                 ' Here the text sits below the frame top, and the pointer rises from the frame top
                 ' to the middle of the margin.
-                lsFaceTextYPos = rtn(0) + 2
+                lsFaceTextYPos = boxTop(0) + 2
                 lsFaceTextXPos = pctx1 - lsFaceTextUnderlineWidth
                 GDIGraphics.PrintString(bmpgfx, picbox, desc, lsFaceTextXPos, lsFaceTextYPos)
                 GDIGraphics.PrintString(bmpgfx, picbox, desc2, lsFaceTextXPos, lsFaceTextYPos + lsFaceTextHeightA)
 
                 lsFaceTextXPos = (lsFaceTextHalfW1 + lsFaceTextXPos) \ 2
-                lsFaceTextYPos = (pcty1 + rtn(0)) \ 2
+                lsFaceTextYPos = (pcty1 + boxTop(0)) \ 2
 
-                GDIGraphics.DrawLine(bmpgfx, lsFaceTextXPos, rtn(0), lsFaceTextXPos, lsFaceTextYPos, lcForeColor) 'line up
+                GDIGraphics.DrawLine(bmpgfx, lsFaceTextXPos, boxTop(0), lsFaceTextXPos, lsFaceTextYPos, lcForeColor) 'line up
                 GDIGraphics.DrawLine(bmpgfx, lsFaceTextXPos, lsFaceTextYPos, (lsFaceTextHalfW1 + pctx1) \ 2, lsFaceTextYPos, lcForeColor) 'line across
 
                 MyDrawArrowHead(bmpgfx, picbox, (lsFaceTextHalfW1 + pctx1) \ 2 - 1, lsFaceTextYPos, ARROW_RIGHT)
@@ -427,14 +427,14 @@ Public Class AccGDIDrawPrintLabelPreview
                 GDIGraphics.StringSize(bmpgfx, picbox.Font, desc, lsFaceTextWidthA, lsFaceTextHeightA)
 
                 ' Text is centred in the frame, with arrows to its top and bottom edges.
-                lsFaceTextYPos = (rtn(0) + llb(0) - lsFaceTextHeightA) \ 2 - 1
-                lsFaceTextXPos = (cos(0) + nrl(0)) \ 2
+                lsFaceTextYPos = (boxTop(0) + boxBottom(0) - lsFaceTextHeightA) \ 2 - 1
+                lsFaceTextXPos = (boxLeft(0) + boxRight(0)) \ 2
                 GDIGraphics.PrintString(bmpgfx, picbox, desc, lsFaceTextXPos - lsFaceTextWidthA \ 2, lsFaceTextYPos)
-                GDIGraphics.DrawLine(bmpgfx, lsFaceTextXPos, lsFaceTextYPos, lsFaceTextXPos, rtn(0), lcForeColor) '-----
-                MyDrawArrowHead(bmpgfx, picbox, lsFaceTextXPos, rtn(0), ARROW_UP)
+                GDIGraphics.DrawLine(bmpgfx, lsFaceTextXPos, lsFaceTextYPos, lsFaceTextXPos, boxTop(0), lcForeColor) '-----
+                MyDrawArrowHead(bmpgfx, picbox, lsFaceTextXPos, boxTop(0), ARROW_UP)
                 lsFaceTextYPos = lsFaceTextYPos + lsFaceTextHeightA + 2
-                GDIGraphics.DrawLine(bmpgfx, lsFaceTextXPos, lsFaceTextYPos, lsFaceTextXPos, llb(0), lcForeColor) '---
-                MyDrawArrowHead(bmpgfx, picbox, lsFaceTextXPos, llb(0), ARROW_DOWN)
+                GDIGraphics.DrawLine(bmpgfx, lsFaceTextXPos, lsFaceTextYPos, lsFaceTextXPos, boxBottom(0), lcForeColor) '---
+                MyDrawArrowHead(bmpgfx, picbox, lsFaceTextXPos, boxBottom(0), ARROW_DOWN)
 
                 '' side margin note
                 '' LEFT ***************************************************************************************
@@ -443,9 +443,9 @@ Public Class AccGDIDrawPrintLabelPreview
                 GDIGraphics.StringSize(bmpgfx, picbox.Font, desc, lsFaceTextWidthA, lsFaceTextHeightA)
                 GDIGraphics.DrawLine(bmpgfx, pctx1, lsFaceTextHalfH1, pctx1, pcty1 - 2, lcForeColor)
 
-                GDIGraphics.DrawLine(bmpgfx, cos(0), lsFaceTextHalfH1, cos(0), rtn(0) - 2, lcForeColor)
+                GDIGraphics.DrawLine(bmpgfx, boxLeft(0), lsFaceTextHalfH1, boxLeft(0), boxTop(0) - 2, lcForeColor)
 
-                lsFaceTextXPos = (pctx1 + cos(0)) \ 2
+                lsFaceTextXPos = (pctx1 + boxLeft(0)) \ 2
                 lsFaceTextYPos = (lsFaceTextHalfH1 + pcty1) \ 2
 
                 GDIGraphics.DrawLine(bmpgfx, lsFaceTextXPos, lsFaceTextHalfH1 - 3, lsFaceTextXPos, lsFaceTextYPos, lcForeColor)
@@ -461,17 +461,17 @@ Public Class AccGDIDrawPrintLabelPreview
 
                 GDIGraphics.StringSize(bmpgfx, picbox.Font, desc, lsFaceTextWidthA, lsFaceTextHeightA)
                 ' Extension line at the frame's right edge; the note spans both frame sides.
-                GDIGraphics.DrawLine(bmpgfx, nrl(0), lsFaceTextHalfH1, nrl(0), rtn(0) - 2, lcForeColor)
-                lsFaceTextXPos = cos(0) + (nrl(0) - cos(0) - lsFaceTextWidthA) \ 2
+                GDIGraphics.DrawLine(bmpgfx, boxRight(0), lsFaceTextHalfH1, boxRight(0), boxTop(0) - 2, lcForeColor)
+                lsFaceTextXPos = boxLeft(0) + (boxRight(0) - boxLeft(0) - lsFaceTextWidthA) \ 2
                 lsFaceTextYPos = lsFaceTextHalfH1 + (lsFaceTextHeightA \ 2)
                 GDIGraphics.PrintString(bmpgfx, picbox, desc, lsFaceTextXPos, lsFaceTextHalfH1)
 
-                GDIGraphics.DrawLine(bmpgfx, lsFaceTextXPos, lsFaceTextYPos, cos(0), lsFaceTextYPos, lcForeColor) '--
-                MyDrawArrowHead(bmpgfx, picbox, cos(0), lsFaceTextYPos, ARROW_LEFT)
+                GDIGraphics.DrawLine(bmpgfx, lsFaceTextXPos, lsFaceTextYPos, boxLeft(0), lsFaceTextYPos, lcForeColor) '--
+                MyDrawArrowHead(bmpgfx, picbox, boxLeft(0), lsFaceTextYPos, ARROW_LEFT)
 
                 lsFaceTextXPos = lsFaceTextXPos + lsFaceTextWidthA '----=
-                GDIGraphics.DrawLine(bmpgfx, lsFaceTextXPos, lsFaceTextYPos, nrl(0), lsFaceTextYPos, lcForeColor)
-                MyDrawArrowHead(bmpgfx, picbox, nrl(0), lsFaceTextYPos, ARROW_RIGHT)
+                GDIGraphics.DrawLine(bmpgfx, lsFaceTextXPos, lsFaceTextYPos, boxRight(0), lsFaceTextYPos, lcForeColor)
+                MyDrawArrowHead(bmpgfx, picbox, boxRight(0), lsFaceTextYPos, ARROW_RIGHT)
 
                 ' label width ' =--- this bit is new
                 desc = " Label Width "
