@@ -317,9 +317,9 @@ Public Class AccMenuCommandInput
         End Get
     End Property
 
-    Public ReadOnly Property UseNameTitlex As Boolean
+    Public ReadOnly Property UseNameTitle As Boolean
         Get
-            UseNameTitlex = mbUseNameTitle
+            UseNameTitle = mbUseNameTitle
         End Get
     End Property
 

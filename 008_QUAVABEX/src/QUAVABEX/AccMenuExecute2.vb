@@ -258,7 +258,7 @@ ProcError:
                         .TotalContactCount = uSearchResult.Count
                     End If
                     .WordProcessor = uCommand.WordProcessor
-                    .UseNameTitle = uCommand.UseNameTitlex
+                    .UseNameTitle = uCommand.UseNameTitle
                     ' A block on any printer disables both the default and the other-printer
                     ' choice; each specific flag disables only its own.
                     .NoPrinterDefault = uCommand.IsPropertyNoPrinterAny Or uCommand.IsPropertyNoPrinterDefault
@@ -363,7 +363,7 @@ ProcError:
                 .CSZFormat = uCommand.CSZFormat
                 .DefaultCountry = uCommand.DefaultCountry
 
-                .UseNameTitle = uCommand.UseNameTitlex
+                .UseNameTitle = uCommand.UseNameTitle
 
             End With
 
@@ -483,7 +483,7 @@ ProcError:
                         .TotalContactCount = uSearchResult.Count
                     End If
                     .WordProcessor = uCommand.WordProcessor
-                    .UseNameTitle = uCommand.UseNameTitlex
+                    .UseNameTitle = uCommand.UseNameTitle
                     .NoPrinterDefault = uCommand.IsPropertyNoPrinterAny Or uCommand.IsPropertyNoPrinterDefault
                     .NoPrinterOther = uCommand.IsPropertyNoPrinterAny Or uCommand.IsPropertyNoPrinterOther
                     .CanEmailMerge = False
@@ -577,7 +577,7 @@ ProcError:
                 .CSZFormat = uCommand.CSZFormat
                 .DefaultCountry = uCommand.DefaultCountry
 
-                .UseNameTitle = uCommand.UseNameTitlex
+                .UseNameTitle = uCommand.UseNameTitle
 
             End With
 
@@ -678,7 +678,7 @@ ProcError:
                         .TotalContactCount = uSearchResult.Count
                     End If
                     .WordProcessor = uCommand.WordProcessor
-                    .UseNameTitle = uCommand.UseNameTitlex
+                    .UseNameTitle = uCommand.UseNameTitle
                     .NoPrinterDefault = uCommand.IsPropertyNoPrinterAny Or uCommand.IsPropertyNoPrinterDefault
                     .NoPrinterOther = uCommand.IsPropertyNoPrinterAny Or uCommand.IsPropertyNoPrinterOther
                     .CanEmailMerge = uCommand.IsPropertyCanEmailMerge
@@ -772,7 +772,7 @@ ProcError:
                 .CSZFormat = uCommand.CSZFormat
                 .DefaultCountry = uCommand.DefaultCountry
 
-                .UseNameTitle = uCommand.UseNameTitlex
+                .UseNameTitle = uCommand.UseNameTitle
 
             End With
 
@@ -884,7 +884,7 @@ ProcError:
                         .TotalContactCount = uSearchResult.Count
                     End If
                     .WordProcessor = uCommand.WordProcessor
-                    .UseNameTitle = uCommand.UseNameTitlex
+                    .UseNameTitle = uCommand.UseNameTitle
                     .NoPrinterDefault = uCommand.IsPropertyNoPrinterAny Or uCommand.IsPropertyNoPrinterDefault
                     .NoPrinterOther = uCommand.IsPropertyNoPrinterAny Or uCommand.IsPropertyNoPrinterOther
                     .CanEmailMerge = False
@@ -991,7 +991,7 @@ ProcError:
                 .CSZFormat = uCommand.CSZFormat
                 .DefaultCountry = uCommand.DefaultCountry
 
-                .UseNameTitle = uCommand.UseNameTitlex
+                .UseNameTitle = uCommand.UseNameTitle
 
             End With
 
@@ -1088,7 +1088,7 @@ ProcError:
                         .TotalContactCount = uSearchResult.Count
                     End If
                     .WordProcessor = uCommand.WordProcessor
-                    .UseNameTitle = uCommand.UseNameTitlex
+                    .UseNameTitle = uCommand.UseNameTitle
                     .NoPrinterDefault = uCommand.IsPropertyNoPrinterAny Or uCommand.IsPropertyNoPrinterDefault
                     .NoPrinterOther = uCommand.IsPropertyNoPrinterAny Or uCommand.IsPropertyNoPrinterOther
                     .CanEmailMerge = False
@@ -1178,7 +1178,7 @@ ProcError:
                 .CSZFormat = uCommand.CSZFormat
                 .DefaultCountry = uCommand.DefaultCountry
 
-                .UseNameTitle = uCommand.UseNameTitlex
+                .UseNameTitle = uCommand.UseNameTitle
 
             End With
 
