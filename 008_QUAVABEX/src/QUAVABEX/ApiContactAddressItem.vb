@@ -399,36 +399,36 @@ Namespace QUAVABEX
         ''' when there are no digits, and the digits are wrapped in "s" otherwise.
         ''' </summary>
         Public Shared Function FormatBarCode(obj As AddressItem) As String
-            Dim bLetters As Integer, sCheckDigit As String, sZip9Code As String
+            Dim iDigitCount As Integer, sCheckDigit As String, sZip9Code As String
             Dim i As Integer, d As Char
-            Dim sBarCode_RetailUnnet As String
+            Dim sBarCode As String
             On Error Resume Next
             If obj Is Nothing Then Return ""
             If String.IsNullOrWhiteSpace(obj.Zip) Then Return ""
 
-            sBarCode_RetailUnnet = ""
+            sBarCode = ""
             sZip9Code = obj.Zip.Trim
             sCheckDigit = "s"
-            bLetters = sZip9Code.Length
+            iDigitCount = sZip9Code.Length
             For Each d In sZip9Code
                 If Char.IsDigit(d) Then
                     sCheckDigit = sCheckDigit & d
                     i += CInt(Char.GetNumericValue(d))
                 End If
             Next
-            bLetters = sCheckDigit.Length - 1
-            If bLetters > 0 Then
-                Select Case bLetters
+            iDigitCount = sCheckDigit.Length - 1
+            If iDigitCount > 0 Then
+                Select Case iDigitCount
                     ' The check digit brings the digit sum up to a multiple of 10. For "12345" the
                     ' sum is 15, (1000 - 15) Mod 10 = 5, giving "s123455s". Other digit counts get
                     ' no check digit.
                     Case 5, 9, 11
                         sCheckDigit = sCheckDigit & Chr((1000 - i) Mod 10 + 48)
                 End Select
-                sBarCode_RetailUnnet = sCheckDigit & "s"
+                sBarCode = sCheckDigit & "s"
             End If
 
-            Return sBarCode_RetailUnnet
+            Return sBarCode
         End Function
 
     End Class
