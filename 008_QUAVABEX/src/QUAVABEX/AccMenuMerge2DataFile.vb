@@ -62,9 +62,8 @@ Public Class AccMenuMerge2DataFile
                 .ListType = DorvaZa.ListItems.ListKey.ListType_Enum.CustomMergeFields
                 }
             }
-        Dim iGetRequest = request
         Dim iclsClient As New OaApiClient.ListItems.GetList(ApiHttpClient.gApiHttpClient)
-        Dim iApiReturnValue = iclsClient.DoAction(iGetRequest)
+        Dim iApiReturnValue = iclsClient.DoAction(request)
         If (iApiReturnValue = 0) Then
             iclsListItemsEx.Selection = iclsClient.ResultObject.Selection
         End If
@@ -310,11 +309,10 @@ L1:     ErrorDescription = "Unable to create the data file. The document is bein
                         .LogType = 0,
                         .Description = sTrackLog
                     }
-                    Dim iApiRequest = request
                     Dim iApiClient As New OaApiClient.ContactLog.Add(ApiHttpClient.gApiHttpClient)
                     ' The log call's result is not checked, so a failed log entry does not fail
                     ' the merge.
-                    iApiClient.DoAction(iApiRequest)
+                    iApiClient.DoAction(request)
                 End If
             End If
             iMergeCont = Nothing
