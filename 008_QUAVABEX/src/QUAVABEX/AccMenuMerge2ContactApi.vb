@@ -203,9 +203,9 @@ Namespace QUAVABEX
                     ' Custom field i goes to sFields(21 + i), using CustomFieldIDOrder(i). Both
                     ' arrays need at least CustomFieldIDsCount entries, and an empty ID leaves the
                     ' field blank.
-                    For lField As Integer = 21 To lLastFieldIndex
+                    For lField As Integer = AccMenuMergeHeaderWP.mcStandardFieldCount To lLastFieldIndex
                         Dim sData = ""
-                        Dim iIndex As Integer = (lField - 21) ' Index is 0 based, fields start at 21
+                        Dim iIndex As Integer = (lField - AccMenuMergeHeaderWP.mcStandardFieldCount) ' Index is 0 based, fields start at 21
                         If (Me.CustomFieldIDsCount > iIndex) Then
                             Dim sID As String = Me.CustomFieldIDs(iIndex)
                             If (sID.Length > 0) Then
