@@ -507,7 +507,7 @@ Namespace QUAVABEX
                         Return (True)
                     End If
                 Else
-                    Return (CBool(False))
+                    Return (False)
                 End If
             End Get
             Set(ByVal value As Boolean)

@@ -294,7 +294,7 @@ Partial Public Class apiContactCustomThin
                 ' with no editable field are skipped, so mlPanelCount can end below Panels.Count +
                 ' 1 and the trailing slots stay Nothing.
                 ReDim msPanelFieldIDs(uFields.Panels.Count)
-                msPanelFieldIDs(0) = sAllFieldIDs.ToString
+                msPanelFieldIDs(0) = sAllFieldIDs
                 mlPanelCount = 1
                 For Each pnl In uFields.Panels
                     Dim sFieldIDs As String = ""
@@ -313,13 +313,13 @@ Partial Public Class apiContactCustomThin
 
                     If sFieldIDs.Length > 0 Then
                         cboPanels.Items.Add(New AccListBoxItem(pnl.PanelName, mlPanelCount))
-                        msPanelFieldIDs(mlPanelCount) = sFieldIDs.ToString
+                        msPanelFieldIDs(mlPanelCount) = sFieldIDs
                         mlPanelCount += 1
                     End If
                 Next
             Else
                 ReDim msPanelFieldIDs(0)
-                msPanelFieldIDs(0) = sAllFieldIDs.ToString
+                msPanelFieldIDs(0) = sAllFieldIDs
                 mlPanelCount = 1
             End If
 
