@@ -527,7 +527,7 @@ L0:
             End If
             ' DoEvents lets the Stop button be clicked while waiting. If building took longer than
             ' the deadline, the loop exits at once.
-            Do While CDate(dNextSec) > Now
+            Do While dNextSec > Now
                 Application.DoEvents()
                 Application.DoEvents()
                 Application.DoEvents()

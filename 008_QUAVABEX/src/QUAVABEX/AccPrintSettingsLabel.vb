@@ -632,7 +632,7 @@ Public Class AccPrintSettingsLabel
     ' the join loop below.
     aFlds(i) = myBoolToStr(mbIsPrintPreview)
     sSettings = aFlds(0)
-    Dim h As Integer : h = CInt(i)
+    Dim h As Integer : h = i
     For i = 1 To h
       sSettings = sSettings + sSeparator + aFlds(i)
     Next
