@@ -306,7 +306,7 @@ L1:     ErrorDescription = "Unable to create the data file. The document is bein
                         .sid = ApiCredentials.gApiSid,
                         .tzid = TimeZoneInfo.Local.Id,
                         .EntryID = sEntryID,
-                        .LogType = 0,
+                        .LogType = LogTypeStandard,
                         .Description = sTrackLog
                     }
                     Dim iApiClient As New OaApiClient.ContactLog.Add(ApiHttpClient.gApiHttpClient)
