@@ -42,15 +42,15 @@ Public NotInheritable Class FolderCacheFindEx
         Dim root As DorvaZa.FolderCache.RootItem
         root = Nothing
         ' Any other rootType returns Nothing. Only types 100 and 201 use rootID.
-        If rootType = 2 Then
+        If rootType = DorvaZa.Constants.Folder.RootType_Enum.PublicRoot Then
             root = FolderCacheRootEx.PublicFolders(fc)
-        ElseIf rootType = 1 Then
+        ElseIf rootType = DorvaZa.Constants.Folder.RootType_Enum.SharedRoot Then
             root = FolderCacheRootEx.SharedFolders(fc)
-        ElseIf rootType = 0 Then
+        ElseIf rootType = DorvaZa.Constants.Folder.RootType_Enum.AllContacts Then
             root = FolderCacheRootEx.AllContacts(fc)
-        ElseIf rootType = 100 Then
+        ElseIf rootType = DorvaZa.Constants.Folder.RootType_Enum.MyPhoneBook Then
             root = FolderCacheRootEx.MyAnyUserPhoneBook(fc, rootID)
-        ElseIf rootType = 201 Then
+        ElseIf rootType = DorvaZa.Constants.Folder.RootType_Enum.MyOtherFolders Then
             root = FolderCacheRootEx.MyAnyUserFolder(fc, rootID)
         End If
         Return root
