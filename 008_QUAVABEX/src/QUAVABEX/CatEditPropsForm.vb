@@ -57,7 +57,7 @@ Public Partial Class CatEditPropsForm
                 ' When none of the three flags is set, Everyone is checked.
                 If mModel.IsAccessOwner Then
                     optAccess0.Checked = True
-                ElseIf mModel.IsAccessOwnerAndPropxy Then
+                ElseIf mModel.IsAccessOwnerAndProxy Then
                     optAccess1.Checked = True
                 ElseIf mModel.IsAccessReadOnly Then
                     optAccess3.Checked = True
@@ -123,7 +123,7 @@ Public Partial Class CatEditPropsForm
             .CatName = mModel.CatName
             .OwnerUid = mModel.OwnerUid
             .IsAccessOwner = mModel.IsAccessOwner
-            .IsAccessOwnerAndPropxy = mModel.IsAccessOwnerAndPropxy
+            .IsAccessOwnerAndProxy = mModel.IsAccessOwnerAndProxy
             .IsAccessReadOnly = mModel.IsAccessReadOnly
             .IsAccessEveryone = mModel.IsAccessEveryone
         End With
@@ -140,13 +140,13 @@ Public Partial Class CatEditPropsForm
             End If
             ' All four flags are cleared first so only the checked option ends up true.
             newModel.IsAccessOwner = False
-            newModel.IsAccessOwnerAndPropxy = False
+            newModel.IsAccessOwnerAndProxy = False
             newModel.IsAccessReadOnly = False
             newModel.IsAccessEveryone = False
             If optAccess0.Checked Then
                 newModel.IsAccessOwner = True
             ElseIf optAccess1.Checked Then
-                newModel.IsAccessOwnerAndPropxy = True
+                newModel.IsAccessOwnerAndProxy = True
             ElseIf optAccess3.Checked Then
                 newModel.IsAccessReadOnly = True
             Else
@@ -167,12 +167,12 @@ Public Partial Class CatEditPropsForm
         ' Any change among the four access flags copies all four back and sets the save flag, so
         ' the model always holds exactly one choice from the dialog.
         If Not mModel.IsAccessOwner = newModel.IsAccessOwner OrElse
-            Not mModel.IsAccessOwnerAndPropxy = newModel.IsAccessOwnerAndPropxy OrElse
+            Not mModel.IsAccessOwnerAndProxy = newModel.IsAccessOwnerAndProxy OrElse
             Not mModel.IsAccessReadOnly = newModel.IsAccessReadOnly OrElse
             Not mModel.IsAccessEveryone = newModel.IsAccessEveryone Then
 
             mModel.IsAccessOwner = newModel.IsAccessOwner
-            mModel.IsAccessOwnerAndPropxy = newModel.IsAccessOwnerAndPropxy
+            mModel.IsAccessOwnerAndProxy = newModel.IsAccessOwnerAndProxy
             mModel.IsAccessReadOnly = newModel.IsAccessReadOnly
             mModel.IsAccessEveryone = newModel.IsAccessEveryone
             mModel.Result_DoSave = True

@@ -56,7 +56,7 @@ Public Class CatEditPropsHelperApi
 				model.OwnerUserName = oResult.OwnerName
 				model.IsAccessEveryone = oResult.IsAccessPublic
 				model.IsAccessOwner = oResult.IsAccessOwner
-				model.IsAccessOwnerAndPropxy = oResult.IsAccessProxy
+				model.IsAccessOwnerAndProxy = oResult.IsAccessProxy
 				model.IsAccessReadOnly = oResult.IsAccessPublicReadOnly
 				' The server sends UTC dates, and the dialog shows local time.
 				model.CreateDate = oResult.CreateUtcDate.ToLocalTime
@@ -115,7 +115,7 @@ Public Class CatEditPropsHelperApi
 							.IsAccessPublicReadOnly = True
 							.UpdateAccess = True
 							bChange = True
-						ElseIf model.IsAccessOwnerAndPropxy AndAlso Not oResult.IsAccessProxy Then
+						ElseIf model.IsAccessOwnerAndProxy AndAlso Not oResult.IsAccessProxy Then
 							.IsAccessProxy = True
 							.UpdateAccess = True
 							bChange = True

@@ -52,7 +52,7 @@ Namespace QUAVABEX.FormModels
         Public Property OwnerUserName As String
         Public Property CatName As String
         Public Property IsAccessOwner As Boolean
-        Public Property IsAccessOwnerAndPropxy As Boolean
+        Public Property IsAccessOwnerAndProxy As Boolean
         Public Property IsAccessEveryone As Boolean
         Public Property IsAccessReadOnly As Boolean
 
