@@ -1618,8 +1618,8 @@ Public Class frmEMSendEmailWizardApi
                     ' Lists each reason with a nonzero count. If every counter is zero, only the
                     ' heading line appears.
                     s = "No emails were sent for the following reasons:" & Environment.NewLine
-                    If .AlreadSentCount > 0 Then
-                        s &= "    Already was sent the email: " & .AlreadSentCount.ToString & Environment.NewLine
+                    If .AlreadySentCount > 0 Then
+                        s &= "    Already was sent the email: " & .AlreadySentCount.ToString & Environment.NewLine
                     End If
                     If .UnsubscribeCount > 0 Then
                         s &= "    Unsubscribed: " & .UnsubscribeCount.ToString & Environment.NewLine
@@ -1665,14 +1665,14 @@ Public Class frmEMSendEmailWizardApi
                 ' The total removed is the sum of all seven reason counters. For example, 3
                 ' already sent, 2 unsubscribed and 1 bad address give 6.
                 Dim iCount As Integer
-                iCount = .AlreadSentCount + .UnsubscribeCount + .DuplicateCount _
+                iCount = .AlreadySentCount + .UnsubscribeCount + .DuplicateCount _
                     + .RemovedCustomerCount + .RemovedNonCustomerCount _
                     + .BadEmailAddressCount + .NoEmailAddressCount
 
                 If iCount > 0 Then
                     s = s & "Number of contacts automatically removed from the list: " & iCount.ToString & Environment.NewLine
-                    If .AlreadSentCount > 0 Then
-                        s &= "    Already was sent the email: " & .AlreadSentCount.ToString & Environment.NewLine
+                    If .AlreadySentCount > 0 Then
+                        s &= "    Already was sent the email: " & .AlreadySentCount.ToString & Environment.NewLine
                     End If
                     If .UnsubscribeCount > 0 Then
                         s &= "    Unsubscribed: " & .UnsubscribeCount.ToString & Environment.NewLine

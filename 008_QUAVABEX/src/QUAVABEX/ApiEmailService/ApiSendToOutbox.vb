@@ -73,7 +73,7 @@ Public Class ApiSendToOutbox
                   Return miAddedCount
             End Get
       End Property
-      Public ReadOnly Property AlreadSentCount() As Integer
+      Public ReadOnly Property AlreadySentCount() As Integer
             Get
                   Return miAlreadySentCount
             End Get
