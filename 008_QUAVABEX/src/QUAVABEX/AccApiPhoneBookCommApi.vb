@@ -224,7 +224,7 @@ Public Class AccApiPhoneBookCommApi
         If sCommand.ToUpper.StartsWith(pbComm_MENUPREFACE) Then
             'Check if menu command
             If MyParentForm.AppStatus.Equals("NORMAL") Then
-                miCommandDoneStatus = 0
+                miCommandDoneStatus = DDECommandStatus.NONE
                 msSavedParams = ""
                 If DbMainModAccMenu.AccMenuStartNew(MyParentForm, sCommand, bCancel, bCmdNotSupported) <> 0 Then
                     bCancel = True
