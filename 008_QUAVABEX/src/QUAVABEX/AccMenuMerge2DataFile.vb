@@ -69,7 +69,7 @@ Public Class AccMenuMerge2DataFile
         End If
         ' Pads the custom field list to at least 8 slots. A list of 3 gets 5 blanks. If the list
         ' API call fails, the result is 8 blanks.
-        For iPad As Integer = iclsListItemsEx.Count To 7
+        For iPad As Integer = iclsListItemsEx.Count To AccMenuConstants.CustomFieldsMin - 1
             iclsListItemsEx.SelectionAdd("", -1)
         Next
 
