@@ -44,9 +44,7 @@ Public NotInheritable Class ApiAccMenu
         vRequest.sid = ApiCredentials.gApiSid
         vRequest.tzid = TimeZoneInfo.Local.Id
         vRequest.UserID = ApiCredentials.gApiUid
-        ' The request holds the plain settings type, so the Ex value is converted with CType
-        ' before sending.
-        vRequest.Settings = CType(uSettings, EnvelopeSettings)
+        vRequest.Settings = uSettings
 
         Dim vClient = New OaApiClient.AccMenu.EnvelopeSaveSettings(ApiHttpClient.gApiHttpClient)
         If vClient.DoAction(vRequest) <> 0 Then
@@ -87,7 +85,7 @@ Public NotInheritable Class ApiAccMenu
         vRequest.sid = ApiCredentials.gApiSid
         vRequest.tzid = TimeZoneInfo.Local.Id
         vRequest.UserID = ApiCredentials.gApiUid
-        vRequest.Settings = CType(uSettings, FormSettings)
+        vRequest.Settings = uSettings
 
         Dim vCLient = New OaApiClient.AccMenu.FormSaveSettings(ApiHttpClient.gApiHttpClient)
         If vCLient.DoAction(vRequest) <> 0 Then
@@ -129,7 +127,7 @@ Public NotInheritable Class ApiAccMenu
         vRequest.sid = ApiCredentials.gApiSid
         vRequest.tzid = TimeZoneInfo.Local.Id
         vRequest.UserID = ApiCredentials.gApiUid
-        vRequest.Settings = CType(uSettings, LabelSettings)
+        vRequest.Settings = uSettings
 
         Dim vClient = New OaApiClient.AccMenu.LabelSaveSettings(ApiHttpClient.gApiHttpClient)
         If vClient.DoAction(vRequest) <> 0 Then
@@ -171,7 +169,7 @@ Public NotInheritable Class ApiAccMenu
         vRequest.sid = ApiCredentials.gApiSid
         vRequest.tzid = TimeZoneInfo.Local.Id
         vRequest.UserID = ApiCredentials.gApiUid
-        vRequest.Settings = CType(uSettings, LetterSettings)
+        vRequest.Settings = uSettings
 
         Dim vClient = New OaApiClient.AccMenu.LetterSaveSettings(ApiHttpClient.gApiHttpClient)
         If vClient.DoAction(vRequest) <> 0 Then
@@ -214,7 +212,7 @@ Public NotInheritable Class ApiAccMenu
         vRequest.sid = ApiCredentials.gApiSid
         vRequest.tzid = TimeZoneInfo.Local.Id
         vRequest.UserID = ApiCredentials.gApiUid
-        vRequest.Settings = CType(uSettings, ReportSettings)
+        vRequest.Settings = uSettings
 
         Dim vClient = New OaApiClient.AccMenu.ReportSaveSettings(ApiHttpClient.gApiHttpClient)
         If vClient.DoAction(vRequest) <> 0 Then
