@@ -2686,15 +2686,15 @@ DrawDisplayListError:
                 k = k + 1
             End If
 
-            Dim t1 As New DorvaZa.Contact.AddressItem
-            With t1
+            Dim uAddress As New DorvaZa.Contact.AddressItem
+            With uAddress
                 .City = sPageData(i, 6)
                 .State = sPageData(i, 7)
                 .Zip = sPageData(i, 8)
                 .Country = sPageData(i, 9)
             End With
 
-            sColumnText = ApiContactAddressItem.FormatCSZ(t1, "<CSZ> <T>")
+            sColumnText = ApiContactAddressItem.FormatCSZ(uAddress, "<CSZ> <T>")
             If Not String.IsNullOrWhiteSpace(sColumnText) Then
                 sTextS(i, k) = sColumnText
                 k = k + 1
