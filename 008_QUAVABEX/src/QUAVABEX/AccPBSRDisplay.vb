@@ -2876,7 +2876,7 @@ DrawDisplayListError:
         If lTotalPages > 1 Then
             lCurrentPage = CurrentPage()
             mlPageSelection_PageNum(mcPageSelection_Mid) = lCurrentPage
-            For i = 5 To 0 Step -1
+            For i = mcPageSelection_Mid - 1 To 0 Step -1
                 If mlPageSelection_PageNum(i + 1) > 1 Then
                     mlPageSelection_PageNum(i) = mlPageSelection_PageNum(i + 1) - 1
                 Else
@@ -2886,7 +2886,7 @@ DrawDisplayListError:
             If mlPageSelection_PageNum(0) > 1 Then
                 mlPageSelection_PageNum(0) = 1
             End If
-            For i = 7 To mcPageSelection_Max - 1
+            For i = mcPageSelection_Mid + 1 To mcPageSelection_Max - 1
                 If mlPageSelection_PageNum(i - 1) < lTotalPages AndAlso mlPageSelection_PageNum(i - 1) > 0 Then
                     mlPageSelection_PageNum(i) = mlPageSelection_PageNum(i - 1) + 1
                 Else
@@ -2935,7 +2935,7 @@ DrawDisplayListError:
                                                           mlPageSelection_Y2 - 1, piSelectorBackColor)
 
                     sColumnText = mlPageSelection_PageNum(i).ToString
-                    If i = 6 Then
+                    If i = mcPageSelection_Mid Then
                         Call GDIPictureBox.StringSizeFont(mPictureBox, sColumnText, iPageStringWidth, iPageStringHeight, 0, True)
                         lPageX = (mlPageSelection_X(i) + mlPageSelection_X(i + 1) - iPageStringWidth) \ 2 + 1
                         lPageY = mlPageSelection_Y1 + 2
