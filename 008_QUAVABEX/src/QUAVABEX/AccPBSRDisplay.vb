@@ -128,8 +128,8 @@ Public Class AccPBSRDisplay
     ' display layout functions
     Private Const SRP_TOPMARGIN As Int32 = 10
     ''' <summary>
-    ''' SRP_TOPMARGIN plus SRP_BOTTOMMARGIN make the 28 in SRPicHeight. CalculateDimensions and
-    ''' MoveToPoint write the same 10 and 18 as literals, so a change here must be made there too.
+    ''' SRPicHeight adds SRP_TOPMARGIN and SRP_BOTTOMMARGIN, CalculateDimensions subtracts them, and
+    ''' MoveToPoint measures from SRP_TOPMARGIN.
     ''' </summary>
     Private Const SRP_BOTTOMMARGIN As Int32 = 18
     Private Const SRP_LEFTMARGIN As Int32 = 14
@@ -406,13 +406,13 @@ NameError:
         sEntryID = "" : sFirst = "" : sLast = "" : sCompany = ""
     End Sub
     ''' <summary>
-    ''' 28 is SRP_TOPMARGIN (10) plus SRP_BOTTOMMARGIN (18), the same margins CalculateDimensions
+    ''' SRP_TOPMARGIN (10) plus SRP_BOTTOMMARGIN (18) are the same margins CalculateDimensions
     ''' subtracts. List example: 25 rows of 15 px plus 1 plus an 18 px heading gives 394.
     ''' </summary>
     Public Function SRPicHeight() As Int32
         On Error Resume Next
         If Not mbIsDisplayList Then
-            SRPicHeight = 28 + mlSRPageHeadingHeight + (mlSRPageSize \ 2) * mlSRPageCellHeight + 1
+            SRPicHeight = SRP_TOPMARGIN + SRP_BOTTOMMARGIN + mlSRPageHeadingHeight + (mlSRPageSize \ 2) * mlSRPageCellHeight + 1
         Else
             SRPicHeight = mlSRSize * mlSRStringHeight + 1 + mlSRHeadingHeight
         End If
@@ -847,7 +847,7 @@ SaveError:
         mlSRSize = lRemainingHeight \ mlSRStringHeight
 
         ' page variables
-        lRemainingHeight = lHeight - BORDER_MINBOTTOM - 10 - 18 - mlSRPageHeadingHeight - 1
+        lRemainingHeight = lHeight - BORDER_MINBOTTOM - SRP_TOPMARGIN - SRP_BOTTOMMARGIN - mlSRPageHeadingHeight - 1
         ' Example with a 400 px picture: the list gets (400 - 4 - 18) \ 15 = 25 rows. The page has
         ' 400 - 4 - 10 - 18 - 14 - 1 = 353 px, which gives 353 \ 53 = 6 cards per half.
         mlSRPageSize = lRemainingHeight \ lPageCellHeight
@@ -2997,10 +2997,10 @@ DrawDisplayPage_Error:
         If Not mbIsDisplayList Then
             ' Set display for current search result to the entry closest to X and Y
             ' Update the display
-            lTargetY = 10 + mlSRPageHeadingHeight + ((mlSRPageSize \ 2) * mlSRPageCellHeight) - 22
-            ' 10 is SRP_TOPMARGIN, so lTargetY lies 22 px above the bottom of the card area, where
-            ' the arrows are drawn. 13 + 14 is the arrow width plus SRP_LEFTMARGIN.
-            If X < 13 + 14 AndAlso Y > lTargetY Then
+            lTargetY = SRP_TOPMARGIN + mlSRPageHeadingHeight + ((mlSRPageSize \ 2) * mlSRPageCellHeight) - 22
+            ' lTargetY lies 22 px above the bottom of the card area, where the arrows are drawn. 13
+            ' is the arrow width.
+            If X < 13 + SRP_LEFTMARGIN AndAlso Y > lTargetY Then
                 If mlSRFirstVisibleEntry(j) > 0 Then
                     bCursor = Not (System.Windows.Forms.Cursor.Current.Equals(System.Windows.Forms.Cursors.WaitCursor))
                     If bCursor Then System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
@@ -3056,10 +3056,10 @@ DrawDisplayPage_Error:
             Else
                 ' active, toggle checkbox if clicked on
                 ' find the current entry index for toggle
-                If Y >= 10 + mlSRPageHeadingHeight Then
+                If Y >= SRP_TOPMARGIN + mlSRPageHeadingHeight Then
                     ' The card row comes from Y, and a click in the right half adds half a page.
                     ' Rows below the last card, or past the last entry, give -1.
-                    MoveToPoint = (Y - 10 - mlSRPageHeadingHeight) \ mlSRPageCellHeight
+                    MoveToPoint = (Y - SRP_TOPMARGIN - mlSRPageHeadingHeight) \ mlSRPageCellHeight
                     If MoveToPoint < mlSRPageSize \ 2 Then
                         ' the right half of the page shows the second half of the entries
                         If X > mPictureBox.ClientRectangle.Width \ 2 Then
