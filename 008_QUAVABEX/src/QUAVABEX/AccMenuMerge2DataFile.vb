@@ -62,15 +62,14 @@ Public Class AccMenuMerge2DataFile
                 .ListType = DorvaZa.ListItems.ListKey.ListType_Enum.CustomMergeFields
                 }
             }
-        Dim iGetRequest = request
         Dim iclsClient As New OaApiClient.ListItems.GetList(ApiHttpClient.gApiHttpClient)
-        Dim iApiReturnValue = iclsClient.DoAction(iGetRequest)
+        Dim iApiReturnValue = iclsClient.DoAction(request)
         If (iApiReturnValue = 0) Then
             iclsListItemsEx.Selection = iclsClient.ResultObject.Selection
         End If
         ' Pads the custom field list to at least 8 slots. A list of 3 gets 5 blanks. If the list
         ' API call fails, the result is 8 blanks.
-        For iPad As Integer = iclsListItemsEx.Count To 7
+        For iPad As Integer = iclsListItemsEx.Count To AccMenuConstants.CustomFieldsMin - 1
             iclsListItemsEx.SelectionAdd("", -1)
         Next
 
@@ -307,14 +306,13 @@ L1:     ErrorDescription = "Unable to create the data file. The document is bein
                         .sid = ApiCredentials.gApiSid,
                         .tzid = TimeZoneInfo.Local.Id,
                         .EntryID = sEntryID,
-                        .LogType = 0,
+                        .LogType = LogTypeStandard,
                         .Description = sTrackLog
                     }
-                    Dim iApiRequest = request
                     Dim iApiClient As New OaApiClient.ContactLog.Add(ApiHttpClient.gApiHttpClient)
                     ' The log call's result is not checked, so a failed log entry does not fail
                     ' the merge.
-                    iApiClient.DoAction(iApiRequest)
+                    iApiClient.DoAction(request)
                 End If
             End If
             iMergeCont = Nothing
