@@ -46,7 +46,7 @@ Public Class ImportStartForm
 
     End Sub 'btnCancel_Click
 
-    Private Sub btnNext_Cick(
+    Private Sub btnNext_Click(
         ByVal sender As System.Object,
         ByVal e As System.EventArgs) _
     Handles btnNext.Click
@@ -61,7 +61,7 @@ Public Class ImportStartForm
         ' hides this form.
         Me.Hide()
 
-    End Sub 'btnNext_Cick
+    End Sub 'btnNext_Click
 
     Private Sub btnBack_Click(
         ByVal sender As System.Object,
