@@ -1448,8 +1448,10 @@ L1:
 
         sParams = sParams.Trim.ToUpper
         sWord = sParams.Split(New Char() {" "c})
+        lNameNum = sWord.GetUpperBound(0) + 1
 
         sIndexWords = sIndex.Split(New Char() {" "c})
+        lIndexNum = sIndexWords.GetUpperBound(0) + 1
 
         lCurIndex = 0
 
