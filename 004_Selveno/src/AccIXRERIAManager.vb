@@ -154,15 +154,15 @@ Public Class AccIXRERIAManager
         End If
     End Function
     ''' <summary>
-    ''' Class A needs a mask starting with a digit plus the A#A#A# pattern, with or without the
-    ''' middle space.
+    ''' Class A needs a mask not starting with a digit (a leading number is a street) plus the
+    ''' A#A#A# pattern, with or without the middle space.
     ''' </summary>
     Private Function bCheckCanadaCSZ(ByVal sMaskLine As String, ByRef sClass As String) As Boolean
         On Error Resume Next
 
         Dim bFound As Boolean = False
 
-        If sMaskLine.StartsWith("#") Then
+        If Not sMaskLine.StartsWith("#") Then
             If sMaskLine.Contains("A#A#A#") Then
                 bFound = True
             ElseIf sMaskLine.Contains("A#A #A#") Then
@@ -2490,6 +2490,7 @@ L3:
             If c > 0 Then
                 sType = sLine.Substring(0, c).Trim
                 sLine = sLine.Substring(c + 1).Trim
+                d = sLine.IndexOf("@")
             End If
             If sType.Length = 0 Then sType = "Email"
 

@@ -202,6 +202,25 @@ Public Class SelvenoTests
     End Sub
 
     ''' <summary>
+    ''' A Canadian city, province and postal code line is the address's city line, and an e-mail
+    ''' line with a two-word label before the address keeps the address.
+    ''' </summary>
+    <Fact>
+    Public Sub ContactText_CanadianCityAndLabelledEmail()
+        Dim m As New AccIXRERIAManager
+        Dim sText As String = "Jane Doe" & vbCrLf & "12 King Street" & vbCrLf & "Toronto, ON M5V 2T6" & vbCrLf & "Home Email: jo@ab.ca"
+        Dim args As Object() = {sText, New String(0) {}}
+        Dim iLines As Integer = CInt(CallPrivate(m, "ParseLines", args))
+        CallPrivate(m, "LinesToData", iLines, args(1), 0)
+        Assert.Equal(1, m.gAddrNum)
+        Assert.Equal("12 King Street", m.gAddr(0).Street1)
+        Assert.Equal("Toronto", m.gAddr(0).City)
+        Assert.Equal("ON", m.gAddr(0).State)
+        Assert.Equal("M5V 2T6", m.gAddr(0).Zip)
+        Assert.Equal("jo@ab.ca", Member(Of AccIXRERIAContact.EmailType())(m, "gEmail")(0).EAddr)
+    End Sub
+
+    ''' <summary>
     ''' A phone book request goes over the pipe (oapipepb; here a pipe of its own) as NUL, module,
     ''' the server's client name, "api" and the command, after the server's greeting; the reply
     ''' comes back in Result. It is sent only from this program (the assembly Selveno).
