@@ -108,6 +108,35 @@ Public Class ContactJobTests
         End Using
     End Sub
 
+    ''' <summary>The keys of sKeys as ctl's KeyPress handler lets them through to its box sender, rejected ones left out.</summary>
+    Private Shared Function Typed(ctl As Control, sender As Control, sKeys As String) As String
+        Dim sPassed As String = ""
+        For Each c As Char In sKeys
+            Dim e As New KeyPressEventArgs(c)
+            CallPrivate(ctl, "Text1_KeyPress", sender, e)
+            If Not e.Handled Then sPassed &= e.KeyChar
+        Next
+        Return sPassed
+    End Function
+
+    <Fact>
+    Public Sub EuroGreekAndCyrillicLettersAreTypedAsThemselves()
+        ' "€", "ж" and "α" typed in a phone or e-mail box, a contact combo box, a search box and a
+        ' new-contact box, set to all capitals and to lower case.
+        For Each bCaps As Boolean In {True, False}
+            Dim uFormat = If(bCaps, DorvaZa.Constants.Custom.FieldText_Enum.AllCaps, DorvaZa.Constants.Custom.FieldText_Enum.LowerCase)
+            Using tb As New rbTextBoxThin With {.FieldTextFormat = uFormat}, cb As New rbComboBoxThin With {.FieldTextFormat = uFormat},
+                  sc As New rbComboBox With {.FieldTextFormat = uFormat},
+                  ft As New FieldTextBox With {.FieldTextFormat = If(bCaps, Enum_oaTextFormat.eAllCaps, Enum_oaTextFormat.eLowercase)}
+                Dim sWant As String = If(bCaps, "€ЖΑ", "€жα")
+                For Each c As Control In {tb, cb, sc}
+                    Assert.Equal(sWant, Typed(c, Member(Of TextBox)(c, "Text1"), "€жα"))
+                Next
+                Assert.Equal(sWant, Typed(ft, ft, "€жα"))
+            End Using
+        Next
+    End Sub
+
     <Fact>
     Public Sub NewContactFromTheSelectedOneKeepsTheCopiedParts()
         Selected(NewContact("Cole", "Copysource", "Copy Works", sCity:="Austin", sState:="TX", sZip:="73301"))

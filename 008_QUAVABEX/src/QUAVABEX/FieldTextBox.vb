@@ -162,7 +162,7 @@ Public Class FieldTextBox : Inherits TextBox
         Else
 
             'INPUT
-            Dim KeyAscii As Integer = Asc(e.KeyChar)
+            Dim KeyAscii As Integer = AscW(e.KeyChar)
 
             'PROCESS
             'povide format edit and return key as zero if invalid
@@ -173,7 +173,7 @@ Public Class FieldTextBox : Inherits TextBox
                 ' Zero means MyKeyPress rejected the key or autocomplete already wrote the text.
                 e.Handled = True
             Else
-                e.KeyChar = Chr(KeyAscii)
+                e.KeyChar = ChrW(KeyAscii)
             End If
 
         End If
@@ -372,7 +372,7 @@ Public Class FieldTextBox : Inherits TextBox
 
                             'ALL CAPS
                             If Not DisableAutoText Then
-                                KeyAscii = Asc(sKey.ToUpper)
+                                KeyAscii = AscW(sKey.ToUpper)
                             End If
 
                         Case Enum_oaTextFormat.eProperCase
@@ -391,16 +391,16 @@ Public Class FieldTextBox : Inherits TextBox
                                 End If
 
                                 If bCapitalize Then
-                                    KeyAscii = Asc(sKey.ToUpper)
+                                    KeyAscii = AscW(sKey.ToUpper)
                                 Else
-                                    KeyAscii = Asc(sKey.ToLower)
+                                    KeyAscii = AscW(sKey.ToLower)
                                 End If
                             End If
 
                         Case Enum_oaTextFormat.eLowercase
                             'Lowercase
                             If Not DisableAutoText Then
-                                KeyAscii = Asc(sKey.ToLower)
+                                KeyAscii = AscW(sKey.ToLower)
                             End If
 
                         Case Enum_oaTextFormat.eDollar

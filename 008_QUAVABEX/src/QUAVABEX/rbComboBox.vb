@@ -344,13 +344,13 @@ Err_Renamed:
         ElseIf e.KeyChar = vbLf Then
             e.Handled = True
         Else
-            Dim KeyAscii As Integer = Asc(e.KeyChar)
+            Dim KeyAscii As Integer = AscW(e.KeyChar)
             KeyAscii = MyKeyPress(KeyAscii)
             ' MyKeyPress returns 0 to mean the key is rejected or was already applied to the text.
             If KeyAscii = 0 Then
                 e.Handled = True
             Else
-                e.KeyChar = Chr(KeyAscii)
+                e.KeyChar = ChrW(KeyAscii)
             End If
         End If
 
@@ -528,19 +528,19 @@ Err_Renamed:
                                             bCap = True
                                         End If
                                         If bCap Then
-                                            KeyAscii = Asc(sChar.ToUpper())
+                                            KeyAscii = AscW(sChar.ToUpper())
                                         Else
-                                            KeyAscii = Asc(sChar.ToLower())
+                                            KeyAscii = AscW(sChar.ToLower())
                                         End If
 
                                     End If
                                 Case Constants.Custom.FieldText_Enum.AllCaps
                                     If (Not mbDisableAutotext) Then
-                                        KeyAscii = Asc(sChar.ToUpper())
+                                        KeyAscii = AscW(sChar.ToUpper())
                                     End If
                                 Case Constants.Custom.FieldText_Enum.LowerCase
                                     If (Not mbDisableAutotext) Then
-                                        KeyAscii = Asc(sChar.ToLower())
+                                        KeyAscii = AscW(sChar.ToLower())
                                     End If
                                 Case Constants.Custom.FieldText_Enum.Numeric
                                     ' dont allow any wacky symbols or characters other then numbers and $%,-.

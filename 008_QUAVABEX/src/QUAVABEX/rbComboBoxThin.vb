@@ -402,13 +402,13 @@ myerror:
             e.Handled = True
         Else
             Dim KeyAscii As Integer
-            KeyAscii = MyKeyPress(Asc(e.KeyChar))
+            KeyAscii = MyKeyPress(AscW(e.KeyChar))
             ' A result of 0 swallows the key. CBKeyPress is raised only for accepted keys,
             ' carrying the possibly recased code.
             If KeyAscii = 0 Then
                 e.Handled = True
             Else
-                e.KeyChar = Chr(KeyAscii)
+                e.KeyChar = ChrW(KeyAscii)
                 RaiseEvent CBKeyPress(Me, New CBKeyPressEventArgs(KeyAscii))
             End If
 
@@ -659,7 +659,7 @@ myerror:
                 Case FieldType_Enum.TextValue
                     Select Case (mFieldTextFormat)
                         Case FieldText_Enum.AllCaps
-                            If (Not mbDisableAutotext) Then KeyAscii = Asc(sTextChar.ToUpper)
+                            If (Not mbDisableAutotext) Then KeyAscii = AscW(sTextChar.ToUpper)
                         Case FieldText_Enum.FirstCaps
 
                             If Not mbDisableAutotext Then
@@ -671,13 +671,13 @@ myerror:
                                     bIsAtStartOfText = True
                                 End If
                                 If bIsAtStartOfText Then
-                                    KeyAscii = Asc(sTextChar.ToUpper)
+                                    KeyAscii = AscW(sTextChar.ToUpper)
                                 Else
-                                    KeyAscii = Asc(sTextChar.ToLower)
+                                    KeyAscii = AscW(sTextChar.ToLower)
                                 End If
                             End If
                         Case FieldText_Enum.LowerCase
-                            If (Not mbDisableAutotext) Then KeyAscii = Asc(sTextChar.ToLower)
+                            If (Not mbDisableAutotext) Then KeyAscii = AscW(sTextChar.ToLower)
                         Case FieldText_Enum.Numeric  ' numeric
                             If Not "0123456789$%,-.*".Contains(sTextChar) Then
                                 ' For phone numbers a space is also accepted.

@@ -368,14 +368,14 @@ Text1_KeyDown_Error:
 			e.Handled = True
 		Else
 			Dim KeyAscii As Integer
-			KeyAscii = Asc(e.KeyChar)
+			KeyAscii = AscW(e.KeyChar)
 			' MyKeyPress returns 0 to reject the key, or a code that may differ from the typed one
 			' through case conversion.
 			KeyAscii = MyKeyPress(KeyAscii)
 			If KeyAscii = 0 Then
 				e.Handled = True
 			Else
-				e.KeyChar = Chr(KeyAscii)
+				e.KeyChar = ChrW(KeyAscii)
 				' Listeners get the converted code, and only for keys that were accepted.
 				RaiseEvent CBKeyPress(Me, New CBKeyPressEventArgs(KeyAscii))
 			End If
@@ -490,7 +490,7 @@ Text1_KeyDown_Error:
 									' DisableAutotext turns off case conversion and the phone dash
 									' only, never the character filters.
 									If Not mbDisableAutotext Then
-										KeyAscii = Asc(KeyChar.ToUpper)
+										KeyAscii = AscW(KeyChar.ToUpper)
 									End If
 								Case FieldText_Enum.FirstCaps
 									If Not mbDisableAutotext Then
@@ -501,14 +501,14 @@ Text1_KeyDown_Error:
 											bIsCursorAtBegOfWord = True
 										End If
 										If bIsCursorAtBegOfWord Then
-											KeyAscii = Asc(KeyChar.ToUpper)
+											KeyAscii = AscW(KeyChar.ToUpper)
 										Else
-											KeyAscii = Asc(KeyChar.ToLower)
+											KeyAscii = AscW(KeyChar.ToLower)
 										End If
 									End If
 								Case FieldText_Enum.LowerCase
 									If Not mbDisableAutotext Then
-										KeyAscii = Asc(KeyChar.ToLower)
+										KeyAscii = AscW(KeyChar.ToLower)
 									End If
 								Case FieldText_Enum.Numeric
 									' Phone numbers in a Numeric text field may also take a space,
