@@ -138,6 +138,27 @@ Public Class ContactJobTests
     End Sub
 
     <Fact>
+    Public Sub SelectAllCopyPasteCutAndUndoWorkInNumberFields()
+        ' Ctrl+A, Ctrl+C, Ctrl+V, Ctrl+X and Ctrl+Z in Number, Integer, Currency and Yes/No fields
+        ' and in fields of numbers-only text.
+        Dim sKeys As String = ChrW(1) & ChrW(3) & ChrW(22) & ChrW(24) & ChrW(26)
+        For Each uType In {DorvaZa.Constants.Custom.FieldType_Enum.FloatValue, DorvaZa.Constants.Custom.FieldType_Enum.IntValue,
+                           DorvaZa.Constants.Custom.FieldType_Enum.CurrencyValue, DorvaZa.Constants.Custom.FieldType_Enum.BooleanValue}
+            Using tb As New rbTextBoxThin With {.FieldType = uType}, cb As New rbComboBoxThin With {.FieldType = uType}
+                Assert.Equal(sKeys, Typed(tb, Member(Of TextBox)(tb, "Text1"), sKeys))
+                Assert.Equal(sKeys, Typed(cb, Member(Of TextBox)(cb, "Text1"), sKeys))
+            End Using
+        Next
+        Using tb As New rbTextBoxThin With {.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.Numeric},
+              cb As New rbComboBoxThin With {.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.Numeric},
+              ft As New FieldTextBox With {.FieldTextFormat = Enum_oaTextFormat.eDollar}
+            Assert.Equal(sKeys, Typed(tb, Member(Of TextBox)(tb, "Text1"), sKeys))
+            Assert.Equal(sKeys, Typed(cb, Member(Of TextBox)(cb, "Text1"), sKeys))
+            Assert.Equal(sKeys, Typed(ft, ft, sKeys))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub NewContactFromTheSelectedOneKeepsTheCopiedParts()
         Selected(NewContact("Cole", "Copysource", "Copy Works", sCity:="Austin", sState:="TX", sZip:="73301"))
         Using copy As New DialogAnswer(Of NewCopyContactForm)(

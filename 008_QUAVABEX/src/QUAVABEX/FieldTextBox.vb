@@ -343,7 +343,7 @@ Public Class FieldTextBox : Inherits TextBox
         On Error Resume Next
         Select Case KeyAscii
 
-            Case Keys.Back     'backspace key pressed
+            Case Is < Keys.Space     'backspace or another control key (Ctrl+C, Ctrl+V, Ctrl+X, Ctrl+Z, Ctrl+A) pressed
                 'no problem
 
             Case Keys.Delete

@@ -631,9 +631,10 @@ myerror:
     ' It returns 0 Or the KeyAscii as appropriate.
     Private Function MyKeyPress(KeyAscii As Integer) As Integer
         On Error Resume Next
-        ' Backspace (8) and '.' (46) return unchanged, skipping field-type filtering, list
+        ' Backspace (8) and the other control characters below 32, such as Ctrl+C, Ctrl+V, Ctrl+X,
+        ' Ctrl+Z and Ctrl+A, and '.' (46) return unchanged, skipping field-type filtering, list
         ' completion and phone formatting.
-        If (KeyAscii = 08) OrElse (KeyAscii = 46) Then ' go early
+        If (KeyAscii < 32) OrElse (KeyAscii = 46) Then ' go early
         Else
             Dim iItemIndex As Integer
             Dim iTextLength As Integer

@@ -469,8 +469,9 @@ Text1_KeyDown_Error:
 	Private Function MyKeyPress(ByVal KeyAscii As Integer) As Integer
 		On Error Resume Next
 		Select Case KeyAscii
-			' Backspace passes unchanged for every field type.
-			Case CInt(Keys.Back)
+			' Backspace and the other control characters, such as Ctrl+C, Ctrl+V, Ctrl+X, Ctrl+Z and
+			' Ctrl+A, pass unchanged for every field type.
+			Case Is < CInt(Keys.Space)
 			Case Else
 				Dim mySelStart As Integer = Text1.SelectionStart
 				' A space at the very start is rejected in every field type, even when a selection
