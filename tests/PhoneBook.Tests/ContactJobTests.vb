@@ -108,6 +108,56 @@ Public Class ContactJobTests
         End Using
     End Sub
 
+    ''' <summary>The keys of sKeys as ctl's KeyPress handler lets them through to its box sender, rejected ones left out.</summary>
+    Private Shared Function Typed(ctl As Control, sender As Control, sKeys As String) As String
+        Dim sPassed As String = ""
+        For Each c As Char In sKeys
+            Dim e As New KeyPressEventArgs(c)
+            CallPrivate(ctl, "Text1_KeyPress", sender, e)
+            If Not e.Handled Then sPassed &= e.KeyChar
+        Next
+        Return sPassed
+    End Function
+
+    <Fact>
+    Public Sub EuroGreekAndCyrillicLettersAreTypedAsThemselves()
+        ' "€", "ж" and "α" typed in a phone or e-mail box, a contact combo box, a search box and a
+        ' new-contact box, set to all capitals and to lower case.
+        For Each bCaps As Boolean In {True, False}
+            Dim uFormat = If(bCaps, DorvaZa.Constants.Custom.FieldText_Enum.AllCaps, DorvaZa.Constants.Custom.FieldText_Enum.LowerCase)
+            Using tb As New rbTextBoxThin With {.FieldTextFormat = uFormat}, cb As New rbComboBoxThin With {.FieldTextFormat = uFormat},
+                  sc As New rbComboBox With {.FieldTextFormat = uFormat},
+                  ft As New FieldTextBox With {.FieldTextFormat = If(bCaps, Enum_oaTextFormat.eAllCaps, Enum_oaTextFormat.eLowercase)}
+                Dim sWant As String = If(bCaps, "€ЖΑ", "€жα")
+                For Each c As Control In {tb, cb, sc}
+                    Assert.Equal(sWant, Typed(c, Member(Of TextBox)(c, "Text1"), "€жα"))
+                Next
+                Assert.Equal(sWant, Typed(ft, ft, "€жα"))
+            End Using
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub SelectAllCopyPasteCutAndUndoWorkInNumberFields()
+        ' Ctrl+A, Ctrl+C, Ctrl+V, Ctrl+X and Ctrl+Z in Number, Integer, Currency and Yes/No fields
+        ' and in fields of numbers-only text.
+        Dim sKeys As String = ChrW(1) & ChrW(3) & ChrW(22) & ChrW(24) & ChrW(26)
+        For Each uType In {DorvaZa.Constants.Custom.FieldType_Enum.FloatValue, DorvaZa.Constants.Custom.FieldType_Enum.IntValue,
+                           DorvaZa.Constants.Custom.FieldType_Enum.CurrencyValue, DorvaZa.Constants.Custom.FieldType_Enum.BooleanValue}
+            Using tb As New rbTextBoxThin With {.FieldType = uType}, cb As New rbComboBoxThin With {.FieldType = uType}
+                Assert.Equal(sKeys, Typed(tb, Member(Of TextBox)(tb, "Text1"), sKeys))
+                Assert.Equal(sKeys, Typed(cb, Member(Of TextBox)(cb, "Text1"), sKeys))
+            End Using
+        Next
+        Using tb As New rbTextBoxThin With {.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.Numeric},
+              cb As New rbComboBoxThin With {.FieldTextFormat = DorvaZa.Constants.Custom.FieldText_Enum.Numeric},
+              ft As New FieldTextBox With {.FieldTextFormat = Enum_oaTextFormat.eDollar}
+            Assert.Equal(sKeys, Typed(tb, Member(Of TextBox)(tb, "Text1"), sKeys))
+            Assert.Equal(sKeys, Typed(cb, Member(Of TextBox)(cb, "Text1"), sKeys))
+            Assert.Equal(sKeys, Typed(ft, ft, sKeys))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub NewContactFromTheSelectedOneKeepsTheCopiedParts()
         Selected(NewContact("Cole", "Copysource", "Copy Works", sCity:="Austin", sState:="TX", sZip:="73301"))
