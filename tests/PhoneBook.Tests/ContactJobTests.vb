@@ -238,6 +238,35 @@ Public Class ContactJobTests
     End Sub
 
     <Fact>
+    Public Sub MoveOntoMyPhoneBookTakesTheContactOutOfItsListOrFolder()
+        ' A contact dropped on a list, then on a folder; with that list or folder shown, it is
+        ' Shift-dropped (moved) on My Phone Book.
+        Dim rq = Req(Of DorvaZa.Folder.MyFolderCreateRequest)()
+        rq.UserID = ApiCredentials.gApiUid : rq.Name = "Prospects"
+        Dim folder As New OaApiClient.Folder.MyFolderCreate(ApiHttpClient.gApiHttpClient)
+        Assert.Equal(0, folder.DoAction(rq))
+        Dim lrq = Req(Of DorvaZa.Lists.MyListCreateRequest)()
+        lrq.FolderID = folder.ResultObject.FolderID : lrq.Name = "Hot Prospects"
+        Dim list As New OaApiClient.Lists.MyListCreate(ApiHttpClient.gApiHttpClient)
+        Assert.Equal(0, list.DoAction(lrq))
+        Assert.Equal(0, mMain.LoadFolderCacheNet())
+        Dim sFolder As String = AccFolderUniqueID.MyFolderUniqueID(ApiCredentials.gApiUid, folder.ResultObject.FolderID)
+        Dim sMyPB As String = AccFolderUniqueID.MyPBRootUniqueID(ApiCredentials.gApiUid)
+        For Each source In {(AccFolderUniqueID.ListUniqueID(sFolder, list.ResultObject.ListID), list.ResultObject.ListID),
+                            (sFolder, folder.ResultObject.FolderID)}
+            Dim sEid As String = Selected(NewContact("Mo", "Mover"))
+            Using messages = AnswerMessages()
+                Assert.Equal(0, DbMainModFolders.AddSRToFolderOrListNet(mMain, source.Item1, "Prospects", False, False))
+                mMain.SRDisplay.FolderScopeID = source.Item1
+                Assert.Equal(0, mMain.SRDisplay.SearchByLastNameLike("*", True))
+                Assert.Equal(0, DbMainModFolders.AddSRToFolderOrListNet(mMain, sMyPB, "My Phone Book", False, True))
+            End Using
+            Assert.DoesNotContain(sEid, Pb.Of(source.Item2))
+            Assert.Contains(sEid, Pb.Of(sMyPB))
+        Next
+    End Sub
+
+    <Fact>
     Public Sub ContactIsPutInMyPhoneBookFromItsFolderChecks()
         Dim sEid As String = Selected(NewContact("Flo", "Foldered"))
         Dim sMyPB As String = AccFolderUniqueID.MyPBRootUniqueID(ApiCredentials.gApiUid)

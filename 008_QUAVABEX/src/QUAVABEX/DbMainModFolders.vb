@@ -465,7 +465,7 @@ ExitFunction:
 										' bListEdited is OR-ed in, so a key-folder change from
 										' either the add or the delete triggers the color and
 										' folder panel refresh below.
-										bListEdited = bListEdited OrElse pbFolder.IsKeyFolderCompany OrElse pbFolder.IsKeyFolderUser
+										bListEdited = bListEdited OrElse fromFolder.IsKeyFolderCompany OrElse fromFolder.IsKeyFolderUser
 									End If
 								End If
 
@@ -488,7 +488,7 @@ ExitFunction:
 									If (Not String.IsNullOrWhiteSpace(sError)) Then
 										lRet = -200
 									Else
-										bListEdited = bListEdited OrElse pbFolder.IsKeyFolderCompany OrElse pbFolder.IsKeyFolderUser
+										bListEdited = bListEdited OrElse fromFolder.IsKeyFolderCompany OrElse fromFolder.IsKeyFolderUser
 									End If
 								End If
 
