@@ -136,6 +136,35 @@ Public Class ContactJobTests
     End Sub
 
     <Fact>
+    Public Sub DetailsNameTheCreatorAndTheLastEditor()
+        ' Made by admin, then edited by bob; admin opens it and reads the Details tab.
+        Dim sEid As String = NewContact("Cy", "Creator")
+        Assert.Equal(0, fx.LogIn("bob"))
+        Try
+            Using edit As New DialogAnswer(Of ContactEditForm8)(
+                Sub(f)
+                    Ctl(Of TextBox)(f, "txtNotes0").Text = "Called back"
+                    Click(f, "cmdSave")
+                End Sub)
+                Assert.Equal(0, DbMainModContactEdit.EditContact(mMain, sEid))
+            End Using
+        Finally
+            Assert.Equal(0, fx.LogIn(StandInFixture.AdminUser))
+        End Try
+        Dim sShown As String = Nothing
+        Using edit As New DialogAnswer(Of ContactEditForm8)(
+            Sub(f)
+                sShown = Ctl(Of Label)(f, "lblDetailRight").Text
+                Click(f, "cmdCancel")
+            End Sub)
+            Assert.Equal(0, DbMainModContactEdit.EditContact(mMain, sEid))
+        End Using
+        ' Owner, then Created date and by, then Edited date and by.
+        Dim lines() As String = sShown.Split({Environment.NewLine}, StringSplitOptions.None)
+        Assert.Equal({"Alice Admin", "Bob Baker"}, {lines(3), lines(6)})
+    End Sub
+
+    <Fact>
     Public Sub DeleteAsksThenDeletesTheSelectedContact()
         Dim sEid As String = Selected(NewContact("Del", "Deletable"))
         Dim texts As New List(Of String)

@@ -287,7 +287,7 @@ ErrorHandler:
             If Not mbHideCreateBy Then
                 sLeft &= Environment.NewLine & Environment.NewLine & "Created" & Environment.NewLine & "by"
                 ' UTC stamps are shown in local time with the current culture's default format.
-                sRight = sRight & Environment.NewLine & Environment.NewLine & .Created.CreateUTCDate.ToLocalTime.ToString & Environment.NewLine & .Details.EditName
+                sRight = sRight & Environment.NewLine & Environment.NewLine & .Created.CreateUTCDate.ToLocalTime.ToString & Environment.NewLine & .Details.CreateName
                 sLeft &= Environment.NewLine & Environment.NewLine & "Edited" & Environment.NewLine & "by"
                 sRight = sRight & Environment.NewLine & Environment.NewLine & .Created.EditUTCDate.ToLocalTime.ToString & Environment.NewLine & .Details.EditName
             End If
