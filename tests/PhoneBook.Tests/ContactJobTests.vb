@@ -45,6 +45,64 @@ Public Class ContactJobTests
         Assert.Equal("contactcats", saved.DashboardPanel1)
     End Sub
 
+    ''' <summary>
+    ''' Hands the program's calls to the stand-in, but answers the one to sPath (Controller/Action)
+    ''' with the given status and body, as the server answers in the case a test needs.
+    ''' </summary>
+    Private Class ServerAnswers
+        Inherits Net.Http.DelegatingHandler
+
+        Private ReadOnly msPath As String
+        Private ReadOnly mStatus As Net.HttpStatusCode
+        Private ReadOnly msBody As String
+
+        Public Sub New(sPath As String, status As Net.HttpStatusCode, sBody As String)
+            MyBase.New(New Net.Http.HttpClientHandler())
+            msPath = "/" & sPath : mStatus = status : msBody = sBody
+        End Sub
+
+        Protected Overrides Function SendAsync(request As Net.Http.HttpRequestMessage, token As Threading.CancellationToken) As Threading.Tasks.Task(Of Net.Http.HttpResponseMessage)
+            If request.RequestUri.AbsolutePath.EndsWith(msPath, StringComparison.OrdinalIgnoreCase) Then
+                Return Threading.Tasks.Task.FromResult(New Net.Http.HttpResponseMessage(mStatus) With {.Content = New Net.Http.StringContent(msBody)})
+            End If
+            Return MyBase.SendAsync(request, token)
+        End Function
+    End Class
+
+    ''' <summary>Runs action with the program's calls going through answers.</summary>
+    Private Shared Sub WithServerAnswers(answers As ServerAnswers, action As Action)
+        Dim client As Net.Http.HttpClient = ApiHttpClient.gApiHttpClient
+        ApiHttpClient.gApiHttpClient = New Net.Http.HttpClient(answers)
+        Try
+            action()
+        Finally
+            ApiHttpClient.gApiHttpClient = client
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub PhrasesShortenedInAFailedSaveLeaveNoOldTextAfterTheNextSave()
+        ' Phrases of three stored chunks are cut to one; that save fails on the server, the next
+        ' one goes through.
+        Dim settings As New AccPBUserSettingsNet With {.UserID = ApiCredentials.gApiUid}
+        Assert.Equal(0, settings.GetSettings())
+        Dim sBefore As String = settings.Phrases
+        Try
+            settings.Phrases = New String("x"c, 600)
+            Assert.Equal(0, settings.SaveSettings())
+            settings.Phrases = "Thank you for your call."
+            WithServerAnswers(New ServerAnswers("HeaderSetting/Save", Net.HttpStatusCode.InternalServerError, "ApiError:{""Message"":""Busy""}"),
+                              Sub() Assert.Equal(-101, settings.SaveSettings()))
+            Assert.Equal(0, settings.SaveSettings())
+            Dim saved As New AccPBUserSettingsNet With {.UserID = ApiCredentials.gApiUid}
+            Assert.Equal(0, saved.GetSettings())
+            Assert.Equal("Thank you for your call.", saved.Phrases)
+        Finally
+            settings.Phrases = sBefore
+            settings.SaveSettings()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub AccountWatchShowsTheNoLongerActiveStrip()
         ' The stand-in's account is unpaid. The watch's first check runs on its timer 8 s after the

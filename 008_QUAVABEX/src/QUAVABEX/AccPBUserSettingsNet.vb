@@ -1646,9 +1646,10 @@ Public Class AccPBUserSettingsNet
                     Next
                 End If
 
-                ' The next phrase save deletes stale chunks only up to this count.
+                ' The next phrase save deletes stale chunks only up to this count. After a
+                ' failed save the larger count is kept, as chunks of either text may be stored.
                 If Retval = 0 Then msPhrases_old = msPhrases
-                miPhraseSize_old = lSize
+                If Retval = 0 OrElse lSize > miPhraseSize_old Then miPhraseSize_old = lSize
             End If
 
             If Retval = 0 AndAlso msSearch2Field <> msSearch2Field_old Then
