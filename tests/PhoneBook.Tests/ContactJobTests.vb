@@ -434,6 +434,23 @@ Public Class ContactJobTests
     End Sub
 
     <Fact>
+    Public Sub ContactLinksOfAContactDeniedToTheUserAreNotOpened()
+        ' The name lookup answers that permission is denied.
+        Dim sEid As String = NewContact("Dee", "Denied")
+        Dim texts As New List(Of String)
+        Dim iShown As Integer
+        WithServerAnswers(New ServerAnswers("Contact/EditGet", Net.HttpStatusCode.OK, "{""PermissionDenied"":true}"),
+            Sub()
+                Using messages = AnswerMessages(texts),
+                      links As New DialogAnswer(Of frmEditContactLinksApi)(Sub(f) iShown += 1)
+                    Assert.Equal(-103, DbMainModContactEditLinks.EditContactLinks(mMain, sEid))
+                End Using
+            End Sub)
+        Assert.Equal(0, iShown)
+        Assert.StartsWith("Permission denied", texts.Single())
+    End Sub
+
+    <Fact>
     Public Sub DocumentLinkKeepsTheFolderAndTheFileApart()
         Dim sEid As String = NewContact("Dot", "Documented")
         Dim sFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "Proposal " & Guid.NewGuid().ToString("N") & ".txt")

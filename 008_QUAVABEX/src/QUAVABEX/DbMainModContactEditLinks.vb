@@ -26,11 +26,14 @@ Friend Module DbMainModContactEditLinks
         Dim editc As DorvaZa.Contact.EditGetResult = Nothing
         'NOTE: GetName(Optimized) returns the contact's company.
         If iErrorCode = 0 Then
-            ' Here only a missing result fails, with -101. The company from this call is passed to
-            ' the form.
+            ' Gives -101 when nothing comes back and -103 when permission is denied. The company
+            ' from this call is passed to the form.
             editc = ApiContactItem.GetContactNameOnly(sEntryID, sErrorMessage, False)
             If editc Is Nothing Then
                 iErrorCode = -101
+            ElseIf editc.PermissionDenied Then
+                iErrorCode = -103
+                sErrorMessage = "Permission denied"
             End If
         End If
 
