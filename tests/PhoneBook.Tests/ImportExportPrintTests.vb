@@ -104,6 +104,24 @@ Public Class ImportExportPrintTests
         Assert.Equal(0, fmt.DeleteByPrintID())
     End Sub
 
+    ''' <summary>A saved format without a category listed with one that has one: each category
+    ''' is named once, the missing one as empty.</summary>
+    <Fact>
+    Public Sub LabelCategoriesTakeAFormatWithoutCategory()
+        Dim fmts = {New PrintDefLabelFormat With {.CategoryName = Nothing, .FormatName = "No category"},
+                    New PrintDefLabelFormat With {.CategoryName = "Tests", .FormatName = "With category"}}
+        For Each fmt In fmts : Assert.Equal(0, fmt.SaveAsNew()) : Next
+        Try
+            Dim list As New PrintDefLabelFormats
+            Assert.Equal(0, list.GetFormats())
+            Dim cats As List(Of String) = list.GetLoadedCategories()
+            Assert.Single(cats, Function(c) c = "")
+            Assert.Single(cats, Function(c) c = "Tests")
+        Finally
+            For Each fmt In fmts : fmt.DeleteByPrintID() : Next
+        End Try
+    End Sub
+
     ''' <summary>A search result's label takes the postal code field from the contact's
     ''' address, and with the name left out no surname field stays on it.</summary>
     <Fact>

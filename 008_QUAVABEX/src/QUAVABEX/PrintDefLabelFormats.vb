@@ -63,7 +63,7 @@ Public Class PrintDefFormats(Of T As {PrintDefFormatBase, New})
                                 .PrintID = iB.PrintID,
                                 .IsDeleted = iB.IsDeleted,
                                 .OwnerUid = iB.OwnerUid,
-                                .CategoryName = iB.CategoryName,
+                                .CategoryName = If(iB.CategoryName, ""),
                                 .FormatName = iB.FormatName
                             }
                             ' The result is not checked, so an item whose settings fail to parse
