@@ -62,6 +62,12 @@ Public Class PhoneBookTests
     End Sub
 
     <Fact>
+    Public Sub LoginKeyShorterThanTheCiphersIsRefused()
+        ' A short key would be filled up from text the code holds.
+        Assert.Throws(Of ArgumentException)(Function() LoginCrypto.EncryptStringToBase64String("pw", "short key"))
+    End Sub
+
+    <Fact>
     Public Sub CalendarAndPhoneBookReadEachOthersLogin()
         Dim sCal As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "..", "007_QUAVABEX", "src", "bin", "Debug", "net48", "oacal.exe")
         Dim tCal As Type = Assembly.LoadFrom(IO.Path.GetFullPath(sCal)).GetType("QUAVABEX.AccClientDefaultLogin", True)

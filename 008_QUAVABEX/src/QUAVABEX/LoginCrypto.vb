@@ -9,7 +9,7 @@ Public Class LoginCrypto
         'This is just a simple example. Normally the key should be stored securely
 
         If key.Length < 24 Then
-            key += "REPLACE_WITH_32_CHAR_KEY_PADDING"
+            Throw New ArgumentException("The key must have at least 24 characters.", NameOf(key))
         End If
 
         If key.Length > 24 Then
