@@ -45,6 +45,64 @@ Public Class ContactJobTests
         Assert.Equal("contactcats", saved.DashboardPanel1)
     End Sub
 
+    ''' <summary>
+    ''' Hands the program's calls to the stand-in, but answers the one to sPath (Controller/Action)
+    ''' with the given status and body, as the server answers in the case a test needs.
+    ''' </summary>
+    Private Class ServerAnswers
+        Inherits Net.Http.DelegatingHandler
+
+        Private ReadOnly msPath As String
+        Private ReadOnly mStatus As Net.HttpStatusCode
+        Private ReadOnly msBody As String
+
+        Public Sub New(sPath As String, status As Net.HttpStatusCode, sBody As String)
+            MyBase.New(New Net.Http.HttpClientHandler())
+            msPath = "/" & sPath : mStatus = status : msBody = sBody
+        End Sub
+
+        Protected Overrides Function SendAsync(request As Net.Http.HttpRequestMessage, token As Threading.CancellationToken) As Threading.Tasks.Task(Of Net.Http.HttpResponseMessage)
+            If request.RequestUri.AbsolutePath.EndsWith(msPath, StringComparison.OrdinalIgnoreCase) Then
+                Return Threading.Tasks.Task.FromResult(New Net.Http.HttpResponseMessage(mStatus) With {.Content = New Net.Http.StringContent(msBody)})
+            End If
+            Return MyBase.SendAsync(request, token)
+        End Function
+    End Class
+
+    ''' <summary>Runs action with the program's calls going through answers.</summary>
+    Private Shared Sub WithServerAnswers(answers As ServerAnswers, action As Action)
+        Dim client As Net.Http.HttpClient = ApiHttpClient.gApiHttpClient
+        ApiHttpClient.gApiHttpClient = New Net.Http.HttpClient(answers)
+        Try
+            action()
+        Finally
+            ApiHttpClient.gApiHttpClient = client
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub PhrasesShortenedInAFailedSaveLeaveNoOldTextAfterTheNextSave()
+        ' Phrases of three stored chunks are cut to one; that save fails on the server, the next
+        ' one goes through.
+        Dim settings As New AccPBUserSettingsNet With {.UserID = ApiCredentials.gApiUid}
+        Assert.Equal(0, settings.GetSettings())
+        Dim sBefore As String = settings.Phrases
+        Try
+            settings.Phrases = New String("x"c, 600)
+            Assert.Equal(0, settings.SaveSettings())
+            settings.Phrases = "Thank you for your call."
+            WithServerAnswers(New ServerAnswers("HeaderSetting/Save", Net.HttpStatusCode.InternalServerError, "ApiError:{""Message"":""Busy""}"),
+                              Sub() Assert.Equal(-101, settings.SaveSettings()))
+            Assert.Equal(0, settings.SaveSettings())
+            Dim saved As New AccPBUserSettingsNet With {.UserID = ApiCredentials.gApiUid}
+            Assert.Equal(0, saved.GetSettings())
+            Assert.Equal("Thank you for your call.", saved.Phrases)
+        Finally
+            settings.Phrases = sBefore
+            settings.SaveSettings()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub AccountWatchShowsTheNoLongerActiveStrip()
         ' The stand-in's account is unpaid. The watch's first check runs on its timer 8 s after the
@@ -186,6 +244,35 @@ Public Class ContactJobTests
     End Sub
 
     <Fact>
+    Public Sub DetailsNameTheCreatorAndTheLastEditor()
+        ' Made by admin, then edited by bob; admin opens it and reads the Details tab.
+        Dim sEid As String = NewContact("Cy", "Creator")
+        Assert.Equal(0, fx.LogIn("bob"))
+        Try
+            Using edit As New DialogAnswer(Of ContactEditForm8)(
+                Sub(f)
+                    Ctl(Of TextBox)(f, "txtNotes0").Text = "Called back"
+                    Click(f, "cmdSave")
+                End Sub)
+                Assert.Equal(0, DbMainModContactEdit.EditContact(mMain, sEid))
+            End Using
+        Finally
+            Assert.Equal(0, fx.LogIn(StandInFixture.AdminUser))
+        End Try
+        Dim sShown As String = Nothing
+        Using edit As New DialogAnswer(Of ContactEditForm8)(
+            Sub(f)
+                sShown = Ctl(Of Label)(f, "lblDetailRight").Text
+                Click(f, "cmdCancel")
+            End Sub)
+            Assert.Equal(0, DbMainModContactEdit.EditContact(mMain, sEid))
+        End Using
+        ' Owner, then Created date and by, then Edited date and by.
+        Dim lines() As String = sShown.Split({Environment.NewLine}, StringSplitOptions.None)
+        Assert.Equal({"Alice Admin", "Bob Baker"}, {lines(3), lines(6)})
+    End Sub
+
+    <Fact>
     Public Sub DeleteAsksThenDeletesTheSelectedContact()
         Dim sEid As String = Selected(NewContact("Del", "Deletable"))
         Dim texts As New List(Of String)
@@ -288,6 +375,35 @@ Public Class ContactJobTests
     End Sub
 
     <Fact>
+    Public Sub MoveOntoMyPhoneBookTakesTheContactOutOfItsListOrFolder()
+        ' A contact dropped on a list, then on a folder; with that list or folder shown, it is
+        ' Shift-dropped (moved) on My Phone Book.
+        Dim rq = Req(Of DorvaZa.Folder.MyFolderCreateRequest)()
+        rq.UserID = ApiCredentials.gApiUid : rq.Name = "Prospects"
+        Dim folder As New OaApiClient.Folder.MyFolderCreate(ApiHttpClient.gApiHttpClient)
+        Assert.Equal(0, folder.DoAction(rq))
+        Dim lrq = Req(Of DorvaZa.Lists.MyListCreateRequest)()
+        lrq.FolderID = folder.ResultObject.FolderID : lrq.Name = "Hot Prospects"
+        Dim list As New OaApiClient.Lists.MyListCreate(ApiHttpClient.gApiHttpClient)
+        Assert.Equal(0, list.DoAction(lrq))
+        Assert.Equal(0, mMain.LoadFolderCacheNet())
+        Dim sFolder As String = AccFolderUniqueID.MyFolderUniqueID(ApiCredentials.gApiUid, folder.ResultObject.FolderID)
+        Dim sMyPB As String = AccFolderUniqueID.MyPBRootUniqueID(ApiCredentials.gApiUid)
+        For Each source In {(AccFolderUniqueID.ListUniqueID(sFolder, list.ResultObject.ListID), list.ResultObject.ListID),
+                            (sFolder, folder.ResultObject.FolderID)}
+            Dim sEid As String = Selected(NewContact("Mo", "Mover"))
+            Using messages = AnswerMessages()
+                Assert.Equal(0, DbMainModFolders.AddSRToFolderOrListNet(mMain, source.Item1, "Prospects", False, False))
+                mMain.SRDisplay.FolderScopeID = source.Item1
+                Assert.Equal(0, mMain.SRDisplay.SearchByLastNameLike("*", True))
+                Assert.Equal(0, DbMainModFolders.AddSRToFolderOrListNet(mMain, sMyPB, "My Phone Book", False, True))
+            End Using
+            Assert.DoesNotContain(sEid, Pb.Of(source.Item2))
+            Assert.Contains(sEid, Pb.Of(sMyPB))
+        Next
+    End Sub
+
+    <Fact>
     Public Sub ContactIsPutInMyPhoneBookFromItsFolderChecks()
         Dim sEid As String = Selected(NewContact("Flo", "Foldered"))
         Dim sMyPB As String = AccFolderUniqueID.MyPBRootUniqueID(ApiCredentials.gApiUid)
@@ -365,6 +481,23 @@ Public Class ContactJobTests
             Assert.Equal(0, DbMainModContactEditLogs.EditContactLogs(mMain, sEid))
         End Using
         Assert.Equal({"Called about the renewal"}, Sat.Logs.Values.Where(Function(l) l.EntryID = sEid).Select(Function(l) l.Description))
+    End Sub
+
+    <Fact>
+    Public Sub ContactLinksOfAContactDeniedToTheUserAreNotOpened()
+        ' The name lookup answers that permission is denied.
+        Dim sEid As String = NewContact("Dee", "Denied")
+        Dim texts As New List(Of String)
+        Dim iShown As Integer
+        WithServerAnswers(New ServerAnswers("Contact/EditGet", Net.HttpStatusCode.OK, "{""PermissionDenied"":true}"),
+            Sub()
+                Using messages = AnswerMessages(texts),
+                      links As New DialogAnswer(Of frmEditContactLinksApi)(Sub(f) iShown += 1)
+                    Assert.Equal(-103, DbMainModContactEditLinks.EditContactLinks(mMain, sEid))
+                End Using
+            End Sub)
+        Assert.Equal(0, iShown)
+        Assert.StartsWith("Permission denied", texts.Single())
     End Sub
 
     <Fact>
