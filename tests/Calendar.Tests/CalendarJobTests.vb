@@ -227,7 +227,15 @@ Public Class PipeServerTests
                             answers.Add(PipeRequest("oapipecal", "oacal:oapb:api:GETSTATUS"))
                             ' The server opens the pipe anew after each answer.
                             Threading.Thread.Sleep(500)
-                            answers.Add(PipeRequest("oapipecal", "oacal:oapb:fax:GETSTATUS"))
+                            ' A client that goes after the greeting, before its request, leaves the
+                            ' server answering the next one.
+                            Using client As New NamedPipeClientStream(".", "oapipecal", PipeDirection.InOut)
+                                client.Connect(5000)
+                                ReadFrame(client)
+                            End Using
+                            Threading.Thread.Sleep(500)
+                            Dim ask = Threading.Tasks.Task.Run(Function() PipeRequest("oapipecal", "oacal:oapb:fax:GETSTATUS"))
+                            answers.Add(If(ask.Wait(10000), ask.Result, "no answer"))
                         Finally
                             frm.StopPipeServer()
                         End Try

@@ -147,6 +147,9 @@ Public Class AccPipeServer
 
             Catch ex As System.IO.IOException
             Catch ex As Exception
+            Finally
+                ' A request that fails (its client gone, say) still frees the one pipe instance for the next.
+                If pipeServer IsNot Nothing Then pipeServer.Close()
             End Try
         Loop
     End Sub

@@ -190,6 +190,9 @@ Public Class AccPipeServer
 
             Catch ex As IOException
             Catch ex As Exception
+            Finally
+                ' A request that fails (its client gone, say) still frees its pipe instance for the next.
+                If pipeServer IsNot Nothing Then pipeServer.Close()
             End Try
 
         End While
