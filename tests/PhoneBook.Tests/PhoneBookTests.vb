@@ -7,7 +7,12 @@ Public Class PhoneBookTests
 
     ''' <summary>Sends one command the way the Office add-ins do and pumps the main form's messages until the answer comes.</summary>
     Private Shared Function AskPhoneBook(ByVal sCommand As String) As String
-        Dim t = Tasks.Task.Run(Function() AccComm.AccCommModule.ExecuteCommandAPI("oapbserver", "tests", sCommand))
+        Return Pumped(Function() AccComm.AccCommModule.ExecuteCommandAPI("oapbserver", "tests", sCommand))
+    End Function
+
+    ''' <summary>Runs a pipe client off the main form's thread and pumps the form's messages until it is done.</summary>
+    Private Shared Function Pumped(Of TResult)(ByVal client As Func(Of TResult)) As TResult
+        Dim t = Tasks.Task.Run(client)
         Dim dEnd As Date = Now.AddSeconds(60)
         Do Until t.IsCompleted OrElse Now > dEnd
             Application.DoEvents()
@@ -38,6 +43,19 @@ Public Class PhoneBookTests
                 ' Notes positions count from 1, and a range may reach the last character.
                 AskPhoneBook("SETNOTES Hello")
                 Assert.Equal("OK:Hello", AskPhoneBook("GETNOTES RANGE 1 5"))
+                ' An answer longer than a frame's 2-byte length holds is cut to whole characters
+                ' within it, and nothing follows the frame.
+                Dim sNotes As String = New String("n"c, 20000)
+                AskPhoneBook("SETNOTES " & sNotes) : AskPhoneBook("SETNOTESAPPEND " & sNotes)
+                Dim sAnswer As String = Pumped(Function()
+                                                   Using client As New IO.Pipes.NamedPipeClientStream(".", "oapipepb", IO.Pipes.PipeDirection.InOut)
+                                                       client.Connect(5000)
+                                                       ReadFrame(client)
+                                                       WriteFrame(client, ChrW(0) & "pb:tests:api:GETNOTES ALL")
+                                                       Return ReadFrame(client) & "|" & client.ReadByte()
+                                                   End Using
+                                               End Function)
+                Assert.Equal("OK:" & sNotes & sNotes.Substring(0, 12764) & "|-1", sAnswer)
                 ' A new entry saved through the select save is made too.
                 For Each sCmd As String In {"NEWENTRY", "SETNAME FIRST=Selmacro", "SETNAME LAST=Pipe"} : AskPhoneBook(sCmd) : Next
                 Assert.Equal("OK:0", AskPhoneBook("SAVEENTRYSELECT"))

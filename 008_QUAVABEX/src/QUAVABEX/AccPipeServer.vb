@@ -228,15 +228,17 @@ Public Class AccPipeServer
         Public Function WriteString(ByVal outString As String) As Integer
             Dim outBuffer() As Byte = streamEncoding.GetBytes(outString)
             Dim len As Integer = outBuffer.Length
+            ' The length prefix holds at most 65535: a longer text is cut to the whole characters
+            ' that fit, and only the bytes the prefix counts are sent.
             If len > UInt16.MaxValue Then
-                len = UInt16.MaxValue
+                len = UInt16.MaxValue - 1
             End If
             ioStream.WriteByte(CByte(len \ 256))
             ioStream.WriteByte(CByte(len And 255))
-            ioStream.Write(outBuffer, 0, outBuffer.Length)
+            ioStream.Write(outBuffer, 0, len)
             ioStream.Flush()
 
-            Return outBuffer.Length + 2
+            Return len + 2
         End Function
     End Class
 End Class
