@@ -76,20 +76,21 @@ Public Class AccPipeServer
                 If bServer = False AndAlso dtimeStart.AddMilliseconds(10000) < Date.Now Then
                     Exit Do
                 End If
+                If Environment.OSVersion.Platform = PlatformID.Win32NT Then
+                ' Only the user who runs the program may open the pipe.
                 Dim psAccess As New PipeSecurity()
-                Dim siEveryone As New System.Security.Principal.SecurityIdentifier(System.Security.Principal.WellKnownSidType.WorldSid, Nothing)
-                Dim psAR As New PipeAccessRule(siEveryone, PipeAccessRights.ReadWrite, System.Security.AccessControl.AccessControlType.Allow)
-                siEveryone = Nothing
+                Dim siUser As System.Security.Principal.SecurityIdentifier = System.Security.Principal.WindowsIdentity.GetCurrent().User
+                Dim psAR As New PipeAccessRule(siUser, PipeAccessRights.ReadWrite, System.Security.AccessControl.AccessControlType.Allow)
+                siUser = Nothing
                 psAccess.AddAccessRule(psAR)
                 psAR = Nothing
-                If Environment.OSVersion.Platform = PlatformID.Win32NT Then
                     pipeServer = New NamedPipeServerStream(msPipeName, PipeDirection.InOut, 1, PipeTransmissionMode.Byte, PipeOptions.None, 1, 1, psAccess)
+                psAccess = Nothing
                 Else
                     ' Mono throws PlatformNotSupportedException for a PipeSecurity; the pipe is then
                     ' a socket that the same user opens.
                     pipeServer = New NamedPipeServerStream(msPipeName, PipeDirection.InOut, 1, PipeTransmissionMode.Byte, PipeOptions.None, 1, 1)
                 End If
-                psAccess = Nothing
                 bServer = True
                 pipeServer.WaitForConnection()
                 Debug.Print("Connected")

@@ -108,14 +108,14 @@ Public Class AccPipeServer
                 If Environment.OSVersion.Platform = PlatformID.Win32NT Then
                 Dim ps As PipeSecurity = New PipeSecurity
                 Dim sid As SecurityIdentifier
-                sid = New SecurityIdentifier(WellKnownSidType.WorldSid, Nothing)
+                sid = WindowsIdentity.GetCurrent().User
                 Dim par As PipeAccessRule = New PipeAccessRule(sid, PipeAccessRights.ReadWrite, AccessControlType.Allow)
                 sid = Nothing
 
                 ps.AddAccessRule(par)
                 par = Nothing
 
-                'Create a new pipe accessible by everyone
+                'Create a new pipe accessible only by the user who runs the program
                 pipeServer = New NamedPipeServerStream(msPipeName, PipeDirection.InOut, 1, PipeTransmissionMode.Byte, PipeOptions.None, 1, 1, ps)
                 ps = Nothing
                 Else
