@@ -76,20 +76,21 @@ Public Class AccPipeServer
                 If bServer = False AndAlso dtimeStart.AddMilliseconds(10000) < Date.Now Then
                     Exit Do
                 End If
+                If Environment.OSVersion.Platform = PlatformID.Win32NT Then
+                ' Only the user who runs the program may open the pipe.
                 Dim psAccess As New PipeSecurity()
-                Dim siEveryone As New System.Security.Principal.SecurityIdentifier(System.Security.Principal.WellKnownSidType.WorldSid, Nothing)
-                Dim psAR As New PipeAccessRule(siEveryone, PipeAccessRights.ReadWrite, System.Security.AccessControl.AccessControlType.Allow)
-                siEveryone = Nothing
+                Dim siUser As System.Security.Principal.SecurityIdentifier = System.Security.Principal.WindowsIdentity.GetCurrent().User
+                Dim psAR As New PipeAccessRule(siUser, PipeAccessRights.ReadWrite, System.Security.AccessControl.AccessControlType.Allow)
+                siUser = Nothing
                 psAccess.AddAccessRule(psAR)
                 psAR = Nothing
-                If Environment.OSVersion.Platform = PlatformID.Win32NT Then
                     pipeServer = New NamedPipeServerStream(msPipeName, PipeDirection.InOut, 1, PipeTransmissionMode.Byte, PipeOptions.None, 1, 1, psAccess)
+                psAccess = Nothing
                 Else
                     ' Mono throws PlatformNotSupportedException for a PipeSecurity; the pipe is then
                     ' a socket that the same user opens.
                     pipeServer = New NamedPipeServerStream(msPipeName, PipeDirection.InOut, 1, PipeTransmissionMode.Byte, PipeOptions.None, 1, 1)
                 End If
-                psAccess = Nothing
                 bServer = True
                 pipeServer.WaitForConnection()
                 Debug.Print("Connected")
@@ -147,6 +148,9 @@ Public Class AccPipeServer
 
             Catch ex As System.IO.IOException
             Catch ex As Exception
+            Finally
+                ' A request that fails (its client gone, say) still frees the one pipe instance for the next.
+                If pipeServer IsNot Nothing Then pipeServer.Close()
             End Try
         Loop
     End Sub
@@ -178,15 +182,17 @@ Public Class AccPipeServer
         Public Function WriteString(ByVal outString As String) As Integer
             Dim outBuffer As Byte() = streamEncoding.GetBytes(outString)
             Dim len As Integer = outBuffer.Length
+            ' The length prefix holds at most 65535: a longer text is cut to the whole characters
+            ' that fit, and only the bytes the prefix counts are sent.
             If len > UInt16.MaxValue Then
-                len = CInt(UInt16.MaxValue)
+                len = CInt(UInt16.MaxValue) - 1
             End If
             ioStream.WriteByte(CByte(len \ 256))
             ioStream.WriteByte(CByte(len And 255))
-            ioStream.Write(outBuffer, 0, outBuffer.Length)
+            ioStream.Write(outBuffer, 0, len)
             ioStream.Flush()
 
-            Return outBuffer.Length + 2
+            Return len + 2
         End Function
     End Class
 

@@ -108,14 +108,14 @@ Public Class AccPipeServer
                 If Environment.OSVersion.Platform = PlatformID.Win32NT Then
                 Dim ps As PipeSecurity = New PipeSecurity
                 Dim sid As SecurityIdentifier
-                sid = New SecurityIdentifier(WellKnownSidType.WorldSid, Nothing)
+                sid = WindowsIdentity.GetCurrent().User
                 Dim par As PipeAccessRule = New PipeAccessRule(sid, PipeAccessRights.ReadWrite, AccessControlType.Allow)
                 sid = Nothing
 
                 ps.AddAccessRule(par)
                 par = Nothing
 
-                'Create a new pipe accessible by everyone
+                'Create a new pipe accessible only by the user who runs the program
                 pipeServer = New NamedPipeServerStream(msPipeName, PipeDirection.InOut, 1, PipeTransmissionMode.Byte, PipeOptions.None, 1, 1, ps)
                 ps = Nothing
                 Else
@@ -190,6 +190,9 @@ Public Class AccPipeServer
 
             Catch ex As IOException
             Catch ex As Exception
+            Finally
+                ' A request that fails (its client gone, say) still frees its pipe instance for the next.
+                If pipeServer IsNot Nothing Then pipeServer.Close()
             End Try
 
         End While
@@ -225,15 +228,17 @@ Public Class AccPipeServer
         Public Function WriteString(ByVal outString As String) As Integer
             Dim outBuffer() As Byte = streamEncoding.GetBytes(outString)
             Dim len As Integer = outBuffer.Length
+            ' The length prefix holds at most 65535: a longer text is cut to the whole characters
+            ' that fit, and only the bytes the prefix counts are sent.
             If len > UInt16.MaxValue Then
-                len = UInt16.MaxValue
+                len = UInt16.MaxValue - 1
             End If
             ioStream.WriteByte(CByte(len \ 256))
             ioStream.WriteByte(CByte(len And 255))
-            ioStream.Write(outBuffer, 0, outBuffer.Length)
+            ioStream.Write(outBuffer, 0, len)
             ioStream.Flush()
 
-            Return outBuffer.Length + 2
+            Return len + 2
         End Function
     End Class
 End Class
