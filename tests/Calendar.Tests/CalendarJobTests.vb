@@ -46,6 +46,29 @@ Public Class CalendarJobTests
     End Sub
 
     <Fact>
+    Public Sub SavedLogin_PasswordNotToBeRememberedIsGone()
+        Dim saved As New AccClientLoginRegistry With {.LoginAccount = StandInFixture.Account,
+            .LoginUserName = StandInFixture.AdminUser, .LoginPassword = StandInFixture.Password}
+        Dim loaded As New AccClientLoginRegistry
+        Try
+            ' File > Clear Password Auto Login Only.
+            Assert.True(saved.SaveRegistrySettings())
+            saved.ClearRegistrySettings(False, False, True)
+            Assert.True(loaded.LoadRegistrySettings())
+            Assert.Equal({StandInFixture.AdminUser, ""}, {loaded.LoginUserName, loaded.LoginPassword})
+
+            ' A login with "Remember my Password" unticked saves the rest without it.
+            Assert.True(saved.SaveRegistrySettings())
+            saved.LoginPassword = ""
+            Assert.True(saved.SaveRegistrySettings())
+            Assert.True(loaded.LoadRegistrySettings())
+            Assert.Equal({StandInFixture.AdminUser, ""}, {loaded.LoginUserName, loaded.LoginPassword})
+        Finally
+            saved.ClearRegistrySettings()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Logout_EndsTheSession()
         Assert.Equal(0, AccLogin4.LogoutWeb())
         Assert.False(AccLogin4.gCurrentUser.LoggedIn)

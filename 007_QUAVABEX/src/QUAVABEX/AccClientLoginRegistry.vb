@@ -173,7 +173,7 @@ Procedure_Error:
             mReg = New clsRegistry2
         End If
 
-        mReg.DeleteSetting(crmRegistry_App & "\" & crmRegistry_ServerSection & "\", sKey)
+        mReg.DeleteSetting(crmRegistry_App & "\" & crmRegistry_ServerSection, sKey)
 
     End Sub
 

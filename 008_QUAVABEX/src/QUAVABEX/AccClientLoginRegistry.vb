@@ -475,7 +475,7 @@ ops:
         If mReg Is Nothing Then
             mReg = New clsRegistry2
         End If
-        mReg.DeleteSetting("AccWeb\Server\", sKey)
+        mReg.DeleteSetting("AccWeb\Server", sKey)
 
     End Sub
 
