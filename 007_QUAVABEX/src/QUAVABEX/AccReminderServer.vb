@@ -14,7 +14,7 @@ Public Class AccReminderServer
     Public Shared Event DismissAll(ByVal Sender As Object, ByVal e As ReminderDismissAllEventArgs)
     Public Shared Event OpenItem(ByVal Sender As Object, ByVal e As ReminderItemEventArgs)
 
-    Private mServer As System.Threading.Thread
+    Private Shared mServer As System.Threading.Thread
 
     '   AccReminderServer provides a proxy method to the form's property
     Private Shared WithEvents mfrmReminders2 As frmReminders2
