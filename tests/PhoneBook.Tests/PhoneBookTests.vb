@@ -74,6 +74,10 @@ Public Class PhoneBookTests
             Dim oLoad As New AccClientLoginRegistry
             Assert.True(oLoad.LoadRegistrySettings())
             Assert.Equal({"demo", "admin", "pw 1"}, {oLoad.LoginAccount, oLoad.LoginUserName, oLoad.LoginPassword})
+            ' File > Clear Password Auto Login Only.
+            oSave.ClearRegistrySettings(False, False, True)
+            Assert.True(oLoad.LoadRegistrySettings())
+            Assert.Equal({"admin", ""}, {oLoad.LoginUserName, oLoad.LoginPassword})
         Finally
             oSave.ClearRegistrySettings()
         End Try

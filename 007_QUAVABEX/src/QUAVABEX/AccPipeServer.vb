@@ -182,7 +182,7 @@ Public Class AccPipeServer
         Public Function WriteString(ByVal outString As String) As Integer
             Dim outBuffer As Byte() = streamEncoding.GetBytes(outString)
             Dim len As Integer = outBuffer.Length
-            ' The length prefix holds at most 65535: a longer text is cut to the whole characters
+            ' The length prefix holds at most 65535: a longer text is cut to the UTF-16 code units
             ' that fit, and only the bytes the prefix counts are sent.
             If len > UInt16.MaxValue Then
                 len = CInt(UInt16.MaxValue) - 1

@@ -709,7 +709,7 @@ myerror:
                 ' Entity, Group and User fields have no member in DorvaZa's FieldType_Enum; like any
                 ' type not listed, they accept keys unchanged.
             End Select
-            ' key ascii 46 decimal point 08 backspace
+            ' key ascii 46 decimal point, 08 backspace and the other control keys below 32 skip this
             If ((KeyAscii > 0) AndAlso (Not mbDisableAutotext)) Then
                 If (mlListCount > 0) AndAlso Enabled AndAlso (Not mbLocked) Then
                     iSelectStart = Text1.SelectionStart
